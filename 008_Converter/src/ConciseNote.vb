@@ -1,0 +1,48 @@
+''' <summary>
+''' One numbered line of concise note text. Every field is kept as a trimmed string, so line and
+''' sequence numbers are neither parsed nor range-checked here. Leading and trailing spaces in
+''' the text are dropped.
+''' </summary>
+Public Class ConciseNote
+    Private mvarEntryReference As String
+    Private mvarLineNumber As String
+    Private mvarSequenceNumber As String
+    Private mvarConciseNoteText As String
+
+    Public Property EntryReference() As String
+        Get
+            EntryReference = mvarEntryReference
+        End Get
+        Set(value As String)
+            mvarEntryReference = value.Trim
+        End Set
+    End Property
+
+    Public Property SequenceNumber() As String
+        Get
+            Return mvarSequenceNumber
+        End Get
+        Set(value As String)
+            mvarSequenceNumber = value.Trim
+        End Set
+    End Property
+
+    Public Property LineNumber() As String
+        Get
+            LineNumber = mvarLineNumber
+        End Get
+        Set(value As String)
+            mvarLineNumber = value.Trim
+        End Set
+    End Property
+
+    Public Property ConciseNoteText() As String
+        Get
+            ConciseNoteText = mvarConciseNoteText
+        End Get
+        Set(value As String)
+            mvarConciseNoteText = value.Trim
+        End Set
+    End Property
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class IAEA288
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,471 @@
+Partial Public Class IAEA288
+    Inherits System.Windows.Forms.Form
+
+    Private Sub btnToTxtCN_Click(sender As Object, e As EventArgs) Handles btnToTxtCN.Click
+        Try
+            Dim strbuffer As String = ""
+            Dim startPos As String = ""
+            Dim strFile As String = "CN-288" & DateTime.Now.ToString("MM-dd-yyyy_HHmmss") & ".txt"
+            Dim strpath As String = NS_Utility.Utility.GetGlobalParameter(mdiMain.Presentation, "BatchReportPath")
+            For i As Integer = 0 To dgvCN.RowCount - 1
+
+                Dim strRow As String = ""
+
+                ' Each grid row becomes one CRLF-terminated record of tag:value pairs joined by
+                ' "#" and ending in "#", for example "001:12#002:1#003:...#391:X#". The tags are
+                ' also the grid's column names, so a missing column throws and the whole export is
+                ' abandoned.
+                startPos = "001:" & Convert.ToString(dgvCN.Rows(i).Cells("001").Value)
+                startPos = startPos & "#002:" & Convert.ToString(dgvCN.Rows(i).Cells("002").Value)
+                startPos = startPos & "#003:" & Convert.ToString(dgvCN.Rows(i).Cells("003").Value)
+                startPos = startPos & "#099:" & Convert.ToString(dgvCN.Rows(i).Cells("099").Value)
+                startPos = startPos & "#207:" & Convert.ToString(dgvCN.Rows(i).Cells("207").Value)
+                startPos = startPos & "#307:" & Convert.ToString(dgvCN.Rows(i).Cells("307").Value)
+                startPos = startPos & "#391:" & Convert.ToString(dgvCN.Rows(i).Cells("391").Value) & "#"
+
+                strbuffer = strbuffer & startPos & vbCrLf
+
+            Next
+            ' The text is written in Windows code page 1254. Characters that code page cannot hold
+            ' are replaced during encoding and are not written as typed.
+            Dim MyEncoder As System.Text.Encoding = System.Text.Encoding.GetEncoding(1254)
+            Dim MyBuffer() As Byte = MyEncoder.GetBytes(strbuffer)
+
+            ' The path and file name are joined as they stand, so BatchReportPath must end with a
+            ' separator. FileMode.Create overwrites, and the name is only unique to the second, so
+            ' two exports in the same second leave only the later file.
+            Dim FS As New System.IO.FileStream(strpath & strFile, System.IO.FileMode.Create)
+            Dim BW As New System.IO.BinaryWriter(FS)
+            BW.Write(MyBuffer, 0, MyBuffer.Length)
+            BW.Flush()
+            BW.Close()
+            FS.Close()
+            If System.IO.File.Exists(strpath & strFile) Then
+                ' Opens the written file with the program Windows associates with .txt.
+                System.Diagnostics.Process.Start(strpath & strFile)
+            End If
+        Catch ex As Exception
+            MsgBox("Error Exporting " & ex.Message)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' The placeholder works in pairs of handlers. Enter clears the gray prompt text so typing
+    ''' starts empty, and Leave puts it back when the field is left blank. The comparison is exact,
+    ''' so a user who types the prompt text itself gets it cleared.
+    ''' </summary>
+    Private Sub txtCNReportNumber_Enter(sender As Object, e As EventArgs) Handles txtCNReportNumber.Enter
+        If txtCNReportNumber.Text = "Report Number" Then
+            txtCNReportNumber.Text = ""
+            txtCNReportNumber.ForeColor = Color.Black
+        End If
+    End Sub
+
+    Private Sub txtCNReportNumber_Leave(sender As Object, e As EventArgs) Handles txtCNReportNumber.Leave
+        If txtCNReportNumber.Text = "" Then
+            txtCNReportNumber.Text = "Report Number"
+            txtCNReportNumber.ForeColor = Color.Gray
+        End If
+    End Sub
+
+    Private Sub TXTCNRRIS_Enter(sender As Object, e As EventArgs) Handles TXTCNRRIS.Enter
+        If TXTCNRRIS.Text = "Receiver RIS" Then
+            TXTCNRRIS.Text = ""
+            TXTCNRRIS.ForeColor = Color.Black
+        End If
+    End Sub
+
+    Private Sub TXTCNRRIS_Leave(sender As Object, e As EventArgs) Handles TXTCNRRIS.Leave
+        If TXTCNRRIS.Text = "" Then
+            TXTCNRRIS.Text = "Receiver RIS"
+            TXTCNRRIS.ForeColor = Color.Gray
+        End If
+    End Sub
+
+    Private Sub txtCNSRIS_Enter(sender As Object, e As EventArgs) Handles txtCNSRIS.Enter
+        If txtCNSRIS.Text = "Shipper RIS" Then
+            txtCNSRIS.Text = ""
+            txtCNSRIS.ForeColor = Color.Black
+        End If
+    End Sub
+
+    Private Sub txtCNSRIS_Leave(sender As Object, e As EventArgs) Handles txtCNSRIS.Leave
+        If txtCNSRIS.Text = "" Then
+            txtCNSRIS.Text = "Shipper RIS"
+            txtCNSRIS.ForeColor = Color.Gray
+        End If
+    End Sub
+
+    Public Sub setForcedText()
+        Dim repno As Integer = 0
+        ' The Force button is enabled only when a positive forced report number exists for the
+        ' selected RIS.
+        repno = CALVALIO.IAEA288REport.GetForcedReportNumber(cbRIS.SelectedValue.ToString)
+        lblForce.Text = CALVALIO.IAEA288REport.getForcedCount(cbRIS.SelectedValue.ToString).ToString & " line(s) will be forced onto report: " & repno.ToString
+        If repno <= 0 Then
+            btnForce.Enabled = False
+        Else
+            btnForce.Enabled = True
+        End If
+    End Sub
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbRIS.SelectedIndexChanged
+
+
+        ' A tab's Enter handler fires only when that tab gains focus. Changing the RIS therefore
+        ' reruns the handler for the visible tab by hand, so its data matches the new RIS.
+        If tcMain.SelectedTab.Name = "tpICR" Then
+            tpICR_Enter(Nothing, Nothing)
+        End If
+        If tcMain.SelectedTab.Name = "tpCN" Then
+            tpCN_Enter(Nothing, Nothing)
+        End If
+        If tcMain.SelectedTab.Name = "tpTR" Then
+            tpTR_Enter(Nothing, Nothing)
+        End If
+        If tcMain.SelectedTab.Name = "tpReportNumbers" Then
+            tpReportNumbers_Enter(Nothing, Nothing)
+        End If
+        If tcMain.SelectedTab.Name = "tpMBR" Then
+            tpMBR_Enter(Nothing, Nothing)
+        End If
+
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
+        Dim rep As New CALVALIO.IAEA288REport
+        Dim rno As Integer
+        ' The "Report Number" placeholder does not parse, so rno is 0 whenever no number has been
+        ' typed.
+        Integer.TryParse(txtRepNo.Text, rno)
+
+        Dim dt As DataTable = CALVALIO.IAEA288REport.Get288Report(rno, cbRIS.SelectedValue.ToString, "", "", "", "")
+        Dim rpt As New CALVALIO.IAEA207Report
+        BindGrid(dt)
+        ' The changes grid is cleared so it never shows details from an earlier report.
+        dgvChanges.DataSource = Nothing
+    End Sub
+
+    Private Sub btnSearch_Enter(sender As Object, e As EventArgs) Handles txtRepNo.Enter
+        If txtRepNo.Text = "Report Number" Then
+            txtRepNo.Text = ""
+            txtRepNo.ForeColor = Color.Black
+        End If
+    End Sub
+    Private Sub txtRepNo_Leave(sender As Object, e As EventArgs) Handles txtRepNo.Leave
+        If txtRepNo.Text = "" Then
+            txtRepNo.Text = "Report Number"
+            txtRepNo.ForeColor = Color.Gray
+        End If
+    End Sub
+    Private Sub btnFind_Click(sender As Object, e As EventArgs) Handles btnFind.Click
+        'Search Tab
+        Dim rep As New CALVALIO.IAEA288REport
+        Dim bs As New BindingSource()
+        Dim rno As Integer
+        Integer.TryParse(txtRepNo.Text, rno)
+
+        Dim dt As DataTable = CALVALIO.IAEA288REport.Get288Report(rno, cbRIS.SelectedValue.ToString, txtRec.Text, txtShipRIS.Text, txtBatch.Text, txtTransfer.Text)
+        ' When there are no rows the message is shown and the previous results stay in the grid.
+        If dt.Rows.Count > 0 Then
+            adgSearchResults.AutoGenerateColumns = True
+            bs.DataSource = dt
+            adgSearchResults.DataSource = bs
+            FormatColumns(adgSearchResults, True)
+        Else
+            MsgBox("No Results Found")
+        End If
+
+    End Sub
+
+    Private Sub btnGenTR_Click(sender As Object, e As EventArgs) Handles btnGenTR.Click
+        Dim reportNumber As Integer = 0
+        Dim bs As New BindingSource()
+        ' insertDummy returns the report number the TR lines are generated under. That number is
+        ' recorded in the statistics with today's date as both start and end, together with the
+        ' row count and the current user.
+        reportNumber = CALVALIO.IAEA288CN.insertDummy(cbRIS.SelectedValue.ToString())
+        Dim dt As DataTable = CALVALIO.IAEA288CN.GetTR(reportNumber, cbRIS.SelectedValue.ToString, "", "")
+        CALVALIO.IAEAReport.insertRepNumberStats(cbRIS.SelectedValue.ToString, dt.Rows.Count, "TR-288", reportNumber, Now.Date, Now.Date, "forced report number, by " & GalnoNix.Utility.USERNAME, 0)
+        If dt IsNot Nothing Then
+            dgvTR.AutoGenerateColumns = True
+            bs.DataSource = dt
+            dgvTR.DataSource = bs
+        Else
+            MsgBox("No Results Found")
+        End If
+
+    End Sub
+
+
+
+    Private Sub btnFindTR_Click(sender As Object, e As EventArgs) Handles btnFindTR.Click
+        Dim bs As New BindingSource()
+        Dim rno As Integer
+        ' A field still showing its placeholder is sent as an empty filter, so the placeholder
+        ' text is never searched for.
+        Dim shipRIS As String = If(txtTRShipRIS.Text = "Shipper RIS", "", txtTRShipRIS.Text)
+        Dim recRIS As String = If(txtTRRecRIS.Text = "Receiver RIS", "", txtTRRecRIS.Text)
+        ' A blank or placeholder report number does not parse and is passed as 0.
+        Integer.TryParse(txtTRRepNo.Text, rno)
+        Dim dt As DataTable = CALVALIO.IAEA288CN.GetTR(rno, cbRIS.SelectedValue.ToString, shipRIS, recRIS)
+        If dt IsNot Nothing Then
+            dgvTR.AutoGenerateColumns = True
+            bs.DataSource = dt
+            dgvTR.DataSource = bs
+        Else
+            MsgBox("No Results Found")
+        End If
+
+
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        MessageBox.Show("The above number represents M transactions where both Shipper and Receiver are the same,with a CN, that does not yet exists in the 288 Data Table.")
+    End Sub
+
+    Private Sub txtTRShipRIS_Enter(sender As Object, e As EventArgs) Handles txtTRShipRIS.Enter
+        If txtTRShipRIS.Text = "Shipper RIS" Then
+            txtTRShipRIS.Text = ""
+            txtTRShipRIS.ForeColor = Color.Black
+        End If
+    End Sub
+
+    Private Sub txtTRShipRIS_Leave(sender As Object, e As EventArgs) Handles txtTRShipRIS.Leave
+        If txtTRShipRIS.Text = "" Then
+            txtTRShipRIS.Text = "Shipper RIS"
+
+            txtTRShipRIS.ForeColor = Color.Gray
+        End If
+    End Sub
+
+    Private Sub txtTRRepNo_Enter(sender As Object, e As EventArgs) Handles txtTRRepNo.Enter
+        If txtTRRepNo.Text = "Report Number" Then
+            txtTRRepNo.Text = ""
+            txtTRRepNo.ForeColor = Color.Black
+        End If
+    End Sub
+
+    Private Sub txtTRRepNo_Leave(sender As Object, e As EventArgs) Handles txtTRRepNo.Leave
+        If txtTRRepNo.Text = "" Then
+            txtTRRepNo.Text = "Report Number"
+            txtTRRepNo.ForeColor = Color.Gray
+        End If
+    End Sub
+
+    Private Sub txtTRRecRIS_Enter(sender As Object, e As EventArgs) Handles txtTRRecRIS.Enter
+        If txtTRRecRIS.Text = "Receiver RIS" Then
+            txtTRRecRIS.Text = ""
+            txtTRRecRIS.ForeColor = Color.Black
+        End If
+    End Sub
+
+    Private Sub txtTRRecRIS_Leave(sender As Object, e As EventArgs) Handles txtTRRecRIS.Leave
+        If txtTRRecRIS.Text = "" Then
+            txtTRRecRIS.Text = "Receiver RIS"
+            txtTRRecRIS.ForeColor = Color.Gray
+        End If
+    End Sub
+
+    Private Sub btnToExtTR_Click(sender As Object, e As EventArgs) Handles btnToExtTR.Click
+        Try
+            Dim strbuffer As String = ""
+            Dim startPos As String = ""
+            Dim strFile As String = "TR-288" & DateTime.Now.ToString("MM-dd-yyyy_HHmmss") & ".txt"
+            Dim strpath As String = NS_Utility.Utility.GetGlobalParameter(mdiMain.Presentation, "BatchReportPath")
+            For i As Integer = 0 To dgvTR.RowCount - 1
+
+                Dim strRow As String = ""
+
+                startPos = "001:" & Convert.ToString(dgvTR.Rows(i).Cells("001").Value)
+                startPos = startPos & "#002:" & Convert.ToString(dgvTR.Rows(i).Cells("002").Value)
+                startPos = startPos & "#003:" & Convert.ToString(dgvTR.Rows(i).Cells("003").Value)
+                startPos = startPos & "#010:" & Convert.ToString(dgvTR.Rows(i).Cells("010").Value)
+                startPos = startPos & "#099:" & Convert.ToString(dgvTR.Rows(i).Cells("099").Value)
+                startPos = startPos & "#207:" & Convert.ToString(dgvTR.Rows(i).Cells("207").Value)
+                startPos = startPos & "#307:" & Convert.ToString(dgvTR.Rows(i).Cells("307").Value)
+                startPos = startPos & "#391:" & Convert.ToString(dgvTR.Rows(i).Cells("391").Value) & "#"
+
+                strbuffer = strbuffer & startPos & vbCrLf
+
+            Next
+            Dim MyEncoder As System.Text.Encoding = System.Text.Encoding.GetEncoding(1254)
+            Dim MyBuffer() As Byte = MyEncoder.GetBytes(strbuffer)
+
+            Dim FS As New System.IO.FileStream(strpath & strFile, System.IO.FileMode.Create)
+            Dim BW As New System.IO.BinaryWriter(FS)
+            BW.Write(MyBuffer, 0, MyBuffer.Length)
+            BW.Flush()
+            BW.Close()
+            FS.Close()
+            If System.IO.File.Exists(strpath & strFile) Then
+                System.Diagnostics.Process.Start(strpath & strFile)
+            End If
+        Catch ex As Exception
+            MsgBox("Error Exporting " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnGenMBR_Click(sender As Object, e As EventArgs) Handles btnGenMBR.Click
+        Dim bs As New BindingSource()
+        Dim bs2 As New System.Windows.Forms.BindingSource
+        ' Or does not short-circuit, so both fields are always checked, which is harmless here.
+        If String.IsNullOrEmpty(txtMBRStartDt.Text) Or String.IsNullOrEmpty(txtMBREndDt.Text) Then
+            MessageBox.Show("Blank From/To Dates.")
+            Exit Sub
+        ElseIf Not IsDate(txtMBRStartDt.Text) Or Not IsDate(txtMBREndDt.Text) Then
+            MessageBox.Show("Start or End date in wrong format (mm/dd/yyyy)")
+            Exit Sub
+        Else
+            Dim fDt As Date
+            Date.TryParse(txtMBRStartDt.Text, fDt)
+            Dim tDt As Date
+            Date.TryParse(txtMBREndDt.Text, tDt)
+
+            Dim nReportNumber As Integer = 0
+            ' If the last report number does not parse as an integer it stays 0, and the new MBR
+            ' is numbered 1. Otherwise it is the last number plus one.
+            Integer.TryParse(CALVALIO.IAEA288REport.GetLast288(cbRIS.SelectedValue.ToString).ToString, nReportNumber)
+
+
+            Dim ds As DataSet = CALVALIO.IAEA288MBR.GenerateMBR(nReportNumber + 1, cbRIS.SelectedValue.ToString, fDt, tDt)
+
+            If ds.Tables.Count > 0 Then
+                If ds.Tables(0).Rows.Count > 0 Then
+                    BindMBRGrid(ds.Tables(0))
+
+                Else
+                    MsgBox("No Results Found")
+                End If
+            End If
+        End If
+
+
+    End Sub
+
+    Private Sub btnMBRToTXT_Click(sender As Object, e As EventArgs) Handles btnMBRToTXT.Click
+        Try
+
+
+            Dim strbuffer As String = ""
+            Dim startPos As String = ""
+
+            Dim TagElementWeight As Decimal = 0
+            Dim strFile As String = "MELBERIA288MBRTaggedData" & DateTime.Now.ToString("MM-dd-yyyy_HHmmss") & ".txt"
+            Dim strpath As String = NS_Utility.Utility.GetGlobalParameter(mdiMain.Presentation, "BatchReportPath")
+
+            For i As Integer = 0 To dgvMBR.RowCount - 1
+
+                Dim strRow As String = ""
+
+                startPos = "001:" & Convert.ToString(dgvMBR.Rows(i).Cells("T001_IAEAReportNumber").Value)
+                startPos = startPos & "#002:" & Convert.ToString(dgvMBR.Rows(i).Cells("T002_IAEALineNumber_TotalEntries").Value)
+                startPos = startPos & "#003:" & Convert.ToString(dgvMBR.Rows(i).Cells("T003_IAEAReportDate").Value)
+                startPos = startPos & "#006:" & Convert.ToString(dgvMBR.Rows(i).Cells("T006_IAEAEncoder").Value)
+                startPos = startPos & "#010:" & Convert.ToString(dgvMBR.Rows(i).Cells("T010_IAEAReportType").Value)
+                startPos = startPos & "#015:" & Convert.ToString(dgvMBR.Rows(i).Cells("T015_EarliestActDate_LatestActDate").Value)
+                startPos = startPos & "#207:" & Convert.ToString(dgvMBR.Rows(i).Cells("T207_FacilityCode").Value)
+                startPos = startPos & "#307:" & Convert.ToString(dgvMBR.Rows(i).Cells("T307_RIS").Value)
+                startPos = startPos & "#309:" & Convert.ToString(dgvMBR.Rows(i).Cells("T309_EntryStatus_RefLine_refreport").Value)
+                startPos = startPos & "#411:" & Convert.ToString(dgvMBR.Rows(i).Cells("T411_UseCode").Value)
+
+
+                ' Decimal.TryParse sets the target to 0 when parsing fails, so a blank or
+                ' non-numeric weight is written as 0.00. The same variable is reused for all four
+                ' weight fields.
+                Decimal.TryParse(Convert.ToString(dgvMBR.Rows(i).Cells("TagElementWeight").Value), TagElementWeight)
+                ' The weight is rounded to two decimals and the grouping commas are stripped, so
+                ' 1234.567 is written as "1234.57" followed by the unit. The tag comes from the
+                ' TagElement cell rather than a fixed number, and its colon is followed by a
+                ' space, unlike the fixed tags above.
+                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagElement").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagElementUnit").Value)
+
+                Decimal.TryParse(Convert.ToString(dgvMBR.Rows(i).Cells("TagToElementWeight").Value), TagElementWeight)
+                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagToElement").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagToElementUnit").Value)
+                Decimal.TryParse(Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotopeWeight").Value), TagElementWeight)
+                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotope").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotopeunit").Value)
+
+                Decimal.TryParse(Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotopeWeight").Value), TagElementWeight)
+                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotope").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotopeunit").Value)
+
+                ' The four weight fields carry no trailing "#", so the record terminator is added
+                ' here instead.
+                strbuffer = strbuffer & startPos & "#" & vbCrLf
+
+
+            Next
+            Dim MyEncoder As System.Text.Encoding = System.Text.Encoding.GetEncoding(1254)
+            Dim MyBuffer() As Byte = MyEncoder.GetBytes(strbuffer)
+
+            Dim FS As New System.IO.FileStream(strpath & strFile, System.IO.FileMode.Create)
+            Dim BW As New System.IO.BinaryWriter(FS)
+            BW.Write(MyBuffer, 0, MyBuffer.Length)
+            BW.Flush()
+            BW.Close()
+            FS.Close()
+            If System.IO.File.Exists(strpath & strFile) Then
+                System.Diagnostics.Process.Start(strpath & strFile)
+            End If
+        Catch ex As Exception
+            MsgBox("Error Exporting " & ex.Message)
+        End Try
+    End Sub
+#Region "Report Tab"
+    Private Sub tpReportNumbers_Enter(sender As Object, e As EventArgs) Handles tpReportNumbers.Enter
+
+        Dim bs As New BindingSource()
+
+        Dim rno As Integer
+        Integer.TryParse(txtTRRepNo.Text, rno)
+        Dim dt As DataTable = CALVALIO.IAEAReport.GetReportNumbers(cbRIS.SelectedValue.ToString)
+        If dt IsNot Nothing Then
+            dgvReportNumber.AutoGenerateColumns = True
+            bs.DataSource = dt
+            dgvReportNumber.DataSource = bs
+            ' The report number list is shown read-only and is reloaded every time the tab is
+            ' entered or the RIS changes.
+            dgvReportNumber.ReadOnly = True
+        Else
+            MsgBox("No Results Found")
+        End If
+    End Sub
+#End Region
+
+#Region "TR Tab"
+    Private Sub tpTR_Enter(sender As Object, e As EventArgs) Handles tpTR.Enter
+        ' The count is fetched again each time the tab is entered, so it follows the selected RIS.
+        lblTR.Text = "Textual Reports to be generated: " & CALVALIO.IAEA288CN.GetTRCount(cbRIS.SelectedValue.ToString).ToString
+    End Sub
+#End Region
+
+    Private Sub btnForce_Click(sender As Object, e As EventArgs) Handles btnForce.Click
+        Dim rep As New CALVALIO.IAEA288REport
+        Dim ret As Integer = 0
+        Dim frpt As Integer = 0
+        frpt = CALVALIO.IAEA288REport.GetForcedReportNumber(cbRIS.SelectedValue.ToString)
+        If frpt > 0 Then
+            Try
+
+                ' These steps must run in order. InsertForced returns the report the waiting lines
+                ' were placed on, RemoveForced clears them from the waiting set, and Renumber is
+                ' then applied to that report before it is reloaded into the grid.
+                ret = rep.InsertForced(cbRIS.SelectedValue.ToString)
+                rep.RemoveForced(cbRIS.SelectedValue.ToString)
+                CALVALIO.IAEA288REport.Renumber(ret, cbRIS.SelectedValue.ToString)
+                Dim dt As DataTable = CALVALIO.IAEA288REport.Get288Report(ret, cbRIS.SelectedValue.ToString, "", "", "", "")
+                BindGrid(dt)
+                dgvChanges.DataSource = Nothing
+            Catch ex As Exception
+                MessageBox.Show("Error Inserting Forced: " & ex.Message)
+            End Try
+        Else
+            MessageBox.Show("No Open Reports exist.")
+        End If
+
+        ' This runs on success, on error and when there is no open report, so the label and button
+        ' always reflect the current forced count.
+        setForcedText()
+    End Sub
+
+
+End Class

@@ -1,0 +1,144 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class InventoryBatchDeleteForm
+    Inherits NS_TemplateForm
+
+#Region " Windows Form Designer generated code "
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.InventoryReportDate = New LSGrid.Grid()
+        Me.cboRIS = New BriraRel.Combo()
+        Me.lblRIS = New System.Windows.Forms.Label()
+        Me.btnExit = New System.Windows.Forms.Button()
+        Me.btnDelete = New System.Windows.Forms.Button()
+        Me.btnProcess = New System.Windows.Forms.Button()
+        Me.lblInventoryReportDateRecords = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        '
+        'InventoryReportDate
+        '
+        Me.InventoryReportDate.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.InventoryReportDate.ApplicationName = ""
+        Me.InventoryReportDate.DontShowMessage = False
+        Me.InventoryReportDate.EntireGridLocked = False
+        Me.InventoryReportDate.Errors = Nothing
+        Me.InventoryReportDate.ForcedType = Nothing
+        Me.InventoryReportDate.FormName = ""
+        Me.InventoryReportDate.GridName = "Grid"
+        Me.InventoryReportDate.Location = New System.Drawing.Point(14, 189)
+        Me.InventoryReportDate.MyCollection = Nothing
+        Me.InventoryReportDate.Name = "InventoryReportDate"
+        Me.InventoryReportDate.Size = New System.Drawing.Size(678, 223)
+        Me.InventoryReportDate.TabIndex = 135
+        '
+        'cboRIS
+        '
+        Me.cboRIS.AddNullEntry = False
+        Me.cboRIS.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cboRIS.ApplicationName = Nothing
+        Me.cboRIS.AutoComplete = True
+        Me.cboRIS.DataWidth = 32767
+        Me.cboRIS.DisplayedFields = Nothing
+        Me.cboRIS.DropDownWidth = 0
+        Me.cboRIS.ForcedType = Nothing
+        Me.cboRIS.Location = New System.Drawing.Point(442, 13)
+        Me.cboRIS.MaxDropDownWidth = 0
+        Me.cboRIS.MaxLength = 32767
+        Me.cboRIS.MyCollection = Nothing
+        Me.cboRIS.Name = "cboRIS"
+        Me.cboRIS.Size = New System.Drawing.Size(251, 20)
+        Me.cboRIS.SuppressSort = False
+        Me.cboRIS.TabIndex = 134
+        '
+        'lblRIS
+        '
+        Me.lblRIS.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblRIS.Location = New System.Drawing.Point(401, 15)
+        Me.lblRIS.Name = "lblRIS"
+        Me.lblRIS.Size = New System.Drawing.Size(34, 16)
+        Me.lblRIS.TabIndex = 133
+        Me.lblRIS.Text = "RIS"
+        Me.lblRIS.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'btnExit
+        '
+        Me.btnExit.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.btnExit.Location = New System.Drawing.Point(287, 144)
+        Me.btnExit.Name = "btnExit"
+        Me.btnExit.Size = New System.Drawing.Size(129, 24)
+        Me.btnExit.TabIndex = 132
+        Me.btnExit.Text = "Exit"
+        '
+        'btnDelete
+        '
+        Me.btnDelete.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.btnDelete.Location = New System.Drawing.Point(287, 108)
+        Me.btnDelete.Name = "btnDelete"
+        Me.btnDelete.Size = New System.Drawing.Size(129, 24)
+        Me.btnDelete.TabIndex = 131
+        Me.btnDelete.Text = "Delete Inventory"
+        '
+        'btnProcess
+        '
+        Me.btnProcess.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.btnProcess.Location = New System.Drawing.Point(287, 72)
+        Me.btnProcess.Name = "btnProcess"
+        Me.btnProcess.Size = New System.Drawing.Size(131, 24)
+        Me.btnProcess.TabIndex = 130
+        Me.btnProcess.Text = "Load Inventory"
+        '
+        'lblInventoryReportDateRecords
+        '
+        Me.lblInventoryReportDateRecords.Location = New System.Drawing.Point(12, 15)
+        Me.lblInventoryReportDateRecords.Name = "lblInventoryReportDateRecords"
+        Me.lblInventoryReportDateRecords.Size = New System.Drawing.Size(200, 16)
+        Me.lblInventoryReportDateRecords.TabIndex = 129
+        Me.lblInventoryReportDateRecords.Text = "lblInventoryReportDateRecords"
+        '
+        'InventoryBatchDeleteForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(705, 424)
+        Me.Controls.Add(Me.InventoryReportDate)
+        Me.Controls.Add(Me.cboRIS)
+        Me.Controls.Add(Me.lblRIS)
+        Me.Controls.Add(Me.btnExit)
+        Me.Controls.Add(Me.btnDelete)
+        Me.Controls.Add(Me.btnProcess)
+        Me.Controls.Add(Me.lblInventoryReportDateRecords)
+        Me.Name = "InventoryBatchDeleteForm"
+        Me.Text = "Inventory Delete"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+    Public WithEvents InventoryReportDate As LSGrid.Grid
+    Friend WithEvents cboRIS As BriraRel.Combo
+    Friend WithEvents lblRIS As System.Windows.Forms.Label
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnProcess As System.Windows.Forms.Button
+    Friend WithEvents lblInventoryReportDateRecords As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class rptA210ds
+
+
+End Class

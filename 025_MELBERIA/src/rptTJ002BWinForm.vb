@@ -1,0 +1,166 @@
+Imports CrystalDecisions.CrystalReports.Engine
+Imports System.Windows.Forms
+Imports CrystalDecisions.Shared
+Public Class rptTJ002BWinForm
+
+    ''' <summary>
+    ''' mDisplayType "V" shows the report on screen. Any other value is used as the path prefix for
+    ''' the exported PDF.
+    ''' </summary>
+    Sub New(ByVal mFileName As String, ByVal mDisplayType As String)
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+        ' Add any initialization after the InitializeComponent() call.
+
+        Dim i As Integer
+        Dim ds As DataSet = New rptTJ002Bds
+        Dim tempDataset As DataSet = New DataSet
+
+
+        Try
+            tempDataset.ReadXml(mFileName)
+            ' The XML tables TABLE, TABLE1 and TABLE2 map by name onto MAINREPORT, REPORTDATA and
+            ' Parameters.
+            ds.Tables("MAINREPORT").Merge(tempDataset.Tables("TABLE"))
+            ds.Tables("REPORTDATA").Merge(tempDataset.Tables("TABLE1"))
+            ds.Tables("Parameters").Merge(tempDataset.Tables("TABLE2"))
+
+
+            Dim mReportToolTJB As rptTJ_002B = New rptTJ_002B
+            rptTJ_002B1.SetDataSource(ds)
+            rptTJ_002B1.Refresh()
+            mReportToolTJB.SetDataSource(ds)
+            ' The viewer shows this second instance, which gets its parameters only through
+            ' ParameterFieldInfo. rptTJ_002B1 gets them through SetParameterValue and is the
+            ' instance exported.
+            CrystalReportViewer1.ReportSource = mReportToolTJB
+
+
+            Dim paramFields As New ParameterFields ' Crystal Report Parameter Fields
+            Dim paramField As New ParameterField   ' Instance desired Parameter Fields
+            Dim paramField2 As New ParameterField   ' Instance desired Parameter Fields
+            Dim paramField3 As New ParameterField   ' Instance desired Parameter Fields
+
+
+            Dim paramField4 As New ParameterField
+            Dim paramField5 As New ParameterField
+            Dim paramField6 As New ParameterField
+            Dim paramField7 As New ParameterField
+
+            Dim mDiscreteValue As New ParameterDiscreteValue
+            Dim mDiscreteValue2 As New ParameterDiscreteValue
+            Dim mDiscreteValue3 As New ParameterDiscreteValue
+            Dim mDiscreteValue4 As New ParameterDiscreteValue
+            Dim mDiscreteValue5 As New ParameterDiscreteValue
+            Dim mDiscreteValue6 As New ParameterDiscreteValue
+            Dim mDiscreteValue7 As New ParameterDiscreteValue
+
+            Dim strNewDocName As String = ""
+            Dim workStr As String
+            Dim lastFileName As String = "0"
+
+
+            ' Needs at least seven Parameters rows, and row order decides which value names the
+            ' PDF. Fewer rows throw and end in the message box.
+            For i = 0 To 6
+                workStr = Trim(ds.Tables("Parameters").Rows(i).Item("ParameterName"))
+                If (Not IsDBNull(ds.Tables("Parameters").Rows(i).Item("ParameterValue"))) Then
+                    ' A null value becomes an empty string, so every parameter still receives a
+                    ' value.
+                    lastFileName = Trim(ds.Tables("Parameters").Rows(i).Item("ParameterValue"))
+                Else
+                    lastFileName = ""
+                End If
+
+                If i = 0 Then
+                    paramField.ParameterFieldName = workStr
+                    mDiscreteValue.Value = lastFileName
+                    paramField.CurrentValues.Add(mDiscreteValue)
+                    paramFields.Add(paramField)
+                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                End If
+
+                If i = 1 Then
+                    paramField2.ParameterFieldName = workStr
+                    mDiscreteValue2.Value = lastFileName
+                    paramField2.CurrentValues.Add(mDiscreteValue2)
+                    paramFields.Add(paramField2)
+                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                End If
+
+                If i = 2 Then
+                    paramField3.ParameterFieldName = workStr
+                    mDiscreteValue3.Value = lastFileName
+                    paramField3.CurrentValues.Add(mDiscreteValue3)
+                    paramFields.Add(paramField3)
+                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                End If
+
+                If i = 3 Then
+                    paramField4.ParameterFieldName = workStr
+                    mDiscreteValue4.Value = lastFileName
+                    paramField4.CurrentValues.Add(mDiscreteValue4)
+                    paramFields.Add(paramField4)
+                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                End If
+
+                If i = 4 Then
+                    paramField5.ParameterFieldName = workStr
+                    mDiscreteValue5.Value = lastFileName
+                    paramField5.CurrentValues.Add(mDiscreteValue5)
+                    paramFields.Add(paramField5)
+                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    ' The PDF name is the fifth parameter's value with its last four characters
+                    ' replaced, so "TJ002B.xml" becomes "TJ002B.pdf". A value shorter than four
+                    ' characters makes Left throw, which ends in the Catch below.
+                    strNewDocName = Microsoft.VisualBasic.Left(lastFileName, Len(lastFileName) - 4) + ".pdf"
+                End If
+
+                If i = 5 Then
+                    paramField6.ParameterFieldName = workStr
+                    mDiscreteValue6.Value = lastFileName
+                    paramField6.CurrentValues.Add(mDiscreteValue6)
+                    paramFields.Add(paramField6)
+                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                End If
+
+                If i = 6 Then
+                    paramField7.ParameterFieldName = workStr
+                    mDiscreteValue7.Value = lastFileName
+                    paramField7.CurrentValues.Add(mDiscreteValue7)
+                    paramFields.Add(paramField7)
+                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                End If
+
+            Next
+
+            CrystalReportViewer1.ParameterFieldInfo = paramFields
+
+
+            Select Case mDisplayType
+
+                Case "V"
+                    'Display the PDF in the rptViewer Screen
+                    rptTJ_002B1.Refresh()
+                    Me.CrystalReportViewer1.Refresh()
+
+                ' mDisplayType and the name are joined with no separator, so a folder prefix must
+                ' end with a path separator.
+                Case Else
+                    'Send the PDF to the disk
+                    rptTJ_002B1.ExportToDisk(ExportFormatType.PortableDocFormat, mDisplayType & strNewDocName)
+                    Me.Close()
+
+
+            End Select
+
+        Catch ex As Exception
+            ' Failures are only shown to the user, and the form is still created.
+            MessageBox.Show(ex.Message)
+        End Try
+
+
+    End Sub
+
+End Class

@@ -1,0 +1,6 @@
+Partial Public Class rptTJ002Bds
+    Partial Class MAINREPORTRow
+
+    End Class
+
+End Class

@@ -1,0 +1,85 @@
+Imports NS_Base.NSBase
+Imports NS_Material.Isotope
+
+Namespace Isotope
+Public Class Collection
+    Inherits NS_Material.Isotope.Collection
+
+#Region " Class Level Variables "
+
+#End Region
+
+#Region " Private Properties "
+
+#End Region
+
+#Region " Public Properties "
+
+    Default Shadows ReadOnly Property Item(ByVal index As Integer) As Obj
+        Get
+            Return CType(NSBaseItem(index), Obj)
+        End Get
+    End Property
+
+#End Region
+
+#Region " Public Methods "
+
+    Public Overrides ReadOnly Property TableName() As String
+
+        Get
+            Return "InventoryIsotope"
+        End Get
+
+    End Property
+
+    Public Overrides ReadOnly Property TableNames() As String
+
+        Get
+            Return "InventoryIsotope"
+        End Get
+
+    End Property
+
+    Protected Overrides Sub Add(ByVal row As DataRow)
+
+        MyBase.Add(New Obj(row))
+
+    End Sub
+
+
+    Public Overrides Sub AddDefault()
+
+        MyBase.AddDefault()
+
+        ' The row MyBase.AddDefault appended is last; its weight percent starts at 0.
+        With Item(MyBase.Count - 1)
+
+            .IsotopeWeightPercent = New ObvoTix.Base.NullableDouble(0)
+
+        End With
+
+    End Sub
+
+    Public Overrides Sub AddNullEntry()
+
+        MyBase.AddNullEntry()
+        ' Appends an Obj with no backing row after the base entry.
+        Call MyBase.Add(New Obj())
+
+    End Sub
+
+    Protected Overrides Sub InitPropertyMappings()
+
+        MyBase.InitPropertyMappings()
+
+        With PropertyMappings
+            .Add("IsotopeWeightPercent", "IsotopeWeightPercent")
+        End With
+
+    End Sub
+
+#End Region
+
+End Class
+End Namespace
