@@ -4,7 +4,6 @@ using System.Data.OleDb;
 using System.Data.SqlClient;
 using System.Linq;
 using System.Security.Cryptography;
-using DataGridViewAutoFilter;
 using CALVALIO;
 using System.Windows.Forms;
 using System.Data.Common;
