@@ -152,7 +152,7 @@ Partial Public MustInherit Class BaseCollection
 	End Property
 
 	' DataProperty
-	Public ReadOnly Property Data() As DataSet
+	Public ReadOnly Property Data() As DataSet Implements IComboCollection.Data
         Get
 
             If mvarDataSet Is Nothing Then
@@ -228,7 +228,7 @@ Partial Public MustInherit Class BaseCollection
 
 	' GridConnection Property
 	' This is provided for backwards compatibility
-	Protected Overridable ReadOnly Property GridConnection() As IBusinessLogic
+	Protected Overridable ReadOnly Property GridConnection() As IBusinessLogic Implements IGridCollection.OLEDBObject
 		Get
 			Return BusinessService
 		End Get
@@ -303,7 +303,7 @@ Partial Public MustInherit Class BaseCollection
 	End Property
 
 	' A Pre-Filter is the Filter Criteria that defines the rows that are returned from the db.
-	Public Overridable Property PreFilter() As String
+	Public Overridable Property PreFilter() As String Implements IComboCollection.PreFilter
         Get
             Return mvarPreFilter
         End Get
@@ -314,7 +314,7 @@ Partial Public MustInherit Class BaseCollection
 	End Property
 
 	' A Pre-Sort is the Sort Criteria that defines the order in which db rows are returned.
-	Public Property PreSort() As String
+	Public Property PreSort() As String Implements IComboCollection.PreSort
         Get
             Return mvarPreSort
         End Get
@@ -333,7 +333,7 @@ Partial Public MustInherit Class BaseCollection
 	' same data.  This method should improve speed when using GenerateSubset
 	' as it avoids reflection.
 	'----------------------------------------------------------------------
-	Public ReadOnly Property PropertyMappings() As SortedList
+	Public ReadOnly Property PropertyMappings() As SortedList Implements IGridCollection.PropertyMappings
         Get
             Return mvarPropertyMappings
         End Get
@@ -353,7 +353,7 @@ Partial Public MustInherit Class BaseCollection
         End Get
 	End Property
 
-	Public Overridable ReadOnly Property TableName() As String
+	Public Overridable ReadOnly Property TableName() As String Implements IBaseObject.TableName
         Get
             Return String.Empty
         End Get
@@ -366,7 +366,7 @@ Partial Public MustInherit Class BaseCollection
 	' spaces.  It will be used by BaseBusinessLogic.GetData(...) to fill
 	' the dataset with all these tables at once.
 	'----------------------------------------------------------------------
-	Public Overridable ReadOnly Property TableNames() As String
+	Public Overridable ReadOnly Property TableNames() As String Implements IGridCollection.TableNames
         Get
             Return Me.TableName
         End Get
@@ -468,7 +468,7 @@ Partial Public MustInherit Class BaseCollection
 	' If so, override this procedure to do nothing.
 	' Necessary for use with the GridControlTesting program
 	' in conjunction with the GetDataSet procedure.
-	Public Sub AssignDataSet(ByVal dataSetToAssign As DataSet)
+	Public Sub AssignDataSet(ByVal dataSetToAssign As DataSet) Implements IGridCollection.AssignDataSet
 
 		mvarDataSet = dataSetToAssign
 
@@ -489,7 +489,7 @@ Partial Public MustInherit Class BaseCollection
 
 	' Returns a string with the value of the corresponding datacolumn
 	' Useful in creating expressions without resorting to using magic strings
-    Public Function DataFieldName(ByVal propertyName As String) As String
+    Public Function DataFieldName(ByVal propertyName As String) As String Implements IGridCollection.DataFieldName
 
         ' Returns Nothing when the property has no mapping.
         Return DirectCast(PropertyMappings(propertyName), String)
@@ -506,7 +506,7 @@ Partial Public MustInherit Class BaseCollection
 
 	' ErrorsClear Method
 	' Prepares for the refresh of the collection errors
-	Public Sub ErrorsClear()
+	Public Sub ErrorsClear() Implements IComboCollection.ErrorsClear
 
 		Dim dr As DataRow
 
@@ -680,7 +680,7 @@ Partial Public MustInherit Class BaseCollection
 	End Function
 
 	' GenerateSubset Function - Used to Filter Data?
-	Public Function GenerateSubset(ByVal indexArray() As Integer) As IGridCollection Implements ITreeCollection.GenerateSubset
+	Public Function GenerateSubset(ByVal indexArray() As Integer) As IGridCollection Implements ITreeCollection.GenerateSubset, IGridCollection.GenerateSubset
 
 		' Create a new instance of the current collection object using reflection.
 		' Alternative is to create an abstract method.
