@@ -608,27 +608,27 @@ Partial Public Class CommunicationsForm
         End Try
     End Function
 
-    Private Sub btnComMaterialAddClick(sender As Object, e As EventArgs) Handles btnComMaterialAdd.Click
+    Private Sub btnComMaterialAddClick(sender As Object, e As EventArgs)
 
     End Sub
 
-    Private Sub btnComMaterialDeleteClick(sender As Object, e As EventArgs) Handles btnComMaterialDelete.Click
+    Private Sub btnComMaterialDeleteClick(sender As Object, e As EventArgs)
 
     End Sub
 
-    Private Sub btnComMaterialUnDeleteClick(sender As Object, e As EventArgs) Handles btnComMaterialUnDelete.Click
+    Private Sub btnComMaterialUnDeleteClick(sender As Object, e As EventArgs)
 
     End Sub
 
-    Private Sub btnComLinkComAddClick(sender As Object, e As EventArgs) Handles btnComLinkComAdd.Click
+    Private Sub btnComLinkComAddClick(sender As Object, e As EventArgs)
 
     End Sub
 
-    Private Sub btnComLinkComDeleteClick(sender As Object, e As EventArgs) Handles btnComLinkComDelete.Click
+    Private Sub btnComLinkComDeleteClick(sender As Object, e As EventArgs)
 
     End Sub
 
-    Private Sub btnComLinkComUnDeleteClick(sender As Object, e As EventArgs) Handles btnComLinkComUnDelete.Click
+    Private Sub btnComLinkComUnDeleteClick(sender As Object, e As EventArgs)
 
     End Sub
 

@@ -305,7 +305,7 @@ Partial Public Class IAEA288
 
     End Sub
 
-    Private Sub TabPage4_Enter(sender As Object, e As EventArgs) Handles tpTR.Enter
+    Private Sub TabPage4_Enter(sender As Object, e As EventArgs)
         dgvTR.AutoGenerateColumns = True
     End Sub
 

@@ -433,6 +433,7 @@ Partial Public Class IAEA288
 
 #Region "TR Tab"
     Private Sub tpTR_Enter(sender As Object, e As EventArgs) Handles tpTR.Enter
+        TabPage4_Enter(sender, e)
         ' The count is fetched again each time the tab is entered, so it follows the selected RIS.
         lblTR.Text = "Textual Reports to be generated: " & CALVALIO.IAEA288CN.GetTRCount(cbRIS.SelectedValue.ToString).ToString
     End Sub

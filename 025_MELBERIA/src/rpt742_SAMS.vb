@@ -1,0 +1,45 @@
+Option Strict Off
+Option Explicit On
+
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' Report class bound to the embedded resource MELBERIA.rpt742-SAMS.rpt, written on the pattern of the
+''' other report classes (the generated class and its .rpt were missing from the first commit).
+''' Its name properties and NewGenerator ignore assignment.
+''' </summary>
+Public Class rpt742_SAMS
+    Inherits ReportClass
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt742-SAMS.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MELBERIA.rpt742-SAMS.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' Do nothing
+        End Set
+    End Property
+
+End Class
