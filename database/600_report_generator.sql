@@ -37,5 +37,5 @@ DELIMITER ;
 -- opens a report from BatchReportPath (ReportForm.ReportFolder), the server's report folder as the
 -- clients see it: here both are one machine, so the reports go to that folder.
 REPLACE INTO [GlobalParameters] ([KeyField], [SequenceNumber], [Value], [Description]) VALUES
-  ('GeneratedReportPath', 0, CONCAT(IFNULL(@melberia_run, '/tmp/melberia'), '/Reports/'), 'Folder the report generator writes the reports to'),
+  ('GeneratedReportPath', 0, CONCAT(IFNULL(@melberia_run, '/tmp/melberia'), '/BatchReports/'), 'Folder the report generator writes the reports to'),
   ('StylesheetPath', 0, CONCAT(IFNULL(@melberia_run, '/tmp/melberia'), '/Stylesheets/'), 'Folder of ReportTemplate.xsl, smsx.cab and the report style sheets');

@@ -77,7 +77,7 @@ _mb_main() {
   if ! _mb_up "$sport"; then
     local exe="$root/stubs/SqlServer/bin/Debug/net48/SqlServer.exe"
     dotnet build "$root/stubs/SqlServer" -nologo -v q > "$run/sqlserver-build.log" 2>&1 || { cat "$run/sqlserver-build.log"; return 1; }
-    MARIADB_PORT="$mport" SQLSERVER_PORT="$sport" MELBERIA_ROOT="$root" nohup mono "$exe" > "$run/sqlserver.log" 2>&1 &
+    MONO_IOMAP=all MARIADB_PORT="$mport" SQLSERVER_PORT="$sport" MELBERIA_ROOT="$root" nohup mono "$exe" > "$run/sqlserver.log" 2>&1 &
     echo $! > "$run/sqlserver.pid"
     local i; for i in $(seq 1 100); do _mb_up "$sport" && break; sleep 0.2; done
     _mb_up "$sport" || { echo "SQL Server stand-in did not start; see $run/sqlserver.log"; return 1; }

@@ -134,6 +134,8 @@ Public Class StoredProcedures
         For Each Row As DataRow In dt.Rows
             SetRowValues(Row, dt_tosave)
         Next
+        ' The last group has no following VersionID to close it.
+        If dt.Rows.Count > 0 Then SaveRow(Nothing, dt_tosave)
     End Sub
 
     Private Shared Sub SaveRow(ByVal Row As DataRow, ByVal dt_toSave As DataTable)

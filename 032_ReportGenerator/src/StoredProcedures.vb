@@ -746,7 +746,8 @@ Public Class StoredProcedures
 
 
         xmlStreamWriter.WriteLine("<?xml-stylesheet type='text/xsl' href='" & XSLFileName & "'?>")
-        xml.Save(xmlStreamWriter)
+        ' The document without an XML declaration, which may only stand before the style sheet line.
+        xmlStreamWriter.Write(xml.OuterXml)
 
         'Close streams
         xmlStreamWriter.Close()

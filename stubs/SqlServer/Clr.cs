@@ -78,7 +78,7 @@ namespace SqlServerStandIn
             if (typeof(INullable).IsAssignableFrom(t))
             {
                 if (isNull) return t.GetField("Null", BindingFlags.Public | BindingFlags.Static)?.GetValue(null) ?? Activator.CreateInstance(t);
-                if (t == typeof(SqlXml)) return new SqlXml(XmlReader.Create(new StringReader(Convert.ToString(v))));
+                if (t == typeof(SqlXml)) return new SqlXml(XmlReader.Create(new StringReader(Convert.ToString(v).TrimStart('\uFEFF'))));
                 if (t == typeof(SqlChars)) return new SqlChars(Convert.ToString(v).ToCharArray());
                 if (t == typeof(SqlBytes)) return new SqlBytes((byte[])v);
                 var ctor = t.GetConstructors().First(c => c.GetParameters().Length == 1 && c.GetParameters()[0].ParameterType != typeof(bool) || t == typeof(SqlBoolean));

@@ -47,7 +47,7 @@ namespace AnnexData.Tests
         [Fact]
         public void DocumentUploadPath_IsTheGeneratedReportFolder()
         {
-            Assert.EndsWith("/Reports/", Common.getDocumentUploadPath());
+            Assert.EndsWith("/BatchReports/", Common.getDocumentUploadPath());
         }
 
         [Fact]
