@@ -37,9 +37,69 @@ Public Class Utility
         ClosingStart
         ClosingEnd
         ClosingEndError
+        AfterFind
+        AfterSave
+        AttemptingSave
+        BeforeSave
+        BeginDelete
+        BeginProcess
+        Close
+        ClosingOperationEnded
+        ClosingOperationEndedWithErrors
+        ClosingOperationStarted
+        Complete
+        COMPLETED
+        Created
+        Deleted
+        EndDelete
+        EndProcess
+        ErrorOccurred
+        [Exit]
+        FormLoad
+        FunctionCompletion
+        FunctionExecution
+        Inventory_CloseInventory
+        Inventory_CloseInventoryCompleted
+        Load
+        LoadOperationEnded
+        LoadOperationEndedWithErrors
+        LoadOperationStarted
+        LoadSuccessful
+        MELBERIAAdminAction
+        MELBERIABeginActivity
+        MELBERIAEndActivity
+        MenuClickAttempt
+        MenuClickComplete
+        MODIFY
+        NewandUpdated
+        PROCESS
+        ProcessingOperationEnded
+        ProcessingOperationEndedWithErrors
+        ProcessingOperationStarted
+        ProcessOKClick
+        ReportEnded
+        ReportEndedWithErrors
+        ReportGenerateError
+        ReportGenerateStart
+        ReportGenerateSuccessful
+        ReportStarted
+        Save
+        SaveComplete
+        SaveFailed
+        SaveOperationEnded
+        SaveOperationEndedWithErrors
+        SaveOperationStarted
+        SaveSuccessful
+        Search
+        SearchReturn
+        Start
     End Enum
 
     Public Structure ExtendedProperty_Struct
+        Public Const Key_PrimaryKeys As String = "PrimaryKeys"
+        Public Const Key_ExtendedFields As String = "ExtendedFields"
+        Public Const ExtendedField_HasErrors As String = "HasErrors"
+        Public Const ExtendedField_ChangedByUserId As String = "ChangedByUserId"
         Dim EPName As String
         Dim EPValues() As String
     End Structure

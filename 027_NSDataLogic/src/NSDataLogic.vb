@@ -614,6 +614,10 @@ Public Class NSDataLogic
 
     Catch theException As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in GetReport", Err.Description)
+      ' The failed call's user table and transaction are undone, so the shared connection can
+      ' serve the next call.
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     ' DropUserTable ignores SqlException, so a missing user table does not stop the commit.
@@ -2570,7 +2574,7 @@ Public Class NSDataLogic
   ''' the remaining added rows. Then both transactions are committed and the temporary tables
   ''' dropped. The DataSet is accepted only after both commits succeed.
   ''' </summary>
-  Public Sub SaveDataSet(ByRef ds As DataSet)
+  Public Sub SaveDataSet(ByRef ds As DataSet) Implements INSDataLogic.SaveDataSet
 
     Dim theDataView As DataView = Nothing
     Dim tempTableName As String = Nothing
@@ -3460,7 +3464,7 @@ Public Class NSDataLogic
   ''' Opens a named transaction with plain T-SQL on the shared connection. The returned name must be
   ''' passed to CommitTransaction on the same connection.
   ''' </summary>
-  Public Function BeginTransaction() As String
+  Public Function BeginTransaction() As String Implements INSDataLogic.BeginTransaction
     Dim Xac_Name As String
 
     Xac_Name = Guid.NewGuid.ToString
@@ -3493,7 +3497,7 @@ Public Class NSDataLogic
   ''' Commits the named transaction opened by BeginTransaction. It must run on the same connection
   ''' as that call.
   ''' </summary>
-  Public Sub CommitTransaction(ByVal Xac_Name As String)
+  Public Sub CommitTransaction(ByVal Xac_Name As String) Implements INSDataLogic.CommitTransaction
 
     Dim rptRequest As New SqlCommand
     With rptRequest

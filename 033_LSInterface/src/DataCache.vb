@@ -52,8 +52,8 @@ Public Module DataCache
 
     ''' <summary>
     ''' Returns the table from cache, else Nothing. With a dataService, a table missing from cache
-    ''' is looked for on disk, and the table found is checked against dataService: when its
-    ''' signature differs from the database's, the current table replaces it in cache and on disk.
+    ''' is looked for on disk, and the table found is handed to dataService with its signature; the
+    ''' table dataService returns replaces it in cache, and on disk when the signature changed.
     ''' </summary>
     Public Function GetTable(ByVal tableName As String, ByVal cache As DataSet, ByVal dataService As IDataLogic) As DataTable
         Register(cache)
@@ -76,14 +76,17 @@ Public Module DataCache
         End If
 
         Dim current As DataTable = dataService.GetTable(tableName, GetDataSignature(table))
-        If GetDataSignature(current) <> GetDataSignature(table) Then
-            cache.Tables.Remove(table)
-            cache.Tables.Add(current)
-            WriteTableToDisk(tableName, cache)
-            table = current
+        If current Is Nothing Then
+            Return table
         End If
 
-        Return table
+        cache.Tables.Remove(table)
+        cache.Tables.Add(current)
+        If GetDataSignature(current) <> GetDataSignature(table) Then
+            WriteTableToDisk(tableName, cache)
+        End If
+
+        Return current
     End Function
 
     ''' <summary>

@@ -1,0 +1,116 @@
+Imports System.Data.SqlClient
+Imports LSInterface
+Imports NS_DataLogic
+
+''' <summary>
+''' The data path of the program, NS_DataLogic.NSDataLogic over LSDataLogic.DataLogic, against the
+''' SQL Server stand-in (stubs/start.sh). The connection comes from MELBERIA.UDL beside the tests.
+''' </summary>
+Public Class DataPathTests
+
+    Private ReadOnly Property DataLogic() As NSDataLogic
+        Get
+            Return NSDataLogic.GetNSDataLogic()
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub GetReport_MenuSet_ReturnsTheMenuRows()
+        ' As mdiMain.GetMenuDataSet asks for the menu.
+        Dim request As New ReportRequest("Get_MenuSet") With {.ProcedureName = "Get_MenuSet"}
+
+        Dim menu As DataTable = DataLogic.GetReport(request).Tables(0)
+
+        Assert.True(menu.Rows.Count > 0)
+        For Each column As String In {"MenuName", "MenuItemName", "MenuItemParent", "MenuItemMethodType"}
+            Assert.True(menu.Columns.Contains(column), column)
+        Next
+        Assert.Contains(menu.Rows.Cast(Of DataRow)(), Function(row) Convert.ToString(row("MenuItemName")).Length > 0)
+    End Sub
+
+    <Fact>
+    Public Sub GetReport_GlobalParameter_ReturnsTheOutputValue()
+        Dim stored As String
+        Using connection As New SqlConnection(DataLogic.GetConnectionString())
+            connection.Open()
+            Dim command As New SqlCommand("Select KeyField, Value From GlobalParameters Where KeyField = 'XMLExportPath'", connection)
+            Using reader As SqlDataReader = command.ExecuteReader()
+                Assert.True(reader.Read(), "GlobalParameters has no XMLExportPath row")
+                stored = reader.GetString(1)
+            End Using
+        End Using
+
+        ' As NS_Utility.Utility.GetGlobalParameter builds the request.
+        Dim request As New ReportRequest("Get_GlobalParameter")
+        With request
+            .ProcedureName = "Get_GlobalParameter"
+            .Parameters.Add("KeyField", "XMLExportPath")
+            .Parameters.Add("Value", "", ParameterDirection.Output, 100)
+        End With
+        DataLogic.GetReport(request)
+
+        Assert.Equal(stored, Convert.ToString(request.Parameters("Value").Value))
+    End Sub
+
+    ''' <summary>
+    ''' Named as a process form's save is: SaveDataSet shows its "Saved Successfully" box only when
+    ''' no ProcessForm is on the stack.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataSet_FromAProcessForm_AddsUpdatesAndDeletesRows()
+        Const list As String = "NSDataLogicTests"
+
+        ' Add: a StaticData row, loaded and keyed as the business tier hands it on.
+        Dim data As DataSet = LoadStaticData()
+        Dim row As DataRow = data.Tables(0).NewRow()
+        row("FieldName") = list
+        row("IDCode") = "A"
+        row("Description") = "added"
+        data.Tables(0).Rows.Add(row)
+        DataLogic.SaveDataSet(data)
+
+        data = LoadStaticData()
+        Dim saved As DataRow() = data.Tables(0).Select("FieldName = '" & list & "'")
+        Assert.Single(saved)
+        Assert.Equal("added", saved(0)("Description"))
+
+        ' Update.
+        saved(0)("Description") = "changed"
+        DataLogic.SaveDataSet(data)
+
+        data = LoadStaticData()
+        saved = data.Tables(0).Select("FieldName = '" & list & "'")
+        Assert.Single(saved)
+        Assert.Equal("changed", saved(0)("Description"))
+
+        ' Delete.
+        saved(0).Delete()
+        DataLogic.SaveDataSet(data)
+
+        Assert.Empty(LoadStaticData().Tables(0).Select("FieldName = '" & list & "'"))
+    End Sub
+
+    ''' <summary>
+    ''' The error arrives as the CyviLio.Obj the screens catch, and the one shared connection still
+    ''' serves the next call.
+    ''' </summary>
+    <Fact>
+    Public Sub GetReport_DatabaseError_ReachesTheCallerAsCyviLioObj()
+        Dim request As New ReportRequest("Get_NoSuchProcedure")
+
+        Dim thrown As CyviLio.Obj = Assert.ThrowsAny(Of CyviLio.Obj)(Sub() DataLogic.GetReport(request))
+
+        Assert.StartsWith("An Error has occured in GetReport", thrown.ErrorText)
+        Assert.Contains("Get_NoSuchProcedure", thrown.ErrorText)
+        Assert.True(DataLogic.GetReport(New ReportRequest("Get_MenuSet")).Tables(0).Rows.Count > 0)
+    End Sub
+
+    Private Function LoadStaticData() As DataSet
+        Dim table As DataTable = DataLogic.GetTable("StaticData", String.Empty)
+        table.ExtendedProperties(0) = "StaticDataID"
+        Dim data As New DataSet
+        data.Tables.Add(table)
+        Return data
+    End Function
+
+End Class
