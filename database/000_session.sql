@@ -30,6 +30,9 @@
 --   MariaDB cannot open one temporary table twice in a single statement (no self-join, no
 --   subquery on the same #table): copy it first when that is needed. Dynamic SQL: PREPARE/EXECUTE.
 -- * The program's user name is in `#TrueUser` while its GetReport/Find calls run.
+-- * A procedure can't call a CLR procedure (stubs/SqlServer/clr.txt): it leaves the EXEC text in
+--   @clr_exec, written over @<parameter> variables; after the CALL the stand-in sets those from
+--   the parameters, runs the text, and copies the variables back into the parameters.
 
 -- Settings the program reads (KeyField, SequenceNumber, Value, Description); rows in 9*.sql.
 CREATE TABLE [GlobalParameters] (

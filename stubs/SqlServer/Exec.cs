@@ -100,9 +100,10 @@ namespace SqlServerStandIn
                 bool isVar = a.Tokens.Count == 1 && a.Tokens[0].Kind == TK.Var;
                 ps.Add(new Param { Name = a.Name, Output = a.Output, Value = new SqlExpr(TSql.Rewrite(a.Tokens, tranCount), isVar ? a.Tokens[0].Text : null) });
             }
+            var vars = ps.Select(p => ((SqlExpr)p.Value).Var).ToList();   // a CLR call replaces Value
             int status = Call(call.Name, ps, false);
-            foreach (var p in ps.Where(p => p.Output && ((SqlExpr)p.Value).Var != null))
-                NonQuery("SET " + ((SqlExpr)p.Value).Var + " = ?", p.Result);
+            for (int i = 0; i < ps.Count; i++)
+                if (ps[i].Output && vars[i] != null) NonQuery("SET " + vars[i] + " = ?", ps[i].Result);
             if (call.ReturnVar != null) NonQuery("SET " + call.ReturnVar + " = ?", status);
         }
 
@@ -145,6 +146,14 @@ namespace SqlServerStandIn
             bool wasInProc = inProc; inProc = true;
             try { Query("CALL `" + name.Replace("`", "``") + "`(" + string.Join(", ", callArgs) + ")", 0xE0); }
             finally { inProc = wasInProc; }
+            // A MariaDB procedure can't call a CLR procedure: it leaves the EXEC text in @clr_exec,
+            // written over @<parameter> variables, and the host runs it here.
+            if (Scalar("SELECT @clr_exec") is string pending && pending.Length > 0)
+            {
+                NonQuery("SET @clr_exec = NULL" + string.Concat(decl.Select((d, i) => ", @" + d[0] + " = @__a" + i)));
+                Batch(pending);
+                NonQuery("SET " + string.Join(", ", decl.Select((d, i) => "@__a" + i + " = @" + d[0])));
+            }
             var outs = Enumerable.Range(0, decl.Count).Where(i => bound[i] != null && bound[i].Output).ToList();
             using (var c = Cmd("SELECT @return_status" + string.Concat(outs.Select(i => ", @__a" + i))))
             using (var r = c.ExecuteReader())
