@@ -32,7 +32,7 @@ _mb_main() {
       _mb_main stop; rm -rf "$run/mariadb"; _mb_main; return $? ;;
   esac
 
-  mkdir -p "$run"/{mariadb,tmp,Reports,Stylesheets,XMLExport,XMLImport,BatchReports}
+  mkdir -p "$run"/{mariadb,tmp,Reports,Stylesheets,XMLExport,XMLImport,BatchReports,Backup,DataExchange}
   # The report style sheets the database names (GlobalParameters StylesheetPath).
   if [ -d "$root/database/stylesheets" ]; then cp -u "$root"/database/stylesheets/* "$run/Stylesheets/"; fi
 
