@@ -469,4 +469,159 @@ Partial Public Class IAEA288
     End Sub
 
 
+#Region "Handlers of the ICR, MBR and Report Numbers buttons"
+    Private Sub btnToHTML_Click(sender As Object, e As EventArgs) Handles btnToHTML.Click
+        ' The results grid as an HTML table, written and opened like the Excel export.
+        Try
+            Dim FILE_NAME As String = "MELBERIASearchResults" & Date.Now.ToString("MM-dd-yyyy_HHmmss") & ".html"
+            Dim REPORT_PATH As String = NS_Utility.Utility.GetGlobalParameter(mdiMain.Presentation, "BatchReportPath")
+            Dim html As New System.Text.StringBuilder
+            html.AppendLine("<html><head><meta charset=""utf-8""><title>IAEA288 " & System.Net.WebUtility.HtmlEncode(cbRIS.Text) & "</title></head><body>")
+            html.AppendLine("<table border=""1"" cellspacing=""0"" cellpadding=""2""><tr>")
+            For Each col As DataGridViewColumn In dgvResults.Columns
+                If TypeOf col Is DataGridViewButtonColumn Then Continue For
+                html.Append("<th>" & System.Net.WebUtility.HtmlEncode(col.HeaderText) & "</th>")
+            Next
+            html.AppendLine("</tr>")
+            For Each row As DataGridViewRow In dgvResults.Rows
+                html.Append("<tr>")
+                For Each col As DataGridViewColumn In dgvResults.Columns
+                    If TypeOf col Is DataGridViewButtonColumn Then Continue For
+                    html.Append("<td>" & System.Net.WebUtility.HtmlEncode(Convert.ToString(row.Cells(col.Index).Value)) & "</td>")
+                Next
+                html.AppendLine("</tr>")
+            Next
+            html.AppendLine("</table></body></html>")
+            System.IO.File.WriteAllText(REPORT_PATH & FILE_NAME, html.ToString)
+            System.Diagnostics.Process.Start("IExplore.exe", REPORT_PATH & FILE_NAME)
+        Catch ex As Exception
+            MsgBox("Error Exporting " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnForceMaterial_Click(sender As Object, e As EventArgs) Handles btnForceMaterial.Click
+        ' Generates the 288 line of one material and puts it among the forced rows, which Save
+        ' Changes merges into IAEA288DataNewForce.
+        Dim materialID As Integer
+        If Not Integer.TryParse(txtMaterialID.Text, materialID) OrElse materialID <= 0 Then
+            MessageBox.Show("Enter a valid Material ID.")
+            Exit Sub
+        End If
+        Dim onReport As Integer = CALVALIO.IAEA288REport.materialExists(cbRIS.SelectedValue.ToString, materialID)
+        If onReport > 0 AndAlso MessageBox.Show("Material " & materialID.ToString & " is already on report " & onReport.ToString & ". Add it again?", "Force Material", MessageBoxButtons.YesNo) <> DialogResult.Yes Then
+            Exit Sub
+        End If
+        Dim dt As DataTable = CALVALIO.IAEA288REport.GenLineByMaterial(materialID, cbRIS.SelectedValue.ToString)
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then
+            MsgBox("No Results Found")
+            Exit Sub
+        End If
+        If dt.Columns.Contains("changedInfo") Then
+            For Each r As DataRow In dt.Rows
+                r("changedInfo") = "NEW"
+            Next
+        End If
+        ' Rows already waiting in the changes grid are kept; the new line is added to them.
+        Dim bs As BindingSource = TryCast(dgvChanges.DataSource, BindingSource)
+        If bs IsNot Nothing AndAlso TypeOf bs.DataSource Is DataTable Then
+            CType(bs.DataSource, DataTable).Merge(dt, False, MissingSchemaAction.Add)
+        Else
+            dgvChanges.Columns.Clear()
+            bs = New BindingSource
+            bs.DataSource = dt
+            dgvChanges.DataSource = bs
+        End If
+        FormatColumns(dgvChanges)
+    End Sub
+
+    Private Sub btnSearchMBR_Click(sender As Object, e As EventArgs) Handles btnSearchMBR.Click
+        Dim repNo As Integer
+        Integer.TryParse(txtMBRRepNumber.Text, repNo)
+        Dim ds As DataSet = CALVALIO.IAEA288MBR.SearchMBR(repNo, cbRIS.SelectedValue.ToString)
+        If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
+            BindMBRGrid(ds.Tables(0))
+        Else
+            MsgBox("No Results Found")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The report number of the MBR in the grid, from its first row; 0 when none is shown.
+    ''' </summary>
+    Private Function MBRReportNumber() As Integer
+        Dim repNo As Integer
+        If dgvMBR.Rows.Count > 0 Then Integer.TryParse(Convert.ToString(dgvMBR.Rows(0).Cells("T001_IAEAReportNumber").Value), repNo)
+        Return repNo
+    End Function
+
+    Private Sub btnSaveMBR_Click(sender As Object, e As EventArgs) Handles btnSaveMBR.Click
+        If txtMBRChangeComments.Text.Length < 1 Then
+            MessageBox.Show("Comment required to save")
+            Exit Sub
+        End If
+        Dim repNo As Integer = MBRReportNumber()
+        ' Rows edited in the grid carry "updated" in changedInfo and are stamped with user, date
+        ' and comment here.
+        Dim dtChanges As DataTable = ChangesToDT(dgvMBR)
+        If dtChanges.Columns.Count < 1 Then
+            MessageBox.Show("No Changes Detected")
+            Exit Sub
+        End If
+        If CALVALIO.IAEA288MBR.Merge288MBR(dtChanges) Then
+            MessageBox.Show("MBR - Changes Saved")
+            Dim ds As DataSet = CALVALIO.IAEA288MBR.SearchMBR(repNo, cbRIS.SelectedValue.ToString)
+            If ds.Tables.Count > 0 Then BindMBRGrid(ds.Tables(0))
+        End If
+    End Sub
+
+    Private Sub btnSubmitMBR_Click(sender As Object, e As EventArgs) Handles btnSubmitMBR.Click
+        Dim repNo As Integer = MBRReportNumber()
+        If repNo <= 0 Then
+            MessageBox.Show("Error Getting Report ID")
+            Exit Sub
+        End If
+        CALVALIO.IAEA288MBR.UpdateMBRSubmittedDate(repNo, cbRIS.SelectedValue.ToString)
+        ' The labels are refreshed first, since entering the tab clears the grid; the reloaded
+        ' report then shows locked as submitted.
+        tpMBR_Enter(Nothing, Nothing)
+        Dim ds As DataSet = CALVALIO.IAEA288MBR.SearchMBR(repNo, cbRIS.SelectedValue.ToString)
+        If ds.Tables.Count > 0 Then BindMBRGrid(ds.Tables(0))
+    End Sub
+
+    Private Sub btnDelMBR_Click(sender As Object, e As EventArgs) Handles btnDelMBR.Click
+        Dim repNo As Integer
+        If Not Integer.TryParse(txtDelMBR.Text, repNo) OrElse repNo <= 0 Then
+            MessageBox.Show("Enter the number of the MBR report to delete.")
+            Exit Sub
+        End If
+        If MessageBox.Show("Are you sure you want to delete MBR report " & repNo.ToString & "?", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
+        ' As for the ICR reports, a closed MBR is never deleted.
+        Dim ClosedDate As Date? = CALVALIO.IAEA288MBR.is288MBRClosed(repNo, cbRIS.SelectedValue.ToString)
+        If ClosedDate.HasValue Then
+            MessageBox.Show(repNo.ToString & " was closed on " & ClosedDate.ToString & " and cannot be deleted")
+            Exit Sub
+        End If
+        Dim RowsEffected As Integer = CALVALIO.IAEA288MBR.Delete288MBR(repNo, cbRIS.SelectedValue.ToString)
+        MessageBox.Show("Deleted " & RowsEffected.ToString & " rows. MBR report number " & repNo.ToString)
+        tpMBR_Enter(Nothing, Nothing)
+    End Sub
+
+    Private Sub btnAddReport_Click(sender As Object, e As EventArgs) Handles btnAddReport.Click
+        ' Records an ICR-288 report number for the RIS (a report made outside this screen), as
+        ' Process does for a generated one, and shows the list again.
+        Dim ris As String = cbRIS.SelectedValue.ToString
+        Dim repNo As Integer
+        If Not Integer.TryParse(InputBox("Report number:", "Add ICR Report", (CALVALIO.IAEA288REport.GetLast288(ris) + 1).ToString), repNo) OrElse repNo <= 0 Then Exit Sub
+        Dim startText As String = InputBox("Start date (mm/dd/yyyy):", "Add ICR Report")
+        Dim endText As String = InputBox("End date (mm/dd/yyyy):", "Add ICR Report")
+        If Not IsDate(startText) OrElse Not IsDate(endText) Then
+            MessageBox.Show("Start or End date in wrong format (mm/dd/yyyy)")
+            Exit Sub
+        End If
+        Dim notes As String = InputBox("Notes:", "Add ICR Report")
+        CALVALIO.IAEAReport.insertRepNumberStats(ris, 0, "ICR-288", repNo, CDate(startText), CDate(endText), notes & " added by " & GalnoNix.Utility.USERNAME, 0)
+        tpReportNumbers_Enter(Nothing, Nothing)
+    End Sub
+#End Region
+
 End Class

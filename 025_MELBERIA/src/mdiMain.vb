@@ -441,9 +441,9 @@ Public Class mdiMain
             Case "CONFIRMATIONSHIPMENTS"
                 mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuConfirmationOfShipment_Click)
             Case "CONFIRMATIONDIRECTRECEIPTS"
-                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName)
+                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuConfirmationOfDirectReceipt_Click)
             Case "CONFIRMATIONINDIRECTRECEIPTS"
-                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName)
+                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuConfirmationOfInDirectReceipt_Click)
             Case "INFOTHIRDCOUNTRIES"
                 mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuNotificationToThirdPartyOnRetransfer_Click)
             Case "INFOOTHERPARTIESRETRANSFERS"

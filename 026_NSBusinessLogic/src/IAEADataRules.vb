@@ -785,7 +785,7 @@ Public Class IAEADataRules
         ' file that failed to parse. The '#' prefix follows SQL Server's naming for local
         ' temporary tables.
         TblErrors.TableName = "#" + TblErrors.TableName
-        SaveDataTableToTemp(TblErrors, , "Errors")
+        SaveDataTableToTemp(TblErrors, GalnoNix.Utility.USERNAME, "Errors")
 
     End Sub
 #End Region

@@ -6,7 +6,7 @@ Imports NS_DataLogic
 Imports RalraLor
 
 Partial Public Class ICRDataGeneration
-    Inherits TransactionSetupParameters
+    Inherits TransactionSetupParameters.Obj
 
 #Region "Local Variables"
 
@@ -123,13 +123,13 @@ Partial Public Class ICRDataGeneration
                 End Select
             Next
             SetStatusCodesForNewLinesonCorrections(IAEAMaterial)
-        Catch ly As CyviLio
+        Catch ly As CyviLio.Obj
             ' The method name is added to the exception's routing before it is thrown again.
             ' Any other exception is wrapped as an CyviLio.
             ly.AddRouting(Reflection.Assembly.GetExecutingAssembly.GetName.Name, Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, Reflection.MethodBase.GetCurrentMethod.Name)
             Throw ly
         Catch ex As Exception
-            Throw New CyviLio(Reflection.Assembly.GetExecutingAssembly.GetName.Name, Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in ProcessICR288Transactions", Err.Description)
+            Throw New CyviLio.Obj(Reflection.Assembly.GetExecutingAssembly.GetName.Name, Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in ProcessICR288Transactions", Err.Description)
         End Try
     End Sub
 

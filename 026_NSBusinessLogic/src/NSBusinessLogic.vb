@@ -176,7 +176,7 @@ Public Class NSBusinessLogic
     ''' indexes the first table. This method is not part of INSBusinessLogic, so only callers
     ''' holding NSBusinessLogic can reach it.
     ''' </summary>
-    Public Function FindIAEAData(ByVal dataSelectCriteria As NS_Interface.IAEADataSelectionCriteria) As System.Data.DataSet
+    Public Function FindIAEAData(ByVal dataSelectCriteria As NS_Interface.IAEADataSelectionCriteria) As System.Data.DataSet Implements INSBusinessLogic.FindIAEAData
         'Do not need to extend the fields
         Dim data As System.Data.DataSet = MyDataService.FindIAEAData(dataSelectCriteria)
         Dim EPPostFlag As ExtendedProperty_Struct = New ExtendedProperty_Struct
@@ -469,7 +469,7 @@ Public Class NSBusinessLogic
     ''' MaterialBalanceErrorCode. Element and isotope tables appear in both layouts, so the first
     ''' eight positions are the same. This method is not part of INSBusinessLogic.
     ''' </summary>
-    Public Function FindMaterialBalance(ByVal dataSelectCriteria As NS_Interface.MaterialBalanceSelectionCriteria) As System.Data.DataSet
+    Public Function FindMaterialBalance(ByVal dataSelectCriteria As NS_Interface.MaterialBalanceSelectionCriteria) As System.Data.DataSet Implements INSBusinessLogic.FindMaterialBalance
         Dim data As System.Data.DataSet = MyDataService.FindMaterialBalance(dataSelectCriteria)
         Dim EPPostFlag As New ExtendedProperty_Struct
         Dim EPExtFields As New ExtendedProperty_Struct
@@ -1137,7 +1137,7 @@ Public Class NSBusinessLogic
     ''' returns Nothing and the assignment throws. Here AddTableIndex runs after the key is set, the
     ''' reverse of the other Find methods.
     ''' </summary>
-    Public Function FindBatchReporting(ByVal dataSelectCriteria As NS_Interface.BatchReportingSelectionCriteria) As System.Data.DataSet
+    Public Function FindBatchReporting(ByVal dataSelectCriteria As NS_Interface.BatchReportingSelectionCriteria) As System.Data.DataSet Implements INSBusinessLogic.FindBatchReporting
         Dim data As System.Data.DataSet = MyDataService.FindBatchReporting(dataSelectCriteria)
         Dim EPPostFlag As New ExtendedProperty_Struct
         With data.Tables
@@ -1305,7 +1305,7 @@ Public Class NSBusinessLogic
     ''' Returns True when the value is missing, the opposite sense of an Is... check. errMsg is
     ''' written only in that case; otherwise it keeps what the caller passed in.
     ''' </summary>
-    Protected Function ValueDoesNotExistsInStaticData(ByVal fieldName As String, ByVal value As String, ByRef errMsg As String) As Boolean
+    Protected Function ValueDoesNotExistsInStaticData(ByVal fieldName As String, ByVal value As String, Optional ByRef errMsg As String = "") As Boolean
         Dim rows As DataRow()
 
         ' The filter is built by concatenation, so fieldName and value must not contain a single
@@ -1333,7 +1333,7 @@ Public Class NSBusinessLogic
         Return False
     End Function
 
-    Protected Function ValueDoesNotExistsInRIS(ByVal Fieldname As String, ByVal value As String, ByRef errMsg As String) As Boolean
+    Protected Function ValueDoesNotExistsInRIS(ByVal Fieldname As String, ByVal value As String, Optional ByRef errMsg As String = "") As Boolean
         Dim rows() As DataRow
 
         ' Fieldname is inserted as a column name, so it must name a RIS column. An unknown column
@@ -1361,7 +1361,7 @@ Public Class NSBusinessLogic
         Return False
     End Function
 
-    Protected Function ValueDoesNotExistsInMaterialType(ByVal Fieldname As String, ByVal Value As String, ByRef errMsg As String) As Boolean
+    Protected Function ValueDoesNotExistsInMaterialType(ByVal Fieldname As String, ByVal Value As String, Optional ByRef errMsg As String = "") As Boolean
         Dim rows() As DataRow
 
         rows = MaterialTypeTable.Select(Fieldname & " = '" & Value & "'")

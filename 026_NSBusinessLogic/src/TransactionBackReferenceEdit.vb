@@ -867,7 +867,7 @@ Public Class TransactionBackReferenceEdit
                                 End If
 
                                 'material checks 
-                                If GenericMaterialType <> Me.Item(.Item("MaterialType").ToString) Then
+                                If GenericMaterialType <> GenericMaterialType(.Item("MaterialType").ToString) Then
                                     LogBackReferenceDetailError(trData, ProcessDetailTable, ProcessID, 500, LineNumber, MaterialID)
                                 End If
                             End With

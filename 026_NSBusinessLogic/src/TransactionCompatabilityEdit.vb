@@ -2972,7 +2972,7 @@ Public Class TransactionCompatabilityEdit
                         SetOblElemValues()
                         For Each oblIsoRow In trData.Tables("TRANSACTIONOBLIGATIONISOTOPE").Select("ElementID = " & ElementID.ToString, "ElementID, IsotopeID")
                             SetOblIsoValues()
-                            MaterialTypeIter = CInt(Me(OblMaterialType))
+                            MaterialTypeIter = CInt(GenericMaterialType(OblMaterialType))
 
                             'Sum obligation Element and Isotope Weight By MaterialType
                             If CountryOfObligation = "WR" Then

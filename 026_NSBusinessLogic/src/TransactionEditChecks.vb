@@ -85,8 +85,8 @@ Partial Public Class TransactionEditCheck
                     For Each MatlRow As DataRow In trData.Tables("TransactionMaterial").Select("VersionID = " & VersionID.ToString, "MaterialID")
                         For Each ElemRow As DataRow In trData.Tables("TransactionElement").Select("MaterialID = " & MatlRow("MaterialID").ToString, "ElementID")
                             For Each IsoRow As DataRow In trData.Tables("TransactionIsotope").Select("ElementID = " & ElemRow("ElementID").ToString, "IsotopeID")
-                                txMaterialType = Me.Item(IsoRow("MaterialType").ToString())
-                                OblMaterialTypeValue = Me.Item(OblMaterialType)
+                                txMaterialType = GenericMaterialType(IsoRow("MaterialType").ToString())
+                                OblMaterialTypeValue = GenericMaterialType(OblMaterialType)
                                 If txMaterialType = OblMaterialTypeValue Then
                                     IsPresent = True
                                     ' Exit Try leaves all three nested loops at the first match;
@@ -120,8 +120,8 @@ Partial Public Class TransactionEditCheck
                             If Not ObligationID = CDbl(OblMatlRow("ObligationID").ToString) Then
                                 For Each OblElemRow As DataRow In crData.Tables("TransactionObligationElement").Select("ObligationID = " & OblMatlRow("ObligationID").ToString, "ElementID")
                                     For Each OblIsoRow As DataRow In crData.Tables("TransactionIsotope").Select("ElementID = " & OblElemRow("ElementID").ToString, "IsotopeID")
-                                        txMaterialType = Me.Item(OblIsoRow("MaterialType").ToString())
-                                        OblMaterialTypeValue = Me.Item(OblMaterialType)
+                                        txMaterialType = GenericMaterialType(OblIsoRow("MaterialType").ToString())
+                                        OblMaterialTypeValue = GenericMaterialType(OblMaterialType)
                                         If txMaterialType = OblMaterialTypeValue Then
                                             IsObligationMaterialTypePresent = True
                                             Exit Try

@@ -1822,7 +1822,7 @@ Public Class TransactionRulesBase
 
     End Sub
 
-    Protected Function ValuesAreNotFoundInTransactionMaterial(ByVal SeriesID As Integer, ByVal VersionID As Integer, ByVal FieldName As String, ByVal Values As String, ByRef errMsg As String) As Boolean
+    Protected Function ValuesAreNotFoundInTransactionMaterial(ByVal SeriesID As Integer, ByVal VersionID As Integer, ByVal FieldName As String, ByVal Values As String, Optional ByRef errMsg As String = "") As Boolean
 
         Dim Rows() As DataRow
 

@@ -145,12 +145,12 @@ Namespace ReportLog
 
     Public Property ADCChecked() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("ADCChecked"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("ADCChecked"))
       End Get
       Set(ByVal Value As Boolean)
         ' The flag is stored first and then read back through ADCChecked. The stamp therefore
         ' follows the stored value as ConvertToBoolean reads it, not Value itself.
-        SetValue("ADCChecked", ConvertBooleanToString(Value))
+        SetValue("ADCChecked", NS_Utility.Utility.ConvertBooleanToString(Value))
 
         ' Every set stamps again. Setting True a second time replaces the earlier user and time
         ' with the current ones.
@@ -193,12 +193,12 @@ Namespace ReportLog
 
     Public Property QCChecked() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("QCChecked"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("QCChecked"))
       End Get
       Set(ByVal Value As Boolean)
         ' Same order as ADCChecked: store the flag, read it back, then stamp or clear QCByUserID
         ' and QCChangeDate.
-        SetValue("QCChecked", ConvertBooleanToString(Value))
+        SetValue("QCChecked", NS_Utility.Utility.ConvertBooleanToString(Value))
 
         ' Setting True again overwrites the earlier QC user and time.
         If QCChecked = True Then
@@ -238,12 +238,12 @@ Namespace ReportLog
 
     Public Property LoggedChecked() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("LoggedChecked"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("LoggedChecked"))
       End Get
       Set(ByVal Value As Boolean)
         ' Same order as ADCChecked: store the flag, read it back, then stamp or clear
         ' LoggedByUserID and LoggedDate.
-        SetValue("LoggedChecked", ConvertBooleanToString(Value))
+        SetValue("LoggedChecked", NS_Utility.Utility.ConvertBooleanToString(Value))
 
         ' Setting True again overwrites the earlier logged user and time.
         If LoggedChecked = True Then
@@ -283,12 +283,12 @@ Namespace ReportLog
 
     Public Property PulledChecked() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("PulledChecked"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("PulledChecked"))
       End Get
       Set(ByVal Value As Boolean)
         ' Same order as ADCChecked: store the flag, read it back, then stamp or clear
         ' PulledByUserID and PulledDate.
-        SetValue("PulledChecked", ConvertBooleanToString(Value))
+        SetValue("PulledChecked", NS_Utility.Utility.ConvertBooleanToString(Value))
 
         ' Setting True again overwrites the earlier pulled user and time.
         If PulledChecked = True Then

@@ -158,21 +158,21 @@ Namespace ReportRIS
 
     Public Property DataChangeAllowed() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("DataChangeAllowed"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("DataChangeAllowed"))
       End Get
 
       Set(ByVal Value As Boolean)
-        SetValue("DataChangeAllowed", ConvertBooleanToString(Value))
+        SetValue("DataChangeAllowed", NS_Utility.Utility.ConvertBooleanToString(Value))
       End Set
     End Property
 
     Public Property DOESecAllowed() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("DOESecAllowed"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("DOESecAllowed"))
       End Get
 
       Set(ByVal Value As Boolean)
-        SetValue("DOESecAllowed", ConvertBooleanToString(Value))
+        SetValue("DOESecAllowed", NS_Utility.Utility.ConvertBooleanToString(Value))
       End Set
     End Property
 
@@ -188,21 +188,21 @@ Namespace ReportRIS
 
     Public Property UseClassifiedLink() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("UseClassifiedLink"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("UseClassifiedLink"))
       End Get
 
       Set(ByVal Value As Boolean)
-        SetValue("UseClassifiedLink", ConvertBooleanToString(Value))
+        SetValue("UseClassifiedLink", NS_Utility.Utility.ConvertBooleanToString(Value))
       End Set
     End Property
 
     Public Property UseUnclassifiedLink() As Boolean
       Get
-        Return ConvertToBoolean(GetValue("UseUnclassifiedLink"))
+        Return NS_Utility.Utility.ConvertToBoolean(GetValue("UseUnclassifiedLink"))
       End Get
 
       Set(ByVal Value As Boolean)
-        SetValue("UseUnclassifiedLink", ConvertBooleanToString(Value))
+        SetValue("UseUnclassifiedLink", NS_Utility.Utility.ConvertBooleanToString(Value))
       End Set
     End Property
 

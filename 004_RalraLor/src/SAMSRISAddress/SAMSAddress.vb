@@ -182,6 +182,14 @@ End Class
 Public NotInheritable Class Obj
     Inherits TeltaLia.Obj
 
+    Public Sub New(ByVal row As DataRow)
+        MyBase.New(row)
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
 #Region " Properties "
 
    '************************************************************************/

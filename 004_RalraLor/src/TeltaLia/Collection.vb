@@ -24,6 +24,16 @@ Public MustInherit Class Collection
         MyBase.New()
     End Sub
 
+    ''' <summary>
+    ''' The base constructor builds the mappings before the flag is set, so the audit columns are
+    ''' mapped here.
+    ''' </summary>
+    Public Sub New(ByVal p_auditFlag As Boolean)
+        MyBase.New()
+        AUDIT_FLAG = p_auditFlag
+        If AUDIT_FLAG Then MapAuditColumns()
+    End Sub
+
     Public Property AUDIT_FLAG() As Boolean
         Get
             Return mvarAuditFlag
@@ -58,7 +68,10 @@ Public MustInherit Class Collection
     Protected Overrides Sub InitPropertyMappings()
         MyBase.InitPropertyMappings()
         ' Audit columns are mapped only if AUDIT_FLAG is already set when the mappings are built.
-        If AUDIT_FLAG Then
+        If AUDIT_FLAG Then MapAuditColumns()
+    End Sub
+
+    Private Sub MapAuditColumns()
             Dim myProps As SortedList = PropertyMappings
             myProps.Add("AuditID", "AuditID")
             myProps.Add("TableName", "TableName")
@@ -67,7 +80,6 @@ Public MustInherit Class Collection
             myProps.Add("ChangedByUserID", "ChangedByUserID")
             myProps.Add("SystemDate", "SystemDate")
             myProps.Add("ModType", "ModType")
-        End If
     End Sub
 
     Public Overrides Sub Refresh(ByVal getNewData As Boolean)

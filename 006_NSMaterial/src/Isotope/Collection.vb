@@ -51,6 +51,13 @@ Public Class Collection
     End Get
   End Property
 
+  ' Callers also reach the items by name, as .Item(i).
+  Public Shadows ReadOnly Property Item(ByVal index As Integer) As Obj
+    Get
+      Return NSBaseItem(index)
+    End Get
+  End Property
+
 #End Region
 
 #Region " Parent "

@@ -18,6 +18,13 @@ Public Class Collection
     End Get
   End Property
 
+  ' Callers also reach the items by name, as .Item(i).
+  Public Shadows ReadOnly Property Item(ByVal index As Integer) As Obj
+    Get
+      Return NSBaseItem(index)
+    End Get
+  End Property
+
 
   Public ReadOnly Property ReferenceLookup() As RalraLor.ReferenceLookup
     Get

@@ -1,0 +1,137 @@
+Imports NS_Base.NSBase
+Imports RalraLor
+Imports NS_Utility.Utility
+Imports NS_IAEA.IAEA
+Imports DrataNix
+
+Public Class IAEA207DataForm
+    Inherits NS_TemplateForm
+    Private mvarConciseNotesCollection As ConciseNotes207Data.Collection
+    ''' <summary>
+    ''' The 207 counterpart of IAEA288DataForm (IAEA2015VIEW207). Collection must be an
+    ''' IAEA207Data.Collection; INFCIRC/207 data has no reporting RIS, so that filter is sent empty.
+    ''' </summary>
+    Public Sub New(ByVal Collection As NSBaseCollection, ByVal Errors As TelmeNo.Errors.Collection)
+
+        ' This call is required by the designer.
+        Me.New()
+        ' Collection and Errors are set before InitGrid, which reads both.
+        Me.Collection = Collection
+        Me.Errors = Errors
+
+        ' Add any initialization after the InitializeComponent() call.
+        InitGrid()
+    End Sub
+    Private Property Collection As IAEA207Data.Collection
+        Get
+            Return mvarCollection
+        End Get
+        Set(ByVal value As IAEA207Data.Collection)
+            mvarCollection = value
+        End Set
+    End Property
+
+    Private Property ConciseNotesCollection() As ConciseNotes207Data.Collection
+        Get
+            ' Created on first use so the notes grid always gets a collection.
+            If mvarConciseNotesCollection Is Nothing Then
+                mvarConciseNotesCollection = New ConciseNotes207Data.Collection
+            End If
+            Return mvarConciseNotesCollection
+        End Get
+        Set(ByVal value As ConciseNotes207Data.Collection)
+            mvarConciseNotesCollection = value
+        End Set
+    End Property
+    Private mvarErrors As TelmeNo.Errors.Collection
+    Private mvarCollection As IAEA207Data.Collection
+
+    Private Property Errors As TelmeNo.Errors.Collection
+        Get
+            Return mvarErrors
+        End Get
+        Set(ByVal value As TelmeNo.Errors.Collection)
+            mvarErrors = value
+        End Set
+    End Property
+
+    Protected Sub InitGrid()
+        With Me.Collection
+            .Errors = Me.Errors
+            With Me.grdMaterial
+                .MyCollection = Me.Collection
+                .Errors = Me.Errors
+                .FormName = "HistoricalIAEA207Data"
+                .GridName = "IAEA207Data"
+                .ForcedType = New IAEA207Data.Obj().GetType()
+                .InitGrid(APPLICATIONNAME)
+                ' Links the notes grid to the material grid under the key "ConciseNotes".
+                .ChildGrids.Add("ConciseNotes", Me.grdConciseNotes)
+
+            End With
+            With Me.grdConciseNotes
+                .MyCollection = ConciseNotesCollection
+                .Errors = Me.Errors
+                .FormName = "HistoricalIAEA207Data"
+                .GridName = "TransactionConciseNotes"
+                .InitGrid(APPLICATIONNAME)
+            End With
+        End With
+
+        Me.Cursor = Cursors.Default
+        Dim ReceiverRISCollection As New RIS.Collection
+        Dim ShipperRISCollection As New RIS.Collection
+        With ShipperRISCollection
+            .Refresh()
+        End With
+        With ReceiverRISCollection
+            .Refresh()
+        End With
+        With Me.cboShipperRIS
+            ' Set before InitializeCombo so the combo offers a blank entry.
+            .AddNullEntry = True
+            .InitializeCombo(APPLICATIONNAME, ShipperRISCollection, "RIS,Name")
+        End With
+        With Me.cboReceiverRIS
+            .AddNullEntry = True
+            .InitializeCombo(APPLICATIONNAME, ReceiverRISCollection, "RIS,Name")
+        End With
+
+    End Sub
+
+    Private Sub LoadClick()
+        Me.Cursor = Cursors.WaitCursor
+        ' Previous results are cleared first so a new search never mixes with the last one.
+        Me.Collection.Clear()
+        With Me.Collection
+            ' Blank weight and report-number boxes are passed as 0; any other text must convert
+            ' with CDbl or CInt before the search runs.
+            .FindData("IAEA207Data", Me.cboShipperRIS.Text, Me.cboReceiverRIS.Text, Me.cboBeginActionDate.DateSelected, Me.cboEndActionDate.DateSelected, Me.txtBatchNumber.Text, CDbl(IIf(txtBeginElementWeight.Text = "", "0", txtBeginElementWeight.Text)), CDbl(IIf(txtEndElementWeight.Text = "", "0", txtEndElementWeight.Text)), CDbl(IIf(txtBeginIsotopeWeight.Text = "", "0", txtBeginIsotopeWeight.Text)), CDbl(IIf(txtEndIsotopeWeight.Text = "", "0", txtEndIsotopeWeight.Text)), CInt(IIf(txtBeginReportNumber.Text = "", "0", txtBeginReportNumber.Text)), CInt(IIf(txtEndreportNumber.Text = "", "0", txtEndreportNumber.Text)), 0, 0, "")
+            .Refresh(False)
+        End With
+        Me.grdMaterial.Rebind()
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub LoadForm()
+        ' Uses the material grid's FormName as the preference key, so InitGrid must have set it
+        ' first.
+        UserPreferences.GetFormPreferences(APPLICATIONNAME, Me.grdMaterial.FormName, Me.Size, Me.Location, Me.WindowState)
+    End Sub
+
+    Private Sub btnLoad_Click(sender As Object, e As EventArgs) Handles btnLoad.Click
+        LoadClick()
+    End Sub
+
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub IAEA207DataForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Skipped in the designer, where preferences are not loaded.
+        If Not Me.DesignMode Then LoadForm()
+        Me.HelpProvider1.SetHelpNavigator(Me, HelpNavigator.KeywordIndex)
+        Me.HelpProvider1.SetHelpKeyword(Me, "IAEA View Historical INFCIRC 207 Data Form")
+    End Sub
+
+
+End Class

@@ -1,0 +1,185 @@
+Imports NS_Base.NSBase
+Imports RalraLor
+Imports NS_Utility.Utility
+Imports NS_IAEA.IAEA
+Imports DrataNix
+
+Public Class IAEA288DeleteEntriesForm
+    Inherits NS_TemplateForm
+    Private mvarConciseNotesCollection As ConciseNotes288.Collection
+    ''' <summary>
+    ''' Deletes entries of the generated INFCIRC/288 data (IAEA2015DELETE288ENTRIES): the search is
+    ''' the one of IAEA288DataForm; Delete removes the selected transaction versions from
+    ''' IAEA288Data and records each in IAEA2015DeleteEntries with the notes typed.
+    ''' </summary>
+    Public Sub New(ByVal Collection As NSBaseCollection, ByVal Errors As TelmeNo.Errors.Collection)
+
+        ' This call is required by the designer.
+        Me.New()
+        ' Collection and Errors are set before InitGrid, which reads both.
+        Me.Collection = Collection
+        Me.Errors = Errors
+
+        ' Add any initialization after the InitializeComponent() call.
+        InitGrid()
+    End Sub
+    Private Property Collection As IAEA288Data.Collection
+        Get
+            Return mvarCollection
+        End Get
+        Set(ByVal value As IAEA288Data.Collection)
+            mvarCollection = value
+        End Set
+    End Property
+
+    Private Property ConciseNotesCollection() As ConciseNotes288.Collection
+        Get
+            ' Created on first use so the notes grid always gets a collection.
+            If mvarConciseNotesCollection Is Nothing Then
+                mvarConciseNotesCollection = New ConciseNotes288.Collection
+            End If
+            Return mvarConciseNotesCollection
+        End Get
+        Set(ByVal value As ConciseNotes288.Collection)
+            mvarConciseNotesCollection = value
+        End Set
+    End Property
+    Private mvarErrors As TelmeNo.Errors.Collection
+    Private mvarCollection As IAEA288Data.Collection
+
+    Private Property Errors As TelmeNo.Errors.Collection
+        Get
+            Return mvarErrors
+        End Get
+        Set(ByVal value As TelmeNo.Errors.Collection)
+            mvarErrors = value
+        End Set
+    End Property
+
+    Protected Sub InitGrid()
+        With Me.Collection
+            .Errors = Me.Errors
+            With Me.grdMaterial
+                .MyCollection = Me.Collection
+                .Errors = Me.Errors
+                .FormName = "HistoricalIAEA288Data"
+                .GridName = "IAEA288Data"
+                .ForcedType = New IAEA288Data.Obj().GetType()
+                .InitGrid(APPLICATIONNAME)
+                ' Links the notes grid to the material grid under the key "ConciseNotes".
+                .ChildGrids.Add("ConciseNotes", Me.grdConciseNotes)
+
+            End With
+            With Me.grdConciseNotes
+                .MyCollection = ConciseNotesCollection
+                .Errors = Me.Errors
+                .FormName = "HistoricalIAEA288Data"
+                .GridName = "TransactionConciseNotes"
+                .InitGrid(APPLICATIONNAME)
+            End With
+        End With
+
+        Me.Cursor = Cursors.Default
+        Dim ReceiverRISCollection As New RIS.Collection
+        Dim ShipperRISCollection As New RIS.Collection
+        Dim GrupRISCollection As New RIS.Collection
+        With ShipperRISCollection
+            .Refresh()
+        End With
+        With ReceiverRISCollection
+            .Refresh()
+        End With
+        With GrupRISCollection
+            .Refresh()
+        End With
+        With Me.cboShipperRIS
+            ' Set before InitializeCombo so the combo offers a blank entry.
+            .AddNullEntry = True
+            .InitializeCombo(APPLICATIONNAME, ShipperRISCollection, "RIS,Name")
+        End With
+        With Me.cboReceiverRIS
+            .AddNullEntry = True
+            .InitializeCombo(APPLICATIONNAME, ReceiverRISCollection, "RIS,Name")
+        End With
+
+        With Me.cboReportingRIS
+            .AddNullEntry = True
+            .InitializeCombo(APPLICATIONNAME, GrupRISCollection, "RIS,Name")
+        End With
+
+    End Sub
+
+    Private Sub LoadClick()
+        Me.Cursor = Cursors.WaitCursor
+        ' Previous results are cleared first so a new search never mixes with the last one.
+        Me.Collection.Clear()
+        With Me.Collection
+            ' Blank weight and report-number boxes are passed as 0; any other text must convert
+            ' with CDbl or CInt before the search runs.
+            .FindData("IAEA288Data", Me.cboShipperRIS.Text, Me.cboReceiverRIS.Text, Me.cboBeginActionDate.DateSelected, Me.cboEndActionDate.DateSelected, Me.txtBatchNumber.Text, CDbl(IIf(txtBeginElementWeight.Text = "", "0", txtBeginElementWeight.Text)), CDbl(IIf(txtEndElementWeight.Text = "", "0", txtEndElementWeight.Text)), CDbl(IIf(txtBeginIsotopeWeight.Text = "", "0", txtBeginIsotopeWeight.Text)), CDbl(IIf(txtEndIsotopeWeight.Text = "", "0", txtEndIsotopeWeight.Text)), CInt(IIf(txtBeginReportNumber.Text = "", "0", txtBeginReportNumber.Text)), CInt(IIf(txtEndreportNumber.Text = "", "0", txtEndreportNumber.Text)), 0, 0, Me.cboReportingRIS.Text)
+            .Refresh(False)
+        End With
+        Me.grdMaterial.Rebind()
+        Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub LoadForm()
+        ' Uses the material grid's FormName as the preference key, so InitGrid must have set it
+        ' first.
+        UserPreferences.GetFormPreferences(APPLICATIONNAME, Me.grdMaterial.FormName, Me.Size, Me.Location, Me.WindowState)
+    End Sub
+
+    Private Sub btnLoad_Click(sender As Object, e As EventArgs) Handles btnLoad.Click
+        LoadClick()
+    End Sub
+
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub IAEA288DeleteEntriesForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Skipped in the designer, where preferences are not loaded.
+        If Not Me.DesignMode Then LoadForm()
+        Me.HelpProvider1.SetHelpNavigator(Me, HelpNavigator.KeywordIndex)
+        Me.HelpProvider1.SetHelpKeyword(Me, "IAEA Delete INFCIRC 288 Entries Form")
+    End Sub
+
+
+    Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
+        Dim VersionIDs As New List(Of Integer)
+        With Me.grdMaterial
+            If .SelectedItems.Count = 0 Then
+                MsgBox("ERROR:" & vbCrLf & "You Must Select At Least One Record To Delete")
+                Exit Sub
+            End If
+            ' Several selected lines of one transaction version are one entry.
+            For i As Integer = 0 To .SelectedItems.Count - 1
+                Dim VersionID As Integer = CType(.SelectedItems.GridItem(i), IAEA288Data.Obj).IAEAVersionID
+                If Not VersionIDs.Contains(VersionID) Then VersionIDs.Add(VersionID)
+            Next
+        End With
+        If Me.txtNotes.Text.Trim = "" Then
+            MsgBox("ERROR:" & vbCrLf & "You Must Enter Notes For The Deletion")
+            Exit Sub
+        End If
+        If MessageBox.Show("Delete " & VersionIDs.Count.ToString & " ICR-288 entr" & IIf(VersionIDs.Count = 1, "y", "ies").ToString & "?", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
+            Exit Sub
+        End If
+
+        If LogAction(NS_Utility.Utility.LogActionType.Start, "IAEA2015Delete288Entries") Then
+            Me.Cursor = Cursors.WaitCursor
+            For Each VersionID As Integer In VersionIDs
+                Dim SQLCommand As New SqlClient.SqlCommand
+                SQLCommand.CommandText = "Com_DeleteIAEA2015Entries @ReportType, @IAEAVersionID, @Notes"
+                SQLCommand.Parameters.AddWithValue("@ReportType", "ICR-288")
+                SQLCommand.Parameters.AddWithValue("@IAEAVersionID", VersionID)
+                SQLCommand.Parameters.AddWithValue("@Notes", Me.txtNotes.Text.Trim)
+                MyMain.Presentation.RunStoredProcedure(SQLCommand)
+            Next
+            Me.Cursor = Cursors.Default
+            MsgBox("Deleted")
+            LoadClick()
+            LogAction(NS_Utility.Utility.LogActionType.Complete, "IAEA2015Delete288Entries")
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,137 @@
+Imports NS_Utility.Utility
+
+''' <summary>
+''' SAMS Inventory Historical screen (INVHIST): lists the inventories already closed into history for a RIS and
+''' date range (SAMS_Get_InventoryHistoricalData, chosen by NSDataLogic from this form's name);
+''' Export XML writes the selected ones to an XML file again.
+''' </summary>
+Public Class SAMSInventoryHistoricalForm
+
+    Private Const FORMNAME As String = "SAMSInventoryHistoricalForm"
+    Private mvarCollection As TalviTra.Inventory.InventoryErrorFree.Collection
+    Private mvarErrors As TelmeNo.Errors.Collection
+
+    ''' <summary>
+    ''' Used on its own only by mdiMain's grid reset, which needs resetGridDefaults.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Public Sub New(ByVal Collection As NS_Base.NSBase.NSBaseCollection, ByVal Errors As TelmeNo.Errors.Collection)
+        Me.New()
+        Me.Collection = CType(Collection, TalviTra.Inventory.InventoryErrorFree.Collection)
+        Me.Errors = Errors
+        ' InitGrid binds the grids to Collection and Errors, so both are set first.
+        Call InitGrid()
+    End Sub
+
+    Private Property Collection() As TalviTra.Inventory.InventoryErrorFree.Collection
+        Get
+            Return mvarCollection
+        End Get
+        Set(ByVal Value As TalviTra.Inventory.InventoryErrorFree.Collection)
+            mvarCollection = Value
+        End Set
+    End Property
+
+    Private Property Errors() As TelmeNo.Errors.Collection
+        Get
+            Return mvarErrors
+        End Get
+        Set(ByVal Value As TelmeNo.Errors.Collection)
+            mvarErrors = Value
+        End Set
+    End Property
+
+    Protected Sub InitGrid()
+        With grdData
+            .MyCollection = Collection
+            .Errors = Errors
+            .FormName = FORMNAME
+            .GridName = "InventoryErrorFree"
+            .InitGrid(APPLICATIONNAME)
+        End With
+
+        Dim RISList As New RalraLor.RIS.Collection
+        RISList.Refresh()
+        With cboRIS
+            .AddNullEntry = True
+            .InitializeCombo(APPLICATIONNAME, RISList, "RIS")
+        End With
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Public Sub resetGridDefaults(Optional ByVal pSaveForm As Boolean = False)
+        DrataNix.UserPreferences.DeleteGridPreferences(APPLICATIONNAME, FORMNAME, "InventoryErrorFree")
+        If pSaveForm Then DrataNix.UserPreferences.SaveFormPreferences(APPLICATIONNAME, FORMNAME, Me.Size, Me.Location, FormWindowState.Normal)
+    End Sub
+
+    Private Sub LoadClick()
+        Me.Cursor = Cursors.WaitCursor
+        Collection.Clear()
+        With Collection
+            .FindData("", Now, "", "", 0, 0, 0, 0, 0, cboRIS.Text, cboStartDate.DateSelected, cboEndDate.DateSelected, 0, "", "", "", "", 0, 0, 0, GalnoNix.Utility.USERNAME, "N")
+            .Refresh(False)
+        End With
+        grdData.Rebind()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub ExecuteClick()
+        Dim Selected As TalviTra.Inventory.InventoryErrorFree.Collection = CType(grdData.SelectedItems, TalviTra.Inventory.InventoryErrorFree.Collection)
+        If Selected.Count = 0 Then
+            MsgBox("One or more inventories must be selected")
+            Exit Sub
+        End If
+        ExportXML(Selected)
+    End Sub
+
+    Private Function ExportXML(ByVal Selected As TalviTra.Inventory.InventoryErrorFree.Collection) As Boolean
+        Dim FileName As String = GetXMLFilename(MyMain.Presentation, "742C")
+        If String.IsNullOrEmpty(FileName) Then Return False
+        Me.Cursor = Cursors.WaitCursor
+        ' The export query reads the chosen periods from the "work" temp table.
+        Dim Work As New DataTable("work")
+        Work.Columns.Add("InventoryPeriodID", GetType(Integer))
+        For i As Integer = 0 To Selected.Count - 1
+            Work.Rows.Add(Selected.Item(i).InventoryPeriodID)
+        Next
+        MyMain.Presentation.SaveDataToTemp(Work, Work.TableName)
+        ' NSDataLogic sends every inventory search from this form to the historical query, so
+        ' the export query is asked for by name.
+        Dim ExportRequest As New LSInterface.ReportRequest("SAMS_Get_InventoryExportData")
+        ExportRequest.ProcedureName = "SAMS_Get_InventoryExportData"
+        Dim ExportData As DataSet = MyMain.Presentation.GetReport(ExportRequest)
+        MyMain.Presentation.DropTemporaryTable(Work.TableName)
+        SAMSExport.WriteExportFile(ExportData, "PHYSICALINVENTORY", New String() {"INVENTORY", "MATERIAL", "ELEMENT", "ISOTOPE"}, New String() {"InventoryPeriodID", "MaterialID", "ElementID", "IsotopeID"}, FileName)
+        Me.Cursor = Cursors.Default
+        MessageBox.Show("Export to " & FileName & " Successful")
+        Return True
+    End Function
+
+    Private Sub btnLoad_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoad.Click
+        LoadClick()
+    End Sub
+
+    Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExecute.Click
+        ExecuteClick()
+    End Sub
+
+    Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub SAMSInventoryHistoricalForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        CloseForm(e, grdData)
+    End Sub
+
+    Private Sub SAMSInventoryHistoricalForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If Not DesignMode Then
+            DrataNix.UserPreferences.GetFormPreferences(APPLICATIONNAME, FORMNAME, Me.Size, Me.Location, Me.WindowState)
+            HelpProvider1.SetHelpNavigator(Me, HelpNavigator.KeywordIndex)
+            HelpProvider1.SetHelpKeyword(Me, "Inventory Historical Form")
+        End If
+    End Sub
+
+End Class

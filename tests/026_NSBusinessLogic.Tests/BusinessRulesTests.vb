@@ -1,0 +1,171 @@
+Imports System.Data.SqlClient
+Imports NS_Interface
+
+''' <summary>
+''' Rules of the NS business tier run through NSBusinessLogic as the presentation creates it
+''' (NS_Presentation.Base loads NS_BusinessLogic.dll), over the data path and the SQL Server
+''' stand-in (stubs/start.sh). The connection comes from MELBERIA.UDL beside the tests.
+''' </summary>
+Public Class BusinessRulesTests
+
+    Private Const RIS1 As String = "ZZT1"
+    Private Const RIS2 As String = "ZZT2"
+    Private Shared mvarDataReady As Boolean
+
+    Public Sub New()
+        If Not mvarDataReady Then
+            AddTestData()
+            mvarDataReady = True
+        End If
+    End Sub
+
+    Private Shared ReadOnly Property ConnectionString() As String
+        Get
+            Return NS_DataLogic.NSDataLogic.GetNSDataLogic().GetConnectionString()
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property BusinessLogic() As INSBusinessLogic
+        Get
+            Return New NS_Presentation.Base().MyBusinessService
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Two RIS rows the tests rely on (written afresh once per run).
+    ''' </summary>
+    Private Shared Sub AddTestData()
+        Using connection As New SqlConnection(ConnectionString)
+            connection.Open()
+            For Each ris As String In {RIS1, RIS2}
+                Using delete As New SqlCommand("DELETE FROM RIS WHERE RIS = @r", connection)
+                    delete.Parameters.AddWithValue("@r", ris)
+                    delete.ExecuteNonQuery()
+                End Using
+                Using insert As New SqlCommand("INSERT INTO RIS (RIS, Name, ShortName, Category, RISType, StatusTransaction) VALUES (@r, @n, @r, 'D', 'F', 'A')", connection)
+                    insert.Parameters.AddWithValue("@r", ris)
+                    insert.Parameters.AddWithValue("@n", "TEST " & ris)
+                    insert.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Empty copies of the tables, keyed with TableIndex as the business tier's Find methods hand
+    ''' them on.
+    ''' </summary>
+    Private Shared Function EmptyTables(ByVal ParamArray names() As String) As DataSet
+        Dim data As New DataSet
+        Using connection As New SqlConnection(ConnectionString)
+            For Each name As String In names
+                Using adapter As New SqlDataAdapter("SELECT * FROM " & name & " WHERE 1 = 0", connection)
+                    Dim table As New DataTable(name)
+                    adapter.Fill(table)
+                    table.Columns.Add("TableIndex", GetType(Integer))
+                    data.Tables.Add(table)
+                End Using
+            Next
+        End Using
+        Return data
+    End Function
+
+    <Fact>
+    Public Sub Validate_RISPairs_RejectsAnUnknownRISAndPassesKnownOnes()
+        Dim data As DataSet = EmptyTables("RISPairs")
+        Dim pairs As DataTable = data.Tables("RISPairs")
+        Dim good As DataRow = pairs.Rows.Add(RIS1, RIS2)
+        Dim bad As DataRow = pairs.Rows.Add(RIS1, "ZZT9")
+
+        Dim valid As Boolean = BusinessLogic.Validate(data)
+
+        Assert.False(valid)
+        Assert.False(good.HasErrors, good.RowError)
+        Assert.True(bad.HasErrors)
+        Assert.Contains("RIS2-value(ZZT9) was not found in the RIS Table.", bad.RowError)
+        Assert.DoesNotContain("RIS1", bad.RowError)
+    End Sub
+
+    ''' <summary>
+    ''' The TR edits of a deletion (process code D): it must follow an earlier version of the same
+    ''' series and action code, else error 255 is logged against its process.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidateTRED_DeletionWithoutAnEarlierVersion_Logs255()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionProcess", "TransactionProcessDetail")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS1, RIS2, "T0000001", 2020)
+            .Tables("TransferSeries").Rows.Add(2, RIS1, RIS2, "T0000002", 2020)
+            ' Series 1: only the deletion. Series 2: the original, then its deletion.
+            AddHeader(.Tables("TransactionHeader"), 1, 11, "1")
+            AddHeader(.Tables("TransactionHeader"), 2, 21, " ")
+            AddHeader(.Tables("TransactionHeader"), 2, 22, "1")
+            AddProcess(.Tables("TransactionProcess"), 101, 11, "D")
+            AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
+            AddProcess(.Tables("TransactionProcess"), 202, 22, "D")
+        End With
+
+        BusinessLogic.ValidateTRED(data, "")
+
+        Dim logged As DataRow() = data.Tables("TransactionProcessDetail").Select("ErrorID = 255")
+        Assert.Single(logged)
+        Assert.Equal(101, CInt(logged(0)("ProcessID")))
+        Assert.Equal("W", data.Tables("TransactionHeader").Select("VersionID = 11")(0)("ErrorCode"))
+        Assert.Empty(data.Tables("TransactionProcessDetail").Select("ProcessID = 202"))
+    End Sub
+
+    ''' <summary>
+    ''' The transaction edit checks Validate runs for a TransferSeries table: a shipper RIS that is
+    ''' not in the RIS table logs 263 against the header's process, and a known one does not.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_UnknownShipperRIS_Logs263()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, "ZZT9", RIS2, "T0000001", 2020)
+            .Tables("TransferSeries").Rows.Add(2, RIS1, RIS2, "T0000002", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddHeader(.Tables("TransactionHeader"), 2, 21, " ")
+            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
+        End With
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Dim details As DataTable = data.Tables("TransactionProcessDetail")
+        Assert.Single(details.Select("ErrorID = 263"))
+        Assert.Single(details.Select("ErrorID = 263 And ProcessID = 101"))
+    End Sub
+
+    Private Shared Sub AddHeader(ByVal headers As DataTable, ByVal seriesID As Integer, ByVal versionID As Integer, ByVal correctionNumber As String)
+        Dim row As DataRow = headers.NewRow
+        row("SeriesID") = seriesID
+        row("VersionID") = versionID
+        row("CorrectionNumber") = correctionNumber
+        row("ActionCode") = "A"
+        row("ActivityDate") = #1/15/2020#
+        row("ProcessPeriod") = 202001
+        row("ErrorCode") = " "
+        row("Historical") = "F"
+        row("GeneratedData") = " "
+        row("GeneratedDetailLines") = " "
+        row("ProcessPeriodClosed") = 0
+        row("TransactionClosed") = 0
+        row("NumberofLines") = 0
+        headers.Rows.Add(row)
+    End Sub
+
+    Private Shared Sub AddProcess(ByVal processes As DataTable, ByVal processID As Integer, ByVal versionID As Integer, ByVal processCode As String)
+        Dim row As DataRow = processes.NewRow
+        row("ProcessID") = processID
+        row("VersionID") = versionID
+        row("ProcessCode") = processCode
+        row("RIS") = RIS1
+        row("RunNumber") = 1
+        row("WorkDate") = #1/20/2020#
+        processes.Rows.Add(row)
+    End Sub
+
+End Class
