@@ -30,11 +30,11 @@ Public Class TransactionProcessForm
     End Sub
 
     Private WithEvents Import As Global.NS_Transaction.Import
-    Private WithEvents mvarMyRealCollection As NS_Transaction.TransferSeries.Collection
+    Private WithEvents mvarMyRealCollection As NS_Transaction.Transaction.TransferSeries.Collection
 
     Private WithEvents BatchReports As BatchReport.Collection
 
-    Public Property MyRealCollection() As NS_Transaction.TransferSeries.Collection
+    Public Property MyRealCollection() As NS_Transaction.Transaction.TransferSeries.Collection
         Get
             ' The getter re-reads MyCollection every time. After
             ' SetupMyCollectionForTransactionEdits swaps in a new collection, this property
@@ -42,7 +42,7 @@ Public Class TransactionProcessForm
             mvarMyRealCollection = MyCollection
             Return mvarMyRealCollection
         End Get
-        Set(ByVal Value As NS_Transaction.TransferSeries.Collection)
+        Set(ByVal Value As NS_Transaction.Transaction.TransferSeries.Collection)
             ' Nothing is ignored, so the setter never clears either field. When it does assign,
             ' both fields point at the same object.
             If (Not (Value Is Nothing)) Then
@@ -896,7 +896,7 @@ Public Class TransactionProcessForm
     End Sub
 
     Protected Overrides Function InitMyCollection() As NS_Base.NSBaseCollection
-        Return New NS_Transaction.TransferSeries.Collection
+        Return New NS_Transaction.Transaction.TransferSeries.Collection
     End Function
 
     Public Overrides ReadOnly Property OperationType() As String

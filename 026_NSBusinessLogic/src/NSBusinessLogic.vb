@@ -643,7 +643,7 @@ Public Class NSBusinessLogic
     ''' <summary>
     ''' Uses the same layout and keys as the non-edit-check branch of FindMaterialBalance.
     ''' </summary>
-    Public Function FindAuditMaterialBalance(ByVal dataSelectCriteria As NS_Interface.MaterialBalanceAuditSelectionCriteria) As System.Data.DataSet
+    Public Function FindAuditMaterialBalance(ByVal dataSelectCriteria As NS_Interface.MaterialBalanceAuditSelectionCriteria) As System.Data.DataSet Implements NS_Interface.INSBusinessLogic.FindAuditMaterialBalance
         Dim data As System.Data.DataSet = MyDataService.FindAuditMaterialBalance(dataSelectCriteria)
         Dim EPPostFlag As New ExtendedProperty_Struct
         Dim EPExtFields As New ExtendedProperty_Struct

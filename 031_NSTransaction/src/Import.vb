@@ -228,7 +228,7 @@ Public Class Import
             ' otherwise. An empty version selects the old layout, where material attributes and
             ' isotopes sit under a child of each element.
             If XMLDoc.SelectSingleNode("TRANSACTIONS").Attributes().Count <> 0 Then
-                lXMLVersion = XMLDoc.SelectSingleNode("TRANSACTIONS").Attributes().Item("VERSION").Value
+                lXMLVersion = XMLDoc.SelectSingleNode("TRANSACTIONS").Attributes("VERSION").Value
             Else
                 If NS_Utility.Utility.XMLDATE <> "" AndAlso CDate(NS_Utility.Utility.XMLDATE) <= Now Then
                     lXMLVersion = "New"

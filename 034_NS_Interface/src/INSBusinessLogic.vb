@@ -16,6 +16,7 @@ Namespace Global.NS_Interface
         Function FindIAEAData(ByVal dataSelectCriteria As IAEADataSelectionCriteria) As DataSet
         Function FindInventory(ByVal dataSelectCriteria As InventorySelectionCriteria) As DataSet
         Function FindAuditInventory(ByVal dataSelectCriteria As AuditInventorySelectionCriteria) As DataSet
+        Function FindAuditMaterialBalance(ByVal dataSelectCriteria As MaterialBalanceAuditSelectionCriteria) As DataSet
         Function FindMaterialBalance(ByVal dataSelectCriteria As MaterialBalanceSelectionCriteria) As DataSet
         Function FindTransaction(ByVal dataSelectCriteria As TransactionSelectionCriteria) As DataSet
         Function FindCommunications(ByVal dataSelectCriteria As CommunicationsSelectionCriteria) As DataSet

@@ -90,6 +90,18 @@ Namespace NSBase
             MyBase.Add(obj)
         End Sub
 
+        ''' <summary>
+        ''' A new row starts with its text columns empty rather than null: the subclasses' AddDefault
+        ''' read some of them (as String) before they set them.
+        ''' </summary>
+        Public Overrides Sub AddDefault()
+            MyBase.AddDefault()
+            Dim row As DataRow = BaseItem(Count - 1).Row
+            For Each column As DataColumn In row.Table.Columns
+                If column.DataType Is GetType(String) AndAlso row.IsNull(column) Then row(column) = ""
+            Next
+        End Sub
+
         Private Shared Function LoadBusinessLogic() As INSBusinessLogic
             Dim dyn As [Assembly] = [Assembly].LoadFrom(My.Application.Info.DirectoryPath & "\NS_BusinessLogic.dll")
             Return CType(dyn.CreateInstance("NS_BusinessLogic.NSBusinessLogic"), INSBusinessLogic)

@@ -100,12 +100,12 @@ Namespace MaterialBalanceClose
 
         Public Property PeriodHasErrors() As Boolean
             Get
-                Return ConvertToBoolean(GetValue("PeriodHasErrors"))
+                Return NS_Utility.Utility.ConvertToBoolean(GetValue("PeriodHasErrors"))
             End Get
             Set(ByVal value As Boolean)
                 ' Stored as the string form from ConvertBooleanToString and read back through
                 ' ConvertToBoolean.
-                SetValue("PeriodHasErrors", ConvertBooleanToString(value))
+                SetValue("PeriodHasErrors", NS_Utility.Utility.ConvertBooleanToString(value))
             End Set
         End Property
 

@@ -30,6 +30,19 @@ Namespace Base
         Public Overrides Function ToString() As String
             Return If(mvarIsNull, String.Empty, mvarValue.ToString)
         End Function
+
+        ' The imports assign numbers and text straight to these; text that is no number throws.
+        Public Shared Widening Operator CType(ByVal value As Double) As NullableDouble
+            Return New NullableDouble(value)
+        End Operator
+
+        Public Shared Narrowing Operator CType(ByVal value As String) As NullableDouble
+            Return New NullableDouble(CDbl(value))
+        End Operator
+
+        Public Shared Narrowing Operator CType(ByVal value As NullableDouble) As Double
+            Return value.Value
+        End Operator
     End Structure
 
     ''' <summary>
@@ -62,6 +75,19 @@ Namespace Base
         Public Overrides Function ToString() As String
             Return If(mvarIsNull, String.Empty, mvarValue.ToString)
         End Function
+
+        ' The imports assign numbers and text straight to these; text that is no number throws.
+        Public Shared Widening Operator CType(ByVal value As Integer) As NullableInt32
+            Return New NullableInt32(value)
+        End Operator
+
+        Public Shared Narrowing Operator CType(ByVal value As String) As NullableInt32
+            Return New NullableInt32(CInt(value))
+        End Operator
+
+        Public Shared Narrowing Operator CType(ByVal value As NullableInt32) As Integer
+            Return value.Value
+        End Operator
     End Structure
 
 End Namespace

@@ -17,7 +17,7 @@ Public Class Obj
         Get
             ' A period can be closed only while it has no close date and no errors. A closed
             ' period or one with errors stays read-only.
-            If DateClosed = EMPTYDATE _
+            If DateClosed = GalnoNix.Utility.EMPTYDATE _
             AndAlso Not PeriodHasErrors Then
 
                 Return True

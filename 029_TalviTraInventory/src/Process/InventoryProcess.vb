@@ -30,7 +30,7 @@ Public Class Collection
         End Get
     End Property
 
-    Public Overloads ReadOnly Property Item(ByVal index As Integer) As Obj
+    Default Public Overloads ReadOnly Property Item(ByVal index As Integer) As Obj
         Get
             Return MyBase.Item(index)
         End Get
