@@ -251,10 +251,10 @@ Namespace ComLink741Header
         ''' </summary>
         Public Property ActivityDate() As Date
             Get
-                Return Utility.EvalDateForNull(GetValue("ActivityDate"))
+                Return GalnoNix.Utility.EvalDateForNull(GetValue("ActivityDate"))
             End Get
             Set(ByVal Value As Date)
-                SetValue("ActivityDate", Utility.TranslateToNull(Value))
+                SetValue("ActivityDate", GalnoNix.Utility.TranslateToNull(Value))
                 Dim iProcessPeriod As Integer = ActivityDate.Year * 100 + ActivityDate.Month
 
                 If iProcessPeriod < MyParent.ProcessData.CurrentProcessPeriod Then

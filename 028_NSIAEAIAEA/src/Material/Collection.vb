@@ -15,6 +15,14 @@ Namespace Material
             MyBase.New()
         End Sub
 
+        ''' <summary>
+        ''' Rebuilds from the lines FindData loaded (as Header.Collection does), so a Refresh after a
+        ''' search shows that search's lines.
+        ''' </summary>
+        Public Overrides Sub Refresh()
+            Refresh(False)
+        End Sub
+
         Protected Overrides Sub InitPropertyMappings()
             ' The base class registers its mappings first, and the material-line names are added
             ' after them.

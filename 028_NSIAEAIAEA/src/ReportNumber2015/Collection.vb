@@ -10,6 +10,14 @@ Public Class Collection
     Public Sub New()
 		MyBase.New()
 	End Sub
+
+    ''' <summary>
+    ''' Rebuilds from the rows a Find loaded (as Header.Collection does), so a Refresh after a
+    ''' search shows that search's reports.
+    ''' </summary>
+    Public Overrides Sub Refresh()
+        Refresh(False)
+    End Sub
 		
     '''	<summary>
     ''' Added for LSNameValueCollection
