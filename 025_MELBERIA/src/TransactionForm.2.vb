@@ -667,7 +667,7 @@ Partial Public Class TransactionForm
     ''' Exports all selected series to one XML file. An empty file name from GetXMLFilename skips
     ''' the export without a message.
     ''' </summary>
-    Private Sub btnPrintXML_Click(sender As Object, e As EventArgs)
+    Private Sub btnPrintXML_Click(sender As Object, e As EventArgs) Handles btnPrintXML.Click
         Dim SeriesToExport = CType(grdTransferSeries.SelectedItems, NS_Transaction.Transaction.TransferSeries.Collection)
         If SeriesToExport.Count = 0 Then
             MsgBox("One or more series must be selected for printing")
