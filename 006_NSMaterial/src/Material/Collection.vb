@@ -42,8 +42,6 @@ Public MustInherit Class Collection
     With NSBaseItem(Count - 1)
       ' The id is set before the elements are read, so the new element is filtered to it.
       .MaterialID = MaxID()
-      .Project = ""
-      .OwnerCode = ""
       .Elements.AddDefault()
     End With
   End Sub

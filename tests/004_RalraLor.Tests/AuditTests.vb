@@ -1,0 +1,51 @@
+Imports RalraLor
+
+''' <summary>
+''' The audit screens open a reference collection with New X.Collection(True): its rows are
+''' AdminAudit change rows, whose KeyFields and Image texts hold the audited record's values.
+''' </summary>
+Public Class AuditTests
+
+    Private Shared Function AuditRows(ByVal tableName As String, ByVal keyFields As String, ByVal image As String) As DataSet
+        Dim data As New DataSet
+        Dim table As DataTable = data.Tables.Add(tableName)
+        For Each column As String In {"AuditID", "TableName", "KeyFields", "Image", "ChangedByUserID", "ModType"}
+            table.Columns.Add(column)
+        Next
+        table.Columns.Add("SystemDate", GetType(Date))
+        table.Columns.Add("TableIndex", GetType(Integer))
+        table.Rows.Add("7", tableName, keyFields, image, "JDOE", "U", #1/2/2020#)
+        table.AcceptChanges()
+        Return data
+    End Function
+
+    <Fact>
+    Public Sub AuditRow_ReadsTheRecordFromKeyFieldsAndImage()
+        Dim contacts As New Contact.Collection(True)
+        contacts.AssignDataSet(AuditRows("Contact", ";ContactKey=15", ";aLastName=SMITH;b;aFirstName=ANN;b;aContactKey=99"))
+        contacts.Refresh(False)
+
+        Assert.Equal(1, contacts.Count)
+        With contacts(0)
+            Assert.Equal(7, .AuditID)
+            Assert.Equal("JDOE", .ChangedByUserID)
+            ' A key named in KeyFields keeps that value; the Image copy is skipped.
+            Assert.Equal(15, .ContactKey)
+            Assert.Equal("SMITH", .LastName)
+            Assert.Equal("ANN", .FirstName)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub AuditChildCollection_MatchesItsParentInKeyFields()
+        Dim compCodes As New CompCode.Collection(True)
+        compCodes.AssignDataSet(AuditRows("CompCode", ";CompCodeID=12", ";aCompCode=AB"))
+        compCodes.Refresh(False)
+
+        Dim materials As New CompCodeMaterial.Collection(True)
+        materials.ParentObject = compCodes(0)
+
+        Assert.Equal("KeyFields Like '%CompCodeID=12%'", materials.ParentCriteria)
+    End Sub
+
+End Class
