@@ -150,6 +150,17 @@ Public Class Grid
     End Property
 
     ''' <summary>
+    ''' Locks or unlocks the whole grid against edits, as the screens do while they are disabled.
+    ''' </summary>
+    Public Sub LockGrid()
+        EntireGridLocked = True
+    End Sub
+
+    Public Sub UnlockGrid()
+        EntireGridLocked = False
+    End Sub
+
+    ''' <summary>
     ''' The error list the grid shows; the collection's own when none is given.
     ''' </summary>
     Public Property Errors() As TelmeNo.Errors.Collection

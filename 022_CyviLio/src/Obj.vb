@@ -39,6 +39,18 @@ Namespace CyviLio
             End Set
         End Property
 
+        ''' <summary>
+        ''' The developers' text: the same as ErrorText, under the name the process screens append to.
+        ''' </summary>
+        Public Property Developer_Message() As String
+            Get
+                Return mvarErrorText
+            End Get
+            Set(ByVal Value As String)
+                mvarErrorText = Value
+            End Set
+        End Property
+
         Public Property FormProducingError() As String
             Get
                 Return mvarFormProducingError

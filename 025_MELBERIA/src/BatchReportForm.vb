@@ -8,7 +8,7 @@ Imports MELBERIA.BatchReport
 
 Partial Public Class BatchReportForm
 
-    Inherits NS_Presentation.NS_TemplateForm
+    Inherits NS_TemplateForm
 
     ''' <summary>
     ''' This Errors collection is shared with each batch run, and it is cleared after its contents

@@ -71,7 +71,7 @@ Partial Public Class CommunicationsForm
 
     Protected Overridable Sub CopyHeaderClick()
 
-        Dim copiedCollection As ComHeader.Collection = CType(grdComMaterial.CurrentItemCollection, ComHeader.Collection)
+        Dim copiedCollection As ComHeader.Collection = CType(grdComHeader.CurrentItemCollection, ComHeader.Collection)
         PasteHeader(copiedCollection)
 
         grdComHeader.Rebind()

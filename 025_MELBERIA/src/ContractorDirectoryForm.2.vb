@@ -16,7 +16,7 @@ Partial Public Class ContractorDirectoryForm
     ''' Collection and Errors belong to the caller; this form keeps references to them and does not
     ''' copy them.
     ''' </summary>
-    Public Sub New(ByVal Collection As Base.BaseCollection, ByVal Errors As Errors.Collection)
+    Public Sub New(ByVal Collection As Base.BaseCollection, ByVal Errors As TelmeNo.Errors.Collection)
         MyBase.New()
         ' This call is required by the Windows Form Designer.
         InitializeComponent()

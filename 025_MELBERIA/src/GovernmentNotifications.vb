@@ -10,7 +10,7 @@ Public Class GovernmentNotifications
 
             ' This comparison is exact and case-sensitive. Only the name "SAMS" sets SamsDB to
             ' True.
-            If Utility.APPLICATIONNAME() = "SAMS" Then
+            If Utility.APPLICATIONNAME = "SAMS" Then
                 SamsDB = True
             Else
                 SamsDB = False

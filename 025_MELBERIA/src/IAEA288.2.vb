@@ -1,4 +1,5 @@
 Imports GalnoNix
+Imports Utility = GalnoNix.Utility
 Imports LSExtensionMethods
 Imports CALVALIO
 Imports System.Data.SqlClient

@@ -12,6 +12,7 @@ Imports BraroMex
 Imports NS_Presentation
 Imports NS_Transaction
 Imports NS_Utility
+Imports Utility = NS_Utility.Utility
 Imports NS_IAEA
 Imports LSBase
 Imports CyviLio

@@ -7,7 +7,7 @@ Imports LSDataLogic.DataLogic
 Imports LSInterface
 Imports NS_Base.NSBase
 Imports NS_Base.NSBase.NSBaseCollection
-Imports NS_Interface.INSBusinessLogic
+Imports NS_Interface
 Imports NS_Utility.Utility
 
 Public Class InventoryProcessForm

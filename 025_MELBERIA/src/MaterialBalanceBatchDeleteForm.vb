@@ -65,7 +65,7 @@ Public Class MaterialBalanceBatchDeleteForm
 
 #End Region
 
-    Private mvarCollection As Base.BaseCollection
+    Private mvarCollection As ObvoTix.Base.BaseCollection
     Private mvarErrors As TelmeNo.Errors.Collection
 
     Private Sub btnProcess_Click(ByVal sender As Object, _

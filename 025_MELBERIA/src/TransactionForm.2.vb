@@ -379,7 +379,7 @@ Partial Public Class TransactionForm
             Dim exePath As String
             exePath = System.Reflection.Assembly.GetAssembly(Me.GetType).Location
             ' Folder of the assembly holding this form, without a trailing backslash.
-            Return exePath.Substring(0, exePath.LastIndexOf("\"))
+            Return exePath.Substring(0, exePath.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End Get
     End Property
 

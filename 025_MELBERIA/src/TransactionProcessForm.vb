@@ -10,12 +10,6 @@ Imports LSPresentation
 Imports LSBase
 Imports BriraRel.Combo
 
-Imports NS_Audit_MaterialBalance = NS_Audit_MaterialBalance.Audit_MaterialBalance
-Imports NS_Base = NS_Base.NSBase
-Imports NS_Interface = NS_Interface.Interface
-Imports NS_Audit_Inventory = NS_Audit_Inventory.Audit_Inventory
-Imports NS_Audit_Transaction = NS_Audit_Transaction.Audit_Transaction
-Imports NS_Transaction = NS_Transaction.Transaction
 
 ''' <summary>
 ''' Transaction screen on top of BaseProcessForm. It fills in the base hooks for import, duplicate
@@ -538,7 +532,7 @@ Public Class TransactionProcessForm
             With MyRealCollection
                 ' This reloads a fresh collection from the database for the work date and run
                 ' number shown on the form. Both labels must parse, as a date and an integer.
-                .FindData("", Now, , , , , startDate, startDate, Convert.ToInt32(lblRunNumber.Text), , "N", "", "", "", 0, 0, "username", "N", "Y")
+                .FindData("", Now, "", "", "", "", startDate, startDate, Convert.ToInt32(lblRunNumber.Text), "", "N", "", "", "", 0, 0, "username", "N", "Y")
                 .Refresh()
                 .ValidateBackReference(.Data)
                 .ProcessData.RunEdits = True
@@ -583,9 +577,9 @@ Public Class TransactionProcessForm
             With MyRealCollection
                 ' This loads only data for the given period, and the validation runs for that
                 ' period.
-                .FindData("", Now, , , , , Now, Now, 0, , "N", , , , 0, processPeriod, "username", "N")
+                .FindData("", Now, "", "", "", "", Now, Now, 0, "", "N", "", "", "", 0, processPeriod, "username", "N")
                 .Refresh()
-                .ValidateCompatability(.Data, processPeriod, .ProcessData.RunNumber, .ProcessData.WorkDate)
+                .ValidateCompatability(.Data, processPeriod, .ProcessData.RunNumber, .ProcessData.WorkDate, False)
                 .ProcessData.RunEdits = True
 
                 MyCollection.ProcessData.ImportedData = True
@@ -659,7 +653,7 @@ Public Class TransactionProcessForm
             SetupMyCollectionForTransactionEdits()
 
             With MyRealCollection
-                .FindData("", Now, , , , , , , , , "N", , , , 0, ThruPeriod, "username", "N")
+                .FindData("", Now, "", "", "", "", Nothing, Nothing, 0, "", "N", "", "", "", 0, ThruPeriod, "username", "N")
 
                 .Refresh()
                 .ValidateTRED(.Data)
@@ -872,7 +866,7 @@ Public Class TransactionProcessForm
     Protected Overrides Sub FindDataForImport()
 
         With MyRealCollection
-            .FindData("", Now, , , , , , , , , "Y", , , , , , "username", "Y")
+            .FindData("", Now, "", "", "", "", Nothing, Nothing, 0, "", "Y", "", "", "", 0, 0, "username", "Y")
         End With
     End Sub
 
@@ -895,7 +889,7 @@ Public Class TransactionProcessForm
 
     End Sub
 
-    Protected Overrides Function InitMyCollection() As NS_Base.NSBaseCollection
+    Protected Overrides Function InitMyCollection() As NS_Base.NSBase.NSBaseCollection
         Return New NS_Transaction.Transaction.TransferSeries.Collection
     End Function
 

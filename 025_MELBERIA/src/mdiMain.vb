@@ -495,7 +495,7 @@ Public Class mdiMain
         AppPath = System.Reflection.Assembly.GetAssembly(Me.GetType).Location
         ' Only the folder is kept, with no trailing backslash: "C:\Apps\MELBERIA.exe" becomes
         ' "C:\Apps". Report, audit and export screens receive this path.
-        AppPath = AppPath.Substring(0, AppPath.LastIndexOf("\"))
+        AppPath = AppPath.Substring(0, AppPath.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
         Dim DataConnection As NS_DataLogic.NSDataLogic = NS_DataLogic.NSDataLogic.GetNSDataLogic()
         With DataConnection

@@ -81,7 +81,8 @@ Public Class NSDataLogic
   ''' Start actions try to take the named lock, and End actions, with or without errors, release it.
   ''' A log row is written only when logging is on and the lock step succeeded. The return value is
   ''' the lock result. Report Ended and Report Ended With Errors never touch a lock and leave the
-  ''' result False, so they are never logged and return False.
+  ''' result False, so they are never logged and return False. The names the screens pass
+  ''' (AttemptingSave, Save, Start, BeginProcess, Close, ...) are taken as the step they stand for.
   ''' </summary>
   Public Function LogAction(ByVal myLogActionType As NS_Utility.Utility.LogActionType, ByVal Form_ReportName As String, ByVal LockingProcessName As String) As Boolean Implements INSDataLogic.LogAction
 
@@ -117,20 +118,20 @@ Public Class NSDataLogic
     Dim additionalInfo As String = ""
 
     Select Case myLogActionType
-      Case NS_Utility.Utility.LogActionType.SaveOperationStarted
+      Case NS_Utility.Utility.LogActionType.SaveOperationStarted, NS_Utility.Utility.LogActionType.AttemptingSave, NS_Utility.Utility.LogActionType.Save
         logType = "Save Operation Started"
         formName = actionType
 
         ' An empty LockingProcessName makes the lock step return True without locking anything.
         BolActionPermited = ProcessNotLocked(LockingProcessName) 'If the process is locked and begin save
 
-      Case NS_Utility.Utility.LogActionType.SaveOperationEnded
+      Case NS_Utility.Utility.LogActionType.SaveOperationEnded, NS_Utility.Utility.LogActionType.SaveSuccessful
         logType = "Save Operation Ended"
         formName = actionType
 
         BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
-      Case NS_Utility.Utility.LogActionType.SaveOperationEndedWithErrors
+      Case NS_Utility.Utility.LogActionType.SaveOperationEndedWithErrors, NS_Utility.Utility.LogActionType.SaveFailed
         logType = "Save Operation Ended With Errors"
         formName = actionType
 
@@ -169,30 +170,30 @@ Public Class NSDataLogic
         logType = "Report Ended With Errors"
         reportName = Form_ReportName
 
-      Case NS_Utility.Utility.LogActionType.ProcessingOperationStarted
+      Case NS_Utility.Utility.LogActionType.ProcessingOperationStarted, NS_Utility.Utility.LogActionType.Start, NS_Utility.Utility.LogActionType.PROCESS, NS_Utility.Utility.LogActionType.BeginProcess, NS_Utility.Utility.LogActionType.FunctionExecution
         logType = "Processing Operation Started"
         formName = actionType
 
         BolActionPermited = ProcessNotLocked(LockingProcessName) 'If the process is locked and begin save
-      Case NS_Utility.Utility.LogActionType.ProcessingOperationEnded
+      Case NS_Utility.Utility.LogActionType.ProcessingOperationEnded, NS_Utility.Utility.LogActionType.Complete, NS_Utility.Utility.LogActionType.COMPLETED, NS_Utility.Utility.LogActionType.EndProcess, NS_Utility.Utility.LogActionType.FunctionCompletion
         logType = "Processing Operation Ended"
         formName = actionType
 
         BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
-      Case NS_Utility.Utility.LogActionType.ProcessingOperationEndedWithErrors
+      Case NS_Utility.Utility.LogActionType.ProcessingOperationEndedWithErrors, NS_Utility.Utility.LogActionType.ErrorOccurred
         logType = "Processing Operation Ended With Errors"
         formName = actionType
 
         BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
-      Case NS_Utility.Utility.LogActionType.ClosingOperationStarted
+      Case NS_Utility.Utility.LogActionType.ClosingOperationStarted, NS_Utility.Utility.LogActionType.Close, NS_Utility.Utility.LogActionType.Inventory_CloseInventory
         logType = "Closing Operation Started"
         formName = actionType
 
         BolActionPermited = ProcessNotLocked(LockingProcessName) 'If the process is locked and begin save
 
-      Case NS_Utility.Utility.LogActionType.ClosingOperationEnded
+      Case NS_Utility.Utility.LogActionType.ClosingOperationEnded, NS_Utility.Utility.LogActionType.Created, NS_Utility.Utility.LogActionType.Inventory_CloseInventoryCompleted
         logType = "Closing Operation Ended"
         formName = actionType
 

@@ -30,6 +30,7 @@ Public Interface IGridCollection
     ReadOnly Property Dirty() As Boolean
     Property Errors() As TelmeNo.Errors.Collection
     ReadOnly Property GridItem(ByVal index As Integer) As IGridObject
+    ReadOnly Property Count() As Integer
     ReadOnly Property MyCount() As Integer
     ReadOnly Property OLEDBObject() As IBusinessLogic
     ReadOnly Property ObjectName() As String

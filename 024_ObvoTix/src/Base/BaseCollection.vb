@@ -260,7 +260,7 @@ Partial Public MustInherit Class BaseCollection
         End Get
 	End Property
 
-	Public ReadOnly Property MyCount() As Integer Implements IComboCollection.MyCount, IGridCollection.MyCount, ITreeCollection.MyCount
+	Public ReadOnly Property MyCount() As Integer Implements IComboCollection.MyCount, IGridCollection.MyCount, IGridCollection.Count, ITreeCollection.MyCount
         Get
             Return Count
         End Get
