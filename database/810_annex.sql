@@ -3,7 +3,8 @@
 -- '3', '3A', '4', '5'), naming the table Annex<type>. An annex is one transfer document between
 -- ShipperRIS and ReceiverRIS under LicenseNumber: its details are the material, batch and
 -- obligation lines of the transactions between the two with that licence, and its documents the
--- files generated for it (Form_UpdateFileUpload, which also marks it Generated).
+-- files generated for it (Form_UpdateFileUpload, which also marks it Generated). The screens read
+-- Generated as text, 'Y' for a generated annex, so the grids get it as 'Y' or 'N'.
 
 -- Files generated for an annex (Form_UpdateFileUpload).
 CREATE TABLE [AnnexFileUpload] (
@@ -47,10 +48,10 @@ BEGIN
   DECLARE skip int DEFAULT (page - 1) * size;
   CALL annex_Select(AnnexType, '1 = 1');
   IF size > 0 THEN
-    SELECT r.idx, r.Revision, r.ReferenceNumber, r.MELBERIA_Country_Code, r.Generated, r.ShipperRIS, r.ReceiverRIS, r.LicenseNumber
+    SELECT r.idx, r.Revision, r.ReferenceNumber, r.MELBERIA_Country_Code, IF(r.Generated, 'Y', 'N') AS [Generated], r.ShipperRIS, r.ReceiverRIS, r.LicenseNumber
     FROM annex_Rows r ORDER BY r.idx DESC LIMIT size OFFSET skip;
   ELSE
-    SELECT r.idx, r.Revision, r.ReferenceNumber, r.MELBERIA_Country_Code, r.Generated, r.ShipperRIS, r.ReceiverRIS, r.LicenseNumber
+    SELECT r.idx, r.Revision, r.ReferenceNumber, r.MELBERIA_Country_Code, IF(r.Generated, 'Y', 'N') AS [Generated], r.ShipperRIS, r.ReceiverRIS, r.LicenseNumber
     FROM annex_Rows r ORDER BY r.idx DESC;
   END IF;
   DROP TEMPORARY TABLE annex_Rows;
@@ -70,7 +71,7 @@ BEGIN
     ' AND (@annex_p3 IS NULL OR a.ReceiverRIS LIKE CONCAT(''%'', @annex_p3, ''%''))',
     ' AND (@annex_p4 IS NULL OR a.LicenseNumber LIKE CONCAT(''%'', @annex_p4, ''%''))',
     ' AND (@annex_p5 IS NULL OR IFNULL(a.Generated, 0) = @annex_p5)'));
-  SELECT r.idx, r.Revision, r.ReferenceNumber, r.MELBERIA_Country_Code, r.Generated, r.ShipperRIS, r.ReceiverRIS, r.LicenseNumber
+  SELECT r.idx, r.Revision, r.ReferenceNumber, r.MELBERIA_Country_Code, IF(r.Generated, 'Y', 'N') AS [Generated], r.ShipperRIS, r.ReceiverRIS, r.LicenseNumber
   FROM annex_Rows r ORDER BY r.idx DESC;
   DROP TEMPORARY TABLE annex_Rows;
 END //
@@ -136,7 +137,7 @@ BEGIN
     SELECT DISTINCT l.UseCode, l.Project FROM annex_Material l WHERE IFNULL(l.UseCode, '') <> '' OR IFNULL(l.Project, '') <> '';
   END IF;
   SELECT r.AnnexType, r.idx, r.ReferenceNumber, r.Revision, r.MELBERIA_Country_Code, c.name AS [Country], r.ShipperRIS,
-         r.ReceiverRIS, r.LicenseNumber, r.Generated
+         r.ReceiverRIS, r.LicenseNumber, IF(r.Generated, 'Y', 'N') AS [Generated]
   FROM annex_Rows r LEFT JOIN [ref_Country_iTRAC] c ON c.NMid = r.MELBERIA_Country_Code;
   IF withPurpose THEN
     DROP TEMPORARY TABLE IF EXISTS annex_Doc;
@@ -150,7 +151,8 @@ BEGIN
     INSERT INTO annex_Others SELECT '3A', a.idx, a.ReferenceNumber, a.Revision, a.MELBERIA_Country_Code, a.Generated FROM [Annex3A] a JOIN annex_Doc d ON a.ShipperRIS <=> d.ShipperRIS AND a.ReceiverRIS <=> d.ReceiverRIS AND a.LicenseNumber <=> d.LicenseNumber WHERE NOT (d.AnnexType = '3A' AND a.idx = d.idx);
     INSERT INTO annex_Others SELECT '4', a.idx, a.ReferenceNumber, a.Revision, a.MELBERIA_Country_Code, a.Generated FROM [Annex4] a JOIN annex_Doc d ON a.ShipperRIS <=> d.ShipperRIS AND a.ReceiverRIS <=> d.ReceiverRIS AND a.LicenseNumber <=> d.LicenseNumber WHERE NOT (d.AnnexType = '4' AND a.idx = d.idx);
     INSERT INTO annex_Others SELECT '5', a.idx, a.ReferenceNumber, a.Revision, a.MELBERIA_Country_Code, a.Generated FROM [Annex5] a JOIN annex_Doc d ON a.ShipperRIS <=> d.ShipperRIS AND a.ReceiverRIS <=> d.ReceiverRIS AND a.LicenseNumber <=> d.LicenseNumber WHERE NOT (d.AnnexType = '5' AND a.idx = d.idx);
-    SELECT o.* FROM annex_Others o ORDER BY o.AnnexType, o.idx;
+    SELECT o.AnnexType, o.idx, o.ReferenceNumber, o.Revision, o.MELBERIA_Country_Code, IF(o.Generated, 'Y', 'N') AS [Generated]
+    FROM annex_Others o ORDER BY o.AnnexType, o.idx;
     SELECT f.FileName, f.FileType, f.UserName, f.UploadDate FROM [AnnexFileUpload] f JOIN annex_Doc d ON f.FileLinkID = d.idx AND f.FileType = d.AnnexType
     ORDER BY f.UploadDate;
     DROP TEMPORARY TABLE annex_Others;

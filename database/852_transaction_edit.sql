@@ -28,7 +28,7 @@ BEGIN
     SELECT h.VersionID, h.SeriesID FROM [TransactionHeader] h
     WHERE (IFNULL(ProcessPeriod, 0) = 0 OR h.ProcessPeriod = ProcessPeriod)
       AND (IFNULL(GeneratedData, '') = 'G' OR TRIM(IFNULL(h.GeneratedData, '')) = '')
-      AND (IFNULL(ExcludeHistoricalData, 'N') <> 'Y' OR IFNULL(h.Historical, 'N') <> 'Y')
+      AND (IFNULL(ExcludeHistoricalData, 'N') <> 'Y' OR IFNULL(h.Historical, 'F') <> 'T')
       AND (IFNULL(RunNumber, 0) = 0 OR EXISTS (SELECT 1 FROM [TransactionProcess] p WHERE p.VersionID = h.VersionID AND p.RunNumber = RunNumber))
       AND (TRIM(IFNULL(MaterialType, '')) = '' OR EXISTS (SELECT 1 FROM [TransactionMaterial] m JOIN [TransactionElement] e ON e.MaterialID = m.MaterialID
              JOIN [TransactionIsotope] i ON i.ElementID = e.ElementID WHERE m.VersionID = h.VersionID AND i.MaterialType = TRIM(MaterialType)))
@@ -46,7 +46,9 @@ BEGIN
     DELETE FROM tre_Versions WHERE tre_Versions.SeriesID NOT IN (SELECT ts.SeriesID FROM tre_Series ts);
   END IF;
 
-  SELECT s.* FROM [TransferSeries] s JOIN tre_Series t ON t.SeriesID = s.SeriesID
+  -- IsSeriesEditable ('F' once a version is historical) goes with the series: SaveDataSet drops it.
+  SELECT s.*, CASE WHEN EXISTS (SELECT 1 FROM [TransactionHeader] h WHERE h.SeriesID = s.SeriesID AND h.Historical = 'T')
+    THEN 'F' ELSE 'T' END AS IsSeriesEditable FROM [TransferSeries] s JOIN tre_Series t ON t.SeriesID = s.SeriesID
   ORDER BY s.ShipperRIS, s.ReceiverRIS, s.FiscalYear, s.TransferNumber;
   SELECT h.* FROM [TransactionHeader] h JOIN tre_Versions v ON v.VersionID = h.VersionID ORDER BY h.SeriesID, h.VersionID;
   SELECT m.* FROM [TransactionMaterial] m JOIN tre_Versions v ON v.VersionID = m.VersionID ORDER BY m.VersionID, m.LineNumber, m.MaterialID;

@@ -106,9 +106,9 @@ Public Class PriorNotificationOfShipment
 
 
             If (Me.dgPriorNotificationOfShipment.RowCount > 0 And Me.dgPriorNotificationOfShipment.CurrentRow.Selected) Then
-                ' Only the value "Y" in "Report Generated" triggers the overwrite prompt; any
+                ' Only the value "Y" in "Generated" triggers the overwrite prompt; any
                 ' other value, including empty, generates without asking.
-                If System.Convert.ToString((Me.dgPriorNotificationOfShipment.CurrentRow.Cells("Report Generated").Value)) = "Y" Then
+                If System.Convert.ToString((Me.dgPriorNotificationOfShipment.CurrentRow.Cells("Generated").Value)) = "Y" Then
                     Select Case MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                         Case System.Windows.Forms.DialogResult.Yes
                             rc = ar.generateReport(dReferenceNumberActual, revision, dLayoutName, idx.ToString)
@@ -159,8 +159,7 @@ Public Class PriorNotificationOfShipment
                     Dim rObject As New AnnexReport
                     Dim dAnnexLayout As String = annexTypeID.ToString() + "_" + cCode
                     If Me.dgCorrespondingAnnexes.RowCount > 0 And Me.dgCorrespondingAnnexes.CurrentRow.Selected Then
-                        ' The annex grid marks existing reports in a column named "Generated", not
-                        ' "Report Generated" as on the main grid.
+                        ' The annex grid marks existing reports in a column named "Generated", as the main grid does.
                         If System.Convert.ToString((Me.dgCorrespondingAnnexes.CurrentRow.Cells("Generated").Value)) = "Y" Then
                             Select Case MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                                 Case System.Windows.Forms.DialogResult.Yes

@@ -1,5 +1,12 @@
 // Part of the SQL Server stand-in (see Program.cs): batches, statements, procedure calls (RPC and
 // EXEC), sp_executesql, SqlBulkCopy's requests.
+// Table-valued parameters (RPC type 0xF3): a MariaDB procedure takes no table, so the rows of a
+// parameter @p go into the session temporary table `#p`, which the procedure reads, and the
+// procedure is called without @p. Columns are bound by position, as SQL Server binds them to the
+// parameter's table type: their names are the ones the client sends; SqlClient sends none (nor a
+// type name, for a procedure's parameter), so they are then those of the table standing for the
+// table type: the database's table named by the type name sent, else named p (a table declared
+// for it, like SQL Server's CREATE TYPE p AS TABLE). `#p` is then made LIKE that table.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -123,6 +130,7 @@ namespace SqlServerStandIn
                 foreach (var p in ps) if (p.Value is SqlExpr) p.Value = ArgValue(p);
                 return Clr.Invoke(this, name, ps, msg => w.Message(false, 0, 0, msg));
             }
+            foreach (var p in ps.Where(p => p.Value is Tvp).ToList()) { FillTvp(p.Bare, (Tvp)p.Value); ps.Remove(p); }
             var decl = ProcedureParameters(name);
             var values = new List<object>(); var sets = new List<string>(); var callArgs = new List<string>();
             int positional = 0;
@@ -175,6 +183,38 @@ namespace SqlServerStandIn
             using (var c = Cmd("SELECT PARAMETER_NAME, PARAMETER_MODE FROM information_schema.PARAMETERS WHERE SPECIFIC_SCHEMA = DATABASE() AND SPECIFIC_NAME = ? AND ROUTINE_TYPE = 'PROCEDURE' ORDER BY ORDINAL_POSITION", name))
             using (var r = c.ExecuteReader()) while (r.Read()) list.Add(new[] { r.GetString(0), r.GetString(1) });
             return procParams[name] = list;
+        }
+
+        /// <summary>A table-valued parameter's rows into `#name` (see the top of this file).</summary>
+        void FillTvp(string name, Tvp v)
+        {
+            string tmp = "`#" + name.Replace("`", "``") + "`";
+            NonQuery("DROP TEMPORARY TABLE IF EXISTS " + tmp);
+            var names = v.Names;
+            if (names.Any(n => n.Length == 0))
+            {
+                string type = v.TypeName.Length > 0 ? v.TypeName : name;
+                names = new List<string>();
+                try
+                {
+                    using (var c = Cmd("SELECT * FROM `" + type.Replace("`", "``") + "` LIMIT 0"))
+                    using (var r = c.ExecuteReader()) for (int i = 0; i < r.FieldCount; i++) names.Add(r.GetName(i));
+                }
+                catch (MySqlException) { throw new SqlError(2715, "Column, parameter, or variable @" + name + ": Cannot find data type " + type + "."); }
+                if (names.Count < v.Types.Count)
+                    throw new SqlError(8143, "Trying to pass a table-valued parameter with " + v.Types.Count + " column(s) where the corresponding user-defined table type requires " + names.Count + " column(s).");
+                NonQuery("CREATE TEMPORARY TABLE " + tmp + " LIKE `" + type.Replace("`", "``") + "`");
+                names = names.Take(v.Types.Count).ToList();
+            }
+            else NonQuery("CREATE TEMPORARY TABLE " + tmp + " (" + string.Join(", ", names.Select(n => "`" + n.Replace("`", "``") + "` longtext")) + ")");
+            if (v.Rows.Count == 0) return;
+            string head = "INSERT INTO " + tmp + " (" + string.Join(", ", names.Select(n => "`" + n.Replace("`", "``") + "`")) + ") VALUES ";
+            string one = "(" + string.Join(", ", names.Select(_ => "?")) + ")";
+            for (int s = 0; s < v.Rows.Count; s += 200)
+            {
+                var chunk = v.Rows.Skip(s).Take(200).ToList();
+                NonQuery(head + string.Join(", ", chunk.Select(_ => one)), chunk.SelectMany(x => x).ToArray());
+            }
         }
 
         /// <summary>sp_executesql: the statement's parameters become session variables of the same name.</summary>

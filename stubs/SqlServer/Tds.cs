@@ -4,6 +4,7 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlTypes;
 using System.IO;
+using System.Linq;
 using System.Net.Sockets;
 using System.Text;
 
@@ -13,6 +14,7 @@ namespace SqlServerStandIn
     public class TdsType
     {
         public byte Id; public int Len; public byte Prec, Scale; public byte[] Collation = Tds.Collation;
+        public Tvp Table;   // 0xF3: a table-valued parameter's type name and columns
         public TdsType(byte id, int len = 0, byte prec = 0, byte scale = 0) { Id = id; Len = len; Prec = prec; Scale = scale; }
         public bool IsLongLen => Id == 0xA7 || Id == 0xAF || Id == 0xE7 || Id == 0xEF || Id == 0xA5 || Id == 0xAD;
         public bool Plp => (IsLongLen && Len == 0xFFFF) || Id == 0xF1;
@@ -27,6 +29,38 @@ namespace SqlServerStandIn
                 case 0x7F: case 0x3E: case 0x3D: case 0x3C: return 8;
                 default: return -1;
             }
+        }
+    }
+
+    /// <summary>A table-valued parameter (TDS type 0xF3): type name, columns, rows.</summary>
+    public class Tvp
+    {
+        public string TypeName; public List<string> Names = new List<string>(); public List<TdsType> Types = new List<TdsType>();
+        public List<bool> Default = new List<bool>(); public List<object[]> Rows = new List<object[]>();
+
+        public static Tvp ReadMetadata(BinaryReader r)
+        {
+            var v = new Tvp();
+            Tds.ReadBVarchar(r); Tds.ReadBVarchar(r); v.TypeName = Tds.ReadBVarchar(r);   // database, schema, type
+            int n = r.ReadUInt16();
+            for (int i = 0; i < n && n != 0xFFFF; i++)
+            {
+                r.ReadUInt32(); int flags = r.ReadUInt16();
+                v.Types.Add(Tds.ReadTypeInfo(r)); v.Names.Add(Tds.ReadBVarchar(r)); v.Default.Add((flags & 0x200) != 0);
+            }
+            for (byte tok = r.ReadByte(); tok != 0; tok = r.ReadByte())   // order/unique and column-ordering hints
+            {
+                int k = r.ReadUInt16();
+                r.ReadBytes(k * (tok == 0x10 ? 3 : 2));
+            }
+            return v;
+        }
+
+        public Tvp ReadRows(BinaryReader r)
+        {
+            while (r.ReadByte() == 0x01)
+                Rows.Add(Types.Select((t, i) => Default[i] ? DBNull.Value : Tds.ReadValue(r, t)).ToArray());
+            return this;
         }
     }
 
@@ -53,6 +87,7 @@ namespace SqlServerStandIn
                 case 0x23: case 0x63: t.Len = r.ReadInt32(); t.Collation = r.ReadBytes(5); break;
                 case 0x22: t.Len = r.ReadInt32(); break;
                 case 0xF1: if (r.ReadByte() == 1) { ReadBVarchar(r); ReadBVarchar(r); ReadUsVarchar(r); } break;
+                case 0xF3: t.Table = Tvp.ReadMetadata(r); break;
                 default: throw new NotSupportedException("TDS type 0x" + id.ToString("X2") + " is not supported");
             }
             return t;
@@ -73,6 +108,7 @@ namespace SqlServerStandIn
         /// <summary>Reads one value (RPC parameter or bulk-load row) of type t; DBNull for NULL.</summary>
         public static object ReadValue(BinaryReader r, TdsType t, bool inRow = false)
         {
+            if (t.Id == 0xF3) return t.Table.ReadRows(r);
             int fixedLen = TdsType.FixedLen(t.Id);
             byte[] b;
             if (fixedLen >= 0) { if (t.Id == 0x1F) return DBNull.Value; b = r.ReadBytes(fixedLen); }
