@@ -166,7 +166,7 @@ BEGIN
         SELECT r.ReportID, CONCAT(r.ReportID, IFNULL(CONCAT(' - ', NULLIF(TRIM(COALESCE(r.Name, r.ReportTitle1)), '')), '')),
                'RUNREPORT', 'Report', 1000 + r.ReportKeyID
         FROM [ReportID] r
-        WHERE r.ReportID IS NOT NULL AND r.ReportID NOT LIKE 'SR%'
+        WHERE r.ReportID IS NOT NULL AND r.ReportID NOT LIKE 'SR%' AND IFNULL(r.ProcedureName, '') <> ''
           AND r.ReportKeyID = (SELECT MIN(d.ReportKeyID) FROM [ReportID] d WHERE d.ReportID = r.ReportID)
           AND NOT EXISTS (SELECT 1 FROM [MenuSet] x WHERE x.MenuName = r.ReportID)) m
   ORDER BY m.MenuOrder;
