@@ -5,6 +5,7 @@
 // Microsoft.SqlServer.Server.SqlContext through the public static Attach(connectionString, send)
 // when the assembly has one, and calls the static method with the call's parameters by name.
 // ByRef parameters come back as output parameters; an integer result is the return status.
+// The context connection works on the caller's own MariaDB connection and transaction.
 using System;
 using System.Collections.Generic;
 using System.Data.SqlTypes;
@@ -49,7 +50,24 @@ namespace SqlServerStandIn
                        ?? throw new SqlError(6505, "Could not find method '" + e[2] + "' for type '" + type.FullName + "'.");
             var context = asm.GetType("Microsoft.SqlServer.Server.SqlContext");
             var attach = context?.GetMethod("Attach", BindingFlags.Public | BindingFlags.Static, null, new[] { typeof(string), typeof(Action<string>) }, null);
-            attach?.Invoke(null, new object[] { Program.LoopbackConnectionString(s.Database), send });
+            // The context connection signs in as context:<n> and then works on the caller's own
+            // MariaDB connection and transaction (see Session.FinishLogin), as SQL Server's does.
+            string login = "context:" + System.Threading.Interlocked.Increment(ref contextSeq);
+            Contexts[login] = s;
+            try
+            {
+                attach?.Invoke(null, new object[] { Program.LoopbackConnectionString(s.Database, login), send });
+                return Call(name, ps, method);
+            }
+            finally { Contexts.TryRemove(login, out _); }
+        }
+
+        static long contextSeq;
+        public static readonly System.Collections.Concurrent.ConcurrentDictionary<string, Session> Contexts =
+            new System.Collections.Concurrent.ConcurrentDictionary<string, Session>();
+
+        static int Call(string name, List<Param> ps, MethodInfo method)
+        {
 
             var formal = method.GetParameters();
             var args = new object[formal.Length];

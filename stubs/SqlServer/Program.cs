@@ -42,8 +42,8 @@ namespace SqlServerStandIn
         }
 
         /// <summary>How a hosted CLR procedure reaches back into this server.</summary>
-        public static string LoopbackConnectionString(string database) =>
-            "Data Source=127.0.0.1," + Port + ";Initial Catalog=" + database + ";User ID=clr;Password=clr";
+        public static string LoopbackConnectionString(string database, string login) =>
+            "Data Source=127.0.0.1," + Port + ";Initial Catalog=" + database + ";User ID=" + login + ";Password=clr;Pooling=false";
 
         public static void Main(string[] args)
         {

@@ -32,7 +32,7 @@ namespace SqlServerStandIn
         MySqlConnection my;
         public string Database = Program.DefaultDatabase, Login = "";
         int tranCount; long tranId, tranSeq;
-        bool fmtOnly, browse, inProc;
+        bool fmtOnly, browse, inProc, shared;
         List<string> bulkColumns; string bulkTable;
         byte[] ntlmChallenge; uint tdsVersion = 0x74000004;
         readonly Dictionary<string, List<string[]>> procParams = new Dictionary<string, List<string[]>>(StringComparer.OrdinalIgnoreCase);
@@ -47,7 +47,7 @@ namespace SqlServerStandIn
                 {
                     byte[] msg = reader.ReadMessage();
                     byte type = reader.Type;
-                    if (reader.Reset && my != null) { my.ResetConnectionAsync().GetAwaiter().GetResult(); tranCount = 0; fmtOnly = browse = false; procParams.Clear(); }
+                    if (reader.Reset && my != null && !shared) { my.ResetConnectionAsync().GetAwaiter().GetResult(); tranCount = 0; fmtOnly = browse = false; procParams.Clear(); }
                     try
                     {
                         switch (type)
@@ -75,7 +75,7 @@ namespace SqlServerStandIn
             }
             catch (IOException) { }
             catch (ObjectDisposedException) { }
-            finally { try { my?.Dispose(); } catch { } client.Close(); }
+            finally { try { if (!shared) my?.Dispose(); } catch { } client.Close(); }
         }
 
         void ReportError(Exception ex)
@@ -132,7 +132,11 @@ namespace SqlServerStandIn
 
         void FinishLogin()
         {
-            try { my = Program.OpenMariaDb(Database); }
+            if (Clr.Contexts.TryGetValue(Login, out var caller))
+            {   // a CLR procedure's context connection: the caller's connection, inside its transaction
+                my = caller.my; shared = true; tranCount = caller.tranCount; tranId = caller.tranId; Database = caller.Database;
+            }
+            else try { my = Program.OpenMariaDb(Database); }
             catch (MySqlException ex) { throw new SqlError(4060, "Cannot open database \"" + Database + "\" requested by the login. The login failed. (" + ex.Message + ")", 11); }
             w.EnvChange(1, Database, "master");
             w.Message(false, 5701, 0, "Changed database context to '" + Database + "'.");
