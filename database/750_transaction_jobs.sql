@@ -15,7 +15,9 @@ DELIMITER //
 -- The 12 tables of the series in trj_Series and the versions in trj_Versions (both made by the caller).
 CREATE PROCEDURE trj_Output()
 BEGIN
-  SELECT s.* FROM [TransferSeries] s JOIN trj_Series t ON t.SeriesID = s.SeriesID
+  -- IsSeriesEditable ('F' once a version is historical) goes with the series: SaveDataSet drops it.
+  SELECT s.*, CASE WHEN EXISTS (SELECT 1 FROM [TransactionHeader] h WHERE h.SeriesID = s.SeriesID AND h.Historical = 'T')
+    THEN 'F' ELSE 'T' END AS IsSeriesEditable FROM [TransferSeries] s JOIN trj_Series t ON t.SeriesID = s.SeriesID
   ORDER BY s.ShipperRIS, s.ReceiverRIS, s.FiscalYear, s.TransferNumber;
   SELECT h.* FROM [TransactionHeader] h JOIN trj_Versions v ON v.VersionID = h.VersionID ORDER BY h.SeriesID, h.VersionID;
   SELECT m.* FROM [TransactionMaterial] m JOIN trj_Versions v ON v.VersionID = m.VersionID ORDER BY m.VersionID, m.LineNumber, m.MaterialID;
@@ -56,9 +58,9 @@ BEGIN
 END //
 
 -- Get_TransactionDataEditCheck (TransactionProcessForm.RunEditChecks, which sends the last recorded
--- run as PreviousRunNumber and PreviousWorkDate): the versions processed since that run (a process
--- row of a later work day, or of the same day with a higher run number; no work date: any), with
--- their series.
+-- run as PreviousRunNumber and PreviousWorkDate; the import has just recorded the run it imported
+-- in): the versions processed in or since that run (a process row of a later work day, or of the
+-- same day with that or a higher run number; no work date: any), with their series.
 CREATE PROCEDURE Get_TransactionDataEditCheck(IN PreviousRunNumber int, IN PreviousWorkDate datetime)
 BEGIN
   CALL trj_Begin();
@@ -66,7 +68,7 @@ BEGIN
   SELECT h.VersionID, h.SeriesID FROM [TransactionHeader] h
   WHERE EXISTS (SELECT 1 FROM [TransactionProcess] p WHERE p.VersionID = h.VersionID
                   AND (PreviousWorkDate IS NULL OR DATE(p.WorkDate) > DATE(PreviousWorkDate)
-                       OR (DATE(p.WorkDate) = DATE(PreviousWorkDate) AND IFNULL(p.RunNumber, 0) > IFNULL(PreviousRunNumber, 0))));
+                       OR (DATE(p.WorkDate) = DATE(PreviousWorkDate) AND IFNULL(p.RunNumber, 0) >= IFNULL(PreviousRunNumber, 0))));
   INSERT IGNORE INTO trj_Series (SeriesID) SELECT DISTINCT v.SeriesID FROM trj_Versions v WHERE v.SeriesID IS NOT NULL;
   CALL trj_Output();
 END //

@@ -28,14 +28,15 @@ BEGIN
 END //
 
 -- Get_ProcessRun: the last recorded run of RunType (ProcessRun, written by Com_ProcessRun): its
--- run number and work date (the day, at midnight), and today's date in NowDate. With no run yet:
+-- run number and work date (the day, at midnight), and today's date in NowDate; the latest day
+-- first, then the highest run (the close records its run at the time of day). With no run yet:
 -- run 0 on 1900-01-01, so the next run is the first of today.
 CREATE PROCEDURE Get_ProcessRun(INOUT RunNumber int, INOUT WorkDate datetime, INOUT NowDate datetime, IN RunType varchar(10))
 BEGIN
   SET RunNumber = IFNULL((SELECT p.RunNumber FROM [ProcessRun] p WHERE p.RunType = RunType
-                           ORDER BY p.WorkDate DESC, p.RunNumber DESC, p.ProcessRunID DESC LIMIT 1), 0);
+                           ORDER BY DATE(p.WorkDate) DESC, p.RunNumber DESC, p.ProcessRunID DESC LIMIT 1), 0);
   SET WorkDate = IFNULL((SELECT DATE(p.WorkDate) FROM [ProcessRun] p WHERE p.RunType = RunType
-                         ORDER BY p.WorkDate DESC, p.RunNumber DESC, p.ProcessRunID DESC LIMIT 1), '1900-01-01');
+                         ORDER BY DATE(p.WorkDate) DESC, p.RunNumber DESC, p.ProcessRunID DESC LIMIT 1), '1900-01-01');
   SET NowDate = CURDATE();
 END //
 

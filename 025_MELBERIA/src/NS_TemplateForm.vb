@@ -51,9 +51,9 @@ Public Class NS_TemplateForm
    ''' </summary>
    Public Sub DisableControls(Optional ByVal ParentCalled As Boolean = False)
       If TypeOf Me Is mdiMain Then
-         For Each chf As Form In OwnedForms
-            ' Every owned form must derive from NS_TemplateForm or this conversion fails.
-            Dim frm As NS_TemplateForm = chf
+         ' Only the program's own forms take part: under Mono a closed message box can still be
+         ' among the owned forms.
+         For Each frm As NS_TemplateForm In OwnedForms.OfType(Of NS_TemplateForm)()
             frm.DisableControls(True)
          Next
 
@@ -77,8 +77,7 @@ Public Class NS_TemplateForm
 
    Public Sub EnableControls(Optional ByVal ParentCalled As Boolean = False)
       If TypeOf Me Is mdiMain Then
-         For Each chf As Form In OwnedForms
-            Dim frm As NS_TemplateForm = chf
+         For Each frm As NS_TemplateForm In OwnedForms.OfType(Of NS_TemplateForm)()
             frm.EnableControls(True)
          Next
 

@@ -1501,14 +1501,14 @@ Public Class NSDataLogic
         AssignParameterValue(.Parameters, "EndDate", dataSelectCriteria.EndDate)
       End With
 
-    ElseIf My.Application.Info.StackTrace.Contains("MELBERIA.MaterialBalanceProcessForm.FindDataForEditChecks()") Then
+    ElseIf My.Application.Info.StackTrace.Contains("MELBERIA.MaterialBalanceProcessForm.FindDataForEditChecks") Then
 
       'this is for specific query when edit checks are ran
 
       With theCommand
-        ' This branch matches only the exact frame
-        ' MaterialBalanceProcessForm.FindDataForEditChecks(), unlike the looser RunEditChecks test
-        ' in FindInventory. WorkDate is passed as a DateTime.
+        ' This branch matches only the frame MaterialBalanceProcessForm.FindDataForEditChecks
+        ' (without "()": Mono writes "FindDataForEditChecks ()"), unlike the looser RunEditChecks
+        ' test in FindInventory. WorkDate is passed as a DateTime.
         .CommandType = CommandType.StoredProcedure
         .CommandText = "Get_MaterialBalanceDataEditCheck"
         .CommandTimeout = CommandTimeout
@@ -2817,8 +2817,9 @@ Public Class NSDataLogic
             ' retrievedNewTables keeps this mapping after the loop moves on. The child branch
             ' below (TransactionHeader, InventoryMaterial, MaterialBalanceMaterial) reads
             ' Tables(0) from the most recent Get_RootIDs call. The root table must therefore come
-            ' before its child in ds.Tables. If no root was saved earlier in the loop, Tables(0)
-            ' does not exist and the child branch throws.
+            ' before its child in ds.Tables. If no root was saved earlier in the loop (a changed
+            ' header of an unchanged series), there is no root ID to hand on and the child branch
+            ' is skipped.
             retrievedNewTables = GetReport(rptRequestGetRootIDs, theTransaction)
             'Get the row changed and udpate the rows in the dataview
             If "TRANSFERSERIES".Contains(theDataTable.TableName.ToUpper) Then
@@ -2854,6 +2855,7 @@ Public Class NSDataLogic
           ElseIf (theDataTable.TableName.ToUpper = "TRANSACTIONHEADER" Or _
                 theDataTable.TableName.ToUpper = "INVENTORYMATERIAL" Or _
                 theDataTable.TableName.ToUpper = "MATERIALBALANCEMATERIAL") And _
+                retrievedNewTables.Tables.Count > 0 And _
                 Not My.Application.Info.StackTrace.Contains("BaseProcessForm") And _
                 Not My.Application.Info.StackTrace.Contains("CloseForm") Then
             Select Case theDataTable.TableName.ToUpper

@@ -125,7 +125,7 @@ Public NotInheritable Class Obj
                               .ParentObject = Me
                               .AssignDataSet(MyParent.Data)
                               .SetFilterCriteria()
-                              .Refresh()
+                              .Refresh(False)
                         End With
                   End If
                   Return mvarContractDetailLines

@@ -203,7 +203,7 @@ Public NotInheritable Class Obj
           .AssignDataSet(MyParent.Data)
           ' The filter is set before Refresh, so only this run's parameter rows are loaded.
           .SetFilterCriteria()
-          .Refresh()
+          .Refresh(False)
         End With
       End If
       ReportAutoRunParameters = mvarReportAutoRunParameters
