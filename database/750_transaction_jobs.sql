@@ -57,10 +57,10 @@ BEGIN
     AND (Historical = 'Y' OR IFNULL(h.Historical, 'F') <> 'T');
 END //
 
--- Get_TransactionDataEditCheck (TransactionProcessForm.RunEditChecks, which sends the last recorded
--- run as PreviousRunNumber and PreviousWorkDate; the import has just recorded the run it imported
--- in): the versions processed in or since that run (a process row of a later work day, or of the
--- same day with that or a higher run number; no work date: any), with their series.
+-- Get_TransactionDataEditCheck (TransactionProcessForm.RunEditChecks, which sends the last finished
+-- run as PreviousRunNumber and PreviousWorkDate): the versions processed since that run (a process
+-- row of a later work day, or of the same day with a higher run number; no work date: any), with
+-- their series.
 CREATE PROCEDURE Get_TransactionDataEditCheck(IN PreviousRunNumber int, IN PreviousWorkDate datetime)
 BEGIN
   CALL trj_Begin();
@@ -68,7 +68,7 @@ BEGIN
   SELECT h.VersionID, h.SeriesID FROM [TransactionHeader] h
   WHERE EXISTS (SELECT 1 FROM [TransactionProcess] p WHERE p.VersionID = h.VersionID
                   AND (PreviousWorkDate IS NULL OR DATE(p.WorkDate) > DATE(PreviousWorkDate)
-                       OR (DATE(p.WorkDate) = DATE(PreviousWorkDate) AND IFNULL(p.RunNumber, 0) >= IFNULL(PreviousRunNumber, 0))));
+                       OR (DATE(p.WorkDate) = DATE(PreviousWorkDate) AND IFNULL(p.RunNumber, 0) > IFNULL(PreviousRunNumber, 0))));
   INSERT IGNORE INTO trj_Series (SeriesID) SELECT DISTINCT v.SeriesID FROM trj_Versions v WHERE v.SeriesID IS NOT NULL;
   CALL trj_Output();
 END //

@@ -130,7 +130,8 @@ BEGIN
          IF(EXISTS (SELECT 1 FROM [InventoryMaterial] m
                     JOIN [InventoryProcess] p ON p.ProcessID = (SELECT MAX(p2.ProcessID) FROM [InventoryProcess] p2 WHERE p2.MaterialID = m.MaterialID)
                     JOIN [InventoryProcessDetail] d ON d.ProcessID = p.ProcessID
-                    WHERE m.InventoryPeriodID = r.InventoryPeriodID AND IFNULL(d.ExcludeError, 'F') NOT IN ('T', 'Y')), 'T', 'F') AS PeriodHasErrors
+                    WHERE m.InventoryPeriodID = r.InventoryPeriodID AND IFNULL(d.ExcludeError, 'F') NOT IN ('T', 'Y')), 'T', 'F') AS PeriodHasErrors,
+         ROW_NUMBER() OVER (ORDER BY r.RIS, r.InventoryDate, r.InventoryPeriodID) - 1 AS [TableIndex]
   FROM [InventoryReportDate] r LEFT JOIN [RIS] s ON s.RIS = r.RIS
   WHERE r.DateClosed IS NULL AND TRIM(IFNULL(r.GeneratedData, '')) = '' AND (TRIM(IFNULL(RIS, '')) = '' OR r.RIS = TRIM(RIS))
   ORDER BY r.RIS, r.InventoryDate, r.InventoryPeriodID;
@@ -155,7 +156,8 @@ CREATE PROCEDURE Get_InventoryBatchDeleteData(IN RIS varchar(10))
 BEGIN
   SELECT r.InventoryPeriodID, r.RIS, r.GeneratedData, r.InventoryDate, r.DateClosed,
          (SELECT COUNT(*) FROM [InventoryMaterial] m WHERE m.InventoryPeriodID = r.InventoryPeriodID) AS NumberOfLines,
-         'F' AS DeleteInventory
+         'F' AS DeleteInventory,
+         ROW_NUMBER() OVER (ORDER BY r.RIS, r.InventoryDate, r.InventoryPeriodID) - 1 AS [TableIndex]
   FROM [InventoryReportDate] r
   WHERE r.DateClosed IS NULL AND (TRIM(IFNULL(RIS, '')) = '' OR r.RIS = TRIM(RIS))
   ORDER BY r.RIS, r.InventoryDate, r.InventoryPeriodID;

@@ -107,7 +107,8 @@ BEGIN
          IF(EXISTS (SELECT 1 FROM [MaterialBalanceMaterial] m
                     JOIN [MaterialBalanceProcess] p ON p.ProcessID = (SELECT MAX(p2.ProcessID) FROM [MaterialBalanceProcess] p2 WHERE p2.MaterialID = m.MaterialID)
                     JOIN [MaterialBalanceProcessDetail] d ON d.ProcessID = p.ProcessID
-                    WHERE m.MaterialBalancePeriodID = r.MaterialBalancePeriodID AND IFNULL(d.ExcludeError, 'F') NOT IN ('T', 'Y')), 'T', 'F') AS PeriodHasErrors
+                    WHERE m.MaterialBalancePeriodID = r.MaterialBalancePeriodID AND IFNULL(d.ExcludeError, 'F') NOT IN ('T', 'Y')), 'T', 'F') AS PeriodHasErrors,
+         ROW_NUMBER() OVER (ORDER BY r.RIS, r.StartDate, r.MaterialBalancePeriodID) - 1 AS [TableIndex]
   FROM [MaterialBalanceReportDate] r LEFT JOIN [RIS] s ON s.RIS = r.RIS
   WHERE r.DateClosed IS NULL AND TRIM(IFNULL(r.GeneratedData, '')) = '' AND (TRIM(IFNULL(RIS, '')) = '' OR r.RIS = TRIM(RIS))
   ORDER BY r.RIS, r.StartDate, r.MaterialBalancePeriodID;
@@ -133,7 +134,8 @@ CREATE PROCEDURE Get_MaterialBalanceBatchDeleteData(IN RIS varchar(10))
 BEGIN
   SELECT r.MaterialBalancePeriodID, r.RIS, r.GeneratedData, r.StartDate, r.EndDate, r.DateClosed,
          (SELECT COUNT(*) FROM [MaterialBalanceMaterial] m WHERE m.MaterialBalancePeriodID = r.MaterialBalancePeriodID) AS NumberOfLines,
-         'F' AS DeleteMaterialBalance
+         'F' AS DeleteMaterialBalance,
+         ROW_NUMBER() OVER (ORDER BY r.RIS, r.StartDate, r.MaterialBalancePeriodID) - 1 AS [TableIndex]
   FROM [MaterialBalanceReportDate] r
   WHERE r.DateClosed IS NULL AND (TRIM(IFNULL(RIS, '')) = '' OR r.RIS = TRIM(RIS))
   ORDER BY r.RIS, r.StartDate, r.MaterialBalancePeriodID;

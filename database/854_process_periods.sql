@@ -27,15 +27,16 @@ BEGIN
   END IF;
 END //
 
--- Get_ProcessRun: the last recorded run of RunType (ProcessRun, written by Com_ProcessRun): its
+-- Get_ProcessRun: the last finished run of RunType (ProcessRun rows Com_ProcessRun writes at the
+-- end of a run; the import's row, which names its XMLImportFile, is the run still going on): its
 -- run number and work date (the day, at midnight), and today's date in NowDate; the latest day
 -- first, then the highest run (the close records its run at the time of day). With no run yet:
 -- run 0 on 1900-01-01, so the next run is the first of today.
 CREATE PROCEDURE Get_ProcessRun(INOUT RunNumber int, INOUT WorkDate datetime, INOUT NowDate datetime, IN RunType varchar(10))
 BEGIN
-  SET RunNumber = IFNULL((SELECT p.RunNumber FROM [ProcessRun] p WHERE p.RunType = RunType
+  SET RunNumber = IFNULL((SELECT p.RunNumber FROM [ProcessRun] p WHERE p.RunType = RunType AND p.XMLImportFile IS NULL
                            ORDER BY DATE(p.WorkDate) DESC, p.RunNumber DESC, p.ProcessRunID DESC LIMIT 1), 0);
-  SET WorkDate = IFNULL((SELECT DATE(p.WorkDate) FROM [ProcessRun] p WHERE p.RunType = RunType
+  SET WorkDate = IFNULL((SELECT DATE(p.WorkDate) FROM [ProcessRun] p WHERE p.RunType = RunType AND p.XMLImportFile IS NULL
                          ORDER BY DATE(p.WorkDate) DESC, p.RunNumber DESC, p.ProcessRunID DESC LIMIT 1), '1900-01-01');
   SET NowDate = CURDATE();
 END //

@@ -172,9 +172,8 @@ Public Class InventoryForm
         If LogAction(LogActionType.SaveOperationStarted, "InventoryEdit") = False Then Exit Sub
         Try
             RefreshRunNumberWorkDate()
-            Collection.ProcessData.ValidateButton = True
-            InventoryReportDate.Validate(mvarRunNumber, mvarWorkDate, True)
-            Collection.ProcessData.ValidateButton = False
+            ' Through ValidateClick: the rules read the element and isotope tables when it is on the stack.
+            ValidateClick()
             If InventoryReportDate.Errors.Count = 0 Then
                 MyMain.Presentation.SaveDataSet(Collection.Data)
                 LogAction(LogActionType.SaveOperationEnded, "InventoryEdit")

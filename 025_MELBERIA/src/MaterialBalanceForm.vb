@@ -187,9 +187,8 @@ Public Class MaterialBalanceForm
         If LogAction(LogActionType.SaveOperationStarted, "MaterialBalanceEdit") = False Then Exit Sub
         Try
             RefreshRunNumberWorkDate()
-            Collection.ProcessData.ValidateButton = True
-            MaterialBalanceReportDate.Validate(mvarRunNumber, mvarWorkDate, True)
-            Collection.ProcessData.ValidateButton = False
+            ' Through ValidateClick: the rules read the element and isotope tables when it is on the stack.
+            ValidateClick()
             If MaterialBalanceReportDate.Errors.Count = 0 Then
                 MyMain.Presentation.SaveDataSet(Collection.Data)
                 LogAction(LogActionType.SaveOperationEnded, "MaterialBalanceEdit")

@@ -1562,9 +1562,9 @@ Public Class mdiMain
         ' success.
         If MsgBox("You Are About To Delete Duplicate Material Balance Records." & vbCrLf & "Are You Sure", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
             If Presentation.RunStoredProcedure(NSCommand) = -1 Then
-                sMsg = "Error Deleting Duplicate Transactions. Duplicates Rolled Back"
+                sMsg = "Error Deleting Duplicate Material Balance Records. Duplicates Rolled Back"
             Else
-                sMsg = "Duplicate Transactions Deleted Successfully"
+                sMsg = "Duplicate Material Balance Records Deleted Successfully"
             End If
             MsgBox(sMsg)
         End If

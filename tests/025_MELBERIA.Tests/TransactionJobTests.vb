@@ -1,0 +1,182 @@
+''' <summary>
+''' The transaction jobs of the Transactions menu, run through their screens as the menu opens
+''' them (StockJobScreens). The transfers are between facilities of the tests' own (TQS1, TQR1).
+''' </summary>
+Public Class TransactionJobTests
+
+    Private Const Shipper As String = "TQS1"
+    Private Const Receiver As String = "TQR1"
+
+    Private Const Versions As String = "(SELECT h.VersionID FROM TransactionHeader h JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.ShipperRIS = @p0)"
+
+    ''' <summary>The error IDs logged on that material line of the tests' transfers.</summary>
+    Private Shared Function LineErrors(ByVal lineNumber As Integer) As List(Of Integer)
+        Return Query("SELECT d.ErrorID FROM TransactionProcessDetail d JOIN TransactionProcess p ON p.ProcessID = d.ProcessID " &
+                     "WHERE p.VersionID IN " & Versions & " AND d.LineNumber = @p1", Shipper, lineNumber).
+            Rows.Cast(Of DataRow)().Select(Function(row) CInt(row("ErrorID"))).ToList()
+    End Function
+
+    ''' <summary>
+    ''' The daily run (TRANSPROCESS) over data/transaction_process.xml, after the tests' transfers
+    ''' are removed.
+    ''' </summary>
+    Private Shared Sub ImportTransfers()
+        Const Materials As String = "(SELECT m.MaterialID FROM TransactionMaterial m WHERE m.VersionID IN " & Versions & ")"
+        Const Obligations As String = "(SELECT o.ObligationID FROM TransactionObligationMaterial o WHERE o.VersionID IN " & Versions & ")"
+        Execute("DELETE FROM TransactionProcessDetail WHERE ProcessID IN (SELECT p.ProcessID FROM TransactionProcess p WHERE p.VersionID IN " & Versions & ")", Shipper)
+        Execute("DELETE FROM TransactionProcess WHERE VersionID IN " & Versions, Shipper)
+        Execute("DELETE FROM TransactionIsotope WHERE ElementID IN (SELECT e.ElementID FROM TransactionElement e WHERE e.MaterialID IN " & Materials & ")", Shipper)
+        Execute("DELETE FROM TransactionElement WHERE MaterialID IN " & Materials, Shipper)
+        Execute("DELETE FROM TransactionMaterial WHERE VersionID IN " & Versions, Shipper)
+        Execute("DELETE FROM TransactionObligationIsotope WHERE ElementID IN (SELECT e.ElementID FROM TransactionObligationElement e WHERE e.ObligationID IN " & Obligations & ")", Shipper)
+        Execute("DELETE FROM TransactionObligationElement WHERE ObligationID IN " & Obligations, Shipper)
+        Execute("DELETE FROM TransactionObligationMaterial WHERE VersionID IN " & Versions, Shipper)
+        Execute("DELETE FROM TransactionConciseNotes WHERE VersionID IN " & Versions, Shipper)
+        Execute("DELETE FROM TransactionHeader WHERE VersionID IN " & Versions, Shipper)
+        Execute("DELETE FROM TransferSeries WHERE ShipperRIS = @p0", Shipper)
+        AddFacility(Shipper)
+        AddFacility(Receiver)
+
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "transaction_process" & Guid.NewGuid().ToString("N") & ".xml")
+        System.IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "transaction_process.xml"), file)
+        Dim screen As TransactionProcessForm = OpenFromMenu(Of TransactionProcessForm)("Transactions/Transaction Processing")
+        CType(Member(screen, "dlgFileOpen"), OpenFileDialog).FileName = file
+        CType(Member(screen, "txtFileName"), TextBox).Text = IO.Path.GetFileName(file)
+        Run(screen, "Process")
+        Answering(Sub() screen.Close())
+    End Sub
+
+    ''' <summary>
+    ''' TRANSPROCESS: the run imports the file's transfer, saves it and runs the edit checks over
+    ''' it. Line 02 has neither element nor isotope weight (error 186): only that line is rejected
+    ''' for it.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionProcessing_ImportsTheFileAndRejectsTheLineWithoutWeight()
+        ImportTransfers()
+
+        Assert.Equal(2, Query("SELECT m.MaterialID FROM TransactionMaterial m WHERE m.VersionID IN " & Versions, Shipper).Rows.Count)
+        Assert.Contains(186, LineErrors(2))
+        Assert.DoesNotContain(186, LineErrors(1))
+    End Sub
+
+    ''' <summary>
+    ''' TRANSEDIT: the screen finds the transfer by shipper, receiver and number; a header change
+    ''' is validated with the edit checks and saved.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionEdit_LoadsChangesValidatesAndSavesTheTransfer()
+        ImportTransfers()
+        Dim screen As TransactionForm = OpenFromMenu(Of TransactionForm)("Transactions/Transaction Edit")
+        CType(Member(screen, "cboShipperRIS"), Control).Text = Shipper
+        CType(Member(screen, "cboReceiverRis"), Control).Text = Receiver
+        CType(Member(screen, "txtTransferNumber"), TextBox).Text = "161601"
+        Press(screen, "btnLoad")
+        Dim series As NS_Transaction.Transaction.TransferSeries.Collection = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection)
+        Assert.Equal(1, series.Count)
+        Assert.Equal("00161601", series(0).TransferNumber)
+
+        series(0).TransactionHeaders(0).LicenseNumber = "LIC0000002"
+        Press(screen, "btnValidate")
+        Press(screen, "btnSave")
+        Answering(Sub() screen.Close())
+
+        Assert.Equal("LIC0000002", CStr(Query("SELECT h.LicenseNumber FROM TransactionHeader h WHERE h.VersionID IN " & Versions, Shipper).Rows(0)(0)))
+    End Sub
+
+    ''' <summary>
+    ''' TRANSCLOSE: the close checks compatibility, closes the open period the screen shows, with
+    ''' the tests' transfer in it, and generates the inventories.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionClose_ClosesTheOpenPeriod()
+        ImportTransfers()
+        Dim screen As TransactionCloseForm = OpenFromMenu(Of TransactionCloseForm)("Transactions/Transaction Close")
+        Dim period As Integer = CInt(CType(Member(screen, "lblProcessPeriodtxt"), Label).Text)
+        Press(screen, "btnClose")
+        Answering(Sub() screen.Close())
+
+        Assert.Contains("Transaction Closing: Closing Completed", Answered)
+        Assert.Equal(0, Query("SELECT h.VersionID FROM TransactionHeader h WHERE h.ProcessPeriod <= @p0 AND IFNULL(h.ProcessPeriodClosed, 0) = 0", period).Rows.Count)
+        Assert.Equal(1, Query("SELECT h.VersionID FROM TransactionHeader h WHERE h.VersionID IN " & Versions & " AND h.TransactionClosed = 1", Shipper).Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' TRANSSEARCH: a search with no criterion lists every transfer line, the tests' two among
+    ''' them.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionSearch_WithoutCriteriaListsTheTransferLines()
+        ImportTransfers()
+        Dim screen As TransSearch = OpenFromMenu(Of TransSearch)("Transactions/Transaction Search")
+        ' The owner code box comes up on the first code in the data: cleared, as the user does.
+        CType(Member(screen, "cbOwnerCode"), ComboBox).SelectedIndex = -1
+        Press(screen, "btnSearch")
+        Dim found As DataTable = CType(CType(CType(Member(screen, "dgvMainLookUp"), DataGridView).DataSource, BindingSource).DataSource, DataTable)
+        Answering(Sub() screen.Close())
+
+        Assert.Equal(2, found.Select("[Shipper RIS] = '" & Shipper & "'").Length)
+    End Sub
+
+    ''' <summary>
+    ''' TRANSDELOPENDUPS: of two open versions of the same transfer, correction and action, the
+    ''' older one goes with its lines and the latest stays.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteOpenDuplicates_KeepsTheLatestVersionOnly()
+        ImportTransfers()
+        Execute("INSERT INTO TransactionHeader (SeriesID, CorrectionNumber, ActionCode, ProcessPeriod, Historical, ProcessPeriodClosed, TransactionClosed) " &
+                "SELECT h.SeriesID, h.CorrectionNumber, h.ActionCode, h.ProcessPeriod, h.Historical, 0, 0 FROM TransactionHeader h WHERE h.VersionID IN " & Versions, Shipper)
+        Dim latest As Integer = CInt(Query("SELECT MAX(h.VersionID) FROM TransactionHeader h WHERE h.VersionID IN " & Versions, Shipper).Rows(0)(0))
+        Dim screen As TransactionDeleteDuplicates = OpenFromMenu(Of TransactionDeleteDuplicates)("Transactions/Delete Open Duplicates")
+        Run(screen, "Process")
+        Answering(Sub() screen.Close())
+
+        Dim left As DataTable = Query("SELECT h.VersionID FROM TransactionHeader h WHERE h.VersionID IN " & Versions, Shipper)
+        Assert.Equal(latest, CInt(left.Rows.Cast(Of DataRow)().Single()(0)))
+        Assert.Equal(0, Query("SELECT m.MaterialID FROM TransactionMaterial m WHERE m.VersionID IN " & Versions, Shipper).Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' TRANSDATAGEN: the inventory data generation of this month adds the tests' transfer (of this
+    ''' month) to the receiver's generated inventory: line 01's weight, line 02 has none.
+    ''' </summary>
+    <Fact>
+    Public Sub DataGeneration_GeneratesTheReceiversInventoryFromTheTransfer()
+        ImportTransfers()
+        Dim period As Integer = Now.Year * 100 + Now.Month
+        Execute("UPDATE TransactionHeader SET ProcessPeriod = @p1 WHERE VersionID IN " & Versions, Shipper, period)
+        ' The receiver's inventories generated by earlier closes would be its base.
+        Const Generated As String = "(SELECT m.MaterialID FROM InventoryMaterial m JOIN InventoryReportDate r ON r.InventoryPeriodID = m.InventoryPeriodID WHERE r.RIS = @p0)"
+        Execute("DELETE FROM InventoryIsotope WHERE ElementID IN (SELECT e.ElementID FROM InventoryElement e WHERE e.MaterialID IN " & Generated & ")", Receiver)
+        Execute("DELETE FROM InventoryElement WHERE MaterialID IN " & Generated, Receiver)
+        Execute("DELETE FROM InventoryMaterial WHERE MaterialID IN " & Generated, Receiver)
+        Execute("DELETE FROM InventoryReportDate WHERE RIS = @p0", Receiver)
+        Dim screen As TransactionDataGeneration = OpenFromMenu(Of TransactionDataGeneration)("Transactions/Data Generation")
+        CType(Member(screen, "txtFileName"), TextBox).Text = period.ToString()
+        Run(screen, "Process")
+        Answering(Sub() screen.Close())
+
+        Dim weights As DataTable = Query("SELECT e.ElementWeight FROM InventoryReportDate r JOIN InventoryMaterial m ON m.InventoryPeriodID = r.InventoryPeriodID " &
+                                         "JOIN InventoryElement e ON e.MaterialID = m.MaterialID WHERE r.RIS = @p0 AND r.GeneratedData = 'G' AND r.InventoryDate = LAST_DAY(CURDATE())", Receiver)
+        Assert.Equal(123.45, CDbl(weights.Rows.Cast(Of DataRow)().Single()(0)), 6)
+    End Sub
+
+    ''' <summary>
+    ''' TRANSOBLSUM and TRANSGOVNOTIF: the obligation summary and the government notifications run
+    ''' for the period entered.
+    ''' </summary>
+    <Theory>
+    <InlineData("Obligation Summary", "Obligation Summary End")>
+    <InlineData("Government Notifications", "Government Notifications")>
+    Public Sub PeriodJobs_RunForThePeriodEntered(ByVal item As String, ByVal lastLine As String)
+        Dim screen As BaseProcessForm = OpenFromMenu(Of BaseProcessForm)("Transactions/" & item)
+        CType(Member(screen, "txtFileName"), TextBox).Text = (Now.Year * 100 + Now.Month).ToString()
+        Run(screen, "Process")
+        Dim status As String = CType(Member(screen, "txtStatus"), TextBox).Text
+        Answering(Sub() screen.Close())
+
+        Assert.StartsWith(lastLine, status.Trim().Split(ControlChars.Lf).Last().Trim())
+    End Sub
+
+End Class
