@@ -154,8 +154,8 @@ Public Class InventoryJobTests
     Public Sub InventorySearch_ListsTheLinesOfTheFacilitysLastInventory()
         ClearInventory("ZIS1")
         AddInventory("ZIS1", New Date(2022, 12, 31))
-        ' The screen lists the owner codes of the transactions and needs one to start.
-        Execute("INSERT INTO TransactionMaterial (OwnerCode) SELECT 'G' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM TransactionMaterial WHERE OwnerCode = 'G')")
+        ' The screen lists the owner codes of the transactions, the blank one first (no owner filter).
+        Execute("INSERT INTO TransactionMaterial (OwnerCode) SELECT NULL FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM TransactionMaterial WHERE OwnerCode IS NULL)")
 
         Dim screen As InvSearch = OpenFromMenu(Of InvSearch)("Inventory/Inventory Search")
         CType(Member(screen, "txtRIS"), TextBox).Text = "ZIS1"

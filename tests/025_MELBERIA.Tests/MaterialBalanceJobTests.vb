@@ -153,8 +153,8 @@ Public Class MaterialBalanceJobTests
     Public Sub MaterialBalanceSearch_ListsTheFacilitysBalance()
         ClearBalances("ZMS1")
         AddBalance("ZMS1", 2022)
-        ' The screen lists the owner codes of the transactions and needs one to start.
-        Execute("INSERT INTO TransactionMaterial (OwnerCode) SELECT 'G' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM TransactionMaterial WHERE OwnerCode = 'G')")
+        ' The screen lists the owner codes of the transactions, the blank one first (no owner filter).
+        Execute("INSERT INTO TransactionMaterial (OwnerCode) SELECT NULL FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM TransactionMaterial WHERE OwnerCode IS NULL)")
 
         Dim screen As MaterialBalanceSearch = OpenFromMenu(Of MaterialBalanceSearch)("Material Balance/Material Balance Search")
         CType(Member(screen, "txtRIS"), TextBox).Text = "ZMS1"

@@ -25,7 +25,7 @@ Public Class ReportJobTests
     <Fact>
     Public Sub RunReport_WritesTheReportOfTheParametersAndLogsIt()
         Dim before As Integer = LastLogID()
-        Dim screen As ReportForm = OpenFromMenu(Of ReportForm)("TJ-003A - Transactions by RIS and Activity Date")
+        Dim screen As ReportForm = OpenFromMenu(Of ReportForm)("Reports/Run Report/TJ-003A - Transactions by RIS and Activity Date")
         Dim parameters = CType(Member(screen, "Grid"), LSGrid.Grid).MyCollection
         CType(parameters.GridItem(0), RalraLor.ReportIDParameters.Obj).DefaultValue = "ZRP1"
         Dim seen As Integer = Answered.Count
@@ -55,7 +55,7 @@ Public Class ReportJobTests
                     "SELECT @p0, 'HDQ', IDCode, 1, @p1, 'REQ', 'T' FROM StaticData WHERE FieldName = 'REPORT DESTINATION' AND Description = 'PRINT'", report, Responsible)
         Next
 
-        Dim screen As BatchReportForm = OpenFromMenu(Of BatchReportForm)("Batch Reports")
+        Dim screen As BatchReportForm = OpenFromMenu(Of BatchReportForm)("Reports/Batch Reports")
         CType(Member(screen, "cboResponsibleRIS"), ComboBox).Text = Responsible
         CType(Member(screen, "txtBatchNumber"), TextBox).Text = batch
         CType(Member(screen, "chkboxSaveBlankReport"), CheckBox).Checked = True
@@ -83,7 +83,7 @@ Public Class ReportJobTests
                     "VALUES (@p0, @p0, 'REQ', 'PRINT', CONCAT(@p0, '.xml'), NOW(), @p1, 'F', 'F')", report, batch)
         Next
 
-        Dim screen As ReportLogForm = OpenFromMenu(Of ReportLogForm)("Batch Report Log")
+        Dim screen As ReportLogForm = OpenFromMenu(Of ReportLogForm)("Reports/Batch Report Log")
         CType(Member(screen, "txtBatchNumber"), TextBox).Text = batch
         Press(screen, "btnLoad")
         Dim found = CType(Member(screen, "Grid"), LSGrid.Grid).MyCollection
@@ -105,7 +105,7 @@ Public Class ReportJobTests
     <Fact>
     Public Sub SpecialRequest_WithTheRequiredParameterLeftEmpty_MakesNoReport()
         Dim before As Integer = LastLogID()
-        Dim screen As SpecialRequest = OpenFromMenu(Of SpecialRequest)("Special Requests")
+        Dim screen As SpecialRequest = OpenFromMenu(Of SpecialRequest)("Reports/Special Requests")
         Dim parameters = CType(Member(screen, "ChildGrid"), LSGrid.Grid).MyCollection
         Assert.Equal("RIS", CType(parameters.GridItem(0), RalraLor.ReportIDParameters.Obj).ParameterName)
         Assert.Equal("", CType(parameters.GridItem(0), RalraLor.ReportIDParameters.Obj).DefaultValue)
