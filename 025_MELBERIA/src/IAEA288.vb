@@ -14,7 +14,7 @@ Imports System.IO
 Partial Public Class IAEA288
     Inherits System.Windows.Forms.Form
 
-    Private Sub IAEA288_Load(sender As Object, e As EventArgs)
+    Private Sub IAEA288_Load(sender As Object, e As EventArgs) Handles Me.Load
         InitializeForm()
     End Sub
     Public Sub InitializeForm()
