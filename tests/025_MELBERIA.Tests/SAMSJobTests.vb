@@ -385,8 +385,11 @@ Public Class SAMSJobTests
                        Dim screen As SAMS741Form = OpenFromHandler(Of SAMS741Form)("mnuReport741Simulated_Click")
                        Press(screen, "btnLoad")
                        Dim series = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection)
-                       Dim mine = Enumerable.Range(0, series.Count).Select(Function(i) series.Item(i)).Single(Function(s) s.ShipperRIS = "ZS71")
-                       mine.SAMSHeaders.Item(0).Print = True
+                       Dim row As Integer = Enumerable.Range(0, series.Count).Single(Function(i) series.Item(i).ShipperRIS = "ZS71")
+                       ' The user selects the transfer's row; its headers show in the child grids.
+                       Dim rows = CType(Member(Member(screen, "TransferSeriesGrid"), "dgvGrid"), DataGridView)
+                       rows.CurrentCell = rows.Rows(row).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+                       series.Item(row).SAMSHeaders.Item(0).Print = True
                        Run(screen, "btnSave_Click", Member(screen, "btnPrint"), EventArgs.Empty)
                        screen.Close()
                    End Sub)
