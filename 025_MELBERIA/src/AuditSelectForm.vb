@@ -73,11 +73,11 @@ Public Class AuditSelectForm
         Dim baseType As Type = GetType(RalraLor.TeltaLia.Collection)
         Dim named As Type = asm.GetType("RalraLor." & tableName & ".Collection", False, True)
         If named IsNot Nothing AndAlso baseType.IsAssignableFrom(named) AndAlso named.GetConstructor(New Type() {GetType(Boolean)}) IsNot Nothing Then
-            Return CType(Activator.CreateInstance(named, True), RalraLor.TeltaLia.Collection)
+            Return CType(Activator.CreateInstance(named, New Object() {True}), RalraLor.TeltaLia.Collection)
         End If
         For Each t As Type In asm.GetTypes()
             If Not t.IsAbstract AndAlso baseType.IsAssignableFrom(t) AndAlso t.GetConstructor(New Type() {GetType(Boolean)}) IsNot Nothing Then
-                Dim candidate = CType(Activator.CreateInstance(t, True), RalraLor.TeltaLia.Collection)
+                Dim candidate = CType(Activator.CreateInstance(t, New Object() {True}), RalraLor.TeltaLia.Collection)
                 If String.Equals(candidate.TableName, tableName, StringComparison.OrdinalIgnoreCase) Then Return candidate
             End If
         Next
