@@ -1037,6 +1037,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindAuditedData", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1084,6 +1086,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindBatchReporting", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1169,6 +1173,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindIAEA", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1258,6 +1264,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindIAEAData", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1387,6 +1395,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindInventory", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1426,6 +1436,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindInventory", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1565,6 +1577,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindMaterialBalance", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1605,6 +1619,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindMaterialBalance", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1759,6 +1775,8 @@ Public Class NSDataLogic
     Catch ex As Exception
       MsgBox("Error in NSDataLogic.FindTransaction " & ex.Message)
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindTransaction", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1805,6 +1823,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindTransaction", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
@@ -1857,6 +1877,8 @@ Public Class NSDataLogic
       Throw theLSEx
     Catch ex As Exception
       Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindTransaction", Err.Description)
+      DropUserTable(theTransaction)
+      theTransaction.Rollback()
       Throw theLSEx
     End Try
     DropUserTable(theTransaction)
