@@ -1,0 +1,143 @@
+Imports System.Data.SqlClient
+Imports LSInterface
+Imports NS_IAEA.IAEA
+
+''' <summary>
+''' The 2015 IAEA data jobs through the data tier as their screens call it (SQL Server stand-in,
+''' stubs/start.sh): data generation (IAEAProcessForm), the 207 view (IAEA207DataForm), exclusion
+''' (IAEA2015ExclusionForm) and delete (DeleteIAEA2015DataForm). Sample transactions ZZ028nnn of
+''' facility ZZV280 dated May 1991 belong to these tests only.
+''' </summary>
+<Collection("IAEAData")>
+Public Class IAEADataJobTests
+    Implements IDisposable
+
+    Private Const Ris As String = "ZZV280"
+    Private ReadOnly Data As NS_DataLogic.NSDataLogic = NS_DataLogic.NSDataLogic.GetNSDataLogic()
+    Private ReadOnly FirstDay As Date = #5/1/1991#, LastDay As Date = #5/31/1991#
+
+    Public Sub New()
+        CleanUp()
+        Ship("ZZ028001", "B-1")
+        Ship("ZZ028002", "B-2")
+        Exec("Insert Into IAEAAttachedSelected (RIS, StartDate) Values (@p0, @p1)", Ris, FirstDay)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CleanUp()
+    End Sub
+
+    Private Function Exec(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using connection As New SqlConnection(Data.GetConnectionString())
+            connection.Open()
+            Dim command As New SqlCommand(sql, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return command.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Sub CleanUp()
+        Exec("Delete From IAEA207Data Where TransferNumber Like 'ZZ028%'")
+        Exec("Delete From IAEA288Data Where TransferNumber Like 'ZZ028%'")
+        Exec("Delete From IAEA2015Exclusion Where TransferNumber Like 'ZZ028%'")
+        Exec("Delete From IAEAAttachedSelected Where RIS = @p0", Ris)
+        Exec("Delete From IAEA2015ReportNumber Where RIS = @p0 Or (RIS = 'ALL' And BeginDate = @p1)", Ris, FirstDay)
+        Exec("Delete From TransactionMaterial Where VersionID In (Select h.VersionID From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
+        Exec("Delete From TransactionHeader Where SeriesID In (Select SeriesID From TransferSeries Where TransferNumber Like 'ZZ028%')")
+        Exec("Delete From TransferSeries Where TransferNumber Like 'ZZ028%'")
+    End Sub
+
+    Private Sub Ship(ByVal transfer As String, ByVal batch As String)
+        Exec("Insert Into TransferSeries (ShipperRIS, ReceiverRIS, TransferNumber) Values (@p0, 'ZZV281', @p1)", Ris, transfer)
+        Exec("Insert Into TransactionHeader (SeriesID, ActionCode, ActivityDate, ReportedByRIS, ProcessPeriod) Select SeriesID, 'A', @p1, @p2, 199105 From TransferSeries Where TransferNumber = @p0", transfer, #5/10/1991#, Ris)
+        Exec("Insert Into TransactionMaterial (VersionID, LineNumber, BatchNumber) Select h.VersionID, 1, @p1 From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = @p0", transfer, batch)
+    End Sub
+
+    ''' <summary>IAEAProcessForm.Generate207Data / Generate288Data.</summary>
+    Private Function Generate(ByVal iaeaRis As String, ByVal reportType As String) As DataSet
+        Dim request As New ReportRequest("Com_IAEA_DataGen")
+        With request
+            .ProcedureName = "Com_IAEA_DataGen"
+            .Parameters.Add("IAEARIS", iaeaRis, ParameterDirection.Input)
+            .Parameters.Add("IAEAReportNumber", 0, ParameterDirection.Input)
+            .Parameters.Add("StartDate", FirstDay, ParameterDirection.Input)
+            .Parameters.Add("EndDate", LastDay, ParameterDirection.Input)
+            .Parameters.Add("GeneratedDate", LastDay, ParameterDirection.Input)
+            .Parameters.Add("ReportType", reportType, ParameterDirection.Input)
+        End With
+        Return Data.GetReport(request)
+    End Function
+
+    Private Function Batches(ByVal table As String) As String()
+        Dim list As New List(Of String)
+        Using connection As New SqlConnection(Data.GetConnectionString())
+            connection.Open()
+            Dim reader As SqlDataReader = New SqlCommand("Select Batch From " & table & " Where TransferNumber Like 'ZZ028%' Order By Batch", connection).ExecuteReader()
+            While reader.Read()
+                list.Add(reader.GetString(0))
+            End While
+        End Using
+        Return list.ToArray()
+    End Function
+
+    ''' <summary>The screen's save; the name keeps SaveDataSet's "Saved Successfully" box away (it
+    ''' is not shown under a ProcessForm).</summary>
+    Private Sub SaveAsAProcessFormDoes(ByVal grid As DataSet)
+        Data.SaveDataSet(grid)
+    End Sub
+
+    <Fact>
+    Public Sub DataGeneration207And288_TakesThePeriodsTransactionsOnceAndTheViewShowsThem()
+        Generate("All", "ICR-207")
+        Generate(Ris, "ICR-288")
+        Generate(Ris, "ICR-288")   ' a second run finds nothing new
+        Assert.Equal({"B-1", "B-2"}, Batches("IAEA207Data"))
+        Assert.Equal({"B-1", "B-2"}, Batches("IAEA288Data"))
+        Assert.Equal(1, CInt(Exec("Select Count(*) From IAEA2015ReportNumber Where RIS = @p0 And ReportGroup = 'ICR-288'", Ris)))
+
+        ' IAEA2015VIEW207: IAEA207DataForm's Find.
+        Dim reportNumber As Integer = CInt(Exec("Select Max(IAEAReportNumber) From IAEA207Data Where TransferNumber = 'ZZ028001'"))
+        Dim view As New IAEA207Data.Collection
+        view.Errors = New TelmeNo.Errors.Collection
+        view.FindData("IAEA207Data", Ris, "ZZV281", FirstDay, LastDay, "", 0, 0, 0, 0, reportNumber, reportNumber, 0, 0, "")
+        view.Refresh()
+        Assert.Equal(2, view.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ExcludedTransfer_IsLeftOutOfThe288Data_AndDeletingTheReportRemovesItsLines()
+        ' IAEA2015ExclusionForm (288: facilities selected for IAEA reporting): find the transfer, edit its row, save it as a new exclusion.
+        Dim request As New ReportRequest("Get_IAEA2015ExclusionData")
+        request.ProcedureName = "Get_IAEA2015ExclusionData"
+        request.Parameters.Add("ReportType", "288")
+        request.Parameters.Add("IAEARIS", Ris)
+        request.Parameters.Add("ShipperRIS", Ris)
+        request.Parameters.Add("ReceiverRIS", "ZZV281")
+        request.Parameters.Add("TransferNumber", "ZZ028002".PadLeft(8, "0"c))
+        Dim grid As DataSet = Data.GetReport(request)
+        grid.Tables(0).TableName = "IAEA2015Exclusion"
+        grid.Tables(0).ExtendedProperties.Item(0) = "IAEAExclusionID"
+        Assert.Equal(1, grid.Tables(0).Rows.Count)
+        grid.Tables(0).AcceptChanges()
+        grid.Tables(0).Rows(0)("mnotes") = "not safeguarded"
+        For Each row As DataRow In grid.Tables(0).Select(Nothing, Nothing, DataViewRowState.ModifiedCurrent)
+            If CInt(row("IAEAExclusionID")) < 0 Then row.AcceptChanges() : row.SetAdded()
+        Next
+        SaveAsAProcessFormDoes(grid)
+        Assert.True(CInt(Exec("Select Max(IAEAExclusionID) From IAEA2015Exclusion Where TransferNumber = 'ZZ028002' And ReportType = '288'")) > 0)
+
+        Generate(Ris, "ICR-288")
+        Assert.Equal({"B-1"}, Batches("IAEA288Data"))
+
+        ' DeleteIAEA2015DataForm: the latest report of the RIS, deleted by the form's command text.
+        Dim id As Integer = CInt(Exec("Select Max(IAEAReportNumberID) From IAEA2015ReportNumber Where RIS = @p0 And ReportName = 'ICR-288'", Ris))
+        Dim command As New SqlCommand("Com_DeleteIAEA2015Data @IAEAReportNumberID, @ReportName")
+        command.Parameters.AddWithValue("@IAEAReportNumberID", id)
+        command.Parameters.AddWithValue("@ReportName", "ICR-288")
+        Data.RunStoredProcedure(command)
+        Assert.Empty(Batches("IAEA288Data"))
+        Assert.Equal(0, CInt(Exec("Select Count(*) From IAEA2015ReportNumber Where IAEAReportNumberID = @p0", id)))
+    End Sub
+End Class
