@@ -115,6 +115,11 @@ namespace C1.Win.C1Input
             Controls.Add(dropButton);
         }
 
+        // LSCalendar's DateDropDown (200x20) places this control at 0,0, anchored on all sides,
+        // with no Size: the designer leaves out only the default size, so the default fills that
+        // host. Smaller, Mono's anchoring shrinks it to nothing in hosts narrower than 200.
+        protected override Size DefaultSize { get { return new Size(200, 20); } }
+
         public void BeginInit() { }
         public void EndInit() { ShowValue(); }
 
