@@ -614,9 +614,22 @@ CREATE TABLE [IAEA288DataNewForce] (
   PRIMARY KEY ([IAEAReportID])
 );
 
--- 025 IAEA207.vb merges the ICR-207 grid into IAEA207DataNew / IAEA207DataNewForce (same shape)
-CREATE TABLE [IAEA207DataNew] LIKE [IAEA288DataNew];
-CREATE TABLE [IAEA207DataNewForce] LIKE [IAEA288DataNewForce];
+-- 025 IAEA207.vb merges the ICR-207 grid into IAEA207DataNew / IAEA207DataNewForce (same shape):
+-- the columns, in order, of the table its ChangesToDT / MainChangesToDT build (a country-wide
+-- report: no IAEAReportRIS, no TagTo columns), which the merges bind by position.
+CREATE TABLE [IAEA207DataNew] AS SELECT [IAEAReportID], [active], [IAEAReportNumber], [IAEALineNumber], [T001_IAEAReportNumber],
+  [T002_IAEALineNumber_TotalEntries], [T003_IAEAReportDate], [T006_IAEAEncoder], [T010_IAEAReportType],
+  [T015_EarliestActDate_LatestActDate], [T207_FacilityCode], [T307_RIS], [T309_EntryStatus_RefLine_refreport], [T309_RefReport],
+  [T309_RefLine], [T310_TransferSeries], [T370_IAEAShipperRIS], [T372_IAEAReceiverRIS], [T390_ConciseNoteFlag],
+  [T407_KeyMeasurementPoint], [T411_UseCode], [T412_ActivityDate], [T430_IAEACompCode], [T435_CompCode], [T436_CompDesc],
+  [T445_NonLatinAlpahID], [T446_BatchNumber], [T447_ShipperBatchName], [T469_MB_OKMP_MM], [T470_NumberOfItems],
+  [T600_800_WeightData], [TagElement], [TagElementWeight], [TAGElementunit], [TagIsotope], [TagIsotopeWeight], [TagIsotopeunit],
+  [EntryStatus], [SeriesID], [VersionID], [MaterialID], [ShipperRIS], [ReceiverRIS], [TransferNumber], [ActionCode],
+  [ActivityDate], [MaterialType], [changedBy], [changedDate], [changedComment], [changedInfo], [submittedDate], [generatedDate],
+  [validLineDate], [forceonreport]
+FROM [IAEA288DataNew] WHERE 1 = 0;
+ALTER TABLE [IAEA207DataNew] MODIFY [IAEAReportID] int NOT NULL AUTO_INCREMENT, ADD PRIMARY KEY ([IAEAReportID]);
+CREATE TABLE [IAEA207DataNewForce] LIKE [IAEA207DataNew];
 
 -- 030 IAEA288MBR.cs: MBR rows by IAEAReportRIS and IAEAReportNumber, submittedDate set on submit
 CREATE TABLE [IAEA288MBR] (

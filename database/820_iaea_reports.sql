@@ -51,7 +51,7 @@ END //
 
 -- Fills iaea_Lines with the candidate report lines: kind '288' for facility ris, '207' for every
 -- facility; activity dates from startDate to endDate (each optional); materialID > 0 picks one
--- material line; onlyNew 1 leaves out lines already on a report.
+-- material line; onlyNew 1 leaves out lines already on a report. T015 is the period, start/end.
 CREATE PROCEDURE iaea_BuildLines(IN kind varchar(3), IN ris varchar(10), IN startDate datetime, IN endDate datetime,
   IN materialID int, IN onlyNew int)
 BEGIN
@@ -60,7 +60,7 @@ BEGIN
   SELECT CASE WHEN kind = '207' THEN 'ALL' ELSE ris END AS IAEAReportRIS, 1 AS active,
          CAST(NULL AS signed) AS IAEAReportNumber, CAST(NULL AS signed) AS IAEALineNumber,
          CONCAT('ICR-', kind) AS T010_IAEAReportType,
-         CONCAT(IFNULL(DATE_FORMAT(startDate, '%Y%m%d'), ''), '-', IFNULL(DATE_FORMAT(endDate, '%Y%m%d'), '')) AS T015_EarliestActDate_LatestActDate,
+         CONCAT(IFNULL(DATE_FORMAT(startDate, '%Y%m%d'), ''), '/', IFNULL(DATE_FORMAT(endDate, '%Y%m%d'), '')) AS T015_EarliestActDate_LatestActDate,
          CASE WHEN kind = '207' THEN IF(ts.ShipperRIS = th.ReportedByRIS, ts.ShipperRIS, ts.ReceiverRIS) ELSE ris END AS T207_FacilityCode,
          CASE WHEN kind = '207' THEN IFNULL(th.ReportedByRIS, ts.ShipperRIS) ELSE ris END AS T307_RIS,
          'N' AS EntryStatus, ts.TransferNumber AS T310_TransferSeries, ts.ShipperRIS AS T370_IAEAShipperRIS,
@@ -116,18 +116,49 @@ BEGIN
   CALL iaea_ReturnLines(iaea_NextReportNumber(RIS, '288'));
 END //
 
--- New ICR-207 (all facilities), as Com_IAEA288_N.
+-- New ICR-207 (all facilities), as Com_IAEA288_N; the forced lines waiting (IAEA207DataNewForce,
+-- active 1) go onto it after the new lines: the screen stops them waiting once it is stored.
 CREATE PROCEDURE Com_IAEA207_N(IN startDate datetime, IN endDate datetime)
 BEGIN
   CALL iaea_BuildLines('207', 'ALL', startDate, endDate, 0, 1);
-  CALL iaea_ReturnLines(iaea_NextReportNumber('ALL', '207'));
+  CALL iaea_ReturnReport('tvp207', iaea_NextReportNumber('ALL', '207'), 'IAEA207DataNewForce');
 END //
 
--- The report line of one material of the facility, built afresh (a line to add by hand).
+-- The candidate lines (iaea_Lines) numbered as report reportNumber, then the waiting lines of the
+-- forced table forced (active 1; NULL: none) after them, returned in the report table's column
+-- order (tvp: tvp288 / tvp207) with no IAEAReportID: the edited grid goes back to the merges as
+-- a table-valued parameter, which binds by position.
+CREATE PROCEDURE iaea_ReturnReport(IN tvp varchar(10), IN reportNumber int, IN forced varchar(30))
+BEGIN
+  DECLARE cols text;
+  DECLARE sets text;
+  CALL iaea_MergeColumns('iaea_Lines', tvp, cols, sets);
+  DROP TEMPORARY TABLE IF EXISTS iaea_Line;
+  SET @iaea_sql = CONCAT('CREATE TEMPORARY TABLE iaea_Line LIKE [', tvp, ']');
+  PREPARE iaea_stmt FROM @iaea_sql; EXECUTE iaea_stmt; DEALLOCATE PREPARE iaea_stmt;
+  SET @iaea_sql = CONCAT('INSERT INTO iaea_Line (', cols, ') SELECT ', cols, ' FROM iaea_Lines');
+  PREPARE iaea_stmt FROM @iaea_sql; EXECUTE iaea_stmt; DEALLOCATE PREPARE iaea_stmt;
+  DROP TEMPORARY TABLE iaea_Lines;
+  IF forced IS NOT NULL THEN
+    CALL iaea_MergeColumns(forced, tvp, cols, sets);
+    SET @iaea_sql = CONCAT('INSERT INTO iaea_Line (', cols, ') SELECT ', cols, ' FROM [', forced, '] WHERE active = 1 ORDER BY IAEAReportID');
+    PREPARE iaea_stmt FROM @iaea_sql; EXECUTE iaea_stmt; DEALLOCATE PREPARE iaea_stmt;
+  END IF;
+  SET @iaea_line = 0, @iaea_total = (SELECT COUNT(*) FROM iaea_Line);
+  UPDATE iaea_Line SET IAEAReportNumber = reportNumber, IAEALineNumber = (@iaea_line := @iaea_line + 1),
+    T001_IAEAReportNumber = CAST(reportNumber AS char), T002_IAEALineNumber_TotalEntries = CONCAT(@iaea_line, '/', @iaea_total),
+    T003_IAEAReportDate = DATE_FORMAT(NOW(), '%Y%m%d')
+  ORDER BY IFNULL(forceonreport, 0), ActivityDate, TransferNumber, MaterialID;
+  SELECT * FROM iaea_Line ORDER BY IAEALineNumber;
+  DROP TEMPORARY TABLE iaea_Line;
+END //
+
+-- The report line of one material of the facility, built afresh (a line to add by hand, which
+-- goes to the forced merge).
 CREATE PROCEDURE Com_IAEA288N_GenLine(IN MaterialID int, IN RIS varchar(10))
 BEGIN
   CALL iaea_BuildLines('288', RIS, NULL, NULL, IFNULL(MaterialID, -1), 0);
-  CALL iaea_ReturnLines(iaea_NextReportNumber(RIS, '288'));
+  CALL iaea_ReturnReport('tvp288', iaea_NextReportNumber(RIS, '288'), NULL);
 END //
 
 -- Stored lines of the facility: report IAEAReportNumber (0 = every report), shipper, receiver,
@@ -319,29 +350,39 @@ BEGIN
 END //
 
 -- The concise notes of the transactions on a report (0 = every report), by shipper and receiver
--- (blank = any).
+-- (blank = any), with the IAEA tags the screens' "to TXT" writes: 001 report, 002 note/notes on
+-- the report, 003 report date, 010 report type, 099 the entry the note refers to, 207 facility,
+-- 307 RIS, 391 the note.
 CREATE PROCEDURE Com_IAEA288N_CN(IN reportNumber int, IN RIS varchar(10), IN ship varchar(10), IN rec varchar(10))
 BEGIN
-  SELECT DISTINCT d.IAEAReportNumber, d.ShipperRIS, d.ReceiverRIS, d.TransferNumber, d.ActionCode, cn.VersionID,
-         cn.LineNumber, cn.EntryReference, cn.ConciseNoteText
-  FROM [IAEA288DataNew] d JOIN [TransactionConciseNotes] cn ON cn.VersionID = d.VersionID
-  WHERE d.IAEAReportRIS = RIS AND IFNULL(d.active, 1) = 1
-    AND (IFNULL(reportNumber, 0) = 0 OR d.IAEAReportNumber = reportNumber)
-    AND (IFNULL(TRIM(ship), '') = '' OR d.ShipperRIS = TRIM(ship))
-    AND (IFNULL(TRIM(rec), '') = '' OR d.ReceiverRIS = TRIM(rec))
-  ORDER BY d.IAEAReportNumber, d.TransferNumber, cn.LineNumber;
+  SELECT n.*, n.IAEAReportNumber AS [001],
+         CONCAT(ROW_NUMBER() OVER (PARTITION BY n.IAEAReportNumber ORDER BY n.TransferNumber, n.LineNumber),
+                '/', COUNT(*) OVER (PARTITION BY n.IAEAReportNumber)) AS [002]
+  FROM (SELECT DISTINCT d.IAEAReportNumber, d.ShipperRIS, d.ReceiverRIS, d.TransferNumber, d.ActionCode, cn.VersionID,
+               cn.LineNumber, cn.EntryReference, cn.ConciseNoteText, d.T003_IAEAReportDate AS [003], d.T010_IAEAReportType AS [010],
+               cn.EntryReference AS [099], d.T207_FacilityCode AS [207], d.T307_RIS AS [307], cn.ConciseNoteText AS [391]
+        FROM [IAEA288DataNew] d JOIN [TransactionConciseNotes] cn ON cn.VersionID = d.VersionID
+        WHERE d.IAEAReportRIS = RIS AND IFNULL(d.active, 1) = 1
+          AND (IFNULL(reportNumber, 0) = 0 OR d.IAEAReportNumber = reportNumber)
+          AND (IFNULL(TRIM(ship), '') = '' OR d.ShipperRIS = TRIM(ship))
+          AND (IFNULL(TRIM(rec), '') = '' OR d.ReceiverRIS = TRIM(rec))) n
+  ORDER BY n.IAEAReportNumber, n.TransferNumber, n.LineNumber;
 END //
 
 CREATE PROCEDURE Com_IAEA207N_CN(IN reportNumber int, IN ship varchar(10), IN rec varchar(10))
 BEGIN
-  SELECT DISTINCT d.IAEAReportNumber, d.ShipperRIS, d.ReceiverRIS, d.TransferNumber, d.ActionCode, cn.VersionID,
-         cn.LineNumber, cn.EntryReference, cn.ConciseNoteText
-  FROM [IAEA207DataNew] d JOIN [TransactionConciseNotes] cn ON cn.VersionID = d.VersionID
-  WHERE IFNULL(d.active, 1) = 1
-    AND (IFNULL(reportNumber, 0) = 0 OR d.IAEAReportNumber = reportNumber)
-    AND (IFNULL(TRIM(ship), '') = '' OR d.ShipperRIS = TRIM(ship))
-    AND (IFNULL(TRIM(rec), '') = '' OR d.ReceiverRIS = TRIM(rec))
-  ORDER BY d.IAEAReportNumber, d.TransferNumber, cn.LineNumber;
+  SELECT n.*, n.IAEAReportNumber AS [001],
+         CONCAT(ROW_NUMBER() OVER (PARTITION BY n.IAEAReportNumber ORDER BY n.TransferNumber, n.LineNumber),
+                '/', COUNT(*) OVER (PARTITION BY n.IAEAReportNumber)) AS [002]
+  FROM (SELECT DISTINCT d.IAEAReportNumber, d.ShipperRIS, d.ReceiverRIS, d.TransferNumber, d.ActionCode, cn.VersionID,
+               cn.LineNumber, cn.EntryReference, cn.ConciseNoteText, d.T003_IAEAReportDate AS [003], d.T010_IAEAReportType AS [010],
+               cn.EntryReference AS [099], d.T207_FacilityCode AS [207], d.T307_RIS AS [307], cn.ConciseNoteText AS [391]
+        FROM [IAEA207DataNew] d JOIN [TransactionConciseNotes] cn ON cn.VersionID = d.VersionID
+        WHERE IFNULL(d.active, 1) = 1
+          AND (IFNULL(reportNumber, 0) = 0 OR d.IAEAReportNumber = reportNumber)
+          AND (IFNULL(TRIM(ship), '') = '' OR d.ShipperRIS = TRIM(ship))
+          AND (IFNULL(TRIM(rec), '') = '' OR d.ReceiverRIS = TRIM(rec))) n
+  ORDER BY n.IAEAReportNumber, n.TransferNumber, n.LineNumber;
 END //
 
 -- Textual reports (TR-288): the concise notes of the facility's reported lines, once each. A
@@ -376,7 +417,12 @@ END //
 CREATE PROCEDURE Com_IAEA288N_TR(IN reportNumber int, IN RIS varchar(10), IN ship varchar(10), IN rec varchar(10))
 BEGIN
   SELECT t.IAEAReportNumber, ts.ShipperRIS, ts.ReceiverRIS, ts.TransferNumber, th.CorrectionNumber, th.ActionCode,
-         cn.LineNumber, cn.EntryReference, cn.ConciseNoteText, t.generatedDate
+         cn.LineNumber, cn.EntryReference, cn.ConciseNoteText, t.generatedDate,
+         t.IAEAReportNumber AS [001],
+         CONCAT(ROW_NUMBER() OVER (PARTITION BY t.IAEAReportNumber ORDER BY ts.TransferNumber, cn.LineNumber),
+                '/', COUNT(*) OVER (PARTITION BY t.IAEAReportNumber)) AS [002],
+         DATE_FORMAT(t.generatedDate, '%Y%m%d') AS [003], 'TR-288' AS [010], cn.EntryReference AS [099],
+         t.IAEAReportRIS AS [207], t.IAEAReportRIS AS [307], cn.ConciseNoteText AS [391]
   FROM [IAEA288TR] t JOIN [TransactionConciseNotes] cn ON cn.ConciseNotesID = t.ConciseNotesID
   JOIN [TransactionHeader] th ON th.VersionID = t.VersionID JOIN [TransferSeries] ts ON ts.SeriesID = th.SeriesID
   WHERE t.IAEAReportRIS = RIS AND (IFNULL(reportNumber, 0) = 0 OR t.IAEAReportNumber = reportNumber)
@@ -408,6 +454,8 @@ BEGIN
           FROM [IAEA288DataNew] d
           WHERE d.IAEAReportRIS = IAEAReportRIS AND d.active = 1 AND d.IAEAReportNumber > previous AND d.IAEAReportNumber < reportNumber
           GROUP BY d.TagElement, d.TagIsotope ORDER BY d.TagElement, d.TagIsotope) s;
+    UPDATE [IAEA288MBR] SET T002_IAEALineNumber_TotalEntries = CONCAT(IAEALineNumber, '/', @iaea_line)
+    WHERE [IAEA288MBR].IAEAReportRIS = IAEAReportRIS AND [IAEA288MBR].IAEAReportNumber = reportNumber;
   END IF;
   CALL Com_IAEA288N_MBRSearch(IAEAReportRIS, reportNumber);
 END //

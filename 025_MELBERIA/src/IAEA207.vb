@@ -382,6 +382,8 @@ Public Class IAEA207
 
     Private Sub dgvResults_CellLeave(sender As Object, e As DataGridViewCellEventArgs) Handles dgvResults.CellLeave
         Dim cell As DataGridViewCell = dgvResults(e.ColumnIndex, e.RowIndex)
+        ' Under Mono, clearing a grid's columns raises CellLeave for a cell already taken off it.
+        If cell.OwningColumn Is Nothing Then Exit Sub
         Dim columnName As String = cell.OwningColumn.Name.ToUpper
         Select Case columnName
             Case "T015_EARLIESTACTDATE_LATESTACTDATE"

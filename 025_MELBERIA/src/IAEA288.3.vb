@@ -124,6 +124,8 @@ Partial Public Class IAEA288
     ''' can still reach the export.
     ''' </summary>
     Private Sub ValidateCell(ByVal cell As DataGridViewCell)
+        ' Under Mono, clearing a grid's columns raises CellLeave for a cell already taken off it.
+        If cell.OwningColumn Is Nothing Then Exit Sub
         ' The column name is upper-cased, so the matching ignores case.
         Dim colName = cell.OwningColumn.Name.ToUpper()
         Select Case colName

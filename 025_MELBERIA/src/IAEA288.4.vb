@@ -163,9 +163,9 @@ Partial Public Class IAEA288
         Dim rep As New CALVALIO.IAEA288REport
         Dim bs As New BindingSource()
         Dim rno As Integer
-        Integer.TryParse(txtRepNo.Text, rno)
+        Integer.TryParse(txtPastReport.Text, rno)
 
-        Dim dt As DataTable = CALVALIO.IAEA288REport.Get288Report(rno, cbRIS.SelectedValue.ToString, txtRec.Text, txtShipRIS.Text, txtBatch.Text, txtTransfer.Text)
+        Dim dt As DataTable = CALVALIO.IAEA288REport.Get288Report(rno, cbRIS.SelectedValue.ToString, txtShipRIS.Text, txtRec.Text, txtBatch.Text, txtTransfer.Text)
         ' When there are no rows the message is shown and the previous results stay in the grid.
         If dt.Rows.Count > 0 Then
             adgSearchResults.AutoGenerateColumns = True

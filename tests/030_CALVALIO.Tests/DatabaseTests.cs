@@ -46,7 +46,7 @@ namespace CALVALIO.Tests
         {
             Exec("delete from RIS where RIS like 'ZZT03%'");
             Exec("delete from IAEA2015ReportNumber where RIS like 'ZZT03%' or mnotes = 'ZZT030'");
-            Exec("delete from IAEA207DataNew where IAEAReportRIS = @p0", Ris);
+            Exec("delete from IAEA207DataNew where IAEAReportNumber = 900001");
         }
 
         [Fact]
@@ -69,7 +69,7 @@ namespace CALVALIO.Tests
         [Fact]
         public void Submitting207Report_ClosesIt()
         {
-            Exec("insert into IAEA207DataNew (IAEAReportRIS, IAEAReportNumber, active) values (@p0, 900001, 1), (@p0, 900001, 1)", Ris);
+            Exec("insert into IAEA207DataNew (IAEAReportNumber, active) values (900001, 1), (900001, 1)");
             Assert.Null(IAEA207Report.is207Closed(900001));
             IAEA207Report.Update207SubmittedDate(900001);
             DateTime? closed = IAEA207Report.is207Closed(900001);

@@ -44,6 +44,7 @@ namespace CALVALIO.Tests
         private static void CleanUp()
         {
             Exec("delete from IAEA288DataNew where IAEAReportRIS = @p0", Ris);
+            Exec("delete from IAEA288DataNewForce where IAEAReportRIS = @p0", Ris);
             Exec("delete from IAEA2015ReportNumber where RIS = @p0", Ris);
             Exec("delete from TransactionIsotope where ElementID in (select e.ElementID from TransactionElement e join TransactionMaterial m on m.MaterialID = e.MaterialID join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ040%')");
             Exec("delete from TransactionElement where MaterialID in (select m.MaterialID from TransactionMaterial m join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ040%')");
@@ -109,6 +110,32 @@ namespace CALVALIO.Tests
             // A submitted report is not deleted.
             IAEA288REport.Delete288Report(repNo, Ris);
             Assert.Equal(3, IAEA288REport.Get288Report(repNo, Ris, "", "", "", "").Rows.Count);
+        }
+
+        [Fact]
+        public void Icr288_MaterialLineForcedOntoNextReport()
+        {
+            Ship("ZZ040003", "B-3", new DateTime(2026, 4, 2));
+            int materialID = Convert.ToInt32(Exec("select m.MaterialID from TransactionMaterial m join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber = 'ZZ040003'"));
+
+            // btnForceMaterial_Click puts the material's line among the changes; btnSave_Click
+            // merges the changes grid as forced rows (a table-valued parameter, bound by position).
+            DataTable line = IAEA288REport.GenLineByMaterial(materialID, Ris);
+            Assert.Equal(1, line.Rows.Count);
+            line.Rows[0]["changedInfo"] = "NEW";
+            Assert.True(IAEA288REport.Merge288Report(line, "IAEA288DataNewForce"));
+            Assert.Equal(1, IAEA288REport.getForcedCount(Ris));
+
+            // btnForce_Click: the waiting line goes onto the next report.
+            var rep = new IAEA288REport();
+            int repNo = rep.InsertForced(Ris);
+            rep.RemoveForced(Ris);
+            IAEA288REport.Renumber(repNo, Ris);
+            DataRow forced = IAEA288REport.Get288Report(repNo, Ris, "", "", "", "").Rows.Cast<DataRow>().Single();
+            Assert.Equal(materialID, Convert.ToInt32(forced["MaterialID"]));
+            Assert.Equal("B-3", Convert.ToString(forced["T446_BatchNumber"]));
+            Assert.Equal("1/1", Convert.ToString(forced["T002_IAEALineNumber_TotalEntries"]));
+            Assert.Equal(0, IAEA288REport.getForcedCount(Ris));
         }
     }
 }
