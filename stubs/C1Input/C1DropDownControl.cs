@@ -123,12 +123,6 @@ namespace C1.Win.C1Input
         public void BeginInit() { }
         public void EndInit() { ShowValue(); }
 
-        /// <summary>
-        /// LSCalendar's DateDropDown (200 x 20) places the box at 0,0 anchored on all sides without
-        /// a size: the box fills the control at this size.
-        /// </summary>
-        protected override Size DefaultSize { get { return new Size(200, 20); } }
-
         [DefaultValue(false)]
         public bool EmptyAsNull { get; set; }
 
