@@ -115,6 +115,11 @@ namespace C1.Win.C1Input
             Controls.Add(dropButton);
         }
 
+        // The one host (LSCalendar's DateDropDown, 200x20) never sizes this control and anchors it on
+        // all sides, so it must start at the host's size to fill it; TextBox's 100 left the anchor
+        // a 100-pixel right margin and no width in hosts under 100 pixels.
+        protected override Size DefaultSize { get { return new Size(200, 20); } }
+
         public void BeginInit() { }
         public void EndInit() { ShowValue(); }
 

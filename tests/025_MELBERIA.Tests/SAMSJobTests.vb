@@ -313,6 +313,34 @@ Public Class SAMSJobTests
     End Sub
 
     ''' <summary>
+    ''' INVEXPORT with dates typed into its date boxes: of the facility's inventories of March and
+    ''' June 2025, only the one in the range typed is loaded.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryExport_LoadsOnlyTheInventoriesOfTheDatesTyped()
+        AddInventory("ZSD1")
+        Execute("INSERT INTO InventoryReportDate (RIS, InventoryDate) VALUES ('ZSD1', '2025-06-30')")
+        Dim june As Integer = CInt(Query("SELECT MAX(InventoryPeriodID) FROM InventoryReportDate WHERE RIS = 'ZSD1'").Rows(0)(0))
+        Execute("INSERT INTO InventoryMaterial (InventoryPeriodID, SequenceNumber, NumberOfItems, BatchNumber, Project, OwnerCode) VALUES (@p0, 1, 2, 'B-2', 'PROJ000001', 'G')", june)
+        Execute("INSERT INTO InventoryProcess (InventoryPeriodID, MaterialID, RunNumber, RIS, WorkDate, SequenceNumber, ProcessCode) SELECT @p0, MAX(MaterialID), 1, 'ZSD1', '2025-07-01', 1, 'A' FROM InventoryMaterial", june)
+
+        InSAMSMode(Sub()
+                       Dim screen As SAMSInventoryExportXMLForm = OpenFromHandler(Of SAMSInventoryExportXMLForm)("mnuInvExport_Click")
+                       CType(Member(screen, "cboRIS"), Control).Text = "ZSD1"
+                       For Each typed In {New With {.Box = "cboStartDate", .Text = "2025-06-01"}, New With {.Box = "cboEndDate", .Text = "2025-12-31"}}
+                           Dim box As Control = CType(Member(Member(screen, typed.Box), "c1DropDown"), Control)
+                           box.Text = typed.Text
+                           Run(box, "OnLostFocus", EventArgs.Empty)
+                       Next
+                       Press(screen, "btnLoad")
+                       Dim listed = CType(Member(screen, "Collection"), TalviTra.Inventory.InventoryErrorFree.Collection)
+                       Assert.Equal(1, listed.Count)
+                       Assert.Equal(june, listed.Item(0).InventoryPeriodID)
+                       screen.Close()
+                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' MBHIST: a material balance moved to historical on MBEXPORT (Move To Historical only) is
     ''' what the historical screen lists for the facility, and no file is asked for.
     ''' </summary>
