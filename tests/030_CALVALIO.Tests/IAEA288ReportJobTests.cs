@@ -5,6 +5,7 @@ using System.IO;
 using System.Linq;
 using CALVALIO;
 using Xunit;
+using static CALVALIO.Tests.TestDatabase;
 
 namespace CALVALIO.Tests
 {
@@ -20,26 +21,11 @@ namespace CALVALIO.Tests
 
         public IAEA288ReportJobTests()
         {
-            string port = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
-            File.WriteAllLines(AppDomain.CurrentDomain.BaseDirectory + @"\MELBERIA.UDL", new[] { "[oledb]",
-                "; Everything after this line is an OLE DB initstring",
-                "Provider=SQLOLEDB.1;Integrated Security=SSPI;Persist Security Info=False;Initial Catalog=MELBERIA;Data Source=127.0.0.1"
-                    + (string.IsNullOrEmpty(port) || port == "1433" ? "" : "," + port) });
+            WriteUdl();
             CleanUp();
         }
 
         public void Dispose() { CleanUp(); }
-
-        private static object Exec(string sql, params object[] values)
-        {
-            using (var cn = new SqlConnection(new clsConn().getSQLConn()))
-            using (var cmd = new SqlCommand(sql, cn))
-            {
-                for (int i = 0; i < values.Length; i++) cmd.Parameters.AddWithValue("@p" + i, values[i]);
-                cn.Open();
-                return cmd.ExecuteScalar();
-            }
-        }
 
         private static void CleanUp()
         {
