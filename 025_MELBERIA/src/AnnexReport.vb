@@ -1,10 +1,10 @@
-Imports System.IO
-Imports System.Net
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.Shared
 
 ''' <summary>
 ''' Produces the report file of one government annex for the annex screens: the annex details
-''' (Annex_Data.Database.Report_GetAnnex*Details) as an HTML document named
-''' "&lt;reference&gt;_Rev_&lt;revision&gt;.html" in GeneratedReportPath, beside the XML files
+''' (Annex_Data.Database.Report_GetAnnex*Details) as a PDF exported by the report engine, named
+''' "&lt;reference&gt;_Rev_&lt;revision&gt;.pdf" in GeneratedReportPath, beside the XML files
 ''' Generate_Annex*XML writes there.
 ''' </summary>
 Public Class AnnexReport
@@ -45,43 +45,21 @@ Public Class AnnexReport
         End Select
 
         Dim Country As String = If(CountryCode = "", "", New Annex_Data.Database().getCountryName(CountryCode))
-        Dim Html As New Text.StringBuilder
-        Html.AppendLine("<!DOCTYPE html>")
-        Html.AppendLine("<html><head><meta charset=""utf-8""><title>" & Encode("Annex " & AnnexType & " " & refNumber) & "</title>")
-        Html.AppendLine("<style>body{font-family:Arial,sans-serif;font-size:10pt}table{border-collapse:collapse;margin-bottom:14px}th,td{border:1px solid #888;padding:2px 5px;text-align:left}th{background:#ddd}</style></head><body>")
-        Html.AppendLine("<h1>Annex " & Encode(AnnexType) & "</h1>")
-        Html.AppendLine("<p>Reference Number: " & Encode(refNumber) & "<br>Revision: " & revision.ToString & "<br>Country: " & Encode(If(Country = "", CountryCode, Country)) & "<br>Generated: " & Encode(Now.ToString) & "</p>")
-        For t As Integer = 0 To Details.Tables.Count - 1
-            Dim Table As DataTable = Details.Tables(t)
-            Html.AppendLine("<h2>" & Encode(If(t < Sections.Length, Sections(t), Table.TableName)) & "</h2>")
-            If Table.Rows.Count = 0 Then
-                Html.AppendLine("<p>None</p>")
-                Continue For
-            End If
-            Html.Append("<table><tr>")
-            For Each Column As DataColumn In Table.Columns
-                Html.Append("<th>" & Encode(Column.ColumnName) & "</th>")
-            Next
-            Html.AppendLine("</tr>")
-            For Each Row As DataRow In Table.Rows
-                Html.Append("<tr>")
-                For Each Column As DataColumn In Table.Columns
-                    Html.Append("<td>" & Encode(Convert.ToString(Row(Column))) & "</td>")
-                Next
-                Html.AppendLine("</tr>")
-            Next
-            Html.AppendLine("</table>")
+        ' The report engine lists each table under its section's name, after the header values.
+        For t As Integer = 0 To Math.Min(Details.Tables.Count, Sections.Length) - 1
+            Details.Tables(t).TableName = Sections(t)
         Next
-        Html.AppendLine("</body></html>")
+        Dim Report As New ReportDocument
+        Report.SetDataSource(Details)
+        Report.SetParameterValue("Annex", AnnexType)
+        Report.SetParameterValue("Reference Number", refNumber)
+        Report.SetParameterValue("Revision", revision)
+        Report.SetParameterValue("Country", If(Country = "", CountryCode, Country))
+        Report.SetParameterValue("Generated", Now.ToString)
 
         ' GeneratedReportPath ends with a separator, as for the XML files written there.
-        Dim FileName As String = Annex_Data.Common.getDocumentUploadPath() & refNumber & "_Rev_" & revision.ToString & ".html"
-        File.WriteAllText(FileName, Html.ToString)
+        Report.ExportToDisk(ExportFormatType.PortableDocFormat, Annex_Data.Common.getDocumentUploadPath() & refNumber & "_Rev_" & revision.ToString & ".pdf")
         Return 1
-    End Function
-
-    Private Shared Function Encode(ByVal Text As String) As String
-        Return WebUtility.HtmlEncode(Text)
     End Function
 
 End Class

@@ -166,18 +166,18 @@ Public Class CommunicationJobTests
                 SelectRow(others, "VI-CQ-1")
                 Press(screen, "btnGenerateReportForCorrespondingAnnex")
                 Assert.Equal(seen, StockJobScreens.Answered.Count)
-                Assert.False(File.Exists(folder & "VI-CQ-1_Rev_0.html"))
+                Assert.False(File.Exists(folder & "VI-CQ-1_Rev_0.pdf"))
                 Assert.Equal(0, Query("SELECT FileName FROM AnnexFileUpload WHERE FileName = 'VI-CQ-1'").Rows.Count)
 
                 SelectRow(others, "II-CQ-1")
                 Press(screen, "btnGenerateReportForCorrespondingAnnex")
                 Assert.Contains("Report generated successfully", StockJobScreens.Answered.Last())
-                Assert.Contains("CQB", File.ReadAllText(folder & "II-CQ-1_Rev_0.html"))
+                Assert.Contains("CQB", File.ReadAllText(folder & "II-CQ-1_Rev_0.pdf"))
                 Assert.Equal("2", Scalar("SELECT FileType FROM AnnexFileUpload WHERE FileName = 'II-CQ-1'"))
 
                 ' The annex's own report, as its Generate button's worker runs it.
                 Run(screen, "GenerateReport", screen, EventArgs.Empty)
-                Assert.True(File.Exists(folder & "IA-CQ-1_Rev_0.html"))
+                Assert.True(File.Exists(folder & "IA-CQ-1_Rev_0.pdf"))
                 Press(screen, "btnRefresh")
                 SelectRow(annexes, "IA-CQ-1")
                 Assert.Equal("Y", Convert.ToString(annexes.CurrentRow.Cells("Generated").Value))
@@ -187,7 +187,7 @@ Public Class CommunicationJobTests
             Finally
                 screen.Close()
                 For Each name As String In {"II-CQ-1", "IA-CQ-1", "VI-CQ-1"}
-                    File.Delete(folder & name & "_Rev_0.html")
+                    File.Delete(folder & name & "_Rev_0.pdf")
                 Next
             End Try
         Finally
