@@ -15,7 +15,8 @@ END //
 
 -- Logs a generated report (pieces 1-4 of the command: ReportID, level, responsible RIS, frequency;
 -- ADCName carries the classification level of the report's REPORTDATA row) and returns the log
--- row's classifier (ADC) columns, which 032 copies into the XML when ADCChecked is 'T'.
+-- row's classifier (ADC) columns, which 032 copies into the XML when ADCChecked is 'T'. The user
+-- who generated it is the program's user, as the audit rows take it (AuditUserName, 550).
 CREATE PROCEDURE Com_ReportLog(IN Piece1 varchar(50), IN Piece2 varchar(10), IN Piece3 varchar(10), IN Piece4 varchar(10),
   IN FileName varchar(255), IN Destination varchar(50), IN ReceiverID int, IN ReceiverRIS varchar(10),
   IN ADCName varchar(100), IN BatchNumber varchar(50))
@@ -24,7 +25,7 @@ BEGIN
     [ContactKey], [ReceiverRIS], [ResponsibleRIS], [GeneratedByUserID], [ADCChecked], [QCChecked], [LoggedChecked],
     [PulledChecked], [ReportBatchNumber])
   VALUES (Piece1, (SELECT MAX(r.[Name]) FROM [ReportID] r WHERE r.[ReportID] = Piece1), Piece4, Destination, FileName, NOW(),
-    IF(ADCName REGEXP '^[0-9]+$', ADCName, NULL), ReceiverID, ReceiverRIS, Piece3, SUBSTRING_INDEX(USER(), '@', 1),
+    IF(ADCName REGEXP '^[0-9]+$', ADCName, NULL), ReceiverID, ReceiverRIS, Piece3, COALESCE(AuditUserName(), SUBSTRING_INDEX(USER(), '@', 1)),
     'F', 'F', 'F', 'F', BatchNumber);
   SELECT l.[ReportLogID], l.[ADCChecked], l.[ADCName], l.[ADCJobTitle], l.[ADCDate]
   FROM [ReportLog] l WHERE l.[ReportLogID] = LAST_INSERT_ID();

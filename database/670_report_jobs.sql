@@ -26,7 +26,7 @@ CREATE FUNCTION RptParamValue(DataType varchar(20), Value varchar(255)) RETURNS 
 -- ReportGenerator is a SQL CLR procedure, which the SQL Server stand-in hosts outside MariaDB:
 -- this procedure leaves the call in @clr_exec (EXEC text, returnMessage as @returnMessage
 -- OUTPUT) for the stand-in to run when the procedure returns, as SQL Server would run the EXEC
--- inside it. Until it runs, returnMessage says that the generator was not run.
+-- inside it. returnMessage starts empty: the generator writes "No Data-..." only into an empty one.
 CREATE PROCEDURE GenerateBatchReport(IN ReportAutoRunID int, IN SearchReceiverRIS varchar(10), IN BeginDate datetime, IN EndDate datetime,
   IN RunNumber int, IN BatchNumber varchar(50), IN SaveBlankReport varchar(1), INOUT returnMessage varchar(4000))
 BEGIN
@@ -58,7 +58,7 @@ BEGIN
   IF cmd IS NULL THEN
     SET returnMessage = CONCAT('ERROR: no report to run for batch report ', IFNULL(ReportAutoRunID, ''));
   ELSE
-    SET returnMessage = 'ERROR: the report generator was not run.';
+    SET returnMessage = '';
     SET @clr_exec = CONCAT('EXEC ReportGenerator ''', REPLACE(cmd, '''', ''''''), ''', ', rid, ', ''', REPLACE(rris, '''', ''''''), ''', ''',
                            REPLACE(dest, '''', ''''''), ''', ''', REPLACE(IFNULL(BatchNumber, ''), '''', ''''''), ''', ''',
                            IF(SaveBlankReport = 'Y', 'Y', 'N'), ''', @returnMessage OUTPUT');

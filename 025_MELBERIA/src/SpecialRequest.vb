@@ -258,13 +258,14 @@ Public Class SpecialRequest
             Dim strFilename As String = IIf(chkSaveBlankReport.Checked, "Y", "N").ToString()
             Dim strResult As String = Utility.GenerateReport(My.Forms.mdiMain.Presentation, Data.Parameters, ReportIDs(0).ProcedureName, 0, "*", strFilename, ReportDestination)
 
-            ' An "ERROR: " result only shows the message; a "No Data" result shows it and still
-            ' goes on to open the file.
+            ' An "ERROR: " result only shows the message; so does a "No Data" result, which names
+            ' no file to open.
             If strResult.StartsWith("ERROR: ") Then
                 MsgBox(strResult)
             Else
                 If strResult.StartsWith("No Data") Then
                     MsgBox(strResult)
+                    Exit Sub
                 End If
                 ' Keeps the result from the last occurrence of the destination text onward, e.g.
                 ' folder "C:\Reports\" and "...\PRINT\NewReport.xml" give

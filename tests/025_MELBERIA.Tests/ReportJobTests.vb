@@ -20,10 +20,10 @@ Public Class ReportJobTests
 
     ''' <summary>
     ''' A Run Report row (TJ-003A): ReportForm sends the grid's parameters to ReportGenerator, which
-    ''' writes the report and logs it; the form shows it in the Report Browser.
+    ''' writes the report and logs it under the program's user; the form shows it in the Report Browser.
     ''' </summary>
     <Fact>
-    Public Sub RunReport_WritesTheReportOfTheParametersAndLogsIt()
+    Public Sub RunReport_WritesTheReportOfTheParametersAndLogsItUnderTheUser()
         Dim before As Integer = LastLogID()
         Dim screen As ReportForm = OpenFromMenu(Of ReportForm)("Reports/Run Report/TJ-003A - Transactions by RIS and Activity Date")
         Dim parameters = CType(Member(screen, "Grid"), LSGrid.Grid).MyCollection
@@ -34,6 +34,7 @@ Public Class ReportJobTests
 
         Dim logged As DataTable = Query("SELECT * FROM ReportLog WHERE ReportLogID > @p0 AND ReportID = 'TJ-003A'", before)
         Assert.Equal(1, logged.Rows.Count)
+        Assert.Equal(GalnoNix.Utility.USERNAME, CStr(logged.Rows(0)("GeneratedByUserID")))
         Dim file As String = ReportFile(logged.Rows(0))
         Assert.True(System.IO.File.Exists(file), file)
         Assert.Contains("<?xml-stylesheet", System.IO.File.ReadAllText(file))
@@ -69,6 +70,34 @@ Public Class ReportJobTests
         For Each row As DataRow In logged.Rows
             Assert.True(System.IO.File.Exists(ReportFile(row)), ReportFile(row))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' BATCHREPORTS without "save blank": a report without data is counted as a blank report not
+    ''' saved (the generator's "No Data" answer), not as an error, and nothing is logged.
+    ''' </summary>
+    <Fact>
+    Public Sub BatchReports_WithoutSaveBlank_CountAReportWithoutDataAsBlank()
+        Const Responsible As String = "ZRN1"
+        Dim batch As String = "N" & (Environment.TickCount And &HFFF).ToString("X3")
+        AddFacility(Responsible)
+        Execute("DELETE FROM ReportAutoRun WHERE ResponsibleRis = @p0", Responsible)
+        Execute("INSERT INTO ReportAutoRun (ReportID, ReportLevel, DestinationCode, NumberOfCopies, ResponsibleRis, Frequency, BatchRun) " &
+                "SELECT 'TJ-003A', 'HDQ', IDCode, 1, @p0, 'REQ', 'T' FROM StaticData WHERE FieldName = 'REPORT DESTINATION' AND Description = 'PRINT'", Responsible)
+        Execute("INSERT INTO ReportAutoRunParameters (ReportAutoRunID, ReportIDParametersID, Value) SELECT a.ReportAutoRunID, p.ReportIDParametersID, @p0 " &
+                "FROM ReportAutoRun a JOIN ReportID r ON r.ReportID = a.ReportID JOIN ReportIDParameters p ON p.ReportKeyID = r.ReportKeyID AND p.ParameterName = 'RIS' " &
+                "WHERE a.ResponsibleRis = @p0", Responsible)
+
+        Dim screen As BatchReportForm = OpenFromMenu(Of BatchReportForm)("Reports/Batch Reports")
+        CType(Member(screen, "cboResponsibleRIS"), ComboBox).Text = Responsible
+        CType(Member(screen, "txtBatchNumber"), TextBox).Text = batch
+        CType(Member(screen, "chkboxSaveBlankReport"), CheckBox).Checked = False
+        Dim seen As Integer = Answered.Count
+        Press(screen, "btnRunReports")
+        screen.Close()
+
+        Assert.Contains(Answered.Skip(seen), Function(a) a.Contains("* 0 report(s) saved" & vbCrLf & "* 1 blank report(s) not saved") AndAlso Not a.Contains("error"))
+        Assert.Equal(0, Query("SELECT * FROM ReportLog WHERE ReportBatchNumber = @p0", batch).Rows.Count)
     End Sub
 
     ''' <summary>
@@ -114,6 +143,27 @@ Public Class ReportJobTests
         screen.Close()
 
         Assert.Contains(Answered.Skip(seen), Function(a) a.Contains("RIS is a required parameter for this report."))
+        Assert.Equal(0, Query("SELECT * FROM ReportLog WHERE ReportLogID > @p0 AND ReportID = 'SR-001'", before).Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' SPECIALREQUESTS without "save blank": a request without data shows the generator's "No
+    ''' Data" answer and the screen stays, with nothing to open and nothing logged.
+    ''' </summary>
+    <Fact>
+    Public Sub SpecialRequest_WithoutData_ShowsNoDataAndMakesNoReport()
+        Const Facility As String = "ZRN2"
+        AddFacility(Facility)
+        Dim before As Integer = LastLogID()
+        Dim screen As SpecialRequest = OpenFromMenu(Of SpecialRequest)("Reports/Special Requests")
+        Dim parameters = CType(Member(screen, "ChildGrid"), LSGrid.Grid).MyCollection
+        CType(parameters.GridItem(0), RalraLor.ReportIDParameters.Obj).DefaultValue = Facility
+        CType(Member(screen, "chkSaveBlankReport"), CheckBox).Checked = False
+        Dim seen As Integer = Answered.Count
+        Press(screen, "btnProduceReport")
+        screen.Close()
+
+        Assert.Contains(Answered.Skip(seen), Function(a) a.Contains("No Data-Report selection criteria produced a Blank Report."))
         Assert.Equal(0, Query("SELECT * FROM ReportLog WHERE ReportLogID > @p0 AND ReportID = 'SR-001'", before).Rows.Count)
     End Sub
 
