@@ -206,9 +206,11 @@ BEGIN
 END //
 
 -- Puts the facility's waiting forced lines on report reportNumber (after its lines) and stops
--- them waiting; returns the report number.
+-- them waiting; a report number not yet recorded is recorded (IAEA2015ReportNumber, ICR-288);
+-- returns the report number.
 CREATE PROCEDURE Com_IAEA288N_InsertForced(IN RIS varchar(10), IN reportNumber int)
 BEGIN
+  DECLARE forced int;
   SET @iaea_line = IFNULL((SELECT MAX(d.IAEALineNumber) FROM [IAEA288DataNew] d
                            WHERE d.IAEAReportRIS = RIS AND d.IAEAReportNumber = reportNumber), 0);
   INSERT INTO [IAEA288DataNew] (IAEAReportRIS, active, IAEAReportNumber, IAEALineNumber, T001_IAEAReportNumber,
@@ -230,8 +232,13 @@ BEGIN
     f.ReceiverRIS, f.TransferNumber, f.ActionCode, f.ActivityDate, f.MaterialType, 1, f.changedBy, f.changedDate, f.changedComment,
     f.changedInfo, NOW(), f.validLineDate
   FROM [IAEA288DataNewForce] f WHERE f.IAEAReportRIS = RIS AND f.active = 1 ORDER BY f.IAEAReportID;
+  SET forced = ROW_COUNT();
   UPDATE [IAEA288DataNewForce] SET active = 0 WHERE IAEAReportRIS = RIS AND active = 1;
   CALL Com_IAEA288N_renumber(reportNumber, RIS);
+  IF forced > 0 AND NOT EXISTS (SELECT 1 FROM [IAEA2015ReportNumber] r WHERE r.RIS = RIS AND r.ReportNumber = reportNumber
+                                AND r.ReportGroup = 'ICR-288') THEN
+    CALL Com_AddIAEA2015Data('ICR-288', RIS, reportNumber, forced, 'forced lines', CURDATE(), CURDATE());
+  END IF;
   SELECT reportNumber AS [ReportNumber];
 END //
 
@@ -485,6 +492,17 @@ BEGIN
     DateGenerated, BeginDate, EndDate, mnotes)
   VALUES (RIS, NumberOfLines, CASE WHEN ReportName LIKE '%207' THEN 'ICR-207' WHEN ReportName LIKE '%288' THEN 'ICR-288' ELSE ReportName END,
     ReportNumber, ReportName, NumberOfLines, YEAR(IFNULL(EndDate, NOW())) * 100 + MONTH(IFNULL(EndDate, NOW())), NOW(), StartDate, EndDate, Notes);
+END //
+
+-- An MBR submitted (IAEA288MBR.UpdateMBRSubmittedDate stamps its rows) is recorded as MBR-288,
+-- once, with its active line count: GetLastMBR(RIS, true) reads that record.
+CREATE TRIGGER [IAEA288MBR_Submitted] AFTER UPDATE ON [IAEA288MBR] FOR EACH ROW
+BEGIN
+  IF OLD.submittedDate IS NULL AND NEW.submittedDate IS NOT NULL AND NOT EXISTS (SELECT 1 FROM [IAEA2015ReportNumber] r
+      WHERE r.RIS = NEW.IAEAReportRIS AND r.ReportNumber = NEW.IAEAReportNumber AND r.ReportName = 'MBR-288') THEN
+    CALL Com_AddIAEA2015Data('MBR-288', NEW.IAEAReportRIS, NEW.IAEAReportNumber, (SELECT COUNT(*) FROM [IAEA288MBR] m
+      WHERE m.IAEAReportRIS = NEW.IAEAReportRIS AND m.IAEAReportNumber = NEW.IAEAReportNumber AND m.active = 1), 'submitted', NULL, NULL);
+  END IF;
 END //
 
 CREATE PROCEDURE Com_UpdateIAEA2015Data(IN RIS varchar(10), IN ReportNumber int, IN NumberOfLines int, IN totalLines int, IN ReportGroup varchar(20))

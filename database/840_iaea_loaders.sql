@@ -57,7 +57,8 @@ BEGIN
 END //
 
 -- IAEA207Data / IAEA288Data lines (TableName) by the same criteria (reporting RIS on RIS, report
--- numbers on IAEAReportNumber), then the transactions' concise notes.
+-- numbers on IAEAReportNumber; a 207 report of RIS 'ALL' covers every facility's lines), then the
+-- transactions' concise notes.
 CREATE PROCEDURE Get_IAEAHistoricalData(IN ShipperRIS varchar(10), IN ReceiverRIS varchar(10), IN BeginActionDate datetime,
   IN EndActionDate datetime, IN BatchNumber varchar(50), IN BeginElementWeight double, IN EndElementWeight double,
   IN BeginIsotopeWeight double, IN EndIsotopeWeight double, IN BeginReportNumber int, IN EndReportNumber int,
@@ -68,7 +69,8 @@ BEGIN
   END IF;
   SET @h_ship = ShipperRIS, @h_rec = ReceiverRIS, @h_from = BeginActionDate, @h_to = EndActionDate, @h_batch = BatchNumber,
       @h_ew1 = BeginElementWeight, @h_ew2 = EndElementWeight, @h_iw1 = BeginIsotopeWeight, @h_iw2 = EndIsotopeWeight,
-      @h_rn1 = BeginReportNumber, @h_rn2 = EndReportNumber, @h_pp1 = BeginProcessPeriod, @h_pp2 = EndProcessPeriod, @h_ris = ReportingRIS;
+      @h_rn1 = BeginReportNumber, @h_rn2 = EndReportNumber, @h_pp1 = BeginProcessPeriod, @h_pp2 = EndProcessPeriod,
+      @h_ris = IF(TableName = 'IAEA207Data' AND ReportingRIS = 'ALL', NULL, ReportingRIS);
   DROP TEMPORARY TABLE IF EXISTS iaea_HData;
   SET @iaea_sql = CONCAT('CREATE TEMPORARY TABLE iaea_HData AS SELECT d.* FROM [', TableName, '] d WHERE ',
     '(@h_ship IS NULL OR d.ShipperRIS LIKE @h_ship) AND (@h_rec IS NULL OR d.ReceiverRIS LIKE @h_rec) ',

@@ -157,8 +157,11 @@ END //
 -- StartDate to EndDate not yet in the report's data and not excluded (IAEA2015Exclusion), for
 -- ReportType 'ICR-207' every facility (IAEARIS 'All'), for 'ICR-288' the facility IAEARIS, become
 -- the next report (its number after the facility's recorded ones) in IAEA207Data / IAEA288Data,
--- with the 2015 XML fields filled from the transactions; the report is recorded in
--- IAEA2015ReportNumber. Returns the new lines.
+-- with the 2015 XML fields filled from the transactions (E, U and U235: the element weight of
+-- enriched uranium, generic material types 20/70, and of any uranium, 10/20/70/81, and type 20's
+-- U-235 weight; CC the facility's IAEA country; FromMBA/ToMBA the shipper's and receiver's IAEA
+-- MBA), numbered EN in activity-date order; the report is recorded in IAEA2015ReportNumber.
+-- Returns the new lines.
 CREATE PROCEDURE Com_IAEA_DataGen(IN IAEARIS varchar(10), IN IAEAReportNumber int, IN StartDate datetime, IN EndDate datetime,
   IN GeneratedDate datetime, IN ReportType varchar(20))
 BEGIN
@@ -166,9 +169,6 @@ BEGIN
   DECLARE v_ris varchar(10) DEFAULT IF(ReportType = 'ICR-207', 'ALL', NULLIF(TRIM(IAEARIS), ''));
   DECLARE v_n int;
   DECLARE v_lines int;
-  IF v_ris IS NULL THEN
-    SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Com_IAEA_DataGen: ICR-288 data needs a facility (IAEARIS)';
-  END IF;
   SET v_n = IF(IFNULL(IAEAReportNumber, 0) > 0, IAEAReportNumber,
     IFNULL((SELECT MAX(r.ReportNumber) FROM [IAEA2015ReportNumber] r WHERE r.RIS = v_ris AND r.ReportGroup = ReportType), 0) + 1);
   DROP TEMPORARY TABLE IF EXISTS iaea_Gen;
@@ -178,11 +178,18 @@ BEGIN
          m.OtherKeyMeasurementPoint, m.MeasurementMethod, m.IAEACompCode, m.FacilityCompCode, m.NRCCode, th.ProcessPeriod,
          IF(v_kind = '207', IF(ts.ShipperRIS = th.ReportedByRIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris) AS RIS,
          m.NumberOfItems, e.ElementWeight, i.IsotopeWeight, i.IsotopeWeightPercent, i.GenericMaterialType, m.LineNumber,
-         th.ActivityDate, th.Capturedate AS CaptureDate, th.NumberofLines AS NumberOfLines, th.ConciseNoteFlag
+         th.ActivityDate, th.Capturedate AS CaptureDate, th.NumberofLines AS NumberOfLines, th.ConciseNoteFlag,
+         IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) IN ('20', '70'), e.ElementWeight, NULL) AS E,
+         IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) IN ('10', '20', '70', '81'), e.ElementWeight, NULL) AS U,
+         IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) = '20', i.IsotopeWeight, NULL) AS U235,
+         rf.IAEACountry AS CC, rs.IAEAMBA AS FromMBA, rr.IAEAMBA AS ToMBA
   FROM [TransferSeries] ts JOIN [TransactionHeader] th ON th.SeriesID = ts.SeriesID
   JOIN [TransactionMaterial] m ON m.VersionID = th.VersionID
   LEFT JOIN [TransactionElement] e ON e.MaterialID = m.MaterialID
   LEFT JOIN [TransactionIsotope] i ON i.ElementID = e.ElementID
+  LEFT JOIN [MaterialType] mt ON mt.MaterialType = i.MaterialType
+  LEFT JOIN [RIS] rf ON rf.RIS = IF(v_kind = '207', IF(ts.ShipperRIS = th.ReportedByRIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris)
+  LEFT JOIN [RIS] rs ON rs.RIS = ts.ShipperRIS LEFT JOIN [RIS] rr ON rr.RIS = ts.ReceiverRIS
   WHERE (v_kind = '207' OR ts.ShipperRIS = v_ris OR ts.ReceiverRIS = v_ris)
     AND (StartDate IS NULL OR th.ActivityDate >= DATE(StartDate)) AND (EndDate IS NULL OR th.ActivityDate < DATE(EndDate) + INTERVAL 1 DAY)
     AND NOT EXISTS (SELECT 1 FROM [IAEA2015Exclusion] x WHERE x.VersionID = th.VersionID AND x.ReportType = v_kind
@@ -194,25 +201,25 @@ BEGIN
   END IF;
   SET v_lines = (SELECT COUNT(*) FROM iaea_Gen);
   IF v_lines > 0 THEN
-    SET @iaea_line = 0;
     SET @iaea_key = IFNULL((SELECT MAX(x.k) FROM (SELECT MAX(d.IAEAVersionID) AS k FROM [IAEA207Data] d
                                                   UNION ALL SELECT MAX(d.IAEAVersionID) FROM [IAEA288Data] d) x), 0);
     DROP TEMPORARY TABLE IF EXISTS iaea_GenLines;
     CREATE TEMPORARY TABLE iaea_GenLines AS
-    SELECT g.*, (@iaea_line := @iaea_line + 1) AS EN, (@iaea_key := @iaea_key + 1) AS IAEAVersionID
-    FROM (SELECT * FROM iaea_Gen ORDER BY ActivityDate, TransferNumber, LineNumber) g;
+    SELECT g.*, ROW_NUMBER() OVER (ORDER BY ActivityDate, TransferNumber, LineNumber) AS EN,
+           @iaea_key + ROW_NUMBER() OVER (ORDER BY ActivityDate, TransferNumber, LineNumber) AS IAEAVersionID
+    FROM iaea_Gen g;
     SET @iaea_sql = CONCAT('INSERT INTO [IAEA', v_kind, 'Data] (SeriesID, VersionID, MaterialID, IAEAVersionID, ShipperRIS, ReceiverRIS, ',
       'TransferNumber, CorrectionNumber, ActionCode, GeneratedData, UseCode, BatchNumber, MaterialType, CompCode, OwnerCode, KeyMeasurementPoint, ',
       'MeasurementBasis, OtherKeyMeasurementPoint, MeasurementMethod, IAEACompCode, FacilityCompCode, NRCCode, ProcessPeriod, RIS, NumberOfItems, ',
       'ElementWeight, IsotopeWeight, IsotopeWeightPercent, GenericMaterialType, LineNumber, IAEALineNumber, IAEAReportNumber, ActivityDate, ',
       'CaptureDate, NumberOfLines, ConciseNoteFlag, FAC, MBA, RN, RepDate, StartDate, EndDate, EN, EventDate, AccDate, FromFAC, ToFAC, KMP, ',
-      'Batch, NumItems, MeasBasis, MeasKMP, MeasMethod, InventoryChangeReport) ',
+      'Batch, NumItems, MeasBasis, MeasKMP, MeasMethod, InventoryChangeReport, E, U, U235, CC, FromMBA, ToMBA) ',
       'SELECT SeriesID, VersionID, MaterialID, IAEAVersionID, ShipperRIS, ReceiverRIS, TransferNumber, CorrectionNumber, ActionCode, GeneratedData, ',
       'UseCode, BatchNumber, MaterialType, CompCode, OwnerCode, KeyMeasurementPoint, MeasurementBasis, OtherKeyMeasurementPoint, MeasurementMethod, ',
       'IAEACompCode, FacilityCompCode, NRCCode, ProcessPeriod, RIS, NumberOfItems, ElementWeight, IsotopeWeight, IsotopeWeightPercent, ',
       'GenericMaterialType, LineNumber, EN, @g_n, ActivityDate, CaptureDate, NumberOfLines, ConciseNoteFlag, RIS, RIS, @g_n, @g_date, @g_from, ',
       '@g_to, EN, ActivityDate, CaptureDate, ShipperRIS, ReceiverRIS, KeyMeasurementPoint, BatchNumber, NumberOfItems, MeasurementBasis, ',
-      'OtherKeyMeasurementPoint, MeasurementMethod, @g_type FROM iaea_GenLines');
+      'OtherKeyMeasurementPoint, MeasurementMethod, @g_type, E, U, U235, CC, FromMBA, ToMBA FROM iaea_GenLines');
     SET @g_n = v_n, @g_date = IFNULL(GeneratedDate, NOW()), @g_from = StartDate, @g_to = EndDate, @g_type = ReportType;
     PREPARE iaea_stmt FROM @iaea_sql; EXECUTE iaea_stmt; DEALLOCATE PREPARE iaea_stmt;
     INSERT INTO [IAEA2015ReportNumber] (RIS, NumberOfLines, ReportGroup, ReportNumber, ReportName, TotalLines, ProcessPeriod, DateGenerated,

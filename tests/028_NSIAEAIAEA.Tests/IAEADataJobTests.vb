@@ -1,12 +1,13 @@
 Imports System.Data.SqlClient
+Imports System.Xml
 Imports LSInterface
 Imports NS_IAEA.IAEA
 
 ''' <summary>
 ''' The 2015 IAEA data jobs through the data tier as their screens call it (SQL Server stand-in,
 ''' stubs/start.sh): data generation (IAEAProcessForm), the 207 view (IAEA207DataForm), exclusion
-''' (IAEA2015ExclusionForm) and delete (DeleteIAEA2015DataForm). Sample transactions ZZ028nnn of
-''' facility ZZV280 dated May 1991 belong to these tests only.
+''' (IAEA2015ExclusionForm), delete (DeleteIAEA2015DataForm) and XML export (IAEAXMLExportForm).
+''' Sample transactions ZZ028nnn of facility ZZV280 dated May 1991 belong to these tests only.
 ''' </summary>
 <Collection("IAEAData")>
 Public Class IAEADataJobTests
@@ -43,7 +44,10 @@ Public Class IAEADataJobTests
         Exec("Delete From IAEA288Data Where TransferNumber Like 'ZZ028%'")
         Exec("Delete From IAEA2015Exclusion Where TransferNumber Like 'ZZ028%'")
         Exec("Delete From IAEAAttachedSelected Where RIS = @p0", Ris)
+        Exec("Delete From RIS Where RIS In ('ZZV280', 'ZZV281')")
         Exec("Delete From IAEA2015ReportNumber Where RIS = @p0 Or (RIS = 'ALL' And BeginDate = @p1)", Ris, FirstDay)
+        Exec("Delete From TransactionIsotope Where ElementID In (Select e.ElementID From TransactionElement e Join TransactionMaterial m On m.MaterialID = e.MaterialID Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
+        Exec("Delete From TransactionElement Where MaterialID In (Select m.MaterialID From TransactionMaterial m Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransactionMaterial Where VersionID In (Select h.VersionID From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransactionHeader Where SeriesID In (Select SeriesID From TransferSeries Where TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransferSeries Where TransferNumber Like 'ZZ028%'")
@@ -90,6 +94,7 @@ Public Class IAEADataJobTests
 
     <Fact>
     Public Sub DataGeneration207And288_TakesThePeriodsTransactionsOnceAndTheViewShowsThem()
+        Generate("", "ICR-288")    ' no facility chosen: nothing to take
         Generate("All", "ICR-207")
         Generate(Ris, "ICR-288")
         Generate(Ris, "ICR-288")   ' a second run finds nothing new
@@ -104,6 +109,34 @@ Public Class IAEADataJobTests
         view.FindData("IAEA207Data", Ris, "ZZV281", FirstDay, LastDay, "", 0, 0, 0, 0, reportNumber, reportNumber, 0, 0, "")
         view.Refresh()
         Assert.Equal(2, view.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Generated207Report_ExportsEveryFacilitysLinesWithTheirQuantitiesInActivityDateOrder()
+        Exec("Update TransactionHeader Set ActivityDate = @p0 Where SeriesID In (Select SeriesID From TransferSeries Where TransferNumber = 'ZZ028001')", #5/20/1991#)
+        Exec("Insert Into RIS (RIS, IAEAMBA, IAEACountry) Values ('ZZV280', 'MB80', 'ZQ'), ('ZZV281', 'MB81', 'ZQ')")
+        Exec("Insert Into TransactionElement (MaterialID, ElementWeight) Select m.MaterialID, 1000 From TransactionMaterial m Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = 'ZZ028001'")
+        Exec("Insert Into TransactionIsotope (ElementID, MaterialType, GenericMaterialType, IsotopeWeight) Select e.ElementID, '21', '20', 40 From TransactionElement e Join TransactionMaterial m On m.MaterialID = e.MaterialID Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = 'ZZ028001'")
+        Generate("All", "ICR-207")
+
+        ' IAEAXMLExportForm: the report as recorded (RIS ALL), its lines, written as XML.
+        Dim report As Integer = CInt(Exec("Select ReportNumber From IAEA2015ReportNumber Where RIS = 'ALL' And BeginDate = @p0", FirstDay))
+        Dim lines As New IAEA207Data.Collection
+        lines.Errors = New TelmeNo.Errors.Collection
+        lines.FindData("IAEA207Data", "", "", Nothing, Nothing, "", 0, 0, 0, 0, report, report, 0, 0, "ALL")
+        lines.Refresh()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "IAEADataJobTests" & report & ".xml")
+        Try
+            Assert.True(New NS_IAEA.Export(Nothing).Export207ToXML(file, lines, "U"))
+            Dim doc As New XmlDocument
+            doc.Load(file)
+            Assert.Equal("ZQ", doc.SelectSingleNode("/InventoryChangeReport/CC").InnerText)
+            Dim entries As XmlNodeList = doc.SelectNodes("/InventoryChangeReport/Entry")
+            Assert.Equal({"B-2", "B-1"}, entries.Cast(Of XmlNode).Select(Function(n) n.SelectSingleNode("Batch").InnerText).ToArray())
+            Assert.Equal({"2", "1000", "1000", "40", "MB80", "MB81"}, {"EN", "E", "U", "U235", "FromMBA", "ToMBA"}.Select(Function(f) entries(1).SelectSingleNode(f).InnerText).ToArray())
+        Finally
+            IO.File.Delete(file)
+        End Try
     End Sub
 
     <Fact>
