@@ -47,6 +47,20 @@ Public Class Grid
     End Class
 
     ''' <summary>
+    ''' A text cell whose typed text is written as it is, so SetCellValue converts it (blank gives a
+    ''' null number) as on .NET; Mono's cell would parse it by the shown value's type and refuse a
+    ''' blank number, leaving the cell in edit.
+    ''' </summary>
+    Private Class TextCell
+        Inherits DataGridViewTextBoxCell
+
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, _
+                                                      ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+            Return formattedValue
+        End Function
+    End Class
+
+    ''' <summary>
     ''' Child grids by the name of the current item's property that holds their collection.
     ''' </summary>
     Public Class ChildGridCollection
@@ -296,7 +310,7 @@ Public Class Grid
         If p IsNot Nothing AndAlso p.PropertyType Is GetType(Boolean) Then
             col = New DataGridViewCheckBoxColumn
         Else
-            col = New DataGridViewTextBoxColumn
+            col = New DataGridViewTextBoxColumn With {.CellTemplate = New TextCell}
         End If
         col.Name = name
         col.DataPropertyName = name
@@ -416,10 +430,13 @@ Public Class Grid
     ''' <summary>
     ''' Validates the collection and shows its errors on the rows (and, unless DontShowMessage, in
     ''' the error form). changesOnly validates a copy of the changes; otherwise the collection's
-    ''' own data is validated in place, so what validation sets stays on the rows.
+    ''' own data is validated in place, so what validation sets stays on the rows. The errors of an
+    ''' earlier validation are cleared first (ErrorsClear), else a copy of the changes would carry
+    ''' them again once the row is put right.
     ''' </summary>
     Public Overloads Sub Validate(ByVal runNumber As Integer, ByVal workDate As Date, ByVal changesOnly As Boolean)
         dgvGrid.EndEdit()
+        CType(MyCollection, BaseCollection).ErrorsClear()
         If changesOnly Then
             MyCollection.Validate(runNumber, workDate)
         Else

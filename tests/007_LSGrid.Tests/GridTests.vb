@@ -135,6 +135,21 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Public Sub ANumberCellEmptiedInTheGrid_StoresNoNumber_AndTheGridShowsItsRowsAgain()
+        Dim coll As Dictionary.Collection = Dictionaries()
+        Dim g As Grid = ShownGrid(coll)
+        With g.dgvGrid
+            .CurrentCell = .Item(.Columns("DataWidth").Index, 1)
+            .BeginEdit(True)
+            .EditingControl.Text = ""
+            Assert.True(.EndEdit())
+        End With
+        Assert.True(IsDBNull(coll(1).Row("DataWidth")))
+        g.Rebind()
+        Assert.Equal(3, g.dgvGrid.RowCount)
+    End Sub
+
+    <Fact>
     Public Sub DeletedRowsTakeNoEditsUntilUndeleted()
         Dim coll As Dictionary.Collection = Dictionaries()
         Dim g As Grid = ShownGrid(coll)
