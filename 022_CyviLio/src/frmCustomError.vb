@@ -1,5 +1,9 @@
 Public Class frmCustomError
     Private mvarException As CyviLio.Obj
+    ' The heights with and without the details, taken from the controls as laid out for the
+    ' screen's font (Mono scales them up), so the buttons and details always show.
+    Private mvarMoreHeight As Integer
+    Private mvarLessHeight As Integer
 
     Public Sub New()
 
@@ -7,7 +11,7 @@ Public Class frmCustomError
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Me.Height = 223
+        SetHeights()
 
     End Sub
     ''' <summary>
@@ -20,9 +24,17 @@ Public Class frmCustomError
 
         ' Add any initialization after the InitializeComponent() call.
         Me.Exception = ex
-        Me.Height = 223
+        SetHeights()
         Me.rtbDetails.Visible = False
 
+    End Sub
+    ''' <summary>
+    ''' Collapsed, the form ends just below the buttons; expanded, it has its designed height.
+    ''' </summary>
+    Private Sub SetHeights()
+        mvarMoreHeight = Me.Height
+        mvarLessHeight = Me.Height - Me.ClientSize.Height + cmdOk.Bottom + cmdOk.Top - rtbGeneralError.Bottom
+        Me.Height = mvarLessHeight
     End Sub
     ''' <summary>
     ''' Thee default exception
@@ -62,18 +74,18 @@ Public Class frmCustomError
         Select Case cmdMore.Text
             Case "More"
                 cmdMore.Text = "Less"
-                Me.Height = 470
+                Me.Height = mvarMoreHeight
                 Me.rtbDetails.Visible = True
             Case Else
                 cmdMore.Text = "More"
-                Me.Height = 223
+                Me.Height = mvarLessHeight
                 Me.rtbDetails.Visible = False
         End Select
     End Sub
 
     ''' <summary>
     ''' Width never drops below 262. The minimum height depends on cmdMore's caption: 222 collapsed
-    ''' and 466 expanded, just under the 223 and 470 that cmdMore_Click sets.
+    ''' and 466 expanded.
     ''' </summary>
     Private Sub frmCustomError_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If Me.Width < 262 Then Me.Width = 262

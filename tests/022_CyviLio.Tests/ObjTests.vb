@@ -43,4 +43,18 @@ Public Class ObjTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ErrorFormShowsItsButtons_AndMoreItsDetails()
+        Using frm As New CyviLio.frmCustomError(Raise())
+            frm.Show()
+            Dim buttons() As Windows.Forms.Control = {frm.Controls("cmdMore"), frm.Controls("cmdSave"), frm.Controls("cmdOk")}
+            Assert.All(buttons, Sub(b) Assert.InRange(b.Bottom, 1, frm.ClientSize.Height))
+            CType(buttons(0), Windows.Forms.Button).PerformClick()
+            Dim details As Windows.Forms.Control = frm.Controls("rtbDetails")
+            Assert.True(details.Visible)
+            Assert.InRange(details.Height, buttons(0).Height, frm.ClientSize.Height)
+            Assert.InRange(details.Bottom, 1, frm.ClientSize.Height)
+        End Using
+    End Sub
+
 End Class
