@@ -90,6 +90,7 @@ Public Class Grid
             .AllowUserToAddRows = False
             .AllowUserToDeleteRows = False
             .MultiSelect = True
+            .AllowUserToOrderColumns = True
             .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
         End With
         cboDropDown = New BriraRel.Combo
@@ -248,6 +249,8 @@ Public Class Grid
 #Region "Set-up"
     ''' <summary>
     ''' Lays out the columns saved for ApplicationName, FormName and GridName, and shows the rows.
+    ''' The widths and order the user gave the columns are kept under the same names (DrataNix
+    ''' GridPreferences, which Reset Grid Defaults deletes): read here, saved when the screen closes.
     ''' </summary>
     Public Sub InitGrid(ByVal applicationName As String)
         Me.ApplicationName = applicationName
@@ -260,6 +263,29 @@ Public Class Grid
             .Refresh()
         End With
         SetColumns(columns)
+        ' In the saved order each column is moved to the end, so the saved ones end up in that order
+        ' and the others after them. Mono shares a place already taken (the columns keep their own
+        ' order there), so on Mono the end is one place further.
+        Dim settings As Dictionary(Of String, String) = DrataNix.UserPreferences.GetGridPreferences(Me.ApplicationName, FormName, GridName)
+        Dim last As Integer = dgvGrid.ColumnCount - If(Type.GetType("Mono.Runtime") Is Nothing, 1, 0)
+        For Each col As DataGridViewColumn In dgvGrid.Columns.Cast(Of DataGridViewColumn).OrderBy( _
+                Function(c) If(settings.ContainsKey(c.Name), CInt(settings(c.Name).Split(","c)(1)), Integer.MaxValue)).ToList
+            If settings.ContainsKey(col.Name) Then col.Width = CInt(settings(col.Name).Split(","c)(0))
+            col.DisplayIndex = last
+        Next
+        Dim screen As Form = FindForm()
+        If screen IsNot Nothing Then
+            RemoveHandler screen.FormClosed, AddressOf SaveLayout
+            AddHandler screen.FormClosed, AddressOf SaveLayout
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves each column's width and display position ("width,position") by column name.
+    ''' </summary>
+    Private Sub SaveLayout(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        DrataNix.UserPreferences.SaveGridPreferences(ApplicationName, FormName, GridName, _
+            dgvGrid.Columns.Cast(Of DataGridViewColumn).ToDictionary(Function(c) c.Name, Function(c) c.Width & "," & c.DisplayIndex))
     End Sub
 
     ''' <summary>

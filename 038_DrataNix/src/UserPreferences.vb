@@ -1,3 +1,4 @@
+Imports System.Collections.Generic
 Imports System.IO
 
 ''' <summary>
@@ -46,10 +47,35 @@ Public NotInheritable Class UserPreferences
     ''' </summary>
     Public Shared Sub DeleteGridPreferences(ByVal applicationName As String, ByVal formName As String, ByVal gridName As String)
         Dim prefs As DataSet = Load(applicationName)
-        Dim rows() As DataRow = prefs.Tables(GRIDTABLE).Select("FormName = '" & formName.Replace("'", "''") & "' AND GridName = '" & gridName.Replace("'", "''") & "'")
+        Dim rows() As DataRow = FindGrid(prefs, formName, gridName)
         If rows.Length = 0 Then Return
         For Each row As DataRow In rows
             row.Delete()
+        Next
+        Save(applicationName, prefs)
+    End Sub
+
+    ''' <summary>
+    ''' The layout settings saved for one grid of a form, by setting; none when nothing is saved.
+    ''' </summary>
+    Public Shared Function GetGridPreferences(ByVal applicationName As String, ByVal formName As String, ByVal gridName As String) As Dictionary(Of String, String)
+        Dim settings As New Dictionary(Of String, String)
+        For Each row As DataRow In FindGrid(Load(applicationName), formName, gridName)
+            settings(CStr(row("Setting"))) = CStr(row("Value"))
+        Next
+        Return settings
+    End Function
+
+    ''' <summary>
+    ''' Replaces the layout settings saved for one grid of a form.
+    ''' </summary>
+    Public Shared Sub SaveGridPreferences(ByVal applicationName As String, ByVal formName As String, ByVal gridName As String, ByVal settings As IDictionary(Of String, String))
+        Dim prefs As DataSet = Load(applicationName)
+        For Each row As DataRow In FindGrid(prefs, formName, gridName)
+            row.Delete()
+        Next
+        For Each setting As KeyValuePair(Of String, String) In settings
+            prefs.Tables(GRIDTABLE).Rows.Add(formName, gridName, setting.Key, setting.Value)
         Next
         Save(applicationName, prefs)
     End Sub
@@ -93,6 +119,10 @@ Public NotInheritable Class UserPreferences
         prefs.AcceptChanges()
         prefs.WriteXml(file)
     End Sub
+
+    Private Shared Function FindGrid(ByVal prefs As DataSet, ByVal formName As String, ByVal gridName As String) As DataRow()
+        Return prefs.Tables(GRIDTABLE).Select("FormName = '" & formName.Replace("'", "''") & "' AND GridName = '" & gridName.Replace("'", "''") & "'")
+    End Function
 
     Private Shared Function FindForm(ByVal prefs As DataSet, ByVal formName As String) As DataRow
         Dim rows() As DataRow = prefs.Tables(FORMTABLE).Select("FormName = '" & formName.Replace("'", "''") & "'")

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' What every grid screen does for the user, on the Static Data screen opened from the menu: a row
-''' that Validate flagged is saved once it is put right.
+''' that Validate flagged is saved once it is put right, and the column layout the user gives the
+''' grid is kept when the screen closes, until File > Reset Grid Defaults.
 ''' </summary>
 Public Class GridScreenTests
 
@@ -29,6 +30,32 @@ Public Class GridScreenTests
         Finally
             Execute("DELETE FROM StaticData WHERE FieldName = 'ZR TEST'")
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaticData_ColumnLayoutKeptAfterClose_UntilResetGridDefaults()
+        Dim columns As Func(Of BaseForm, DataGridViewColumnCollection) = Function(f) CType(Member(Member(f, "Grid"), "dgvGrid"), DataGridView).Columns
+        Dim order As Func(Of BaseForm, String()) = Function(f) columns(f).Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name).ToArray
+        Click("File/Reset Grid Defaults/Authority Reference")
+        Dim screen As BaseForm = OpenFromMenu(Of BaseForm)("Authority Reference/Static Data")
+        Dim width As Integer = columns(screen)("Description").Width
+        Dim designed() As String = order(screen)
+        columns(screen)("Description").Width = width + 57
+        columns(screen)("Description").DisplayIndex = 0
+        Dim moved() As String = order(screen)
+        Assert.NotEqual(designed, moved)
+        Leave(screen)
+
+        screen = OpenFromMenu(Of BaseForm)("Authority Reference/Static Data")
+        Assert.Equal(width + 57, columns(screen)("Description").Width)
+        Assert.Equal(moved, order(screen))
+        Leave(screen)
+
+        Click("File/Reset Grid Defaults/Authority Reference")
+        screen = OpenFromMenu(Of BaseForm)("Authority Reference/Static Data")
+        Assert.Equal(width, columns(screen)("Description").Width)
+        Assert.Equal(designed, order(screen))
+        Leave(screen)
     End Sub
 
 End Class
