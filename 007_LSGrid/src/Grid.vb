@@ -47,6 +47,20 @@ Public Class Grid
     End Class
 
     ''' <summary>
+    ''' A text cell whose typed text is written as it is, so SetCellValue converts it (blank gives a
+    ''' null number) as on .NET; Mono's cell would parse it by the shown value's type and refuse a
+    ''' blank number, leaving the cell in edit.
+    ''' </summary>
+    Private Class TextCell
+        Inherits DataGridViewTextBoxCell
+
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, _
+                                                      ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+            Return formattedValue
+        End Function
+    End Class
+
+    ''' <summary>
     ''' Child grids by the name of the current item's property that holds their collection.
     ''' </summary>
     Public Class ChildGridCollection
@@ -76,6 +90,7 @@ Public Class Grid
             .AllowUserToAddRows = False
             .AllowUserToDeleteRows = False
             .MultiSelect = True
+            .AllowUserToOrderColumns = True
             .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
         End With
         cboDropDown = New BriraRel.Combo
@@ -234,6 +249,8 @@ Public Class Grid
 #Region "Set-up"
     ''' <summary>
     ''' Lays out the columns saved for ApplicationName, FormName and GridName, and shows the rows.
+    ''' The widths and order the user gave the columns are kept under the same names (DrataNix
+    ''' GridPreferences, which Reset Grid Defaults deletes): read here, saved when the screen closes.
     ''' </summary>
     Public Sub InitGrid(ByVal applicationName As String)
         Me.ApplicationName = applicationName
@@ -246,6 +263,29 @@ Public Class Grid
             .Refresh()
         End With
         SetColumns(columns)
+        ' In the saved order each column is moved to the end, so the saved ones end up in that order
+        ' and the others after them. Mono shares a place already taken (the columns keep their own
+        ' order there), so on Mono the end is one place further.
+        Dim settings As Dictionary(Of String, String) = DrataNix.UserPreferences.GetGridPreferences(Me.ApplicationName, FormName, GridName)
+        Dim last As Integer = dgvGrid.ColumnCount - If(Type.GetType("Mono.Runtime") Is Nothing, 1, 0)
+        For Each col As DataGridViewColumn In dgvGrid.Columns.Cast(Of DataGridViewColumn).OrderBy( _
+                Function(c) If(settings.ContainsKey(c.Name), CInt(settings(c.Name).Split(","c)(1)), Integer.MaxValue)).ToList
+            If settings.ContainsKey(col.Name) Then col.Width = CInt(settings(col.Name).Split(","c)(0))
+            col.DisplayIndex = last
+        Next
+        Dim screen As Form = FindForm()
+        If screen IsNot Nothing Then
+            RemoveHandler screen.FormClosed, AddressOf SaveLayout
+            AddHandler screen.FormClosed, AddressOf SaveLayout
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves each column's width and display position ("width,position") by column name.
+    ''' </summary>
+    Private Sub SaveLayout(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        DrataNix.UserPreferences.SaveGridPreferences(ApplicationName, FormName, GridName, _
+            dgvGrid.Columns.Cast(Of DataGridViewColumn).ToDictionary(Function(c) c.Name, Function(c) c.Width & "," & c.DisplayIndex))
     End Sub
 
     ''' <summary>
@@ -296,7 +336,7 @@ Public Class Grid
         If p IsNot Nothing AndAlso p.PropertyType Is GetType(Boolean) Then
             col = New DataGridViewCheckBoxColumn
         Else
-            col = New DataGridViewTextBoxColumn
+            col = New DataGridViewTextBoxColumn With {.CellTemplate = New TextCell}
         End If
         col.Name = name
         col.DataPropertyName = name
@@ -416,10 +456,13 @@ Public Class Grid
     ''' <summary>
     ''' Validates the collection and shows its errors on the rows (and, unless DontShowMessage, in
     ''' the error form). changesOnly validates a copy of the changes; otherwise the collection's
-    ''' own data is validated in place, so what validation sets stays on the rows.
+    ''' own data is validated in place, so what validation sets stays on the rows. The errors of an
+    ''' earlier validation are cleared first (ErrorsClear), else a copy of the changes would carry
+    ''' them again once the row is put right.
     ''' </summary>
     Public Overloads Sub Validate(ByVal runNumber As Integer, ByVal workDate As Date, ByVal changesOnly As Boolean)
         dgvGrid.EndEdit()
+        CType(MyCollection, BaseCollection).ErrorsClear()
         If changesOnly Then
             MyCollection.Validate(runNumber, workDate)
         Else
