@@ -1,7 +1,10 @@
 -- SSP_GovernmentNotifications: the material lines of a process period (yyyymm) that need a
 -- government notification, one row per isotope line, grouped by annex, country and version. The
 -- CLR procedure GovernmentNotifications (003) merges them into one notification per version and
--- saves them to GovernmentNotification; the GovernmentNotifications screen runs it directly.
+-- saves them to GovernmentNotification. The GovernmentNotifications screen calls this procedure and
+-- drops what it returns: its call (@gn_lines not set) leaves the EXEC of the CLR procedure in
+-- @clr_exec (000_session.sql), and the CLR procedure's own call, made while @gn_lines is set,
+-- returns the lines.
 -- The run conditions are those of the client's TransactionGovernmentNotification (026) for
 -- annex GNI (shipper side: action not A/C/X/Y/M/R, the shipper's country obligated with its own
 -- code) and GNII (receiver side: action A or C, the receiver's country obligated with its own
@@ -12,6 +15,9 @@ DELIMITER //
 
 CREATE PROCEDURE SSP_GovernmentNotifications(IN ProcessPeriod int)
 BEGIN
+  IF @gn_lines IS NULL THEN
+    SET @clr_exec = 'SET @gn_lines = 1; EXEC GovernmentNotifications @ProcessPeriod; SET @gn_lines = NULL';
+  ELSE
   SELECT q.VersionID, q.MaterialID, q.LineNumber, IF(q.Shipper, 'GNI', 'GNII') AS GovernmentNotification,
          IF(q.Shipper, q.ShipperCountry, q.ReceiverCountry) AS Country,
          CONCAT('US', TRIM(IF(q.Shipper, q.ShipperCountry, q.ReceiverCountry)), '-', IF(q.Shipper, '1', '2'), '-', ProcessPeriod) AS NotificationNumber,
@@ -47,6 +53,7 @@ BEGIN
           AND EXISTS (SELECT 1 FROM [StaticData] om WHERE om.[FieldName] = 'OBLG MATERIAL TYPE' AND om.[IDCode] = i.[GenericMaterialType])) q
   WHERE q.Shipper OR q.Receiver
   ORDER BY GovernmentNotification, Country, q.VersionID, q.LineNumber;
+  END IF;
 END //
 
 DELIMITER ;

@@ -131,6 +131,10 @@ Public Class StoredProcedures
 
     Private Shared Sub CombineRowData(ByVal dt As DataTable, ByVal dt_tosave As DataTable)
         Dim sqlp As SqlPipe = SqlContext.Pipe
+        ' The shared fields outlive the call: the previous call's last group, saved below, must
+        ' not be saved again at this call's first row.
+        VersionID = 0
+        NotificationCounter = 0
         For Each Row As DataRow In dt.Rows
             SetRowValues(Row, dt_tosave)
         Next

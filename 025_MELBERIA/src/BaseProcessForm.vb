@@ -733,6 +733,7 @@ Public Class BaseProcessForm
             .ProcessData.ImportedData = True
             .ProcessData.RunNumber = Convert.ToInt32(lblRunNumber.Text)
             .ProcessData.WorkDate = Convert.ToDateTime(lblWorkdate.Text)
+            .ProcessData.CurrentProcessPeriod = CurrentProcessPeriod
         End With
     End Sub
 

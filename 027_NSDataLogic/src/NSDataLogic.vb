@@ -2062,7 +2062,8 @@ Public Class NSDataLogic
   ''' Only Added rows in child tables are touched, and only when their foreign key is negative. Each
   ''' child table named here must exist in the DataSet whenever its parent is passed, or data.Tables
   ''' returns Nothing and Select throws. The key column in those rows must not be DBNull, because
-  ''' Convert.ToInt32 throws InvalidCastException on it.
+  ''' Convert.ToInt32 throws InvalidCastException on it; only the loops that check IsDBNull (columns
+  ''' a row may leave empty, such as a process detail's MaterialID or ObligationID) skip it.
   ''' </summary>
   Protected Overrides Sub CheckSecondaryIDs(ByVal primaryTable As String, ByVal columnName As String, ByVal _
                                   oldValue As Integer, ByVal newValue As Integer, ByVal data As DataSet)
@@ -2076,6 +2077,14 @@ Public Class NSDataLogic
                                                                                 Nothing, _
                                                                                 DataViewRowState.Added)
             If Convert.ToInt32(theRow.Item("SeriesID")) < 0 Then
+              theRow.Item("SeriesID") = newValue - Convert.ToInt32(theRow.Item("SeriesID"))
+            End If
+          Next
+
+          For Each theRow As DataRow In data.Tables("TRANSACTIONOBLIGATIONMATERIAL").Select(Nothing, _
+                                                                                            Nothing, _
+                                                                                            DataViewRowState.Added)
+            If Not IsDBNull(theRow.Item("SeriesID")) AndAlso Convert.ToInt32(theRow.Item("SeriesID")) < 0 Then
               theRow.Item("SeriesID") = newValue - Convert.ToInt32(theRow.Item("SeriesID"))
             End If
           Next
@@ -2127,6 +2136,22 @@ Public Class NSDataLogic
               theRow.Item("MaterialID") = newValue - Convert.ToInt32(theRow.Item("MaterialID"))
             End If
           Next
+
+          For Each theRow As DataRow In data.Tables("TRANSACTIONCONCISENOTES").Select(Nothing, _
+                                                                                      Nothing, _
+                                                                                      DataViewRowState.Added)
+            If Not IsDBNull(theRow.Item("MaterialID")) AndAlso Convert.ToInt32(theRow.Item("MaterialID")) < 0 Then
+              theRow.Item("MaterialID") = newValue - Convert.ToInt32(theRow.Item("MaterialID"))
+            End If
+          Next
+
+          For Each theRow As DataRow In data.Tables("TRANSACTIONPROCESSDETAIL").Select(Nothing, _
+                                                                                       Nothing, _
+                                                                                       DataViewRowState.Added)
+            If Not IsDBNull(theRow.Item("MaterialID")) AndAlso Convert.ToInt32(theRow.Item("MaterialID")) < 0 Then
+              theRow.Item("MaterialID") = newValue - Convert.ToInt32(theRow.Item("MaterialID"))
+            End If
+          Next
         End If
 
       Case "TRANSACTIONOBLIGATIONMATERIAL"
@@ -2136,6 +2161,14 @@ Public Class NSDataLogic
                                                                                            Nothing, _
                                                                                            DataViewRowState.Added)
             If Convert.ToInt32(theRow.Item("ObligationID")) < 0 Then
+              theRow.Item("ObligationID") = newValue - Convert.ToInt32(theRow.Item("ObligationID"))
+            End If
+          Next
+
+          For Each theRow As DataRow In data.Tables("TRANSACTIONPROCESSDETAIL").Select(Nothing, _
+                                                                                       Nothing, _
+                                                                                       DataViewRowState.Added)
+            If Not IsDBNull(theRow.Item("ObligationID")) AndAlso Convert.ToInt32(theRow.Item("ObligationID")) < 0 Then
               theRow.Item("ObligationID") = newValue - Convert.ToInt32(theRow.Item("ObligationID"))
             End If
           Next

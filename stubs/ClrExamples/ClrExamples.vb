@@ -4,7 +4,7 @@
 ' stand-in (. stubs/start.sh). First it loads sample_data.sql, records that fail each procedure's
 ' check; afterwards it shows the rows the procedure wrote.
 '
-'   mono stubs/ClrExamples/bin/Debug/net48/ClrExamples.exe GovernmentNotifications|TransactionSetProcesses|MaterialBalanceSetProcesses|InventorySetProcesses [MELBERIA|SAMS]
+'   mono stubs/ClrExamples/bin/Debug/net48/ClrExamples.exe TransactionSetProcesses|MaterialBalanceSetProcesses|InventorySetProcesses [MELBERIA|SAMS]
 Imports System.Data.Common
 Imports Microsoft.SqlServer.Server
 
@@ -15,7 +15,7 @@ Module ClrExamples
 
     Function Main(ByVal args() As String) As Integer
         If args.Length = 0 Then
-            Console.WriteLine("Usage: ClrExamples GovernmentNotifications|TransactionSetProcesses|MaterialBalanceSetProcesses|InventorySetProcesses [MELBERIA|SAMS]")
+            Console.WriteLine("Usage: ClrExamples TransactionSetProcesses|MaterialBalanceSetProcesses|InventorySetProcesses [MELBERIA|SAMS]")
             Return 2
         End If
         ConnectionString = "Data Source=127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSERVER_PORT"), "1433") & _
@@ -26,9 +26,6 @@ Module ClrExamples
         SqlContext.Attach(ConnectionString, AddressOf Console.WriteLine)
         Dim workDate As New Date(2026, 1, 6)
         Select Case args(0)
-            Case "GovernmentNotifications"
-                GovernmentNotifications.StoredProcedures.GovernmentNotifications(202601)
-                Show("Select GovernmentNotification, Country, NotificationNumber, GovtBatchNumber, MaterialCategory, Mass, ChemicalForm, ThirdfPartyObligations, ShipperRIS, ReceiverRIS, TransferNumber From GovernmentNotification Where ProcessDate = 202601")
             Case "TransactionSetProcesses"
                 Console.WriteLine("Returned " & TransactoinSetBasedProcesses.TransactionSetBasedProcesses.TransactionsSetProcesses(ConnectionString, 2, workDate))
                 Show("Select p.ProcessID, p.VersionID, p.ProcessCode, p.RunNumber, p.WorkDate, p.NumberOfReportedLines, d.ErrorID, d.LineNumber From TransactionProcess p Left Join TransactionProcessDetail d On d.ProcessID = p.ProcessID Where p.VersionID = 9001 Order By p.ProcessID")

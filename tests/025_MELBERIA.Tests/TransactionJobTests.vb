@@ -18,9 +18,9 @@ Public Class TransactionJobTests
 
     ''' <summary>
     ''' The daily run (TRANSPROCESS) over data/transaction_process.xml, after the tests' transfers
-    ''' are removed.
+    ''' are removed. Returns the run's open process period.
     ''' </summary>
-    Private Shared Sub ImportTransfers()
+    Private Shared Function ImportTransfers() As Integer
         Const Materials As String = "(SELECT m.MaterialID FROM TransactionMaterial m WHERE m.VersionID IN " & Versions & ")"
         Const Obligations As String = "(SELECT o.ObligationID FROM TransactionObligationMaterial o WHERE o.VersionID IN " & Versions & ")"
         Execute("DELETE FROM TransactionProcessDetail WHERE ProcessID IN (SELECT p.ProcessID FROM TransactionProcess p WHERE p.VersionID IN " & Versions & ")", Shipper)
@@ -44,17 +44,19 @@ Public Class TransactionJobTests
         CType(Member(screen, "txtFileName"), TextBox).Text = IO.Path.GetFileName(file)
         Run(screen, "Process")
         Answering(Sub() screen.Close())
-    End Sub
+        Return CInt(Member(screen, "CurrentProcessPeriod"))
+    End Function
 
     ''' <summary>
     ''' TRANSPROCESS: the run imports the file's transfer, saves it and runs the edit checks over
-    ''' it. Line 02 has neither element nor isotope weight (error 186): only that line is rejected
-    ''' for it.
+    ''' it, in the run's open process period (not the month of its action date, 2024-01). Line 02
+    ''' has neither element nor isotope weight (error 186): only that line is rejected for it.
     ''' </summary>
     <Fact>
     Public Sub TransactionProcessing_ImportsTheFileAndRejectsTheLineWithoutWeight()
-        ImportTransfers()
+        Dim period As Integer = ImportTransfers()
 
+        Assert.Equal(period, CInt(Query("SELECT h.ProcessPeriod FROM TransactionHeader h WHERE h.VersionID IN " & Versions, Shipper).Rows(0)(0)))
         Assert.Equal(2, Query("SELECT m.MaterialID FROM TransactionMaterial m WHERE m.VersionID IN " & Versions, Shipper).Rows.Count)
         Assert.Contains(186, LineErrors(2))
         Assert.DoesNotContain(186, LineErrors(1))
@@ -82,6 +84,32 @@ Public Class TransactionJobTests
         Answering(Sub() screen.Close())
 
         Assert.Equal("LIC0000002", CStr(Query("SELECT h.LicenseNumber FROM TransactionHeader h WHERE h.VersionID IN " & Versions, Shipper).Rows(0)(0)))
+    End Sub
+
+    ''' <summary>
+    ''' TRANSEDIT: a material line added on the screen and saved (no weight: its edit checks log
+    ''' errors) has its error rows saved under the line's new key.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionEdit_SavesTheErrorsOfANewLineUnderItsKey()
+        ImportTransfers()
+        Dim screen As TransactionForm = OpenFromMenu(Of TransactionForm)("Transactions/Transaction Edit")
+        CType(Member(screen, "cboShipperRIS"), Control).Text = Shipper
+        CType(Member(screen, "cboReceiverRis"), Control).Text = Receiver
+        CType(Member(screen, "txtTransferNumber"), TextBox).Text = "161601"
+        Press(screen, "btnLoad")
+        Press(screen, "btnMaterialAdd")
+        Dim series As NS_Transaction.Transaction.TransferSeries.Collection = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection)
+        With series(0).TransactionHeaders(0).TransactionMaterials
+            .Item(.Count - 1).LineNumber = New ObvoTix.Base.NullableInt32(3)
+        End With
+        Press(screen, "btnSave")
+        Answering(Sub() screen.Close())
+
+        Dim errors As DataTable = Query("SELECT d.MaterialID, m.LineNumber FROM TransactionProcessDetail d JOIN TransactionProcess p ON p.ProcessID = d.ProcessID " &
+                                        "LEFT JOIN TransactionMaterial m ON m.MaterialID = d.MaterialID WHERE p.VersionID IN " & Versions & " AND d.LineNumber = 3", Shipper)
+        Assert.NotEmpty(errors.Rows)
+        Assert.All(errors.Rows.Cast(Of DataRow)(), Sub(row) Assert.Equal(3, CInt(row("LineNumber"))))
     End Sub
 
     ''' <summary>
@@ -160,6 +188,28 @@ Public Class TransactionJobTests
         Dim weights As DataTable = Query("SELECT e.ElementWeight FROM InventoryReportDate r JOIN InventoryMaterial m ON m.InventoryPeriodID = r.InventoryPeriodID " &
                                          "JOIN InventoryElement e ON e.MaterialID = m.MaterialID WHERE r.RIS = @p0 AND r.GeneratedData = 'G' AND r.InventoryDate = LAST_DAY(CURDATE())", Receiver)
         Assert.Equal(123.45, CDbl(weights.Rows.Cast(Of DataRow)().Single()(0)), 6)
+    End Sub
+
+    ''' <summary>
+    ''' TRANSGOVNOTIF: the tests' transfer as a receipt (action C) of obligated material by a
+    ''' facility of an obligated country: the run for its period saves its notification (GNII).
+    ''' </summary>
+    <Fact>
+    Public Sub GovernmentNotifications_SavesTheNotificationOfAnObligatedReceipt()
+        Dim period As Integer = ImportTransfers()
+        Execute("UPDATE TransactionHeader SET ActionCode = 'C' WHERE VersionID IN " & Versions, Shipper)
+        Execute("UPDATE TransactionIsotope i JOIN TransactionElement e ON e.ElementID = i.ElementID JOIN TransactionMaterial m ON m.MaterialID = e.MaterialID " &
+                "SET i.GenericMaterialType = i.MaterialType WHERE m.VersionID IN " & Versions, Shipper)
+        Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
+        Execute("INSERT INTO StaticData (FieldName, IDCode, Description, cl1, cl2) VALUES ('OBLGD COUNTRY RIS', @p0, 'Test land', 'TL', 'TL'), ('OBLG MATERIAL TYPE', '81', 'Type 81', '', '')", Receiver)
+        Execute("DELETE FROM GovernmentNotification WHERE ProcessDate = @p0", period)
+        Dim screen As BaseProcessForm = OpenFromMenu(Of BaseProcessForm)("Transactions/Government Notifications")
+        CType(Member(screen, "txtFileName"), TextBox).Text = period.ToString()
+        Run(screen, "Process")
+        Answering(Sub() screen.Close())
+
+        Dim saved As DataTable = Query("SELECT GovernmentNotification, Country, TransferNumber FROM GovernmentNotification WHERE ProcessDate = @p0 AND ReceiverRIS = @p1", period, Receiver)
+        Assert.Equal("GNII TL 00161601", String.Join(" ", saved.Rows.Cast(Of DataRow)().Single().ItemArray))
     End Sub
 
     ''' <summary>
