@@ -207,6 +207,7 @@ Public Class TransactionJobTests
         CType(Member(screen, "txtFileName"), TextBox).Text = period.ToString()
         Run(screen, "Process")
         Answering(Sub() screen.Close())
+        Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
 
         Dim saved As DataTable = Query("SELECT GovernmentNotification, Country, TransferNumber FROM GovernmentNotification WHERE ProcessDate = @p0 AND ReceiverRIS = @p1", period, Receiver)
         Assert.Equal("GNII TL 00161601", String.Join(" ", saved.Rows.Cast(Of DataRow)().Single().ItemArray))
