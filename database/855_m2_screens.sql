@@ -6,8 +6,10 @@
 -- SAMS_Get_* by the calling form's name, and NSBusinessLogic names the result sets by position,
 -- so each returns the full layout of its area (transactions: 12 sets, inventory and material
 -- balance: 8). "Error free" = not yet historical and processed, with no error left unexcluded on
--- its last process run; "historical" = a transaction header with Historical 'T', an inventory or
--- material balance period with DateClosed set (moved there by the export screens).
+-- its last process run (an inventory or material balance: on the last process of each of its
+-- lines, as processing writes a process row per line); "historical" = a transaction header with
+-- Historical 'T', an inventory or material balance period with DateClosed set (moved there by the
+-- export screens).
 
 DELIMITER //
 
@@ -140,7 +142,9 @@ BEGIN
     AND (pEndDate IS NULL OR r.[InventoryDate] <= pEndDate);
   IF pHistorical <> 'T' THEN
     DELETE FROM sams_inv WHERE sams_inv.ProcessID IS NULL;
-    DELETE t FROM sams_inv t JOIN [InventoryProcessDetail] d ON d.[ProcessID] = t.[ProcessID]
+    DELETE t FROM sams_inv t JOIN [InventoryMaterial] m ON m.[InventoryPeriodID] = t.[InventoryPeriodID]
+      JOIN [InventoryProcess] p ON p.[ProcessID] = (SELECT MAX(p2.[ProcessID]) FROM [InventoryProcess] p2 WHERE p2.[MaterialID] = m.[MaterialID])
+      JOIN [InventoryProcessDetail] d ON d.[ProcessID] = p.[ProcessID]
       WHERE IFNULL(d.[ExcludeError], 'F') <> 'T';
   END IF;
   CALL SAMS_InventoryResult();
@@ -205,7 +209,9 @@ BEGIN
     AND (pEndDate IS NULL OR r.[EndDate] <= pEndDate);
   IF pHistorical <> 'T' THEN
     DELETE FROM sams_mb WHERE sams_mb.ProcessID IS NULL;
-    DELETE t FROM sams_mb t JOIN [MaterialBalanceProcessDetail] d ON d.[ProcessID] = t.[ProcessID]
+    DELETE t FROM sams_mb t JOIN [MaterialBalanceMaterial] m ON m.[MaterialBalancePeriodID] = t.[MaterialBalancePeriodID]
+      JOIN [MaterialBalanceProcess] p ON p.[ProcessID] = (SELECT MAX(p2.[ProcessID]) FROM [MaterialBalanceProcess] p2 WHERE p2.[MaterialID] = m.[MaterialID])
+      JOIN [MaterialBalanceProcessDetail] d ON d.[ProcessID] = p.[ProcessID]
       WHERE IFNULL(d.[ExcludeError], 'F') <> 'T';
   END IF;
   CALL SAMS_MaterialBalanceResult();

@@ -138,7 +138,7 @@ Public Class SAMSInventoryExportXMLForm
         ExportList.FindData("Export", Now, "", "", 0, 0, 0, 0, 0, "", Now, Now, 0, "", "", "", "", 0, 0, 0, GalnoNix.Utility.USERNAME, "N")
         Dim ExportData As DataSet = ExportList.Data
         MyMain.Presentation.DropTemporaryTable(Work.TableName)
-        SAMSExport.WriteExportFile(ExportData, "PHYSICALINVENTORY", New String() {"INVENTORY", "MATERIAL", "ELEMENT", "ISOTOPE"}, New String() {"InventoryPeriodID", "MaterialID", "ElementID", "IsotopeID"}, FileName)
+        SAMSExport.WriteInventoryFile(ExportData, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
         Return True

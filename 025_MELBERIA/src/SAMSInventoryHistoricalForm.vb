@@ -104,7 +104,7 @@ Public Class SAMSInventoryHistoricalForm
         ExportRequest.ProcedureName = "SAMS_Get_InventoryExportData"
         Dim ExportData As DataSet = MyMain.Presentation.GetReport(ExportRequest)
         MyMain.Presentation.DropTemporaryTable(Work.TableName)
-        SAMSExport.WriteExportFile(ExportData, "PHYSICALINVENTORY", New String() {"INVENTORY", "MATERIAL", "ELEMENT", "ISOTOPE"}, New String() {"InventoryPeriodID", "MaterialID", "ElementID", "IsotopeID"}, FileName)
+        SAMSExport.WriteInventoryFile(ExportData, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
         Return True

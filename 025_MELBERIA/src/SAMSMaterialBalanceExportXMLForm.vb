@@ -138,7 +138,7 @@ Public Class SAMSMaterialBalanceExportXMLForm
         ExportList.FindData("Export", Now, "", "", 0, 0, 0, 0, 0, "", Now, Now, 0, "", "", "", "", 0, 0, 0, GalnoNix.Utility.USERNAME, "N")
         Dim ExportData As DataSet = ExportList.Data
         MyMain.Presentation.DropTemporaryTable(Work.TableName)
-        SAMSExport.WriteExportFile(ExportData, "MATERIALBALANCEREPORT", New String() {"MATERIALBALANCE", "MATERIAL", "ELEMENT", "ISOTOPE"}, New String() {"MaterialBalancePeriodID", "MaterialID", "ElementID", "IsotopeID"}, FileName)
+        SAMSExport.WriteMaterialBalanceFile(ExportData, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
         Return True

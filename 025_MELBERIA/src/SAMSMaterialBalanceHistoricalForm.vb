@@ -104,7 +104,7 @@ Public Class SAMSMaterialBalanceHistoricalForm
         ExportRequest.ProcedureName = "SAMS_Get_MaterialBalanceExportData"
         Dim ExportData As DataSet = MyMain.Presentation.GetReport(ExportRequest)
         MyMain.Presentation.DropTemporaryTable(Work.TableName)
-        SAMSExport.WriteExportFile(ExportData, "MATERIALBALANCEREPORT", New String() {"MATERIALBALANCE", "MATERIAL", "ELEMENT", "ISOTOPE"}, New String() {"MaterialBalancePeriodID", "MaterialID", "ElementID", "IsotopeID"}, FileName)
+        SAMSExport.WriteMaterialBalanceFile(ExportData, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
         Return True

@@ -307,7 +307,7 @@ Public Class SAMSJobTests
         Assert.Equal("PHYSICALINVENTORY", written.DocumentElement.Name)
         Dim inventory As Xml.XmlNode = written.DocumentElement.SelectSingleNode("INVENTORY")
         Assert.Equal("ZSI1", inventory.Attributes("RIS").Value)
-        Assert.Equal("B-1", inventory.SelectSingleNode("MATERIAL").Attributes("BATCHNUMBER").Value)
+        Assert.Equal("B-1", inventory.SelectSingleNode("MATERIAL").Attributes("BATCH").Value)
         Assert.Equal("5", inventory.SelectSingleNode("MATERIAL/ELEMENT/ISOTOPE").Attributes("ISOTOPEWEIGHT").Value)
         Assert.NotEqual(DBNull.Value, Query("SELECT DateClosed FROM InventoryReportDate WHERE InventoryPeriodID = @p0", period).Rows(0)(0))
     End Sub
