@@ -335,7 +335,7 @@ Partial Public Class TransactionForm
             newRowIndex = IsotopeTable.Rows.Count - 1
             NewRow = IsotopeTable.Rows(newRowIndex)
             ' Get Id for new record before building its related records
-            NewIsotopeID = Convert.ToInt32(NewRow.Item("IsotopeID"))
+            NewIsotopeID = MaxID
             ' Create new isotope record and link it to the new element record
             NewRow.ItemArray = r.ItemArray
             NewRow.Item("TableIndex") = newRowIndex

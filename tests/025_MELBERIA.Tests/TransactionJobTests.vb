@@ -85,6 +85,35 @@ Public Class TransactionJobTests
     End Sub
 
     ''' <summary>
+    ''' TRANSEDIT Copy (btnCopyHeader, CloneHeader): a header whose obligation has an element and an
+    ''' isotope is copied with all three, each under a new key of its own.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionEdit_CopyOfAHeaderCopiesItsObligationIsotopes()
+        ImportTransfers()
+        Execute("INSERT INTO TransactionObligationMaterial (SeriesID, VersionID, LineNumber, CountryOfObligation) " &
+                "SELECT h.SeriesID, h.VersionID, 1, 'CA' FROM TransactionHeader h WHERE h.VersionID IN " & Versions, Shipper)
+        Execute("INSERT INTO TransactionObligationElement (ObligationID, ElementType, ElementWeight) " &
+                "SELECT o.ObligationID, 'U', 10 FROM TransactionObligationMaterial o WHERE o.VersionID IN " & Versions, Shipper)
+        Execute("INSERT INTO TransactionObligationIsotope (ElementID, IsotopeType, MaterialType, IsotopeWeight) SELECT e.ElementID, 'U235', '20', 1 " &
+                "FROM TransactionObligationElement e JOIN TransactionObligationMaterial o ON o.ObligationID = e.ObligationID WHERE o.VersionID IN " & Versions, Shipper)
+        Dim screen As TransactionForm = OpenFromMenu(Of TransactionForm)("Transactions/Transaction Edit")
+        CType(Member(screen, "cboShipperRIS"), Control).Text = Shipper
+        CType(Member(screen, "cboReceiverRis"), Control).Text = Receiver
+        CType(Member(screen, "txtTransferNumber"), TextBox).Text = "161601"
+        Press(screen, "btnLoad")
+        Press(screen, "btnCopyHeader")
+        Dim data As DataSet = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection).Data
+        Answering(Sub() screen.Close())
+
+        Dim elements As DataRow() = data.Tables("TRANSACTIONOBLIGATIONELEMENT").Select()
+        Dim isotopes As DataRow() = data.Tables("TRANSACTIONOBLIGATIONISOTOPE").Select("", "IsotopeID")
+        Assert.Equal(2, isotopes.Length)
+        Assert.True(CInt(isotopes(0)("IsotopeID")) < 0)
+        Assert.Equal(elements.Single(Function(e) CInt(e("ElementID")) < 0)("ElementID"), isotopes(0)("ElementID"))
+    End Sub
+
+    ''' <summary>
     ''' TRANSCLOSE: the close checks compatibility, closes the open period the screen shows, with
     ''' the tests' transfer in it, and generates the inventories.
     ''' </summary>
