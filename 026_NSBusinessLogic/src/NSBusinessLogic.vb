@@ -1611,11 +1611,11 @@ Public Class NSBusinessLogic
     End Function
 
     ''' <summary>
-    ''' Returns True only for midnight of 1 January 1900. The same day with a time part gives False.
+    ''' Returns False only for midnight of 1 January 1900. The same day with a time part gives True.
     ''' </summary>
     Protected Function IsNotMELBERIADefaultDate(ByVal data As Date) As Boolean
         ' Default date in melberia.
-        If data = New Date(1900, 1, 1) Then
+        If data <> New Date(1900, 1, 1) Then
             Return True
         End If
 
