@@ -189,7 +189,9 @@ END //
 DELIMITER ;
 
 -- Report screen lists (StaticData). Destination: the Description is the folder the report goes
--- to (ReportForm sends the description; batch rows keep the code).
+-- to (ReportForm sends the description; batch rows keep the code). A report parameter's DataType
+-- is one GetReportParameterValue reads (C, D, L, N); its ReportUse is optional (no code reads it,
+-- the Report ID rule checks it against REPORTID USE), so that list holds the blank use.
 INSERT INTO [StaticData] ([FieldName], [IDCode], [Description])
   SELECT v.f, v.c, v.d FROM (
     SELECT 'REPORT DESTINATION' AS f, 'P' AS c, 'PRINT' AS d UNION ALL SELECT 'REPORT DESTINATION', 'F', 'FILE'
@@ -200,5 +202,8 @@ INSERT INTO [StaticData] ([FieldName], [IDCode], [Description])
     UNION ALL SELECT 'REPORT FREQUENCY', 'W', 'Weekly' UNION ALL SELECT 'REPORT FREQUENCY', 'M', 'Monthly'
     UNION ALL SELECT 'REPORT FREQUENCY', 'Q', 'Quarterly' UNION ALL SELECT 'REPORT FREQUENCY', 'A', 'Annual'
     UNION ALL SELECT 'CLASSIFICATION SAMS', '1', 'Automatic' UNION ALL SELECT 'CLASSIFICATION SAMS', '2', 'No Classification Markings'
-    UNION ALL SELECT 'CLASSIFICATION SAMS', '3', 'UNCLASSIFIED' UNION ALL SELECT 'CLASSIFICATION SAMS', '4', 'OFFICIAL USE ONLY') v
+    UNION ALL SELECT 'CLASSIFICATION SAMS', '3', 'UNCLASSIFIED' UNION ALL SELECT 'CLASSIFICATION SAMS', '4', 'OFFICIAL USE ONLY'
+    UNION ALL SELECT 'REPORTID DATATYPE', 'C', 'Character' UNION ALL SELECT 'REPORTID DATATYPE', 'D', 'Date'
+    UNION ALL SELECT 'REPORTID DATATYPE', 'L', 'Logical' UNION ALL SELECT 'REPORTID DATATYPE', 'N', 'Numeric'
+    UNION ALL SELECT 'REPORTID USE', '', 'Any use') v
   WHERE NOT EXISTS (SELECT 1 FROM [StaticData] x WHERE x.[FieldName] = v.f AND x.[IDCode] = v.c);
