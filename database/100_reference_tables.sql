@@ -5,21 +5,23 @@
 -- (DBTableLastUpdated, ID columns) and from shared/map/database.md section 4.7.
 -- ID columns that NSDataLogic.DetermineIdentityColumn numbers on the client (Max+n) keep the
 -- client's value; AUTO_INCREMENT only fills in IDs for rows inserted without one.
+-- A column an Obj getter reads as a number or String without a DBNull check defaults to 0 or ''
+-- (rows the screens add arrive by SqlBulkCopy, which puts the default in place of a null).
 
 -- RIS/Collection.vb, RIS/Obj.vb
 CREATE TABLE [RIS] (
   [RIS] varchar(10) NOT NULL,
   [Name] varchar(100),
-  [ClassificationLevelTransaction] int,
-  [ClassificationLevelInventory] int,
-  [ClassificationLevelMaterialBalance] int,
-  [XNRCRegion] int,
+  [ClassificationLevelTransaction] int DEFAULT 0,
+  [ClassificationLevelInventory] int DEFAULT 0,
+  [ClassificationLevelMaterialBalance] int DEFAULT 0,
+  [XNRCRegion] int DEFAULT 0,
   [OperationType] varchar(10),
   [Category] varchar(10),
   [RISType] varchar(10),
-  [XReceiptCode] int,
-  [XRemovalCode] int,
-  [XResponsibleInspection] int,
+  [XReceiptCode] int DEFAULT 0,
+  [XRemovalCode] int DEFAULT 0,
+  [XResponsibleInspection] int DEFAULT 0,
   [XAssociatedFieldOffice] varchar(10),
   [StatusInventory] varchar(10),
   [StatusTransaction] varchar(10),
@@ -49,34 +51,34 @@ CREATE TABLE [RIS] (
 CREATE TABLE [MaterialType] (
   [MaterialType] varchar(10) NOT NULL,
   [Name] varchar(100),
-  [ClassificationName] int,
+  [ClassificationName] int DEFAULT 0,
   [GenericMaterialType] varchar(10),
-  [XNTR_EL_WT] int,
-  [XNTR_ISO_WT] int,
-  [XNIN_EL_WT] int,
-  [XNIN_ISO_WT] int,
-  [XNMB_EL_WT] int,
-  [XNMB_ISO_WT] int,
-  [XNTR_EL_DP] int,
-  [XNTR_ISO_DP] int,
-  [XNIN_EL_DP] int,
-  [XNIN_ISO_DP] int,
-  [XNMB_EL_DP] int,
-  [XNMB_ISO_DP] int,
+  [XNTR_EL_WT] int DEFAULT 0,
+  [XNTR_ISO_WT] int DEFAULT 0,
+  [XNIN_EL_WT] int DEFAULT 0,
+  [XNIN_ISO_WT] int DEFAULT 0,
+  [XNMB_EL_WT] int DEFAULT 0,
+  [XNMB_ISO_WT] int DEFAULT 0,
+  [XNTR_EL_DP] int DEFAULT 0,
+  [XNTR_ISO_DP] int DEFAULT 0,
+  [XNIN_EL_DP] int DEFAULT 0,
+  [XNIN_ISO_DP] int DEFAULT 0,
+  [XNMB_EL_DP] int DEFAULT 0,
+  [XNMB_ISO_DP] int DEFAULT 0,
   [TransactionApplicable] char(1),
   [InventoryApplicable] char(1),
   [InventoryAssayApplicable] char(1),
   [AssayRange] varchar(10),
-  [LowerAssayLimit] decimal(19,7),
-  [UpperAssayLimit] decimal(19,7),
-  [XAverageLowerAssay] decimal(19,7),
+  [LowerAssayLimit] decimal(19,7) DEFAULT 0,
+  [UpperAssayLimit] decimal(19,7) DEFAULT 0,
+  [XAverageLowerAssay] decimal(19,7) DEFAULT 0,
   [ElementWeightTitle] varchar(50),
   [IsotopeWeightTitle] varchar(50),
   [AssayWeightTitle] varchar(50),
   [InventoryReportHeading] varchar(100),
   [COEISpecialUse] varchar(10),
   [AssetType] varchar(10),
-  [ReferenceNumber] int,
+  [ReferenceNumber] int DEFAULT 0,
   [TransactionAssayApplicable] char(1),
   [ElementName] varchar(50),
   [IsotopeName] varchar(50),
@@ -105,11 +107,11 @@ CREATE TABLE [CompCode] (
 -- CompCodeMaterial/CompCodeMaterialData.vb
 CREATE TABLE [CompCodeMaterial] (
   [CompCodeMaterialID] int NOT NULL AUTO_INCREMENT,
-  [CompCodeID] int,
-  [CompCode] varchar(10),
-  [MaterialType] varchar(10),
-  [InventoryApplicability] varchar(10),
-  [TransactionApplicability] varchar(10),
+  [CompCodeID] int DEFAULT 0,
+  [CompCode] varchar(10) DEFAULT '',
+  [MaterialType] varchar(10) DEFAULT '',
+  [InventoryApplicability] varchar(10) DEFAULT '',
+  [TransactionApplicability] varchar(10) DEFAULT '',
   PRIMARY KEY ([CompCodeMaterialID])
 );
 
@@ -137,11 +139,11 @@ CREATE TABLE [StaticData] (
 
 -- MBRCategory/MBRCategory.vb
 CREATE TABLE [MBRCategory] (
-  [MBRLine] int,
-  [Applicability] int,
+  [MBRLine] int DEFAULT 0,
+  [Applicability] int DEFAULT 0,
   [Line742] varchar(10),
-  [RestrictCode] int,
-  [TransactionRestrictCode] int,
+  [RestrictCode] int DEFAULT 0,
+  [TransactionRestrictCode] int DEFAULT 0,
   [ReceiptRemovalCode] varchar(10),
   [Title] varchar(100),
   [ShortTitle] varchar(50),
@@ -151,43 +153,43 @@ CREATE TABLE [MBRCategory] (
 -- IAEACompCode/IAEACompCode.vb
 CREATE TABLE [IAEACompCode] (
   [IAEACompCode] varchar(10) NOT NULL,
-  [Description] varchar(255),
+  [Description] varchar(255) DEFAULT '',
   PRIMARY KEY ([IAEACompCode])
 );
 
 -- LicenseeDirectory/LicenseeDirectory.vb (contact and address columns hold ContactKey/AddressKey values)
 CREATE TABLE [LicenseeDirectory] (
   [RIS] varchar(10) NOT NULL,
-  [BusinessContact] int,
-  [PrimaryTechnician] int,
-  [AlternateTechnician] int,
-  [Contact1] int,
-  [Address1] int,
-  [AttentionAddress1] varchar(100),
-  [Contact2] int,
-  [Address2] int,
-  [AttentionAddress2] varchar(100),
-  [Contact3] int,
-  [Address3] int,
-  [AttentionAddress3] varchar(100),
-  [ContactShippingContact] int,
-  [ContactShippingAddress] int,
-  [AttentionShippingAddress] varchar(100),
+  [BusinessContact] int DEFAULT 0,
+  [PrimaryTechnician] int DEFAULT 0,
+  [AlternateTechnician] int DEFAULT 0,
+  [Contact1] int DEFAULT 0,
+  [Address1] int DEFAULT 0,
+  [AttentionAddress1] varchar(100) DEFAULT '',
+  [Contact2] int DEFAULT 0,
+  [Address2] int DEFAULT 0,
+  [AttentionAddress2] varchar(100) DEFAULT '',
+  [Contact3] int DEFAULT 0,
+  [Address3] int DEFAULT 0,
+  [AttentionAddress3] varchar(100) DEFAULT '',
+  [ContactShippingContact] int DEFAULT 0,
+  [ContactShippingAddress] int DEFAULT 0,
+  [AttentionShippingAddress] varchar(100) DEFAULT '',
   [LastUpdate] datetime,
   PRIMARY KEY ([RIS])
 );
 
 -- HeadQuartersDivision/Collection.vb, Obj.vb
 CREATE TABLE [HeadQuartersDivision] (
-  [FiscalYear] int,
-  [Division] varchar(10),
-  [Name] varchar(100),
-  [ShortName] varchar(50),
-  [StartPosition] int,
-  [KeyLength] int,
-  [KeyValue] varchar(50),
-  [SortOrder] varchar(10),
-  [HeadquarterRis] varchar(10)
+  [FiscalYear] int DEFAULT 0,
+  [Division] varchar(10) DEFAULT '',
+  [Name] varchar(100) DEFAULT '',
+  [ShortName] varchar(50) DEFAULT '',
+  [StartPosition] int DEFAULT 0,
+  [KeyLength] int DEFAULT 0,
+  [KeyValue] varchar(50) DEFAULT '',
+  [SortOrder] varchar(10) DEFAULT '',
+  [HeadquarterRis] varchar(10) DEFAULT ''
 );
 
 -- RISPairs/Collection.vb, Obj.vb
@@ -200,7 +202,7 @@ CREATE TABLE [RISPairs] (
 -- ProcessRun/*.vb; written by Com_ProcessRun, read by Get_ProcessRun
 CREATE TABLE [ProcessRun] (
   [ProcessRunID] int NOT NULL AUTO_INCREMENT,
-  [RunNumber] int,
+  [RunNumber] int DEFAULT 0,
   [WorkDate] datetime,
   [RunType] varchar(10),
   [ImportedBy] varchar(50),
@@ -304,11 +306,11 @@ CREATE TABLE [ReportAutoRun] (
   [ReportID] varchar(50),
   [ReportLevel] varchar(10),
   [DestinationCode] varchar(10),
-  [NumberOfCopies] int,
+  [NumberOfCopies] int DEFAULT 0,
   [ResponsibleRis] varchar(10),
   [AgencyCategory] varchar(10),
-  [Classification] int,
-  [ReceiverID] int,
+  [Classification] int DEFAULT 0,
+  [ReceiverID] int DEFAULT 0,
   [ReceiverRIS] varchar(10),
   [Frequency] varchar(10),
   [BatchRun] char(1),
@@ -363,14 +365,14 @@ CREATE TABLE [ReportLog] (
 -- Contact/ContactData.vb
 CREATE TABLE [Contact] (
   [ContactKey] int NOT NULL AUTO_INCREMENT,
-  [LastName] varchar(50),
-  [FirstName] varchar(50),
-  [MiddleInitial] varchar(10),
-  [CommercialPhone] varchar(30),
-  [FTSPhone] varchar(30),
-  [JobTitle] varchar(100),
-  [Fax] varchar(30),
-  [Email] varchar(100),
+  [LastName] varchar(50) DEFAULT '',
+  [FirstName] varchar(50) DEFAULT '',
+  [MiddleInitial] varchar(10) DEFAULT '',
+  [CommercialPhone] varchar(30) DEFAULT '',
+  [FTSPhone] varchar(30) DEFAULT '',
+  [JobTitle] varchar(100) DEFAULT '',
+  [Fax] varchar(30) DEFAULT '',
+  [Email] varchar(100) DEFAULT '',
   PRIMARY KEY ([ContactKey])
 );
 
@@ -387,26 +389,26 @@ CREATE TABLE [Address] (
 -- LinkContactAddress/LinkContactAddress.vb (FirstName, MiddleInitial, LastName come from Contact)
 CREATE TABLE [LinkContactAddress] (
   [LinkContactAddressID] int NOT NULL AUTO_INCREMENT,
-  [ContactKey] int,
+  [ContactKey] int DEFAULT 0,
   [ClassifiedMail] char(1),
   [UnclassifiedMail] char(1),
   [ClassifiedShipping] char(1),
   [UnclassifiedShipping] char(1),
-  [AddressKey] int,
-  [UnclassifiedInformation] varchar(255),
+  [AddressKey] int DEFAULT 0,
+  [UnclassifiedInformation] varchar(255) DEFAULT '',
   PRIMARY KEY ([LinkContactAddressID])
 );
 
 -- LinkContactRISAddress/CollectionLink.vb
 CREATE TABLE [LinkContactRISAddress] (
   [LinkContactRISAddressID] int NOT NULL AUTO_INCREMENT,
-  [ContactKey] int,
+  [ContactKey] int DEFAULT 0,
   [DirectoryFlag] varchar(10),
-  [ChangeAuthorization] int,
+  [ChangeAuthorization] int DEFAULT 0,
   [AuthorizationInfo] varchar(255),
   [RIS] varchar(10),
-  [UnClassifiedAddressKey] int,
-  [ClassifiedAddressKey] int,
+  [UnClassifiedAddressKey] int DEFAULT 0,
+  [ClassifiedAddressKey] int DEFAULT 0,
   PRIMARY KEY ([LinkContactRISAddressID])
 );
 
@@ -437,9 +439,9 @@ CREATE TABLE [SAMSRISAddress] (
 
 -- SAMSDistribution/SAMSDistribution.vb
 CREATE TABLE [SAMSDistribution] (
-  [ContactKey] int,
+  [ContactKey] int DEFAULT 0,
   [RIS] varchar(10),
-  [AddressKey] int,
+  [AddressKey] int DEFAULT 0,
   [Comments] varchar(255),
   [Version] varchar(20),
   [MailedDate] datetime
@@ -460,28 +462,28 @@ CREATE TABLE [ContractorDirectory] (
   [FaxVerificationNumber] varchar(30),
   [FaxVerificationExtension] varchar(10),
   [FTSVerificationNumber] varchar(30),
-  [KeyNuclearMaterialRepresentitive] int,
-  [KeyAlternate1] int,
-  [KeyAlternate2] int,
-  [KeyAlternate3] int,
-  [KeyAlternate4] int,
-  [KeyFinancial] int,
-  [KeyClassifiedContact] int,
-  [KeyClassifiedAddress] int,
-  [KeyUnclassifiedContact] int,
-  [KeyUnclassifiedAddress] int,
-  [ClassifiedDocumentContact] int,
-  [ClassifiedDocumentAddress] int,
-  [UnclassifiedDocumentContact] int,
-  [UnclassifiedDocumentAddress] int,
-  [ClassifiedVoucherContact] int,
-  [ClassifiedVoucherAddress] int,
-  [UnclassifiedVoucherContact] int,
-  [UnclassifiedVoucherAddress] int,
-  [ClassifiedShippingContact] int,
-  [ClassifiedShippingAddress] int,
-  [UnclassifiedShippingContact] int,
-  [UnclassifiedShippingAddress] int,
+  [KeyNuclearMaterialRepresentitive] int DEFAULT 0,
+  [KeyAlternate1] int DEFAULT 0,
+  [KeyAlternate2] int DEFAULT 0,
+  [KeyAlternate3] int DEFAULT 0,
+  [KeyAlternate4] int DEFAULT 0,
+  [KeyFinancial] int DEFAULT 0,
+  [KeyClassifiedContact] int DEFAULT 0,
+  [KeyClassifiedAddress] int DEFAULT 0,
+  [KeyUnclassifiedContact] int DEFAULT 0,
+  [KeyUnclassifiedAddress] int DEFAULT 0,
+  [ClassifiedDocumentContact] int DEFAULT 0,
+  [ClassifiedDocumentAddress] int DEFAULT 0,
+  [UnclassifiedDocumentContact] int DEFAULT 0,
+  [UnclassifiedDocumentAddress] int DEFAULT 0,
+  [ClassifiedVoucherContact] int DEFAULT 0,
+  [ClassifiedVoucherAddress] int DEFAULT 0,
+  [UnclassifiedVoucherContact] int DEFAULT 0,
+  [UnclassifiedVoucherAddress] int DEFAULT 0,
+  [ClassifiedShippingContact] int DEFAULT 0,
+  [ClassifiedShippingAddress] int DEFAULT 0,
+  [UnclassifiedShippingContact] int DEFAULT 0,
+  [UnclassifiedShippingAddress] int DEFAULT 0,
   [LastUpdate] datetime,
   [NCOST_IN_C] varchar(10),
   [FacilityNote] text,
@@ -513,9 +515,9 @@ CREATE TABLE [PossessionLimits] (
   [RIS] varchar(10),
   [MaterialType] varchar(10),
   [License] varchar(50),
-  [PossessionLimits] decimal(19,7),
-  [WeightPercentLower] decimal(19,7),
-  [WeightPercentHigher] decimal(19,7),
+  [PossessionLimits] decimal(19,7) DEFAULT 0,
+  [WeightPercentLower] decimal(19,7) DEFAULT 0,
+  [WeightPercentHigher] decimal(19,7) DEFAULT 0,
   [DocketNumber] varchar(50),
   [DateValid] datetime,
   [DateExpired] datetime,
@@ -536,75 +538,75 @@ CREATE TABLE [ProjectNumber] (
   [ProgrammaticRis] varchar(10),
   [Project] varchar(20),
   [Title] varchar(255),
-  [TitleClassification] int,
-  [ProjectClassification] int,
-  [QuantitiesClassification] int,
+  [TitleClassification] int DEFAULT 0,
+  [ProjectClassification] int DEFAULT 0,
+  [QuantitiesClassification] int DEFAULT 0,
   [XCSTATUS] varchar(10),
   [AllotmentCode] varchar(10),
   [ValidDate] datetime,
   [DeactivatedDate] datetime,
   [ProjectNotes] text,
   [ProjectDescription] text,
-  [DescriptionClassification] int,
+  [DescriptionClassification] int DEFAULT 0,
   PRIMARY KEY ([ProjectNumberID])
 );
 
 -- PreviousProjectNumber/PossessionLimitObj.PreviousProjectNumber.vb
 CREATE TABLE [PreviousProjectNumber] (
   [PreviousProjectNumberID] int NOT NULL AUTO_INCREMENT,
-  [ProjectNumberID] int,
+  [ProjectNumberID] int DEFAULT 0,
   [ProgrammaticRis] varchar(10),
   [Project] varchar(20),
   [ValidDate] datetime,
-  [OrderBy] int,
+  [OrderBy] int DEFAULT 0,
   [PreviousProject] varchar(20),
   [ProjectNotes] text,
   [ProjectDescription] text,
-  [DescriptionClassification] int,
+  [DescriptionClassification] int DEFAULT 0,
   PRIMARY KEY ([PreviousProjectNumberID])
 );
 
 -- Contract/Collection.vb, Obj.vb
 CREATE TABLE [Contract] (
   [ContractID] int NOT NULL AUTO_INCREMENT,
-  [Contract] varchar(50),
-  [PowerCeiling] varchar(50),
+  [Contract] varchar(50) DEFAULT '',
+  [PowerCeiling] varchar(50) DEFAULT '',
   [AuthorizedDate] datetime,
   [ExpirationDate] datetime,
-  [Status] varchar(10),
-  [Comments] text,
+  [Status] varchar(10) DEFAULT '',
+  [Comments] text DEFAULT '',
   PRIMARY KEY ([ContractID])
 );
 
 -- ContractDetailLine/ContractDetailLinesClasses.vb
 CREATE TABLE [ContractDetailLines] (
   [ContractDetailLinesID] int NOT NULL AUTO_INCREMENT,
-  [ContractID] int,
-  [Contract] varchar(50),
-  [MaterialType] varchar(10),
-  [ElementWeight] decimal(19,7),
-  [WeightPercent] decimal(19,7),
-  [IsotopeWeight] decimal(19,7),
-  [UnitMeasure] varchar(10),
-  [EndUser] varchar(100),
-  [PurposeCode] varchar(10),
-  [DetailLines] varchar(255),
-  [Orderby] int,
+  [ContractID] int DEFAULT 0,
+  [Contract] varchar(50) DEFAULT '',
+  [MaterialType] varchar(10) DEFAULT '',
+  [ElementWeight] decimal(19,7) DEFAULT 0,
+  [WeightPercent] decimal(19,7) DEFAULT 0,
+  [IsotopeWeight] decimal(19,7) DEFAULT 0,
+  [UnitMeasure] varchar(10) DEFAULT '',
+  [EndUser] varchar(100) DEFAULT '',
+  [PurposeCode] varchar(10) DEFAULT '',
+  [DetailLines] varchar(255) DEFAULT '',
+  [Orderby] int DEFAULT 0,
   PRIMARY KEY ([ContractDetailLinesID])
 );
 
 -- InternationalNuclearMaterialTracking/*.vb
 CREATE TABLE [InternationalNuclearMaterialTracking] (
   [INMTSID] int NOT NULL AUTO_INCREMENT,
-  [AuthorityIdentity] varchar(50),
-  [PreviousAuthorityIdentity] varchar(50),
+  [AuthorityIdentity] varchar(50) DEFAULT '',
+  [PreviousAuthorityIdentity] varchar(50) DEFAULT '',
   [StartDate] datetime,
   [EndDate] datetime,
-  [Status] varchar(10),
-  [OtherReferenceNumber] varchar(50),
-  [ReceivingCountry] varchar(10),
-  [CountryofOrigin] varchar(10),
-  [XCLINE_NUMB] varchar(10),
+  [Status] varchar(10) DEFAULT '',
+  [OtherReferenceNumber] varchar(50) DEFAULT '',
+  [ReceivingCountry] varchar(10) DEFAULT '',
+  [CountryofOrigin] varchar(10) DEFAULT '',
+  [XCLINE_NUMB] varchar(10) DEFAULT '',
   [TempEndDate] datetime,
   PRIMARY KEY ([INMTSID])
 );
@@ -612,14 +614,14 @@ CREATE TABLE [InternationalNuclearMaterialTracking] (
 -- INMTSMaterial/INMTSMaterial.vb
 CREATE TABLE [INMTSMaterial] (
   [INMTSMaterialID] int NOT NULL AUTO_INCREMENT,
-  [INMTSID] int,
+  [INMTSID] int DEFAULT 0,
   [AuthorityIdentity] varchar(50),
-  [DuplicateNumber] int,
+  [DuplicateNumber] int DEFAULT 0,
   [XCLINE_NUMB] varchar(10),
   [MaterialType] varchar(10),
-  [ElementWeight] decimal(19,7),
-  [WeightPercent] decimal(19,7),
-  [IsotopeWeight] decimal(19,7),
+  [ElementWeight] decimal(19,7) DEFAULT 0,
+  [WeightPercent] decimal(19,7) DEFAULT 0,
+  [IsotopeWeight] decimal(19,7) DEFAULT 0,
   [PurposeCode] varchar(10),
   PRIMARY KEY ([INMTSMaterialID])
 );
@@ -627,12 +629,12 @@ CREATE TABLE [INMTSMaterial] (
 -- INMTSOriginationIntermediateRIS/INMTSOriginationIntermediateRIS.vb
 CREATE TABLE [INMTSOriginationIntermediateRIS] (
   [INMTSOriginationIntermediateRISID] int NOT NULL AUTO_INCREMENT,
-  [INMTSID] int,
+  [INMTSID] int DEFAULT 0,
   [AuthorityIdentity] varchar(50),
-  [DuplicateNumber] int,
+  [DuplicateNumber] int DEFAULT 0,
   [RIS] varchar(10),
   [Type] varchar(10),
-  [OrderBy] int,
+  [OrderBy] int DEFAULT 0,
   PRIMARY KEY ([INMTSOriginationIntermediateRISID])
 );
 
@@ -643,9 +645,9 @@ CREATE TABLE [FieldOffice] (
   [Acronym] varchar(20),
   [FieldOfficeName] varchar(100),
   [FieldOfficeShortName] varchar(50),
-  [ClassificationLevelTransaction] int,
-  [ClassificationLevelInventory] int,
-  [ClassificationLevelMaterialBalance] int,
+  [ClassificationLevelTransaction] int DEFAULT 0,
+  [ClassificationLevelInventory] int DEFAULT 0,
+  [ClassificationLevelMaterialBalance] int DEFAULT 0,
   PRIMARY KEY ([FieldOfficeID])
 );
 
@@ -693,15 +695,15 @@ CREATE TABLE [Cost] (
 
 -- IAEAFacilityAttachment/IAEAFacilityAttachment.vb
 CREATE TABLE [IAEAFacilityAttachment] (
-  [RIS] varchar(10),
-  [MaterialType] varchar(10),
-  [CompCode] varchar(10),
-  [IAEACompCode] varchar(10),
-  [FacCompCode] varchar(10),
-  [Applicability] varchar(10),
-  [Description] varchar(255),
-  [KeyMeasurementPoint] varchar(10),
-  [MeasurementMethod] varchar(10),
+  [RIS] varchar(10) DEFAULT '',
+  [MaterialType] varchar(10) DEFAULT '',
+  [CompCode] varchar(10) DEFAULT '',
+  [IAEACompCode] varchar(10) DEFAULT '',
+  [FacCompCode] varchar(10) DEFAULT '',
+  [Applicability] varchar(10) DEFAULT '',
+  [Description] varchar(255) DEFAULT '',
+  [KeyMeasurementPoint] varchar(10) DEFAULT '',
+  [MeasurementMethod] varchar(10) DEFAULT '',
   [MaterialTypeStartDate] datetime,
   [MaterialTypeEndDate] datetime,
   [CompCodeStartDate] datetime,
@@ -714,12 +716,12 @@ CREATE TABLE [IAEAFacilityAttachment] (
 
 -- IAEAAttachedSelected/IAEAAttachedSelected.vb
 CREATE TABLE [IAEAAttachedSelected] (
-  [RIS] varchar(10),
+  [RIS] varchar(10) DEFAULT '',
   [StartDate] datetime,
   [EndDate] datetime,
   [StateCode] varchar(10),
-  [CompCodeType] varchar(10),
-  [IAEAReportingType] varchar(10)
+  [CompCodeType] varchar(10) DEFAULT '',
+  [IAEAReportingType] varchar(10) DEFAULT ''
 );
 
 -- IAEAHistory/*.vb
@@ -757,7 +759,7 @@ CREATE TABLE [GovernmentNotification] (
   [ChemicalForm] varchar(50),
   [ThirdfPartyObligations] varchar(255),
   [CPROC_DATE] varchar(20),
-  [ProcessDate] int,
+  [ProcessDate] int DEFAULT 0,
   [ShipperRIS] varchar(10),
   [ReceiverRIS] varchar(10),
   [TransferNumber] varchar(8),
@@ -768,9 +770,9 @@ CREATE TABLE [GovernmentNotification] (
   [ChemicalName] varchar(100),
   [MaterialCode] varchar(10),
   [MaterialName] varchar(100),
-  [ElementWeight] int,
+  [ElementWeight] int DEFAULT 0,
   [ElementUnit] varchar(10),
-  [IsotopeWeight] int,
+  [IsotopeWeight] int DEFAULT 0,
   [IsotopeUnit] varchar(10),
   [ObligationCountry] varchar(10),
   PRIMARY KEY ([NotificationNumber])

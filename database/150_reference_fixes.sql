@@ -9,9 +9,9 @@ ALTER TABLE [Address]
 
 -- RalraLor.LinkContactAddress.Obj reads and writes the contact's names on the link row itself.
 ALTER TABLE [LinkContactAddress]
-  ADD COLUMN IF NOT EXISTS [FirstName] varchar(50),
-  ADD COLUMN IF NOT EXISTS [MiddleInitial] varchar(10),
-  ADD COLUMN IF NOT EXISTS [LastName] varchar(50);
+  ADD COLUMN IF NOT EXISTS [FirstName] varchar(50) DEFAULT '',
+  ADD COLUMN IF NOT EXISTS [MiddleInitial] varchar(10) DEFAULT '',
+  ADD COLUMN IF NOT EXISTS [LastName] varchar(50) DEFAULT '';
 
 -- RalraLor.MELBERIADataDictionary (and BriraRel.DataDictionary) map LibName, Description and
 -- NumericPrecision to the columns LibraryName, DictionaryDescr and DecimalPrecision;

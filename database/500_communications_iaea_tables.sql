@@ -1,7 +1,8 @@
 -- Communications, IAEA and Annex tables (MariaDB, run with sql_mode=MSSQL).
 -- Communications: 012_NSCommunicationsCommunications (ComHeader/Obj.vb and each Com* collection's
 -- InitPropertyMappings and Obj types; HeaderId, ComBatchId, Link741HeaderID, MaterialID and
--- ObligationID are numbered by NSDataLogic.AssignIDs).
+-- ObligationID are numbered by NSDataLogic.AssignIDs). A column a getter reads as a number or String
+-- without a DBNull check defaults to 0 or ''.
 -- IAEA: 028_NSIAEAIAEA (Header, Material/IAEA.vb, Material207, IAEA207Data/IAEA288Data, Exclusion,
 -- Exclusion2015, ReportNumber, ReportNumber2015, IAEA2015Missed, IAEA2015DeleteEntries), 030_CALVALIO
 -- SQL and bulk copies (IAEA288DataNew, IAEA288DataNewForce, IAEA288MBR, IAEA2015ReportNumber) and
@@ -12,33 +13,33 @@
 -- ComHeader/Obj.vb
 CREATE TABLE [ComHeader] (
   [HeaderId] int NOT NULL AUTO_INCREMENT,
-  [DocumentID] varchar(50),
-  [CountryDocumentIssuedFrom] varchar(10),
-  [CountryDocumentIssuedTo] varchar(10),
-  [DocumentType] varchar(10),
-  [SerialNumber] varchar(50),
-  [SourceDocumentType] varchar(10),
-  [RevisionNumber] int,
-  [ActivityFromCountry] varchar(10),
-  [ActivityToCountry] varchar(10),
+  [DocumentID] varchar(50) DEFAULT '',
+  [CountryDocumentIssuedFrom] varchar(10) DEFAULT '',
+  [CountryDocumentIssuedTo] varchar(10) DEFAULT '',
+  [DocumentType] varchar(10) DEFAULT '',
+  [SerialNumber] varchar(50) DEFAULT '',
+  [SourceDocumentType] varchar(10) DEFAULT '',
+  [RevisionNumber] int DEFAULT 0,
+  [ActivityFromCountry] varchar(10) DEFAULT '',
+  [ActivityToCountry] varchar(10) DEFAULT '',
   [CaptureDateA] datetime,
   [CaptureDateB] datetime,
   [ActivityDate] datetime,
   [ActivityPeriod] int,
-  [License] varchar(50),
-  [AlternateReferenceId] varchar(50),
-  [Batch] varchar(50),
-  [ImportExportId] varchar(50),
-  [AnnForecastId] varchar(50),
-  [USReference] varchar(50),
-  [PhysicalForm] varchar(50),
+  [License] varchar(50) DEFAULT '',
+  [AlternateReferenceId] varchar(50) DEFAULT '',
+  [Batch] varchar(50) DEFAULT '',
+  [ImportExportId] varchar(50) DEFAULT '',
+  [AnnForecastId] varchar(50) DEFAULT '',
+  [USReference] varchar(50) DEFAULT '',
+  [PhysicalForm] varchar(50) DEFAULT '',
   [ActiveRecord] char(1),
-  [StatusOfEntry] varchar(10),
-  [TransitComment] varchar(255),
-  [USPort] varchar(50),
+  [StatusOfEntry] varchar(10) DEFAULT '',
+  [TransitComment] varchar(255) DEFAULT '',
+  [USPort] varchar(50) DEFAULT '',
   [TransitMatched] char(1),
   [Reconciled] char(1),
-  [ReportedTransitMatchReportNum] varchar(50),
+  [ReportedTransitMatchReportNum] varchar(50) DEFAULT '',
   PRIMARY KEY ([HeaderId])
 );
 
@@ -83,21 +84,21 @@ CREATE TABLE [ComLink741Material] (
 -- ComLink741Obligation/*.vb
 CREATE TABLE [ComLink741Obligation] (
   [HeaderId] int NOT NULL,
-  [VersionID] int,
+  [VersionID] int DEFAULT 0,
   [ObligationID] int NOT NULL,
-  [LineNumber] int,
+  [LineNumber] int DEFAULT 0,
   [CountryOfObligation] varchar(10),
   [MaterialType] varchar(10),
   [GenericMaterialType] varchar(10),
-  [ElementWeight] double,
-  [IsotopeWeight] double,
+  [ElementWeight] double DEFAULT 0,
+  [IsotopeWeight] double DEFAULT 0,
   PRIMARY KEY ([HeaderId], [ObligationID])
 );
 
 -- ComBatch/*.vb
 CREATE TABLE [ComBatch] (
   [ComBatchId] int NOT NULL AUTO_INCREMENT,
-  [HeaderId] int,
+  [HeaderId] int DEFAULT 0,
   [Batch] varchar(50),
   [MaterialType] varchar(10),
   [ElementWeight] double,
@@ -107,16 +108,16 @@ CREATE TABLE [ComBatch] (
 
 -- ComMaterial/ComMaterial.vb
 CREATE TABLE [ComMaterial] (
-  [HeaderId] int,
+  [HeaderId] int DEFAULT 0,
   [MaterialID] int NOT NULL AUTO_INCREMENT,
-  [MaterialType] varchar(10),
-  [MaterialAllocation] varchar(10),
-  [Obligation] varchar(10),
-  [ElementWeight] double,
-  [IsotopeWeight] double,
-  [IsotopeWeightPercent] double,
-  [ReportedUnitOfMeasure] varchar(10),
-  [ReportedMaterialType] varchar(10),
+  [MaterialType] varchar(10) DEFAULT '',
+  [MaterialAllocation] varchar(10) DEFAULT '',
+  [Obligation] varchar(10) DEFAULT '',
+  [ElementWeight] double DEFAULT 0,
+  [IsotopeWeight] double DEFAULT 0,
+  [IsotopeWeightPercent] double DEFAULT 0,
+  [ReportedUnitOfMeasure] varchar(10) DEFAULT '',
+  [ReportedMaterialType] varchar(10) DEFAULT '',
   PRIMARY KEY ([MaterialID])
 );
 
@@ -127,21 +128,21 @@ CREATE TABLE [ComTransitMatchMass] (
   [TransferNumber] varchar(8),
   [CorrectionNumber] varchar(10),
   [ActionCode] varchar(10),
-  [LineNumber] int,
+  [LineNumber] int DEFAULT 0,
   [MaterialType] varchar(10),
   [GenericMaterialType] varchar(10),
   [BatchNumber] varchar(50),
   [CountryOfObligation] varchar(10),
-  [ElementWeight] double,
-  [IsotopeWeight] double,
-  [IsotopeWeightPercent] double,
+  [ElementWeight] double DEFAULT 0,
+  [IsotopeWeight] double DEFAULT 0,
+  [IsotopeWeightPercent] double DEFAULT 0,
   [ActivityDate] datetime,
   [ProcessPeriod] int,
   [SeriesId] int,
   [VersionId] int,
   [MaterialId] int,
   [ObligationId] int,
-  [HeaderId] int
+  [HeaderId] int DEFAULT 0
 );
 
 -- ComTransitMatchBatch/ComTransitMatchBatch.vb
@@ -154,8 +155,8 @@ CREATE TABLE [ComTransitMatchBatch] (
   [MaterialType] varchar(10),
   [BatchNumber] varchar(50),
   [CountryOfObligation] varchar(10),
-  [ElementWeight] double,
-  [IsotopeWeight] double,
+  [ElementWeight] double DEFAULT 0,
+  [IsotopeWeight] double DEFAULT 0,
   [ActivityDate] datetime,
   [ProcessPeriod] int,
   [SeriesId] int,
@@ -173,8 +174,8 @@ CREATE TABLE [ComTransitMatchObl] (
   [MaterialType] varchar(10),
   [BatchNumber] varchar(50),
   [CountryOfObligation] varchar(10),
-  [ElementWeight] double,
-  [IsotopeWeight] double,
+  [ElementWeight] double DEFAULT 0,
+  [IsotopeWeight] double DEFAULT 0,
   [ActivityDate] datetime,
   [ProcessPeriod] int,
   [SeriesId] int,

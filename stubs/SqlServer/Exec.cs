@@ -291,11 +291,14 @@ namespace SqlServerStandIn
 
         // ---------------- bulk copy ----------------
 
+        bool bulkKeepNulls;
+
         void InsertBulk(List<Token> t)
         {
             int open = t.FindIndex(x => x.IsOp("(") || x.Is("WITH"));
             var name = (open < 0 ? t : t.Take(open)).Where(x => !x.IsOp(".")).ToList();
             bulkTable = name.Last().Name;
+            bulkKeepNulls = t.Any(x => x.Is("KEEP_NULLS"));
             bulkColumns = new List<string>();
             if (open >= 0 && t[open].IsOp("("))
                 foreach (var col in TSql.Args(t.GetRange(open + 1, TSql.Close(t, open) - open - 1))) bulkColumns.Add(col[0].Name);
@@ -323,11 +326,18 @@ namespace SqlServerStandIn
             }
             string table = bulkTable; bulkTable = null;
             string head = "INSERT INTO `" + table.Replace("`", "``") + "` (" + string.Join(", ", names.Select(c => "`" + c.Replace("`", "``") + "`")) + ") VALUES ";
-            string one = "(" + string.Join(", ", names.Select(_ => "?")) + ")";
+            // Without KEEP_NULLS (SqlBulkCopyOptions.KeepNulls) a null goes in as the column's default.
+            var defaults = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            if (!bulkKeepNulls)
+                using (var c = Cmd("SHOW COLUMNS FROM `" + table.Replace("`", "``") + "`"))
+                using (var d = c.ExecuteReader())
+                    while (d.Read()) if (!d.IsDBNull(4)) defaults.Add(d.GetString(0));
+            Func<object[], int, bool> useDefault = (row, i) => row[i] is DBNull && defaults.Contains(names[i]);
             for (int s = 0; s < rows.Count; s += 200)
             {
                 var chunk = rows.Skip(s).Take(200).ToList();
-                NonQuery(head + string.Join(", ", chunk.Select(_ => one)), chunk.SelectMany(x => x).ToArray());
+                NonQuery(head + string.Join(", ", chunk.Select(row => "(" + string.Join(", ", names.Select((_, i) => useDefault(row, i) ? "DEFAULT" : "?")) + ")")),
+                         chunk.SelectMany(row => row.Where((_, i) => !useDefault(row, i))).ToArray());
             }
             w.Done(0xFD, 0x10, 0xC3, rows.Count);
         }

@@ -188,6 +188,53 @@ Public Class ReferenceScreenTests
         Assert.Null(Find(Of Contact.Obj)(Open(Of Contact.Collection)(), Function(c) c.LastName = last))
     End Sub
 
+    ''' <summary>
+    ''' Copy (BaseForm.CopyClick: AddDefault, then Clone of the row) reads every column of the row
+    ''' as the getters do, Integer and String without a null check: a material type the screen
+    ''' saved with its weight columns left empty, and one inserted with only its name.
+    ''' </summary>
+    <Fact>
+    Public Sub MaterialType_CopyOfRowsWithColumnsLeftEmpty_TakesTheirDefaults()
+        Dim types = Open(Of MaterialType.Collection)()
+        types.AddDefault()
+        With types(types.Count - 1)
+            .MaterialType = "ZT"
+            .Name = "ZTEST ADDED"
+            .GenericMaterialType = "Z1"
+            .TransactionApplicable = "Z"
+            .InventoryApplicable = "Z"
+            .InventoryAssayApplicable = "Z"
+            .TransactionAssayApplicable = "Z"
+            .ElementWeightApplicable = "Z"
+            .IsotopeWeightApplicable = "Z"
+        End With
+        Assert.True(SaveAsTheScreen(types), ErrorText(types.Errors))
+
+        types = Open(Of MaterialType.Collection)()
+        For Each code As String In {"ZT", "Z3"}
+            Dim source = Find(Of MaterialType.Obj)(types, Function(m) m.MaterialType = code)
+            types.AddDefault()
+            types.Clone(source)
+            Assert.Equal(source.Name, types(types.Count - 1).Name)
+            Assert.Equal(0, types(types.Count - 1).XNTR_EL_WT)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Report ID (FormParentChild(ReportID, ReportIDParameters)): every parameter row the database
+    ''' ships, with its DataType and the blank ReportUse the screen's lists offer, passes the rule
+    ''' (REPORTID DATATYPE, REPORTID USE) and is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportIDParameters_ShippedRows_PassValidateAndAreSaved()
+        Dim parameters = Open(Of ReportIDParameters.Collection)()
+        Assert.True(parameters.Count > 60)
+        For i As Integer = 0 To parameters.Count - 1
+            parameters(i).ReportUse = parameters(i).ReportUse
+        Next
+        Assert.True(SaveAsTheScreen(parameters), ErrorText(parameters.Errors))
+    End Sub
+
     <Fact>
     Public Sub Contact_EmptyLastName_IsRefusedAndNotSaved()
         Dim screen = Open(Of Contact.Collection)()
@@ -360,6 +407,14 @@ Public Class ReferenceScreenTests
         Find(Of HeadQuartersDivision.Obj)(divisions, Function(d) d.Division = "901").StartPosition = 11
         Assert.False(SaveAsTheScreen(divisions))
         Assert.Contains("Start Position-value is not between 1 and 10", ErrorText(divisions.Errors))
+
+        Dim contracts = Open(Of Contract.Collection)()
+        With Find(Of Contract.Obj)(contracts, Function(c) c.Contract = "ZTEST-C-2")
+            .AuthorizedDate = #6/1/2027#
+            .ExpirationDate = #1/1/2026#
+        End With
+        Assert.False(SaveAsTheScreen(contracts))
+        Assert.Contains("AuthorizedDate must be prior to ExpirationDate", ErrorText(contracts.Errors))
 
         Dim tracking = Open(Of InternationalNuclearMaterialTracking.Collection)()
         Find(Of InternationalNuclearMaterialTracking.Obj)(tracking, Function(t) t.AuthorityIdentity = "ZTEST-AUTH-1").ReceivingCountry = "ZA1"

@@ -13,7 +13,8 @@ INSERT INTO StaticData (FieldName, IDCode, Description) VALUES
  ('SCRAP APPLICABILITY', 'Z', 'ZTEST SCRAP'), ('IAEA COMP APPLIES TO', 'Z', 'ZTEST IAEA APPLIES'),
  ('HEADQUARTERS DIVISION RIS', 'ZA1', 'ZTEST HQ RIS'), ('KEY MEASUREMENT POIN', 'ZK', 'ZTEST KMP'),
  ('MEASUREMENT BASIS', 'Z', 'ZTEST MEASURED'),
- ('CON UNIT MEAS', 'Z', 'ZTEST UNIT'), ('CON POWER CEILING', 'Z', 'ZTEST CEILING'), ('CON STATUS', 'Z', 'ZTEST STATUS');
+ ('CON UNIT MEAS', 'Z', 'ZTEST UNIT'), ('CON POWER CEILING', 'Z', 'ZTEST CEILING'), ('CON STATUS', 'Z', 'ZTEST STATUS'),
+ ('DATA APPLICABILITY', 'Z', 'ZTEST DATA APPLICABILITY'), ('ASSAY APPLICABILITY', 'Z', 'ZTEST ASSAY APPLICABILITY');
 -- The state ReferenceDataTests' addresses use (it adds the row itself too, after this file's
 -- tests have read the lookups).
 INSERT INTO StaticData (FieldName, IDCode, Description) SELECT 'STATE ABBREVIATIONS', 'IL', 'ILLINOIS' FROM DUAL
@@ -24,10 +25,11 @@ INSERT INTO RIS (RIS, Name, ClassificationLevelTransaction, ClassificationLevelI
  ('ZB1', 'ZTEST SITE B', 0, 0, 0, 'A', 'F', 'SHELBYVILLE', 'ZS', '62565', 'ZQ'),
  ('RZQ', 'ZTEST COUNTRY RIS', 0, 0, 0, NULL, NULL, NULL, NULL, NULL, 'ZQ'),
  ('RZP', 'ZTEST OTHER COUNTRY RIS', 0, 0, 0, NULL, NULL, NULL, NULL, NULL, 'ZQ');
-DELETE FROM MaterialType WHERE MaterialType IN ('Z1', 'Z2');
+DELETE FROM MaterialType WHERE MaterialType IN ('Z1', 'Z2', 'Z3', 'ZT');
 INSERT INTO MaterialType (MaterialType, Name, ClassificationName, GenericMaterialType, TransactionApplicable, InventoryApplicable, InventoryAssayApplicable, ElementName, IsotopeName, IsGenericMaterialType) VALUES
  ('Z1', 'ZTEST URANIUM', 0, 'Z1', 'T', 'T', 'F', 'URANIUM', 'U235', 'T'),
  ('Z2', 'ZTEST PLUTONIUM', 0, 'Z2', 'T', 'T', 'F', 'PLUTONIUM', 'PU239', 'T');
+INSERT INTO MaterialType (MaterialType, Name) VALUES ('Z3', 'ZTEST NAME ONLY');
 DELETE FROM Address WHERE AddressKey BETWEEN 90001 AND 90099;
 INSERT INTO Address (AddressKey, StreetAddress, City, StateCode, Zip) VALUES
  (90001, '1 ZTEST ROAD', 'SPRINGFIELD', 'ZS', '62701'), (90002, '2 ZTEST ROAD', 'SHELBYVILLE', 'ZS', '62565');
