@@ -399,9 +399,11 @@ Public Class BaseProcessForm
     ''' <summary>
     ''' Runs on the worker thread. Order matters: the log is written and archived before
     ''' SetRunNumberWorkDate advances the labels, so its name and archive path use this run's number
-    ''' and date. The commit comes last, so any exception thrown earlier skips it.
+    ''' and date. The commit comes last, so any exception thrown earlier skips it; a run that stops
+    ''' before the commit (Cancel, an exception) rolls back the transaction it began.
     ''' </summary>
     Protected Overridable Sub Process()
+        Dim transId As String = Nothing
         Try
             If Not AdditionalWorkBeforeProcessing() Then
                 cancelImport = True
@@ -409,7 +411,7 @@ Public Class BaseProcessForm
             End If
             Dim msgResult As System.Windows.Forms.DialogResult = DialogResult.Cancel
             Dim noIssues As Boolean = False
-            Dim transId As String = Presentation.MyBusinessService.MyDataService.BeginTransaction()
+            transId = Presentation.MyBusinessService.MyDataService.BeginTransaction()
 
             cancelImport = False
             MyCollection.ProcessData.RunEdits = True
@@ -491,6 +493,7 @@ Public Class BaseProcessForm
 
             ClearImportFileText()
             Presentation.MyBusinessService.MyDataService.CommitTransaction(transId)
+            transId = Nothing
 
         Catch Exp As CyviLio.Obj
             Exp.AddRouting(Assembly.GetExecutingAssembly.GetName.Name, MethodBase.GetCurrentMethod.DeclaringType.Name, MethodBase.GetCurrentMethod.Name)
@@ -500,6 +503,8 @@ Public Class BaseProcessForm
             Throw Exp
         Catch exp As Exception
             Throw New CyviLio.CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodBase.GetCurrentMethod.DeclaringType.Name, MethodBase.GetCurrentMethod.Name, "", Err.Description, Me.Text)
+        Finally
+            If transId IsNot Nothing Then Presentation.MyBusinessService.MyDataService.RollbackTransaction(transId)
         End Try
     End Sub
 

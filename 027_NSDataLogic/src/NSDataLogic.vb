@@ -3533,6 +3533,22 @@ Public Class NSDataLogic
 
   End Sub
 
+  ''' <summary>
+  ''' Rolls back the named transaction opened by BeginTransaction, on the same connection. A save
+  ''' that failed inside it has already rolled back the whole transaction (its own rollback ends
+  ''' the outer one too), so the rollback runs only while one is still open.
+  ''' </summary>
+  Public Sub RollbackTransaction(ByVal Xac_Name As String) Implements INSDataLogic.RollbackTransaction
+
+    Dim rptRequest As New SqlCommand
+    With rptRequest
+      .CommandText = "If @@TRANCOUNT > 0 Rollback Transaction " & Xac_Name
+      .Connection = DirectCast(MyConnection, SqlConnection)
+      .ExecuteNonQuery()
+    End With
+
+  End Sub
+
 
 #End Region
 

@@ -34,6 +34,7 @@ Namespace Global.NS_Interface
         Sub SaveDataSet(ByRef ds As DataSet)
         Function BeginTransaction() As String
         Sub CommitTransaction(ByVal Xac_Name As String)
+        Sub RollbackTransaction(ByVal Xac_Name As String)
     End Interface
 
 End Namespace
