@@ -397,6 +397,14 @@ Public Class InventoryProcessForm
         Me.HelpProvider1.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.KeywordIndex)
         Me.HelpProvider1.SetHelpKeyword(Me, "Inventory Process Form")
     End Sub
+
+    ''' <summary>
+    ''' StatusMessage is Shared: clearing the WithEvents field takes this closed window's handler off
+    ''' it, so the runs of the next Inventory Processing window do not report to it.
+    ''' </summary>
+    Private Sub InventoryProcessForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        mvarMyRealCollection = Nothing
+    End Sub
     Private Sub btnProcess_Click(sender As Object, e As EventArgs)
 
     End Sub
