@@ -484,7 +484,9 @@ Public Class MaterialBalanceRules
             With table
                 Dim TableIndex As Integer = 0
                 For Each row As DataRow In .Rows
-                    row.Item("TableIndex") = TableIndex
+                    ' A deleted row (an error of a deleted line) cannot be written: it keeps its
+                    ' index, which is still its place in the row order.
+                    If row.RowState <> DataRowState.Deleted Then row.Item("TableIndex") = TableIndex
                     TableIndex += 1
                 Next
             End With
