@@ -51,18 +51,65 @@ Public Class InventoryJobTests
     <Fact>
     Public Sub InventoryProcessing_ImportsTheFileAndRejectsTheLineWithAnOtherOwner()
         ClearInventory("ZIP1")
-        Dim file As String = Path.Combine(Path.GetTempPath(), "inv_owner" & Guid.NewGuid().ToString("N") & ".xml")
-        System.IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "inv_owner.xml"), file)
 
         Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
-        CType(Member(screen, "dlgFileOpen"), OpenFileDialog).FileName = file
-        CType(Member(screen, "txtFileName"), TextBox).Text = Path.GetFileName(file)
+        ChooseFile(screen, "inv_owner.xml")
         Run(screen, "Process")
         Leave(screen)
 
         Assert.Equal(2, Query("SELECT m.MaterialID FROM InventoryMaterial m JOIN InventoryReportDate r ON r.InventoryPeriodID = m.InventoryPeriodID WHERE r.RIS = 'ZIP1'").Rows.Count)
         Assert.Contains(47, LineErrors("ZIP1", 2))
         Assert.DoesNotContain(47, LineErrors("ZIP1", 1))
+    End Sub
+
+    ''' <summary>Chooses a copy of the test file as the import file.</summary>
+    Private Shared Sub ChooseFile(ByVal screen As InventoryProcessForm, ByVal name As String)
+        Dim file As String = Path.Combine(Path.GetTempPath(), Path.GetFileNameWithoutExtension(name) & Guid.NewGuid().ToString("N") & ".xml")
+        System.IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", name), file)
+        CType(Member(screen, "dlgFileOpen"), OpenFileDialog).FileName = file
+        CType(Member(screen, "txtFileName"), TextBox).Text = Path.GetFileName(file)
+    End Sub
+
+    ''' <summary>
+    ''' INVPROCESS: a run stopped at the "no import file" question (Cancel) ends the transaction it
+    ''' began, so the import of the next run is committed: another connection sees its lines.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryProcessing_ARunAfterACancelledOneIsCommitted()
+        ClearInventory("ZIP1")
+
+        Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
+        Answer = DialogResult.Cancel
+        Try
+            Run(screen, "Process")
+        Finally
+            Answer = DialogResult.OK
+        End Try
+        ChooseFile(screen, "inv_owner.xml")
+        Run(screen, "Process")
+        Leave(screen)
+
+        Assert.Equal(2, Query("SELECT m.MaterialID FROM InventoryMaterial m JOIN InventoryReportDate r ON r.InventoryPeriodID = m.InventoryPeriodID WHERE r.RIS = 'ZIP1'").Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' INVPROCESS: after the first Inventory Processing window is closed, the edit checks of a
+    ''' second one report their status to the open window only, none to the closed one (in the
+    ''' program the run, on its worker, stopped there: the closed window has no handle).
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryProcessing_ASecondWindowReportsToItselfOnly()
+        Dim closedStatus As Label = Nothing
+        For Each window As Integer In {1, 2}
+            ClearInventory("ZIP1")
+            Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
+            ChooseFile(screen, "inv_owner.xml")
+            Run(screen, "Process")
+            Leave(screen)
+            If closedStatus Is Nothing Then closedStatus = CType(Member(screen, "lblStatus"), Label)
+        Next
+
+        Assert.StartsWith("Run Completed for Run #", closedStatus.Text)
     End Sub
 
     ''' <summary>

@@ -87,6 +87,26 @@ Public Class MaterialBalanceJobTests
     End Sub
 
     ''' <summary>
+    ''' MBEDIT: a line that already had an error is deleted and the change saved; the rules number
+    ''' the error rows around the deleted ones, so the save goes through.
+    ''' </summary>
+    <Fact>
+    Public Sub MaterialBalanceEdit_SavesTheDeletionOfALineWithErrors()
+        ClearBalances("ZME2")
+        Dim period As Integer = AddBalance("ZME2", 2022)
+        Execute("INSERT INTO MaterialBalanceProcessDetail (ProcessID, ErrorID, LineNumber, ExcludeError) SELECT ProcessID, 1, 1, 'F' FROM MaterialBalanceProcess WHERE MaterialBalancePeriodID = @p0", period)
+
+        Dim screen As MaterialBalanceForm = OpenFromMenu(Of MaterialBalanceForm)("Material Balance/Material Balance Edit")
+        CType(Member(screen, "cboRIS"), Control).Text = "ZME2"
+        Press(screen, "btnLoad")
+        Press(screen, "btnMaterialDelete")
+        Press(screen, "btnSave")
+        Leave(screen)
+
+        Assert.Equal(0, Query("SELECT MaterialID FROM MaterialBalanceMaterial WHERE MaterialBalancePeriodID = @p0", period).Rows.Count)
+    End Sub
+
+    ''' <summary>
     ''' MBCLOSE: the facility's open balances are listed, one is marked and closed.
     ''' </summary>
     <Fact>

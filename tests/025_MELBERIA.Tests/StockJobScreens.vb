@@ -14,6 +14,9 @@ Friend Module StockJobScreens
     ''' <summary>The captions and texts of the dialogs answered, in order.</summary>
     Friend ReadOnly Answered As New List(Of String)
 
+    ''' <summary>The button the dialogs are answered with: OK unless a test asks for another.</summary>
+    Friend Answer As DialogResult = DialogResult.OK
+
     Friend ReadOnly Property Main() As mdiMain
         Get
             If mvarMain Is Nothing Then
@@ -50,7 +53,7 @@ Friend Module StockJobScreens
     End Sub
 
     ''' <summary>
-    ''' Runs the action; any modal dialog it shows is answered OK, its text kept in Answered.
+    ''' Runs the action; any modal dialog it shows is answered with Answer, its text kept in Answered.
     ''' </summary>
     Friend Sub Answering(ByVal action As Action)
         Using timer As New Timer With {.Interval = 100}
@@ -59,7 +62,7 @@ Friend Module StockJobScreens
                                            If f.Modal Then
                                                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                                Answered.Add(f.Text & ": " & If(text Is Nothing, String.Join(" | ", AllTexts(f)), CStr(text.GetValue(f))))
-                                               f.DialogResult = DialogResult.OK
+                                               f.DialogResult = Answer
                                                f.Close()
                                            End If
                                        Next
