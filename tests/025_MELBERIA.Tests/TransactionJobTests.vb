@@ -17,6 +17,18 @@ Public Class TransactionJobTests
     End Function
 
     ''' <summary>
+    ''' Transaction Edit from the menu, with the tests' transfer loaded.
+    ''' </summary>
+    Private Shared Function LoadTransfer() As TransactionForm
+        Dim screen As TransactionForm = OpenFromMenu(Of TransactionForm)("Transactions/Transaction Edit")
+        CType(Member(screen, "cboShipperRIS"), Control).Text = Shipper
+        CType(Member(screen, "cboReceiverRis"), Control).Text = Receiver
+        CType(Member(screen, "txtTransferNumber"), TextBox).Text = "161601"
+        Press(screen, "btnLoad")
+        Return screen
+    End Function
+
+    ''' <summary>
     ''' The daily run (TRANSPROCESS) over data/transaction_process.xml, after the tests' transfers
     ''' are removed. Returns the run's open process period.
     ''' </summary>
@@ -69,11 +81,7 @@ Public Class TransactionJobTests
     <Fact>
     Public Sub TransactionEdit_LoadsChangesValidatesAndSavesTheTransfer()
         ImportTransfers()
-        Dim screen As TransactionForm = OpenFromMenu(Of TransactionForm)("Transactions/Transaction Edit")
-        CType(Member(screen, "cboShipperRIS"), Control).Text = Shipper
-        CType(Member(screen, "cboReceiverRis"), Control).Text = Receiver
-        CType(Member(screen, "txtTransferNumber"), TextBox).Text = "161601"
-        Press(screen, "btnLoad")
+        Dim screen As TransactionForm = LoadTransfer()
         Dim series As NS_Transaction.Transaction.TransferSeries.Collection = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection)
         Assert.Equal(1, series.Count)
         Assert.Equal("00161601", series(0).TransferNumber)
@@ -93,11 +101,7 @@ Public Class TransactionJobTests
     <Fact>
     Public Sub TransactionEdit_SavesTheErrorsOfANewLineUnderItsKey()
         ImportTransfers()
-        Dim screen As TransactionForm = OpenFromMenu(Of TransactionForm)("Transactions/Transaction Edit")
-        CType(Member(screen, "cboShipperRIS"), Control).Text = Shipper
-        CType(Member(screen, "cboReceiverRis"), Control).Text = Receiver
-        CType(Member(screen, "txtTransferNumber"), TextBox).Text = "161601"
-        Press(screen, "btnLoad")
+        Dim screen As TransactionForm = LoadTransfer()
         Press(screen, "btnMaterialAdd")
         Dim series As NS_Transaction.Transaction.TransferSeries.Collection = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection)
         With series(0).TransactionHeaders(0).TransactionMaterials
@@ -125,11 +129,7 @@ Public Class TransactionJobTests
                 "SELECT o.ObligationID, 'U', 10 FROM TransactionObligationMaterial o WHERE o.VersionID IN " & Versions, Shipper)
         Execute("INSERT INTO TransactionObligationIsotope (ElementID, IsotopeType, MaterialType, IsotopeWeight) SELECT e.ElementID, 'U235', '20', 1 " &
                 "FROM TransactionObligationElement e JOIN TransactionObligationMaterial o ON o.ObligationID = e.ObligationID WHERE o.VersionID IN " & Versions, Shipper)
-        Dim screen As TransactionForm = OpenFromMenu(Of TransactionForm)("Transactions/Transaction Edit")
-        CType(Member(screen, "cboShipperRIS"), Control).Text = Shipper
-        CType(Member(screen, "cboReceiverRis"), Control).Text = Receiver
-        CType(Member(screen, "txtTransferNumber"), TextBox).Text = "161601"
-        Press(screen, "btnLoad")
+        Dim screen As TransactionForm = LoadTransfer()
         Press(screen, "btnCopyHeader")
         Dim data As DataSet = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection).Data
         Answering(Sub() screen.Close())
