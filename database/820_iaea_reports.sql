@@ -52,6 +52,7 @@ END //
 -- Fills iaea_Lines with the candidate report lines: kind '288' for facility ris, '207' for every
 -- facility; activity dates from startDate to endDate (each optional); materialID > 0 picks one
 -- material line; onlyNew 1 leaves out lines already on a report. T015 is the period, start/end.
+-- A 207 line's facility (T207, T307) is the one its transaction's latest process row reports for.
 CREATE PROCEDURE iaea_BuildLines(IN kind varchar(3), IN ris varchar(10), IN startDate datetime, IN endDate datetime,
   IN materialID int, IN onlyNew int)
 BEGIN
@@ -61,8 +62,8 @@ BEGIN
          CAST(NULL AS signed) AS IAEAReportNumber, CAST(NULL AS signed) AS IAEALineNumber,
          CONCAT('ICR-', kind) AS T010_IAEAReportType,
          CONCAT(IFNULL(DATE_FORMAT(startDate, '%Y%m%d'), ''), '/', IFNULL(DATE_FORMAT(endDate, '%Y%m%d'), '')) AS T015_EarliestActDate_LatestActDate,
-         CASE WHEN kind = '207' THEN IF(ts.ShipperRIS = th.ReportedByRIS, ts.ShipperRIS, ts.ReceiverRIS) ELSE ris END AS T207_FacilityCode,
-         CASE WHEN kind = '207' THEN IFNULL(th.ReportedByRIS, ts.ShipperRIS) ELSE ris END AS T307_RIS,
+         CASE WHEN kind = '207' THEN IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS) ELSE ris END AS T207_FacilityCode,
+         CASE WHEN kind = '207' THEN IFNULL(p.RIS, ts.ShipperRIS) ELSE ris END AS T307_RIS,
          'N' AS EntryStatus, ts.TransferNumber AS T310_TransferSeries, ts.ShipperRIS AS T370_IAEAShipperRIS,
          ts.ReceiverRIS AS T372_IAEAReceiverRIS, IFNULL(th.ConciseNoteFlag, '') AS T390_ConciseNoteFlag,
          IFNULL(m.KeyMeasurementPoint, '') AS T407_KeyMeasurementPoint, IFNULL(m.UseCode, '') AS T411_UseCode,
@@ -77,6 +78,7 @@ BEGIN
          th.SeriesID, th.VersionID, m.MaterialID, ts.ShipperRIS, ts.ReceiverRIS, ts.TransferNumber, th.ActionCode,
          th.ActivityDate, i.MaterialType, 0 AS forceonreport, NOW() AS generatedDate, th.ActivityDate AS validLineDate
   FROM [TransferSeries] ts JOIN [TransactionHeader] th ON th.SeriesID = ts.SeriesID
+  LEFT JOIN [TransactionProcess] p ON p.ProcessID = (SELECT MAX(x.ProcessID) FROM [TransactionProcess] x WHERE x.VersionID = th.VersionID)
   JOIN [TransactionMaterial] m ON m.VersionID = th.VersionID
   LEFT JOIN [TransactionElement] e ON e.MaterialID = m.MaterialID
   LEFT JOIN [TransactionIsotope] i ON i.ElementID = e.ElementID

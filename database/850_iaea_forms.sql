@@ -159,8 +159,11 @@ END //
 -- the next report (its number after the facility's recorded ones) in IAEA207Data / IAEA288Data,
 -- with the 2015 XML fields filled from the transactions (E, U and U235: the element weight of
 -- enriched uranium, generic material types 20/70, and of any uranium, 10/20/70/81, and type 20's
--- U-235 weight; CC the facility's IAEA country; FromMBA/ToMBA the shipper's and receiver's IAEA
--- MBA), numbered EN in activity-date order; the report is recorded in IAEA2015ReportNumber.
+-- U-235 weight; N, D, P and T the element weight of types 81, 10, 50 and 88; CC and MBA the
+-- facility's IAEA country and MBA; FromCC/ToCC and FromMBA/ToMBA the shipper's and receiver's),
+-- numbered EN in activity-date order; the report is recorded in IAEA2015ReportNumber. A 207 line
+-- belongs to the facility its transaction's latest process row is reported for (RIS: the
+-- shipper, else the receiver).
 -- Returns the new lines.
 CREATE PROCEDURE Com_IAEA_DataGen(IN IAEARIS varchar(10), IN IAEAReportNumber int, IN StartDate datetime, IN EndDate datetime,
   IN GeneratedDate datetime, IN ReportType varchar(20))
@@ -176,19 +179,24 @@ BEGIN
   SELECT th.SeriesID, th.VersionID, m.MaterialID, ts.ShipperRIS, ts.ReceiverRIS, ts.TransferNumber, th.CorrectionNumber, th.ActionCode,
          th.GeneratedData, m.UseCode, m.BatchNumber, i.MaterialType, m.CompCode, m.OwnerCode, m.KeyMeasurementPoint, m.MeasurementBasis,
          m.OtherKeyMeasurementPoint, m.MeasurementMethod, m.IAEACompCode, m.FacilityCompCode, m.NRCCode, th.ProcessPeriod,
-         IF(v_kind = '207', IF(ts.ShipperRIS = th.ReportedByRIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris) AS RIS,
+         IF(v_kind = '207', IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris) AS RIS,
          m.NumberOfItems, e.ElementWeight, i.IsotopeWeight, i.IsotopeWeightPercent, i.GenericMaterialType, m.LineNumber,
          th.ActivityDate, th.Capturedate AS CaptureDate, th.NumberofLines AS NumberOfLines, th.ConciseNoteFlag,
          IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) IN ('20', '70'), e.ElementWeight, NULL) AS E,
          IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) IN ('10', '20', '70', '81'), e.ElementWeight, NULL) AS U,
          IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) = '20', i.IsotopeWeight, NULL) AS U235,
-         rf.IAEACountry AS CC, rs.IAEAMBA AS FromMBA, rr.IAEAMBA AS ToMBA
+         IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) = '81', e.ElementWeight, NULL) AS N,
+         IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) = '10', e.ElementWeight, NULL) AS D,
+         IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) = '50', e.ElementWeight, NULL) AS P,
+         IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) = '88', e.ElementWeight, NULL) AS T,
+         rf.IAEACountry AS CC, rf.IAEAMBA AS MBA, rs.IAEACountry AS FromCC, rr.IAEACountry AS ToCC, rs.IAEAMBA AS FromMBA, rr.IAEAMBA AS ToMBA
   FROM [TransferSeries] ts JOIN [TransactionHeader] th ON th.SeriesID = ts.SeriesID
+  LEFT JOIN [TransactionProcess] p ON p.ProcessID = (SELECT MAX(x.ProcessID) FROM [TransactionProcess] x WHERE x.VersionID = th.VersionID)
   JOIN [TransactionMaterial] m ON m.VersionID = th.VersionID
   LEFT JOIN [TransactionElement] e ON e.MaterialID = m.MaterialID
   LEFT JOIN [TransactionIsotope] i ON i.ElementID = e.ElementID
   LEFT JOIN [MaterialType] mt ON mt.MaterialType = i.MaterialType
-  LEFT JOIN [RIS] rf ON rf.RIS = IF(v_kind = '207', IF(ts.ShipperRIS = th.ReportedByRIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris)
+  LEFT JOIN [RIS] rf ON rf.RIS = IF(v_kind = '207', IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris)
   LEFT JOIN [RIS] rs ON rs.RIS = ts.ShipperRIS LEFT JOIN [RIS] rr ON rr.RIS = ts.ReceiverRIS
   WHERE (v_kind = '207' OR ts.ShipperRIS = v_ris OR ts.ReceiverRIS = v_ris)
     AND (StartDate IS NULL OR th.ActivityDate >= DATE(StartDate)) AND (EndDate IS NULL OR th.ActivityDate < DATE(EndDate) + INTERVAL 1 DAY)
@@ -213,13 +221,13 @@ BEGIN
       'MeasurementBasis, OtherKeyMeasurementPoint, MeasurementMethod, IAEACompCode, FacilityCompCode, NRCCode, ProcessPeriod, RIS, NumberOfItems, ',
       'ElementWeight, IsotopeWeight, IsotopeWeightPercent, GenericMaterialType, LineNumber, IAEALineNumber, IAEAReportNumber, ActivityDate, ',
       'CaptureDate, NumberOfLines, ConciseNoteFlag, FAC, MBA, RN, RepDate, StartDate, EndDate, EN, EventDate, AccDate, FromFAC, ToFAC, KMP, ',
-      'Batch, NumItems, MeasBasis, MeasKMP, MeasMethod, InventoryChangeReport, E, U, U235, CC, FromMBA, ToMBA) ',
+      'Batch, NumItems, MeasBasis, MeasKMP, MeasMethod, InventoryChangeReport, E, U, U235, N, D, P, T, CC, FromCC, ToCC, FromMBA, ToMBA) ',
       'SELECT SeriesID, VersionID, MaterialID, IAEAVersionID, ShipperRIS, ReceiverRIS, TransferNumber, CorrectionNumber, ActionCode, GeneratedData, ',
       'UseCode, BatchNumber, MaterialType, CompCode, OwnerCode, KeyMeasurementPoint, MeasurementBasis, OtherKeyMeasurementPoint, MeasurementMethod, ',
       'IAEACompCode, FacilityCompCode, NRCCode, ProcessPeriod, RIS, NumberOfItems, ElementWeight, IsotopeWeight, IsotopeWeightPercent, ',
-      'GenericMaterialType, LineNumber, EN, @g_n, ActivityDate, CaptureDate, NumberOfLines, ConciseNoteFlag, RIS, RIS, @g_n, @g_date, @g_from, ',
+      'GenericMaterialType, LineNumber, EN, @g_n, ActivityDate, CaptureDate, NumberOfLines, ConciseNoteFlag, RIS, MBA, @g_n, @g_date, @g_from, ',
       '@g_to, EN, ActivityDate, CaptureDate, ShipperRIS, ReceiverRIS, KeyMeasurementPoint, BatchNumber, NumberOfItems, MeasurementBasis, ',
-      'OtherKeyMeasurementPoint, MeasurementMethod, @g_type, E, U, U235, CC, FromMBA, ToMBA FROM iaea_GenLines');
+      'OtherKeyMeasurementPoint, MeasurementMethod, @g_type, E, U, U235, N, D, P, T, CC, FromCC, ToCC, FromMBA, ToMBA FROM iaea_GenLines');
     SET @g_n = v_n, @g_date = IFNULL(GeneratedDate, NOW()), @g_from = StartDate, @g_to = EndDate, @g_type = ReportType;
     PREPARE iaea_stmt FROM @iaea_sql; EXECUTE iaea_stmt; DEALLOCATE PREPARE iaea_stmt;
     INSERT INTO [IAEA2015ReportNumber] (RIS, NumberOfLines, ReportGroup, ReportNumber, ReportName, TotalLines, ProcessPeriod, DateGenerated,

@@ -49,14 +49,23 @@ Public Class IAEADataJobTests
         Exec("Delete From TransactionIsotope Where ElementID In (Select e.ElementID From TransactionElement e Join TransactionMaterial m On m.MaterialID = e.MaterialID Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransactionElement Where MaterialID In (Select m.MaterialID From TransactionMaterial m Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransactionMaterial Where VersionID In (Select h.VersionID From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
+        Exec("Delete From TransactionProcess Where VersionID In (Select h.VersionID From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransactionHeader Where SeriesID In (Select SeriesID From TransferSeries Where TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransferSeries Where TransferNumber Like 'ZZ028%'")
     End Sub
 
     Private Sub Ship(ByVal transfer As String, ByVal batch As String)
         Exec("Insert Into TransferSeries (ShipperRIS, ReceiverRIS, TransferNumber) Values (@p0, 'ZZV281', @p1)", Ris, transfer)
-        Exec("Insert Into TransactionHeader (SeriesID, ActionCode, ActivityDate, ReportedByRIS, ProcessPeriod) Select SeriesID, 'A', @p1, @p2, 199105 From TransferSeries Where TransferNumber = @p0", transfer, #5/10/1991#, Ris)
+        Exec("Insert Into TransactionHeader (SeriesID, ActionCode, ActivityDate, ProcessPeriod) Select SeriesID, 'A', @p1, 199105 From TransferSeries Where TransferNumber = @p0", transfer, #5/10/1991#)
+        ' Transaction Processing records the shipper (action code A) on the run's process row.
+        Exec("Insert Into TransactionProcess (VersionID, RIS) Select h.VersionID, @p1 From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = @p0", transfer, Ris)
         Exec("Insert Into TransactionMaterial (VersionID, LineNumber, BatchNumber) Select h.VersionID, 1, @p1 From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = @p0", transfer, batch)
+    End Sub
+
+    ''' <summary>The transfer's line: its element weight, an isotope of that (generic) material type.</summary>
+    Private Sub Weigh(ByVal transfer As String, ByVal materialType As String, ByVal weight As Double)
+        Exec("Insert Into TransactionElement (MaterialID, ElementWeight) Select m.MaterialID, @p1 From TransactionMaterial m Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = @p0", transfer, weight)
+        Exec("Insert Into TransactionIsotope (ElementID, MaterialType, GenericMaterialType, IsotopeWeight) Select e.ElementID, @p1, @p1, 1 From TransactionElement e Join TransactionMaterial m On m.MaterialID = e.MaterialID Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = @p0", transfer, materialType)
     End Sub
 
     ''' <summary>IAEAProcessForm.Generate207Data / Generate288Data.</summary>
@@ -134,6 +143,52 @@ Public Class IAEADataJobTests
             Dim entries As XmlNodeList = doc.SelectNodes("/InventoryChangeReport/Entry")
             Assert.Equal({"B-2", "B-1"}, entries.Cast(Of XmlNode).Select(Function(n) n.SelectSingleNode("Batch").InnerText).ToArray())
             Assert.Equal({"2", "1000", "1000", "40", "MB80", "MB81"}, {"EN", "E", "U", "U235", "FromMBA", "ToMBA"}.Select(Function(f) entries(1).SelectSingleNode(f).InnerText).ToArray())
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Generated207Data_FilesEachLineUnderTheFacilityItsLatestProcessRowIsReportedFor()
+        ' ZZ028002 run again as the receiver's report (action code R): its latest process row.
+        Exec("Insert Into TransactionProcess (VersionID, RIS) Select h.VersionID, 'ZZV281' From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = 'ZZ028002'")
+        Generate("All", "ICR-207")
+
+        ' IAEA2015VIEW207: IAEA207DataForm's Find by reporting RIS.
+        Dim view As New IAEA207Data.Collection
+        view.Errors = New TelmeNo.Errors.Collection
+        view.FindData("IAEA207Data", "", "", FirstDay, LastDay, "", 0, 0, 0, 0, 0, 0, 0, 0, "ZZV281")
+        view.Refresh()
+        Assert.Equal({"B-2"}, Enumerable.Range(0, view.Count).Select(Function(i) view.Item(i).Batch).ToArray())
+        Assert.Equal(Ris, CStr(Exec("Select RIS From IAEA207Data Where TransferNumber = 'ZZ028001'")))
+    End Sub
+
+    <Fact>
+    Public Sub Generated288Report_ExportsTheFacilitysMBA_TheCountries_AndTheNDPTWeights()
+        Ship("ZZ028003", "B-3")
+        Ship("ZZ028004", "B-4")
+        Exec("Insert Into RIS (RIS, IAEAMBA, IAEACountry) Values ('ZZV280', 'MB80', 'ZQ'), ('ZZV281', 'MB81', 'ZR')")
+        Weigh("ZZ028001", "10", 100)
+        Weigh("ZZ028002", "50", 200)
+        Weigh("ZZ028003", "81", 300)
+        Weigh("ZZ028004", "88", 400)
+        Generate(Ris, "ICR-288")
+
+        ' IAEAXMLExportForm: the facility's report, its lines, written as XML.
+        Dim report As Integer = CInt(Exec("Select Max(ReportNumber) From IAEA2015ReportNumber Where RIS = @p0 And ReportGroup = 'ICR-288'", Ris))
+        Dim lines As New IAEA288Data.Collection
+        lines.Errors = New TelmeNo.Errors.Collection
+        lines.FindData("IAEA288Data", "", "", Nothing, Nothing, "", 0, 0, 0, 0, report, report, 0, 0, Ris)
+        lines.Refresh()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "IAEADataJobTests288-" & report & ".xml")
+        Try
+            Assert.True(New NS_IAEA.Export(Nothing).Export288ToXML(file, lines, "U"))
+            Dim doc As New XmlDocument
+            doc.Load(file)
+            Assert.Equal("MB80", doc.SelectSingleNode("/InventoryChangeReport/MBA").InnerText)
+            Dim entries As XmlNode() = doc.SelectNodes("/InventoryChangeReport/Entry").Cast(Of XmlNode).ToArray()
+            Assert.Equal({"ZQ", "ZR"}, {"FromCC", "ToCC"}.Select(Function(f) entries(0).SelectSingleNode(f).InnerText).ToArray())
+            Assert.Equal({"D100", "P200", "N300", "T400"}, entries.Select(Function(n) String.Concat({"N", "D", "P", "T"}.Where(Function(f) n.SelectSingleNode(f) IsNot Nothing).Select(Function(f) f & n.SelectSingleNode(f).InnerText))).ToArray())
         Finally
             IO.File.Delete(file)
         End Try

@@ -35,8 +35,30 @@ namespace CALVALIO.Tests
             Exec("delete from TransactionIsotope where ElementID in (select e.ElementID from TransactionElement e join TransactionMaterial m on m.MaterialID = e.MaterialID join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ050%')");
             Exec("delete from TransactionElement where MaterialID in (select m.MaterialID from TransactionMaterial m join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ050%')");
             Exec("delete from TransactionMaterial where VersionID in (select h.VersionID from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ050%')");
+            Exec("delete from TransactionProcess where VersionID in (select h.VersionID from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ050%')");
             Exec("delete from TransactionHeader where SeriesID in (select SeriesID from TransferSeries where TransferNumber like 'ZZ050%')");
             Exec("delete from TransferSeries where TransferNumber like 'ZZ050%'");
+        }
+
+        [Fact]
+        public void Icr207_LineCarriesTheFacilityItsTransactionsLatestProcessRowIsReportedFor()
+        {
+            // Transaction Processing records on each run's process row the facility the transaction is
+            // reported for: ZZ050002 the shipper's report, ZZ050003 run as the shipper's, then as the receiver's.
+            const string Versions = "select h.VersionID from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber = @p0";
+            foreach (string transfer in new[] { "ZZ050002", "ZZ050003" })
+            {
+                Exec("insert into TransferSeries (ShipperRIS, ReceiverRIS, TransferNumber) values ('ZZT050', 'ZZT059', @p0)", transfer);
+                Exec("insert into TransactionHeader (SeriesID, VersionStatus, ActivityDate) select SeriesID, 'C', '2031-05-02' from TransferSeries where TransferNumber = @p0", transfer);
+                Exec("insert into TransactionMaterial (VersionID, LineNumber, BatchNumber) select VersionID, 1, @p0 from (" + Versions + ") v", transfer);
+                Exec("insert into TransactionProcess (VersionID, RIS) select VersionID, 'ZZT050' from (" + Versions + ") v", transfer);
+            }
+            Exec("insert into TransactionProcess (VersionID, RIS) select VersionID, 'ZZT059' from (" + Versions + ") v", "ZZ050003");
+
+            // btnProcess_Click
+            DataTable report = new IAEA207Report().IAEA207(new DateTime(2031, 5, 1), new DateTime(2031, 5, 31));
+            Assert.Equal(new[] { "ZZ050002 ZZT050 ZZT050", "ZZ050003 ZZT059 ZZT059" }, report.Rows.Cast<DataRow>()
+                .Select(r => r["TransferNumber"] + " " + r["T207_FacilityCode"] + " " + r["T307_RIS"]).OrderBy(l => l).ToArray());
         }
 
         [Fact]
