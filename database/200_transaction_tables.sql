@@ -135,6 +135,9 @@ CREATE TABLE [TransactionConciseNotes] (
   [ConciseNoteText] text,
   PRIMARY KEY ([ConciseNotesID])
 );
+-- The key is numbered by the database whatever key the program sends, as SQL Server numbers an
+-- identity column (SqlBulkCopy leaves it out of the rows it sends).
+CREATE TRIGGER [TransactionConciseNotes_NewKey] BEFORE INSERT ON [TransactionConciseNotes] FOR EACH ROW SET NEW.[ConciseNotesID] = NULL;
 
 -- 021 TransactionBusinessLogic.vb column order, then Transaction/Process/Collection.vb and 006 Process
 CREATE TABLE [TransactionProcess] (

@@ -3,7 +3,7 @@
 -- Process, ProcessDetail collections and TalviTra/Import.vb), 006_NSMaterial base classes,
 -- 005_NSAuditInventoryInventory (audit columns), 021_BusinessLogic/InventoryBusinessLogic.vb
 -- (InventoryProcess and InventoryProcessDetail column order), 026 InventoryRules.vb and 030 SQL.
--- InventoryPeriodID, MaterialID, ElementID, IsotopeID, ConciseNotesID and ProcessID are numbered
+-- InventoryPeriodID, MaterialID, ElementID, IsotopeID and ProcessID are numbered
 -- by NSDataLogic.AssignIDs (Max+n); AUTO_INCREMENT only serves rows inserted without an ID.
 
 -- ReportDate/Collection.vb, Obj.vb
@@ -78,6 +78,9 @@ CREATE TABLE [InventoryConciseNotes] (
   [ConciseNoteText] text,
   PRIMARY KEY ([ConciseNotesID])
 );
+-- The key is numbered by the database whatever key the program sends, as SQL Server numbers an
+-- identity column (SqlBulkCopy leaves it out of the rows it sends).
+CREATE TRIGGER [InventoryConciseNotes_NewKey] BEFORE INSERT ON [InventoryConciseNotes] FOR EACH ROW SET NEW.[ConciseNotesID] = NULL;
 
 -- 021 InventoryBusinessLogic.vb column order, 006 Process/Collection.vb
 CREATE TABLE [InventoryProcess] (

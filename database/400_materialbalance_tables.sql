@@ -66,6 +66,9 @@ CREATE TABLE [MaterialBalanceConciseNotes] (
   [ConciseNoteText] text,
   PRIMARY KEY ([ConciseNotesID])
 );
+-- The key is numbered by the database whatever key the program sends, as SQL Server numbers an
+-- identity column (SqlBulkCopy leaves it out of the rows it sends).
+CREATE TRIGGER [MaterialBalanceConciseNotes_NewKey] BEFORE INSERT ON [MaterialBalanceConciseNotes] FOR EACH ROW SET NEW.[ConciseNotesID] = NULL;
 
 -- 021 MaterialBalanceBusinessLogic.vb column order, 006 Process/Collection.vb
 CREATE TABLE [MaterialBalanceProcess] (

@@ -77,6 +77,7 @@ namespace SqlServerStandIn
             bool select = word == "SELECT" || word == "WITH" || word == "SHOW";
             if (fmtOnly && !select) return;
             Query(TSql.Rewrite(s, tranCount), select ? 0xC1 : word == "INSERT" ? 0xC3 : word == "DELETE" ? 0xC4 : word == "UPDATE" ? 0xC5 : 0);
+            if (word == "CREATE" && tranCount > 0 && s.Count > 2 && second.Is("TABLE") && TSql.IsTemp(s[2])) tranTemps.Add(s[2].Name);
         }
 
         /// <summary>SET options the client sends: FMTONLY and NO_BROWSETABLE change what results carry,

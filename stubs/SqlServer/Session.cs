@@ -32,6 +32,7 @@ namespace SqlServerStandIn
         MySqlConnection my;
         public string Database = Program.DefaultDatabase, Login = "";
         int tranCount; long tranId, tranSeq;
+        readonly List<string> tranTemps = new List<string>();   // #tables created inside the open transaction
         bool fmtOnly, browse, inProc, shared;
         List<string> bulkColumns; string bulkTable;
         byte[] ntlmChallenge; uint tdsVersion = 0x74000004;
@@ -161,6 +162,7 @@ namespace SqlServerStandIn
                 if (isolation > 0 && isolation < levels.Length) NonQuery("SET TRANSACTION ISOLATION LEVEL " + levels[isolation]);
                 NonQuery("START TRANSACTION");
                 tranId = ++tranSeq;
+                tranTemps.Clear();
             }
             tranCount++;
             if (tranCount == 1 || fromManager) w.EnvChange(8, TranDescriptor, new byte[0]);
@@ -177,6 +179,8 @@ namespace SqlServerStandIn
         {
             if (tranCount == 0) throw new SqlError(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.");
             NonQuery("ROLLBACK");
+            // SQL Server drops the #tables created inside the transaction it rolls back; MariaDB keeps them.
+            foreach (var t in tranTemps) NonQuery("DROP TEMPORARY TABLE IF EXISTS `" + t.Replace("`", "``") + "`");
             tranCount = 0;
             w.EnvChange(10, new byte[0], TranDescriptor);
         }

@@ -62,6 +62,24 @@ Public Class InventoryJobTests
         Assert.DoesNotContain(47, LineErrors("ZIP1", 1))
     End Sub
 
+    ''' <summary>
+    ''' INVPROCESS: two runs of a file with a note each save the note, under a key the database
+    ''' gives.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryProcessing_SavesTheNotesOfTwoRuns()
+        ClearInventory("ZIP1")
+
+        Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
+        For Each pass As Integer In {1, 2}
+            ChooseFile(screen, "inv_note.xml")
+            Run(screen, "Process")
+        Next
+        Leave(screen)
+
+        Assert.Equal(2, Query("SELECT n.ConciseNotesID FROM InventoryConciseNotes n JOIN InventoryReportDate r ON r.InventoryPeriodID = n.InventoryPeriodID WHERE r.RIS = 'ZIP1' AND n.ConciseNotesID > 0").Rows.Count)
+    End Sub
+
     ''' <summary>Chooses a copy of the test file as the import file.</summary>
     Private Shared Sub ChooseFile(ByVal screen As InventoryProcessForm, ByVal name As String)
         Dim file As String = Path.Combine(Path.GetTempPath(), Path.GetFileNameWithoutExtension(name) & Guid.NewGuid().ToString("N") & ".xml")

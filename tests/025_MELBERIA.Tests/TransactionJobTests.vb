@@ -142,6 +142,21 @@ Public Class TransactionJobTests
     End Sub
 
     ''' <summary>
+    ''' TRANSEDIT Copy of the header, which has a concise note (the file's), saved: the copy's note is
+    ''' saved beside the header's, under a key of its own.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionEdit_SavesTheCopyOfAHeadersNote()
+        ImportTransfers()
+        Dim screen As TransactionForm = LoadTransfer()
+        Press(screen, "btnCopyHeader")
+        Press(screen, "btnSave")
+        Answering(Sub() screen.Close())
+
+        Assert.Equal(2, Query("SELECT n.ConciseNotesID FROM TransactionConciseNotes n WHERE n.VersionID IN " & Versions, Shipper).Rows.Count)
+    End Sub
+
+    ''' <summary>
     ''' TRANSCLOSE: the close checks compatibility, closes the open period the screen shows, with
     ''' the tests' transfer in it, and generates the inventories.
     ''' </summary>

@@ -105,6 +105,30 @@ Public Class DataPathTests
         Assert.True(DataLogic.GetReport(New ReportRequest("Get_MenuSet")).Tables(0).Rows.Count > 0)
     End Sub
 
+    ''' <summary>
+    ''' A save that fails (its added row's key is already stored) is rolled back with the staging
+    ''' tables it made, so the next save on the one shared connection makes them afresh.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataSet_FromAProcessForm_SavesAfterAFailedSave()
+        Const list As String = "NSDataLogicFailed"
+        Dim data As DataSet = LoadStaticData()
+        data.Tables(0).Rows.Add(data.Tables(0).Rows(0).ItemArray)
+        Assert.ThrowsAny(Of CyviLio.Obj)(Sub() DataLogic.SaveDataSet(data))
+
+        data = LoadStaticData()
+        Dim row As DataRow = data.Tables(0).NewRow()
+        row("FieldName") = list
+        row("IDCode") = "A"
+        data.Tables(0).Rows.Add(row)
+        DataLogic.SaveDataSet(data)
+
+        data = LoadStaticData()
+        Dim saved As DataRow = data.Tables(0).Select("FieldName = '" & list & "'").Single()
+        saved.Delete()
+        DataLogic.SaveDataSet(data)
+    End Sub
+
     Private Function LoadStaticData() As DataSet
         Dim table As DataTable = DataLogic.GetTable("StaticData", String.Empty)
         table.ExtendedProperties(0) = "StaticDataID"
