@@ -124,6 +124,16 @@ CREATE TABLE [TransactionIsotope] (
   PRIMARY KEY ([IsotopeID]),
   KEY [IX_TransactionIsotope_ElementID] ([ElementID])
 );
+-- 031 Transaction/Isotope/Obj.vb stores MaterialType only: a row without a GenericMaterialType, or with a changed
+-- MaterialType, gets it as 006 Isotope/Obj.vb's MaterialType setter derives it (the type itself without a MaterialType row).
+CREATE OR REPLACE TRIGGER [TransactionIsotope_GenericInsert] BEFORE INSERT ON [TransactionIsotope] FOR EACH ROW
+  SET NEW.[GenericMaterialType] = IF(IFNULL(NEW.[GenericMaterialType], '') <> '', NEW.[GenericMaterialType],
+    COALESCE((SELECT IFNULL(t.[GenericMaterialType], '') FROM [MaterialType] t WHERE t.[MaterialType] = NEW.[MaterialType] LIMIT 1),
+    TRIM(NEW.[MaterialType]), NEW.[GenericMaterialType]));
+CREATE OR REPLACE TRIGGER [TransactionIsotope_GenericUpdate] BEFORE UPDATE ON [TransactionIsotope] FOR EACH ROW
+  SET NEW.[GenericMaterialType] = IF(IFNULL(NEW.[GenericMaterialType], '') <> '' AND NEW.[MaterialType] <=> OLD.[MaterialType], NEW.[GenericMaterialType],
+    COALESCE((SELECT IFNULL(t.[GenericMaterialType], '') FROM [MaterialType] t WHERE t.[MaterialType] = NEW.[MaterialType] LIMIT 1),
+    TRIM(NEW.[MaterialType]), NEW.[GenericMaterialType]));
 
 -- 006 ConciseNote/*.vb, Transaction/ConciseNote/Collection.vb
 CREATE TABLE [TransactionConciseNotes] (

@@ -117,6 +117,29 @@ Public Class TransactionJobTests
     End Sub
 
     ''' <summary>
+    ''' TRANSEDIT: a line added on the screen with material type 81 is saved with its generic type,
+    ''' so a search on generic type 81 finds the transfer (its imported lines are made type 20).
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionEdit_ANewLineIsFoundByItsGenericMaterialType()
+        ImportTransfers()
+        Execute("UPDATE TransactionIsotope i JOIN TransactionElement e ON e.ElementID = i.ElementID JOIN TransactionMaterial m ON m.MaterialID = e.MaterialID " &
+                "SET i.MaterialType = '20' WHERE m.VersionID IN " & Versions, Shipper)
+        Dim screen As TransactionForm = LoadTransfer()
+        Press(screen, "btnMaterialAdd")
+        Dim series As NS_Transaction.Transaction.TransferSeries.Collection = CType(Member(screen, "Collection"), NS_Transaction.Transaction.TransferSeries.Collection)
+        With series(0).TransactionHeaders(0).TransactionMaterials
+            .Item(.Count - 1).LineNumber = New ObvoTix.Base.NullableInt32(3)
+            .Item(.Count - 1).TransactionElements(0).TransactionIsotopes(0).MaterialType = "81"
+        End With
+        Press(screen, "btnSave")
+        series.FindData("", Now, "", "", Shipper, Receiver, Now, Now, 0, "N", "N", "", "81", "", 0, 0, "username", "N")
+        Answering(Sub() screen.Close())
+
+        Assert.Equal(1, series.Data.Tables("TransactionHeader").Rows.Count)
+    End Sub
+
+    ''' <summary>
     ''' TRANSEDIT Copy (btnCopyHeader, CloneHeader): a header whose obligation has an element and an
     ''' isotope is copied with all three, each under a new key of its own.
     ''' </summary>
@@ -221,14 +244,13 @@ Public Class TransactionJobTests
 
     ''' <summary>
     ''' TRANSGOVNOTIF: the tests' transfer as a receipt (action C) of obligated material by a
-    ''' facility of an obligated country: the run for its period saves its notification (GNII).
+    ''' facility of an obligated country: the run for its period saves its notification (GNII),
+    ''' the imported isotopes' generic type (81) being obligated.
     ''' </summary>
     <Fact>
     Public Sub GovernmentNotifications_SavesTheNotificationOfAnObligatedReceipt()
         Dim period As Integer = ImportTransfers()
         Execute("UPDATE TransactionHeader SET ActionCode = 'C' WHERE VersionID IN " & Versions, Shipper)
-        Execute("UPDATE TransactionIsotope i JOIN TransactionElement e ON e.ElementID = i.ElementID JOIN TransactionMaterial m ON m.MaterialID = e.MaterialID " &
-                "SET i.GenericMaterialType = i.MaterialType WHERE m.VersionID IN " & Versions, Shipper)
         Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
         Execute("INSERT INTO StaticData (FieldName, IDCode, Description, cl1, cl2) VALUES ('OBLGD COUNTRY RIS', @p0, 'Test land', 'TL', 'TL'), ('OBLG MATERIAL TYPE', '81', 'Type 81', '', '')", Receiver)
         Execute("DELETE FROM GovernmentNotification WHERE ProcessDate = @p0", period)
