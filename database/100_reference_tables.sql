@@ -259,7 +259,7 @@ CREATE TABLE [ReportID] (
   [Name] varchar(100),
   [LeadName] varchar(100),
   [ParameterString] varchar(255),
-  [ReportCat] int,
+  [ReportCat] int DEFAULT 0,
   [ProgrammingStarted] char(1),
   [ProgrammingComplete] char(1),
   [testing] char(1),
@@ -267,7 +267,7 @@ CREATE TABLE [ReportID] (
   [Comments] text,
   [IntInclude] char(1),
   [ClassifyBy] varchar(50),
-  [ProgramMod] int,
+  [ProgramMod] int DEFAULT 0,
   [Priority] varchar(10),
   [Programmer] varchar(50),
   [ClassificationStatus] varchar(50),
@@ -595,7 +595,8 @@ CREATE TABLE [ContractDetailLines] (
   PRIMARY KEY ([ContractDetailLinesID])
 );
 
--- InternationalNuclearMaterialTracking/*.vb
+-- InternationalNuclearMaterialTracking/*.vb (TempEndDate is read as a Date without a DBNull check and
+-- the screen's Add leaves it blank: it defaults to MELBERIA's default date, 1900-01-01)
 CREATE TABLE [InternationalNuclearMaterialTracking] (
   [INMTSID] int NOT NULL AUTO_INCREMENT,
   [AuthorityIdentity] varchar(50) DEFAULT '',
@@ -607,7 +608,7 @@ CREATE TABLE [InternationalNuclearMaterialTracking] (
   [ReceivingCountry] varchar(10) DEFAULT '',
   [CountryofOrigin] varchar(10) DEFAULT '',
   [XCLINE_NUMB] varchar(10) DEFAULT '',
-  [TempEndDate] datetime,
+  [TempEndDate] datetime DEFAULT '1900-01-01',
   PRIMARY KEY ([INMTSID])
 );
 
@@ -681,14 +682,14 @@ CREATE TABLE [Cost] (
   [MaterialType] varchar(10),
   [ScrapCode] varchar(10),
   [RIS] varchar(10),
-  [Cost1_Flag] int,
-  [Cost2_Flag] int,
-  [Normal_Flag] int,
-  [MaterialType_Flag] int,
-  [Scrap_Flag] int,
-  [RIS_Flag] int,
-  [Cost] decimal(19,7),
-  [Total] decimal(19,7),
+  [Cost1_Flag] int DEFAULT 0,
+  [Cost2_Flag] int DEFAULT 0,
+  [Normal_Flag] int DEFAULT 0,
+  [MaterialType_Flag] int DEFAULT 0,
+  [Scrap_Flag] int DEFAULT 0,
+  [RIS_Flag] int DEFAULT 0,
+  [Cost] decimal(19,7) DEFAULT 0,
+  [Total] decimal(19,7) DEFAULT 0,
   [StartDate] datetime,
   [EndDate] datetime
 );

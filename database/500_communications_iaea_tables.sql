@@ -71,13 +71,13 @@ CREATE TABLE [ComLink741Material] (
   [HeaderId] int NOT NULL,
   [VersionID] int,
   [MaterialID] int NOT NULL,
-  [LineNumber] int,
+  [LineNumber] int DEFAULT 0,
   [BatchNumber] varchar(50),
   [MaterialType] varchar(10),
   [GenericMaterialType] varchar(10),
-  [ElementWeight] double,
-  [IsotopeWeight] double,
-  [IsotopeWeightPercent] double,
+  [ElementWeight] double DEFAULT 0,
+  [IsotopeWeight] double DEFAULT 0,
+  [IsotopeWeightPercent] double DEFAULT 0,
   PRIMARY KEY ([HeaderId], [MaterialID])
 );
 

@@ -221,6 +221,30 @@ Public Class ReferenceScreenTests
     End Sub
 
     ''' <summary>
+    ''' Cost Copy of a row the screen saved with its flags, Cost and Total left blank: Clone reads
+    ''' them with Convert and no null check, and the copy is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub Cost_CopyOfRowSavedWithBlankFlags_TakesTheirDefaultsAndSaves()
+        Dim costs = Open(Of Cost.Collection)()
+        costs.AddDefault()
+        With costs(costs.Count - 1)
+            .CompCode = "ZQ3"
+            .MaterialType = "Z1"
+            .RIS = "ZA1"
+        End With
+        Assert.True(SaveAsTheScreen(costs), ErrorText(costs.Errors))
+
+        costs = Open(Of Cost.Collection)()
+        costs.AddDefault()
+        costs.Clone(Find(Of Cost.Obj)(costs, Function(c) c.CompCode = "ZQ3"))
+        Assert.Equal(0, costs(costs.Count - 1).Cost1_Flag)
+        Assert.Equal(0D, costs(costs.Count - 1).Total)
+        Assert.True(SaveAsTheScreen(costs), ErrorText(costs.Errors))
+        Assert.Equal(2, Open(Of Cost.Collection)().Cast(Of Cost.Obj)().Count(Function(c) c.CompCode = "ZQ3"))
+    End Sub
+
+    ''' <summary>
     ''' Report ID (FormParentChild(ReportID, ReportIDParameters)): every parameter row the database
     ''' ships, with its DataType and the blank ReportUse the screen's lists offer, passes the rule
     ''' (REPORTID DATATYPE, REPORTID USE) and is saved.
