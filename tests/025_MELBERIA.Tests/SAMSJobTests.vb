@@ -49,6 +49,9 @@ Public Class SAMSJobTests
                                            End If
                                        Next
                                    End Sub
+            ' The screen's queued window messages are handled first: under Mono, handled inside the
+            ' dialog's modal loop they could end the dialog (Cancel) before the timer saw it.
+            Application.DoEvents()
             timer.Start()
             action()
         End Using
