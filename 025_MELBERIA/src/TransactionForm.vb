@@ -584,14 +584,13 @@ Partial Public Class TransactionForm
     End Sub
 
     ''' <summary>
-    ''' The tab area takes 35% of the form height; the process grids follow 10 pixels below it.
+    ''' The process grids stand above the bottom buttons with the designer's gaps; the tab area takes
+    ''' the height left above them.
     ''' </summary>
     Private Sub TransactionForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        With TabControl1
-            .Height = CInt(Math.Round(Me.Height * 0.35))
-            grdProcess.Top = .Top + .Height + 10
-        End With
-        grdProcessDetail.Top = grdProcess.Top + grdProcess.Height + 10
+        grdProcessDetail.Top = btnSave.Top - grdProcessDetail.Height - 2
+        grdProcess.Top = grdProcessDetail.Top - grdProcess.Height - 6
+        TabControl1.Height = grdProcess.Top - TabControl1.Top - 1
     End Sub
 
     Private Sub BaseForm_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -280,6 +280,23 @@ Public Class TransactionJobTests
     End Sub
 
     ''' <summary>
+    ''' TRANSEDIT with the tests' transfer and its errors, at the size it opens in (898x766) and
+    ''' made larger: the process grids stand between the tab area and the bottom buttons.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionEdit_ErrorGridEndsAboveTheButtonsAtEverySize()
+        ImportTransfers()
+        Dim screen As TransactionForm = LoadTransfer()
+        Dim part As Func(Of String, Control) = Function(name) CType(Member(screen, name), Control)
+        For Each size As Drawing.Size In {New Drawing.Size(898, 766), New Drawing.Size(1100, 950)}
+            screen.Size = size
+            Assert.True(part("TabControl1").Bottom <= part("grdProcess").Top AndAlso part("grdProcess").Bottom <= part("grdProcessDetail").Top)
+            Assert.True(part("grdProcessDetail").Bottom <= part("btnSave").Top AndAlso part("btnSave").Bottom <= screen.ClientSize.Height)
+        Next
+        Answering(Sub() screen.Close())
+    End Sub
+
+    ''' <summary>
     ''' TRANSOBLSUM and TRANSGOVNOTIF: the obligation summary and the government notifications run
     ''' for the period entered.
     ''' </summary>
