@@ -5,7 +5,7 @@
 -- caller (ExecuteNonQuery, then Fill), so the ones that return rows change nothing, or change it
 -- the same way again.
 -- A report line is one transaction material line (TransactionMaterial with its element and
--- isotope) of a transaction the facility shipped or received (207: any), with the IAEA tag
+-- isotope) of a transaction filed for the facility (207: any), with the IAEA tag
 -- columns filled from it; weights are negative on the shipper's side. Report numbers run per
 -- facility ('ALL' for 207) across the IAEA2015ReportNumber records and the stored lines.
 -- Table-valued parameters (@tvp288, @tvp207): a MariaDB procedure takes no table parameter, so
@@ -52,7 +52,8 @@ END //
 -- Fills iaea_Lines with the candidate report lines: kind '288' for facility ris, '207' for every
 -- facility; activity dates from startDate to endDate (each optional); materialID > 0 picks one
 -- material line; onlyNew 1 leaves out lines already on a report. T015 is the period, start/end.
--- A 207 line's facility (T207, T307) is the one its transaction's latest process row reports for.
+-- A line's facility (T207; 207: T307) is the one its transaction's latest process row reports
+-- for; a 288 takes the lines of its facility.
 CREATE PROCEDURE iaea_BuildLines(IN kind varchar(3), IN ris varchar(10), IN startDate datetime, IN endDate datetime,
   IN materialID int, IN onlyNew int)
 BEGIN
@@ -62,7 +63,7 @@ BEGIN
          CAST(NULL AS signed) AS IAEAReportNumber, CAST(NULL AS signed) AS IAEALineNumber,
          CONCAT('ICR-', kind) AS T010_IAEAReportType,
          CONCAT(IFNULL(DATE_FORMAT(startDate, '%Y%m%d'), ''), '/', IFNULL(DATE_FORMAT(endDate, '%Y%m%d'), '')) AS T015_EarliestActDate_LatestActDate,
-         CASE WHEN kind = '207' THEN IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS) ELSE ris END AS T207_FacilityCode,
+         IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS) AS T207_FacilityCode,
          CASE WHEN kind = '207' THEN IFNULL(p.RIS, ts.ShipperRIS) ELSE ris END AS T307_RIS,
          'N' AS EntryStatus, ts.TransferNumber AS T310_TransferSeries, ts.ShipperRIS AS T370_IAEAShipperRIS,
          ts.ReceiverRIS AS T372_IAEAReceiverRIS, IFNULL(th.ConciseNoteFlag, '') AS T390_ConciseNoteFlag,
@@ -86,6 +87,9 @@ BEGIN
     AND (startDate IS NULL OR th.ActivityDate >= DATE(startDate))
     AND (endDate IS NULL OR th.ActivityDate < DATE(endDate) + INTERVAL 1 DAY)
     AND (IFNULL(materialID, 0) <= 0 OR m.MaterialID = materialID);
+  IF kind = '288' THEN
+    DELETE FROM iaea_Lines WHERE NOT iaea_Lines.T207_FacilityCode <=> ris;
+  END IF;
   IF onlyNew THEN
     IF kind = '207' THEN
       DELETE l FROM iaea_Lines l JOIN [IAEA207DataNew] d ON d.MaterialID = l.MaterialID AND d.VersionID = l.VersionID;

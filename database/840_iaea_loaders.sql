@@ -149,10 +149,13 @@ BEGIN
   CALL iaea_ReportsToDelete('2015', ReportNumber, RIS, ReportName, StartDate, EndDate, FromPeriod, ToPeriod);
 END //
 
--- The reports of a facility (all when RIS is NULL) the XML export screen offers, newest first.
+-- The reports of a facility (all when RIS is NULL) the XML export screen offers, newest first:
+-- the ICR-207 and ICR-288 reports with lines in IAEA207Data / IAEA288Data, which it exports.
 CREATE PROCEDURE Get_IAEAXMLExportData(IN RIS varchar(10))
 BEGIN
-  SELECT r.* FROM [IAEA2015ReportNumber] r WHERE RIS IS NULL OR r.RIS = RIS
+  SELECT r.* FROM [IAEA2015ReportNumber] r WHERE (RIS IS NULL OR r.RIS = RIS)
+    AND (r.ReportName = 'ICR-207' AND EXISTS (SELECT 1 FROM [IAEA207Data] d WHERE d.IAEAReportNumber = r.ReportNumber AND r.RIS IN ('ALL', d.RIS))
+      OR r.ReportName = 'ICR-288' AND EXISTS (SELECT 1 FROM [IAEA288Data] d WHERE d.IAEAReportNumber = r.ReportNumber AND d.RIS = r.RIS))
   ORDER BY r.RIS, r.DateGenerated DESC, r.ReportNumber DESC;
 END //
 

@@ -161,9 +161,9 @@ END //
 -- enriched uranium, generic material types 20/70, and of any uranium, 10/20/70/81, and type 20's
 -- U-235 weight; N, D, P and T the element weight of types 81, 10, 50 and 88; CC and MBA the
 -- facility's IAEA country and MBA; FromCC/ToCC and FromMBA/ToMBA the shipper's and receiver's),
--- numbered EN in activity-date order; the report is recorded in IAEA2015ReportNumber. A 207 line
+-- numbered EN in activity-date order; the report is recorded in IAEA2015ReportNumber. A line
 -- belongs to the facility its transaction's latest process row is reported for (RIS: the
--- shipper, else the receiver).
+-- shipper, else the receiver); a 288 takes the lines of its facility.
 -- Returns the new lines.
 CREATE PROCEDURE Com_IAEA_DataGen(IN IAEARIS varchar(10), IN IAEAReportNumber int, IN StartDate datetime, IN EndDate datetime,
   IN GeneratedDate datetime, IN ReportType varchar(20))
@@ -179,7 +179,7 @@ BEGIN
   SELECT th.SeriesID, th.VersionID, m.MaterialID, ts.ShipperRIS, ts.ReceiverRIS, ts.TransferNumber, th.CorrectionNumber, th.ActionCode,
          th.GeneratedData, m.UseCode, m.BatchNumber, i.MaterialType, m.CompCode, m.OwnerCode, m.KeyMeasurementPoint, m.MeasurementBasis,
          m.OtherKeyMeasurementPoint, m.MeasurementMethod, m.IAEACompCode, m.FacilityCompCode, m.NRCCode, th.ProcessPeriod,
-         IF(v_kind = '207', IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris) AS RIS,
+         IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS) AS RIS,
          m.NumberOfItems, e.ElementWeight, i.IsotopeWeight, i.IsotopeWeightPercent, i.GenericMaterialType, m.LineNumber,
          th.ActivityDate, th.Capturedate AS CaptureDate, th.NumberofLines AS NumberOfLines, th.ConciseNoteFlag,
          IF(IFNULL(NULLIF(i.GenericMaterialType, ''), mt.GenericMaterialType) IN ('20', '70'), e.ElementWeight, NULL) AS E,
@@ -205,6 +205,7 @@ BEGIN
   IF v_kind = '207' THEN
     DELETE g FROM iaea_Gen g JOIN [IAEA207Data] d ON d.VersionID = g.VersionID AND d.MaterialID = g.MaterialID;
   ELSE
+    DELETE FROM iaea_Gen WHERE NOT iaea_Gen.RIS <=> v_ris;
     DELETE g FROM iaea_Gen g JOIN [IAEA288Data] d ON d.VersionID = g.VersionID AND d.MaterialID = g.MaterialID AND d.RIS = v_ris;
   END IF;
   SET v_lines = (SELECT COUNT(*) FROM iaea_Gen);

@@ -45,7 +45,7 @@ Public Class IAEADataJobTests
         Exec("Delete From IAEA2015Exclusion Where TransferNumber Like 'ZZ028%'")
         Exec("Delete From IAEAAttachedSelected Where RIS = @p0", Ris)
         Exec("Delete From RIS Where RIS In ('ZZV280', 'ZZV281')")
-        Exec("Delete From IAEA2015ReportNumber Where RIS = @p0 Or (RIS = 'ALL' And BeginDate = @p1)", Ris, FirstDay)
+        Exec("Delete From IAEA2015ReportNumber Where RIS In (@p0, 'ZZV281') Or (RIS = 'ALL' And BeginDate = @p1)", Ris, FirstDay)
         Exec("Delete From TransactionIsotope Where ElementID In (Select e.ElementID From TransactionElement e Join TransactionMaterial m On m.MaterialID = e.MaterialID Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransactionElement Where MaterialID In (Select m.MaterialID From TransactionMaterial m Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
         Exec("Delete From TransactionMaterial Where VersionID In (Select h.VersionID From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber Like 'ZZ028%')")
@@ -161,6 +161,32 @@ Public Class IAEADataJobTests
         view.Refresh()
         Assert.Equal({"B-2"}, Enumerable.Range(0, view.Count).Select(Function(i) view.Item(i).Batch).ToArray())
         Assert.Equal(Ris, CStr(Exec("Select RIS From IAEA207Data Where TransferNumber = 'ZZ028001'")))
+    End Sub
+
+    <Fact>
+    Public Sub Generated288Data_HoldsEachFilingOnceUnderTheFacilityItsLatestProcessRowIsReportedFor()
+        ' ZZ028001 filed again by the receiver (action code R): a second version of the series.
+        Exec("Insert Into TransactionHeader (SeriesID, ActionCode, ActivityDate, ProcessPeriod) Select SeriesID, 'R', @p0, 199105 From TransferSeries Where TransferNumber = 'ZZ028001'", #5/10/1991#)
+        Dim version As Object = Exec("Select Max(h.VersionID) From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = 'ZZ028001'")
+        Exec("Insert Into TransactionProcess (VersionID, RIS) Values (@p0, 'ZZV281')", version)
+        Exec("Insert Into TransactionMaterial (VersionID, LineNumber, BatchNumber) Values (@p0, 1, 'B-1R')", version)
+        Generate(Ris, "ICR-288")
+        Generate("ZZV281", "ICR-288")
+        Assert.Equal("ZZV280 B-1, ZZV280 B-2, ZZV281 B-1R", CStr(Exec("Select Group_Concat(Concat(RIS, ' ', Batch) Order By RIS, Batch Separator ', ') From IAEA288Data Where TransferNumber Like 'ZZ028%'")))
+    End Sub
+
+    <Fact>
+    Public Sub XMLExportList_OffersTheGeneratedReportsOnly()
+        Generate(Ris, "ICR-288")
+        ' The IAEA 288 Report screen records its report too; its lines are in IAEA288DataNew.
+        Exec("Insert Into IAEA2015ReportNumber (RIS, ReportGroup, ReportNumber, ReportName, DateGenerated) Values (@p0, 'ICR-288', 2, 'ICR-288', @p1)", Ris, LastDay)
+
+        ' IAEAXMLExportForm.LoadIAEAReportGrid
+        Dim reports As New ReportNumber2015.Collection
+        reports.Errors = New TelmeNo.Errors.Collection
+        reports.FindDistinctXMLData("IAEAReportNumber", "ExportXML", Ris)
+        reports.Refresh()
+        Assert.Equal({1}, Enumerable.Range(0, reports.Count).Select(Function(i) CType(CObj(reports.GridItem(i)), ReportNumber2015.Obj).ReportNumber).ToArray())
     End Sub
 
     <Fact>

@@ -29,13 +29,14 @@ namespace CALVALIO.Tests
 
         private static void CleanUp()
         {
-            Exec("delete from IAEA288DataNew where IAEAReportRIS = @p0", Ris);
+            Exec("delete from IAEA288DataNew where IAEAReportRIS in (@p0, 'ZZT049')", Ris);
             Exec("delete from IAEA288DataNewForce where IAEAReportRIS = @p0", Ris);
             Exec("delete from IAEA288MBR where IAEAReportRIS = @p0", Ris);
             Exec("delete from IAEA2015ReportNumber where RIS = @p0", Ris);
             Exec("delete from TransactionIsotope where ElementID in (select e.ElementID from TransactionElement e join TransactionMaterial m on m.MaterialID = e.MaterialID join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ040%')");
             Exec("delete from TransactionElement where MaterialID in (select m.MaterialID from TransactionMaterial m join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ040%')");
             Exec("delete from TransactionMaterial where VersionID in (select h.VersionID from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ040%')");
+            Exec("delete from TransactionProcess where VersionID in (select h.VersionID from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber like 'ZZ040%')");
             Exec("delete from TransactionHeader where SeriesID in (select SeriesID from TransferSeries where TransferNumber like 'ZZ040%')");
             Exec("delete from TransferSeries where TransferNumber like 'ZZ040%'");
         }
@@ -45,6 +46,8 @@ namespace CALVALIO.Tests
         {
             Exec("insert into TransferSeries (ShipperRIS, ReceiverRIS, TransferNumber) values (@p0, 'ZZT049', @p1)", Ris, transfer);
             Exec("insert into TransactionHeader (SeriesID, ActionCode, VersionStatus, ActivityDate, ReportedByRIS) select SeriesID, 'A', 'C', @p1, @p2 from TransferSeries where TransferNumber = @p0", transfer, activityDate, Ris);
+            // Transaction Processing records the shipper (action code A) on the run's process row.
+            Exec("insert into TransactionProcess (VersionID, RIS) select h.VersionID, @p1 from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber = @p0", transfer, Ris);
             Exec("insert into TransactionMaterial (VersionID, LineNumber, BatchNumber, CompCode, NumberOfItems) select h.VersionID, 1, @p1, 'C1', 1 from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber = @p0", transfer, batch);
             Exec("insert into TransactionElement (MaterialID, ElementWeight) select m.MaterialID, 1000 from TransactionMaterial m join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber = @p0", transfer);
             Exec("insert into TransactionIsotope (ElementID, MaterialType, IsotopeType, IsotopeWeight) select e.ElementID, '10', 'U235', 40 from TransactionElement e join TransactionMaterial m on m.MaterialID = e.MaterialID join TransactionHeader h on h.VersionID = m.VersionID join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber = @p0", transfer);
@@ -97,6 +100,24 @@ namespace CALVALIO.Tests
             // A submitted report is not deleted.
             IAEA288REport.Delete288Report(repNo, Ris);
             Assert.Equal(3, IAEA288REport.Get288Report(repNo, Ris, "", "", "", "").Rows.Count);
+        }
+
+        [Fact]
+        public void Icr288_HoldsEachFilingOnceUnderTheFacilityItsLatestProcessRowIsReportedFor()
+        {
+            Ship("ZZ040004", "B-4", new DateTime(2026, 5, 2));
+            // The receiver files the transfer too (action code R): a second version of the series.
+            Exec("insert into TransactionHeader (SeriesID, ActionCode, VersionStatus, ActivityDate, ReportedByRIS) select SeriesID, 'R', 'C', @p1, 'ZZT049' from TransferSeries where TransferNumber = @p0", "ZZ040004", new DateTime(2026, 5, 2));
+            object version = Exec("select max(h.VersionID) from TransactionHeader h join TransferSeries s on s.SeriesID = h.SeriesID where s.TransferNumber = 'ZZ040004'");
+            Exec("insert into TransactionProcess (VersionID, RIS) values (@p0, 'ZZT049')", version);
+            Exec("insert into TransactionMaterial (VersionID, LineNumber, BatchNumber) values (@p0, 1, 'B-4R')", version);
+
+            // btnProcess_Click, once for each facility.
+            foreach (var facility in new[] { new { Ris, Batch = "B-4" }, new { Ris = "ZZT049", Batch = "B-4R" } })
+            {
+                DataTable generated = new IAEA288REport().IAEA288(new DateTime(2026, 5, 1), new DateTime(2026, 5, 31), facility.Ris);
+                Assert.Equal(new[] { facility.Batch }, generated.Rows.Cast<DataRow>().Select(r => Convert.ToString(r["T446_BatchNumber"])).ToArray());
+            }
         }
 
         [Fact]
