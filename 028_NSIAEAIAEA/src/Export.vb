@@ -5,7 +5,8 @@ Namespace Global.NS_IAEA
     ''' <summary>
     ''' Writes one IAEA 2015 inventory change report (ICR-207 or ICR-288) as XML from the report's
     ''' data lines: the report fields (CC, FAC, MBA, RN, RS, RepDate, ...) once, from the first line,
-    ''' then one Entry per line in entry-number order. Columns that are empty, or that the data does
+    ''' then one Entry per line in entry-number order; CC, FAC and MBA go in each Entry instead when
+    ''' the lines do not all share them. Columns that are empty, or that the data does
     ''' not hold, are left out.
     ''' </summary>
     Public Class Export
@@ -50,12 +51,15 @@ Namespace Global.NS_IAEA
             report.SetAttribute("ReportType", ReportType)
             report.SetAttribute("Classification", Classification)
             report.SetAttribute("NumberOfEntries", lines.Count.ToString)
-            AppendFields(doc, report, lines(0), ReportFields)
+            ' A report of several facilities (a 207 of RIS ALL) gives each Entry its own CC, FAC and MBA.
+            Dim facilityFields() As String = {"CC", "FAC", "MBA"}
+            Dim oneFacility As Boolean = lines.All(Function(l) facilityFields.All(Function(f) Equals(l.GetValue(f), lines(0).GetValue(f))))
+            AppendFields(doc, report, lines(0), If(oneFacility, ReportFields, ReportFields.Except(facilityFields).ToArray))
 
             For Each line As IAEA.Material.Obj In lines
                 Dim entry As XmlElement = doc.CreateElement("Entry")
                 report.AppendChild(entry)
-                AppendFields(doc, entry, line, EntryFields)
+                AppendFields(doc, entry, line, If(oneFacility, EntryFields, facilityFields.Concat(EntryFields).ToArray))
             Next
 
             Try

@@ -126,6 +126,8 @@ Public Class IAEADataJobTests
         Exec("Insert Into RIS (RIS, IAEAMBA, IAEACountry) Values ('ZZV280', 'MB80', 'ZQ'), ('ZZV281', 'MB81', 'ZQ')")
         Exec("Insert Into TransactionElement (MaterialID, ElementWeight) Select m.MaterialID, 1000 From TransactionMaterial m Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = 'ZZ028001'")
         Exec("Insert Into TransactionIsotope (ElementID, MaterialType, GenericMaterialType, IsotopeWeight) Select e.ElementID, '21', '20', 40 From TransactionElement e Join TransactionMaterial m On m.MaterialID = e.MaterialID Join TransactionHeader h On h.VersionID = m.VersionID Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = 'ZZ028001'")
+        ' ZZ028002 filed by the receiver as well: its line goes under ZZV281.
+        Exec("Insert Into TransactionProcess (VersionID, RIS) Select h.VersionID, 'ZZV281' From TransactionHeader h Join TransferSeries s On s.SeriesID = h.SeriesID Where s.TransferNumber = 'ZZ028002'")
         Generate("All", "ICR-207")
 
         ' IAEAXMLExportForm: the report as recorded (RIS ALL), its lines, written as XML.
@@ -139,9 +141,9 @@ Public Class IAEADataJobTests
             Assert.True(New NS_IAEA.Export(Nothing).Export207ToXML(file, lines, "U"))
             Dim doc As New XmlDocument
             doc.Load(file)
-            Assert.Equal("ZQ", doc.SelectSingleNode("/InventoryChangeReport/CC").InnerText)
+            Assert.Null(doc.SelectSingleNode("/InventoryChangeReport/FAC"))    ' two facilities: each Entry names its own
             Dim entries As XmlNodeList = doc.SelectNodes("/InventoryChangeReport/Entry")
-            Assert.Equal({"B-2", "B-1"}, entries.Cast(Of XmlNode).Select(Function(n) n.SelectSingleNode("Batch").InnerText).ToArray())
+            Assert.Equal({"B-2 ZQ ZZV281 MB81", "B-1 ZQ ZZV280 MB80"}, entries.Cast(Of XmlNode).Select(Function(n) String.Join(" ", {"Batch", "CC", "FAC", "MBA"}.Select(Function(f) n.SelectSingleNode(f).InnerText))).ToArray())
             Assert.Equal({"2", "1000", "1000", "40", "MB80", "MB81"}, {"EN", "E", "U", "U235", "FromMBA", "ToMBA"}.Select(Function(f) entries(1).SelectSingleNode(f).InnerText).ToArray())
         Finally
             IO.File.Delete(file)
