@@ -196,7 +196,7 @@ BEGIN
   LEFT JOIN [TransactionElement] e ON e.MaterialID = m.MaterialID
   LEFT JOIN [TransactionIsotope] i ON i.ElementID = e.ElementID
   LEFT JOIN [MaterialType] mt ON mt.MaterialType = i.MaterialType
-  LEFT JOIN [RIS] rf ON rf.RIS = IF(v_kind = '207', IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS), v_ris)
+  LEFT JOIN [RIS] rf ON rf.RIS = IF(ts.ShipperRIS = p.RIS, ts.ShipperRIS, ts.ReceiverRIS)
   LEFT JOIN [RIS] rs ON rs.RIS = ts.ShipperRIS LEFT JOIN [RIS] rr ON rr.RIS = ts.ReceiverRIS
   WHERE (v_kind = '207' OR ts.ShipperRIS = v_ris OR ts.ReceiverRIS = v_ris)
     AND (StartDate IS NULL OR th.ActivityDate >= DATE(StartDate)) AND (EndDate IS NULL OR th.ActivityDate < DATE(EndDate) + INTERVAL 1 DAY)
