@@ -10,7 +10,7 @@ using GalnoNix;
 namespace Annex_Data
 {
     /// <summary>
-    /// Every method shares one connection, one command field and one DataSet, so an instance must
+    /// Every method shares one connection and one command field, so an instance must
     /// not be used by two callers at once.
     /// </summary>
     public class Database
@@ -19,12 +19,6 @@ namespace Annex_Data
         SqlConnection con;
         
         SqlCommand cmd;
-
-        /// <summary>
-        /// The detail methods fill this shared DataSet, so calling two of them on one instance
-        /// returns all the tables gathered so far.
-        /// </summary>
-        DataSet ds = new DataSet();
 
         clsConn c = new clsConn();
 
@@ -166,11 +160,11 @@ namespace Annex_Data
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
             cmd.CommandType = CommandType.StoredProcedure;
             sda.SelectCommand = cmd;
-            // Fill adds a new table to the shared DataSet instead of replacing earlier results.
-            sda.Fill(ds);
+            DataSet result = new DataSet();
+            sda.Fill(result);
             con.Close();
 
-            return ds;
+            return result;
 
         }
 
@@ -257,10 +251,11 @@ namespace Annex_Data
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
             cmd.CommandType = CommandType.StoredProcedure;
             sda.SelectCommand = cmd;
-            sda.Fill(ds);
+            DataSet result = new DataSet();
+            sda.Fill(result);
             con.Close();
 
-            return ds;
+            return result;
 
         }
 
@@ -333,10 +328,11 @@ namespace Annex_Data
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
             cmd.CommandType = CommandType.StoredProcedure;
             sda.SelectCommand = cmd;
-            sda.Fill(ds);
+            DataSet result = new DataSet();
+            sda.Fill(result);
             con.Close();
 
-            return ds;
+            return result;
 
         }
 
@@ -350,10 +346,11 @@ namespace Annex_Data
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
             cmd.CommandType = CommandType.StoredProcedure;
             sda.SelectCommand = cmd;
-            sda.Fill(ds);
+            DataSet result = new DataSet();
+            sda.Fill(result);
             con.Close();
 
-            return ds;
+            return result;
 
         }
 
@@ -426,10 +423,11 @@ namespace Annex_Data
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
             cmd.CommandType = CommandType.StoredProcedure;
             sda.SelectCommand = cmd;
-            sda.Fill(ds);
+            DataSet result = new DataSet();
+            sda.Fill(result);
             con.Close();
 
-            return ds;
+            return result;
 
         }
 
@@ -443,10 +441,11 @@ namespace Annex_Data
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
             cmd.CommandType = CommandType.StoredProcedure;
             sda.SelectCommand = cmd;
-            sda.Fill(ds);
+            DataSet result = new DataSet();
+            sda.Fill(result);
             con.Close();
 
-            return ds;
+            return result;
 
         }
 
