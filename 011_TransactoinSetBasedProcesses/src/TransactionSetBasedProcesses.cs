@@ -36,9 +36,9 @@ namespace TransactoinSetBasedProcesses
             Results = new DataSet();
             TransactionCommand = new SqlCommand("Exec SSP_TransactionSetProcesses @RunNumber , @WorkDate");
             TransactionCommand.Parameters.AddWithValue("@RunNumber", RunNumber);
-            // The work date is sent as a culture-formatted short date string, so its meaning
-            // depends on the server's culture and date settings.
-            TransactionCommand.Parameters.AddWithValue("@WorkDate", WorkDate.ToShortDateString());
+            // The work date is sent as a typed date value (time part dropped), so its meaning
+            // does not depend on the client's culture or the server's date settings.
+            TransactionCommand.Parameters.Add("@WorkDate", SqlDbType.DateTime).Value = WorkDate.Date;
             TransactionCommand.Connection = new SqlConnection(ConnectionString);
 
             ResultsAdapter = new SqlDataAdapter(TransactionCommand);
