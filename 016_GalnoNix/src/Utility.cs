@@ -229,9 +229,9 @@ namespace GalnoNix
 			if (whereClause.Length != 0)
 			{
 				whereClause = whereClause.Replace("'", "");
-				// This is case-sensitive and matches "In" anywhere, including inside a field name
-				// or value, so that branch is taken before '=' is checked.
-				if (whereClause.IndexOf("In") >= 0)
+				// This is case-sensitive and matches " In (" only, and that branch is taken
+				// before '=' is checked.
+				if (whereClause.IndexOf(" In (") >= 0)
 				{
 					filter = whereClause.Replace(" In (", ":#");
 					// Drops the last character, taken to be the closing parenthesis of the In
