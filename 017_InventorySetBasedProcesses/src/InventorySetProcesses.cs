@@ -34,9 +34,9 @@ namespace InventorySetBasedProcesses
             // A null list is passed as SQL NULL, since AddWithValue does not send a bare null.
             cmd.Parameters.AddWithValue("@InventoryProcessIDs", (object)InventoryProcessIDs ?? DBNull.Value);
             cmd.Parameters.AddWithValue("@RunNumber", RunNumber);
-            // The date is sent as short-date text in the current culture, so the procedure must
-            // parse that format.
-            cmd.Parameters.AddWithValue("@WorkDate", WorkDate.ToShortDateString());
+            // The date is sent as a typed date value without its time part, so no text format
+            // has to be parsed.
+            cmd.Parameters.AddWithValue("@WorkDate", WorkDate.Date);
             cmd.Parameters.AddWithValue("@MaterialTypes", (object)MaterialTypes ?? DBNull.Value);
 
             cmd.Connection = new System.Data.SqlClient.SqlConnection(ConnectionString);
