@@ -51,9 +51,9 @@ namespace CALVALIO
 public string getSQLConn() { 
 	string sqlconn; 
 	string dataSourceVar= getConn();
-	// Server is the text after "Data Source=" up to the first backslash, so any named instance
-	// part is dropped.
-	String sever=dataSourceVar.Substring( dataSourceVar.IndexOf("Data Source=")+("Data Source=").Length).Split("\\".ToCharArray()).First();
+	// Server is the text after "Data Source=" up to the next ";", including any named instance
+	// part.
+	String sever=dataSourceVar.Substring( dataSourceVar.IndexOf("Data Source=")+("Data Source=").Length).Split(";".ToCharArray()).First();
 	String dbName=dataSourceVar.Substring( dataSourceVar.IndexOf("Initial Catalog=")+("Initial Catalog=").Length).Split(";".ToCharArray()).First();
 		
 	sqlconn="Server="+sever+";Database ="+dbName+";Trusted_Connection=True;";

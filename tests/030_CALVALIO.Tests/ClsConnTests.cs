@@ -44,10 +44,10 @@ namespace CALVALIO.Tests
         }
 
         [Fact]
-        public void GetSQLConn_DropsInstanceNameAndUsesWindowsSignIn()
+        public void GetSQLConn_KeepsInstanceNameAndUsesWindowsSignIn()
         {
             WriteUdl(@"Provider=SQLOLEDB.1;Password=x;User ID=sa;Initial Catalog=MELBERIA;Data Source=db01\PROD");
-            Assert.Equal("Server=db01;Database =MELBERIA;Trusted_Connection=True;", new clsConn().getSQLConn());
+            Assert.Equal(@"Server=db01\PROD;Database =MELBERIA;Trusted_Connection=True;", new clsConn().getSQLConn());
         }
 
         [Fact]
