@@ -83,7 +83,7 @@ END //
 
 -- Get_InventoryDataEditCheck (InventoryProcessForm.RunEditChecks, the edit-check layout of
 -- NSBusinessLogic.FindInventory): the materials processed in the run (a process row of RunNumber on
--- the work day, which comes as the program's short date text) and their report dates, in 7 tables:
+-- the work day, which comes as a date) and their report dates, in 7 tables:
 -- InventoryReportDate; InventoryMaterial, one row per material and isotope with the element and
 -- isotope columns the rules read from the material row when not run from the Validate button;
 -- InventoryConciseNotes; InventoryProcess; InventoryProcessDetail; InventoryErrorCode; CLRErrors

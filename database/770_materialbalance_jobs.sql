@@ -248,8 +248,8 @@ BEGIN
                    OR NOT EXISTS (SELECT 1 FROM [RISMaterialTypeMaterialBalance] a WHERE a.RIS = TRIM(RIS)), 'Y', 'N');
 END //
 
--- Get_MaterialBalanceValidStartDate (026 MaterialBalanceRules.ValStartDate; StartDate comes as the
--- program's short date text): Value 1 when the material balance starting then carries on from the
+-- Get_MaterialBalanceValidStartDate (026 MaterialBalanceRules.ValStartDate; StartDate comes as a
+-- date): Value 1 when the material balance starting then carries on from the
 -- facility's previous one holding the generic material type MT (that one ends the day before), or
 -- when there is no earlier one; else 0 (the rules then log 63 on a beginning line).
 CREATE PROCEDURE Get_MaterialBalanceValidStartDate(IN RIS varchar(10), IN StartDate varchar(30), IN MT varchar(10), INOUT Value int)

@@ -865,7 +865,7 @@ Public Class MaterialBalanceRules
                 With req
                     .ProcedureName = "Get_MaterialBalanceValidStartDate"
                     .Parameters.Add("RIS", RIS)
-                    .Parameters.Add("StartDate", StartDate.ToShortDateString)
+                    .Parameters.Add("StartDate", StartDate.Date)
                     .Parameters.Add("MT", GenericMaterialType)
                     .Parameters.Add("Value", tmpInt, ParameterDirection.Output)
                 End With

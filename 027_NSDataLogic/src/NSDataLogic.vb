@@ -1341,9 +1341,9 @@ Public Class NSDataLogic
         .CommandTimeout = CommandTimeout
 
         AssignParameterValue(.Parameters, "RunNumber", dataSelectCriteria.RunNumber)
-        ' WorkDate is passed as a short date string, so it goes through the String overload as
-        ' VarChar in the client's culture format. An empty string would become NULL.
-        AssignParameterValue(.Parameters, "WorkDate", dataSelectCriteria.WorkDate.ToShortDateString)
+        ' WorkDate is passed as a date without its time part, so its meaning does not depend on
+        ' the client's culture.
+        AssignParameterValue(.Parameters, "WorkDate", dataSelectCriteria.WorkDate.Date)
 
       End With
 
