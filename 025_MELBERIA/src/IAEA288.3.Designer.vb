@@ -1,4 +1,0 @@
-Partial Class IAEA288
-    Inherits System.Windows.Forms.Form
-
-End Class
