@@ -1,6 +1,5 @@
 Imports ObvoTix.Base
 Public Class BaseForm
-    'Change Base to TemplateForm (scr#4144)
     Inherits MELBERIA.NS_TemplateForm
 
 
@@ -49,7 +48,6 @@ Public Class BaseForm
     End Property
     Private mvarErrors As TelmeNo.Errors.Collection
 
-    'Change all respective form load code calls to LoadForm (scr#4144)
     Protected Overridable Sub LoadForm()
         MinimumSize = New Size(749, 325)
 
@@ -69,10 +67,7 @@ Public Class BaseForm
 
     End Sub
 
-    'Change All respective form save code call to SaveClick (scr#4144)
-
     Protected Overridable Sub SaveClick()
-        'Change Code for Base Form New style. (scr#4144)
         If LogAction(NS_Utility.Utility.LogActionType.AttemptingSave, "") = False Then Exit Sub
 
         Try
@@ -244,22 +239,18 @@ Public Class BaseForm
     End Sub
 
     Protected Overridable Sub UnDeleteClick()
-        'Change All respective form undelete code call to UnDeleteclick (scr#4144)
         Grid.UnDeleteSelectedRows()
     End Sub
 
     Protected Overridable Sub DeleteClick()
-        'Change All respective form delete code call to DeleteClick (scr#4144)
         Grid.DeleteSelectedRows()
     End Sub
 
     Protected Overridable Sub AddClick()
-        'Change All respective form add code call to AddClick (scr#4144)
         Grid.AddDefault()
     End Sub
 
     Protected Overridable Sub ValidateClick()
-        'Change All respective form validate code call to ValidateClick (scr#4144)
 
         Grid.Validate(0, Date.MinValue, False)
         ' Clears the collection's error list after validation, so the next validate starts from an
@@ -269,7 +260,6 @@ Public Class BaseForm
     End Sub
 
     Protected Overridable Sub RefreshClick()
-        'Change All respective form refresh code call to RefreshClick (scr#4144)
         RefreshForm(Grid)
     End Sub
 
@@ -367,7 +357,6 @@ Public Class BaseForm
         'Contains My.Resources.... Do not assign a variable anything in resource
         If Me.DesignMode = False Then LoadForm()
 
-        'Added help provider and set properties (scr#4126)
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.KeywordIndex)
         ' The window title, which InitGrid sets from the collection name, is also the help
         ' keyword.
