@@ -46,7 +46,7 @@ Public Class DataLogReceiptForm
             lsPath = CType(Grid.SelectedItems.GridItem(0), RalraLor.ProcessRun.Obj).XMLImportFile
 
             lsFullPath = lsValue + lsPath
-            If CType(System.IO.File.Exists(lsFullPath), Boolean) = True Then
+            If System.IO.File.Exists(lsFullPath) = True Then
                 System.Diagnostics.Process.Start("IExplore.exe", lsFullPath)
             Else
                 MessageBox.Show(lsFullPath + " does not exist")

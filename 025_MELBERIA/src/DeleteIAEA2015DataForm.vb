@@ -182,7 +182,7 @@ Public Class DeleteIAEA2015DataForm
             '----------------------------------
             If IsDate(cbo_StartDate.DateSelected) AndAlso _
                     cbo_StartDate.DateSelected.ToString <> "1/1/0001 12:00:00 AM" Then
-                RSIStartDate = CDate(cbo_StartDate.DateSelected)
+                RSIStartDate = cbo_StartDate.DateSelected
             Else
                 MsgBox("ERROR:" & vbCrLf & "You Must Enter a Valid Start Date")
                 Exit Sub
@@ -193,7 +193,7 @@ Public Class DeleteIAEA2015DataForm
             '----------------------------------
             If IsDate(cbo_EndDate.DateSelected) AndAlso _
                     cbo_EndDate.DateSelected.ToString <> "1/1/0001 12:00:00 AM" Then
-                RSIEndDate = CDate(cbo_EndDate.DateSelected)
+                RSIEndDate = cbo_EndDate.DateSelected
             Else
                 MsgBox("ERROR:" & vbCrLf & "You Must Enter a Valid End Date")
                 Exit Sub

@@ -243,7 +243,7 @@ Public Class IAEA288Form
     End Sub
 
     Private Sub cboBeginReportNumber_Leave(sender As Object, e As EventArgs) Handles cboBeginReportNumber.Leave
-        If CStr(cboEndReportNumber.Text) = "" Then
+        If cboEndReportNumber.Text = "" Then
             cboEndReportNumber.Text = cboBeginReportNumber.Text
         End If
     End Sub
