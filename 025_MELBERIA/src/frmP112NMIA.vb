@@ -128,7 +128,7 @@ Public Class frmP112NMIA
         For counter2 As Integer = 0 To Me.dgvMainLookUp.Columns.Count - 1
             ' Every value is followed by a tab, so each line ends with a trailing tab. For
             ' example, columns A and B give "A<tab>B<tab>" plus CRLF.
-            stString = stString.ToString & Convert.ToString(dgvMainLookUp.Columns.Item(counter2).HeaderText) & Chr(9)
+            stString = stString & dgvMainLookUp.Columns.Item(counter2).HeaderText & vbTab
         Next
         stOutputString = stOutputString & stString & vbCrLf
 
@@ -136,7 +136,7 @@ Public Class frmP112NMIA
         For counter As Integer = 0 To Me.dgvMainLookUp.RowCount - 1
             Dim stRowString As String = ""
             For counter2 As Integer = 0 To Me.dgvMainLookUp.Rows(counter).Cells.Count - 1
-                stRowString = stRowString.ToString & Convert.ToString(dgvMainLookUp.Rows(counter).Cells(counter2).Value) & Chr(9)
+                stRowString = stRowString & Convert.ToString(dgvMainLookUp.Rows(counter).Cells(counter2).Value) & vbTab
 
             Next
             stOutputString = stOutputString & stRowString & vbCrLf
