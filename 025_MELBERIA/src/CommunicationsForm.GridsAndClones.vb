@@ -719,8 +719,8 @@ Partial Public Class CommunicationsForm
                     ' The target link header is found by VersionID alone. A header added just
                     ' above matches here, so the obligation goes under it.
                     For w As Integer = 0 To Me.Collection.Item(TableIndex).ComLink741Headers.Count - 1
-                        Dim dtaq = Collection.Item(TableIndex).ComLink741Headers(w)
-                        If VersionId = dtaq.VersionID Then
+                        Dim linkHeader = Collection.Item(TableIndex).ComLink741Headers(w)
+                        If VersionId = linkHeader.VersionID Then
                             'We have a Number for the correct Header
                             filterRow = w
                             Exit For

@@ -108,10 +108,10 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
             Dim report As Annex_Data.Database = New Annex_Data.Database()
             Dim keyValue As Integer = Convert.ToInt32(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("idx").Value)
             Dim revision As Integer = Convert.ToInt32(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("Revision").Value)
-            Dim melberia_coutry_Code = Convert.ToString(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("MELBERIA_Country_Code").Value)
-            Dim ar5 As New AnnexReport()
+            Dim countryCode = Convert.ToString(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("MELBERIA_Country_Code").Value)
+            Dim annexReport As New AnnexReport()
             ' The annex type comes first, so country code AB gives "5_AB".
-            Dim reportName As String = "5" & "_" & melberia_coutry_Code
+            Dim reportName As String = "5" & "_" & countryCode
             Dim referencenumber As String
             referencenumber = Convert.ToString(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("ReferenceNumber").Value)
 
@@ -129,14 +129,14 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                     ' message.
                     Select Case (MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel))
                         Case Windows.Forms.DialogResult.Yes
-                            isSuccess = ar5.generateReport(referencenumber, revision, reportName, keyValue.ToString())
+                            isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
                             ' Runs whatever generateReport returned, so the upload record is
                             ' updated even when isSuccess is not 1.
                             report.Report_UpdateFileUpload(keyValue, referencenumber, "5")
                         Case Windows.Forms.DialogResult.No
                     End Select
                 Else
-                    isSuccess = ar5.generateReport(referencenumber, revision, reportName, keyValue.ToString())
+                    isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
                     report.Report_UpdateFileUpload(keyValue, referencenumber, "5")
                 End If
                 If (isSuccess = 1) Then
@@ -159,7 +159,7 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                 Dim report As Annex_Data.Database = New Annex_Data.Database()
                 Dim keyValue As Integer = Convert.ToInt32(dgCorrespondingAnnexes.CurrentRow.Cells("idx").Value)
                 Dim revision As Integer = Convert.ToInt32(dgCorrespondingAnnexes.CurrentRow.Cells("Revision").Value)
-                Dim melberia_coutry_Code As String = Convert.ToString(dgCorrespondingAnnexes.CurrentRow.Cells("MELBERIA_Country_Code").Value)
+                Dim countryCode As String = Convert.ToString(dgCorrespondingAnnexes.CurrentRow.Cells("MELBERIA_Country_Code").Value)
                 Dim referencenumber As String = Convert.ToString(dgCorrespondingAnnexes.CurrentRow.Cells("ReferenceNumber").Value)
                 ' When no annex type is found, nothing is generated and no message is shown.
                 Dim annexType As String = getAnnexType(referencenumber)
@@ -169,20 +169,20 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                 ' reportName and the upload update both use the annex type taken from the
                 ' reference number, not a fixed "5".
                 If (annexType <> String.Empty) Then
-                    Dim ar5 As New AnnexReport()
-                    Dim reportName As String = annexType.ToString & "_" & melberia_coutry_Code
+                    Dim annexReport As New AnnexReport()
+                    Dim reportName As String = annexType.ToString & "_" & countryCode
 
                     If (dgCorrespondingAnnexes.RowCount > 0) And (dgCorrespondingAnnexes.CurrentRow().Selected = True) Then
                         If Convert.ToString(dgCorrespondingAnnexes.CurrentRow.Cells("Generated").Value) = "Y" Then
                             Select Case (MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel))
 
                                 Case Windows.Forms.DialogResult.Yes
-                                    isSuccess = ar5.generateReport(referencenumber, revision, reportName, keyValue.ToString())
+                                    isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
                                     report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
                                 Case Windows.Forms.DialogResult.No
                             End Select
                         Else
-                            isSuccess = ar5.generateReport(referencenumber, revision, reportName, keyValue.ToString())
+                            isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
                             report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
                         End If
                         If (isSuccess = 1) Then
@@ -258,17 +258,17 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                 Dim report As Annex_Data.Database = New Annex_Data.Database()
                 Dim keyValue As Integer = Convert.ToInt32(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("idx").Value)
                 Dim revision As Integer = Convert.ToInt32(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("Revision").Value)
-                Dim melberia_coutry_Code As String = Convert.ToString(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("MELBERIA_Country_Code").Value)
+                Dim countryCode As String = Convert.ToString(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("MELBERIA_Country_Code").Value)
                 Dim referencenumber As String = Convert.ToString(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("ReferenceNumber").Value)
                 ' Only shown to the user. Generate_Annex5XML receives the key, country code,
                 ' reference and revision rather than this path.
                 Dim documentOutputPath = reportOutput + referencenumber + "_Rev_" + revision.ToString + ".xml"
-                Dim ar5 As New AnnexReport()
-                Dim reportName As String = "5" & "_" & melberia_coutry_Code
+                Dim annexReport As New AnnexReport()
+                Dim reportName As String = "5" & "_" & countryCode
                 'call generate the xml
 
 
-                isSuccess = report.Generate_Annex5XML(keyValue, melberia_coutry_Code, referencenumber, revision)
+                isSuccess = report.Generate_Annex5XML(keyValue, countryCode, referencenumber, revision)
 
                 If (isSuccess = 1) Then
                     MsgBox("xml document generated successfully; See document at location: " & documentOutputPath)

@@ -20,13 +20,13 @@ Public Class frmP112NMIA
         Me.dgvMainLookUp.DataSource = bindingSource
         Me.dgvMainLookUp.SelectionMode = DataGridViewSelectionMode.FullRowSelect
     End Sub
-    Public Sub PopulateGrid(ByVal recRIS As String, invDt As String, invClosedDt As String, searchType As String, openOnly As Char, incG As Char)
+    Public Sub PopulateGrid(ByVal recRIS As String, invDt As String, invClosedDt As String, searchType As String, openOnly As Char, includeGenerated As Char)
         Dim clsLookup As New CALVALIO.LookUp
         Dim bindingSource As New BindingSource
 
         'Create the data source 
         Dim InvTable As DataTable
-        InvTable = clsLookup.InvSearchP112(recRIS, invDt, invClosedDt, searchType, openOnly, incG)
+        InvTable = clsLookup.InvSearchP112(recRIS, invDt, invClosedDt, searchType, openOnly, includeGenerated)
         ' When the lookup returns Nothing, the grid and the count label keep the previous results.
         If InvTable IsNot Nothing Then
             bindingSource.DataSource = InvTable
@@ -90,7 +90,7 @@ Public Class frmP112NMIA
                 ' states.
                 Dim searchType As String = "recent"
                 Dim openOnly As Char = "N"c
-                Dim incG As Char = "N"c
+                Dim includeGenerated As Char = "N"c
 
                 If rbAll.Checked = True Then
                     searchType = "all"
@@ -99,12 +99,12 @@ Public Class frmP112NMIA
                     openOnly = "Y"c
                 End If
                 If cbGenerated.Checked = True Then
-                    incG = "Y"c
+                    includeGenerated = "Y"c
                 End If
                 Cursor = (Cursors.WaitCursor)
                 ' The cursor is also reset in the Catch block, so a failed search does not leave
                 ' the wait cursor showing.
-                Call PopulateGrid(txtRepRIS.Text, txtInvDt.Text, txtInvClosedDt.Text, searchType, openOnly, incG)
+                Call PopulateGrid(txtRepRIS.Text, txtInvDt.Text, txtInvClosedDt.Text, searchType, openOnly, includeGenerated)
 
                 Cursor = Cursors.Default
             End If
