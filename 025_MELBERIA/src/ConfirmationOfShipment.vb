@@ -265,8 +265,6 @@ Public Class ConfirmationOfShipment
                 Dim referenceNumber As String = Convert.ToString(dgConfirmationOfShipment.CurrentRow.Cells("ReferenceNumber").Value)
 
                 Dim reportLocation As String = reportOutput + referenceNumber + "_Rev_" + CStr(revNumber) + ".xml"
-                Dim annexReport As New AnnexReport
-                Dim reportName As String = "2_" + countryCode
 
                 ' The XML file is produced by the database layer. A return value of 1 means
                 ' success. reportLocation is built here only for the message.

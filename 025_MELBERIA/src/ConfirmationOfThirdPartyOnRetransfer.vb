@@ -263,8 +263,6 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                 ' Only shown to the user. Generate_Annex5XML receives the key, country code,
                 ' reference and revision rather than this path.
                 Dim documentOutputPath = reportOutput + referencenumber + "_Rev_" + revision.ToString + ".xml"
-                Dim annexReport As New AnnexReport()
-                Dim reportName As String = "5" & "_" & countryCode
                 'call generate the xml
 
 

@@ -181,7 +181,6 @@ Public Class frmP112NMIA
                 MsgBox("check Inventory Date format.")
             Else
                 Dim clsLookup As New CALVALIO.LookUp
-                Dim postion As Integer = 0
                 Dim ris As String = txtRepRIS.Text
                 Dim invDt As String = txtInvDt.Text
                 Dim bindingSource As New BindingSource
@@ -210,7 +209,6 @@ Public Class frmP112NMIA
                 MsgBox("check Inventory Date format.")
             Else
                 Dim clsLookup As New CALVALIO.LookUp
-                Dim postion As Integer = 0
                 Dim ris As String = txtRepRIS.Text
                 Dim invDt As String = txtInvDt.Text
                 Dim bindingSource As New BindingSource
