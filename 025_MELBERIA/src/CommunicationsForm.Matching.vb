@@ -569,8 +569,7 @@ Partial Public Class CommunicationsForm
                 .ProcedureName = "Get_CommunicationDuplicates"
             End With
 
-            Dim Ds As New DataSet
-            Ds = MyMain.Presentation.GetReport(lrq)
+            Dim Ds As DataSet = MyMain.Presentation.GetReport(lrq)
 
             'remove the temp table.....
             MyMain.Presentation.DropTemporaryTable(ProcTable.TableName)

@@ -219,8 +219,7 @@ Public Class IAEA207
         Dim oIAEA207 As New IAEA207Report
         Try
             If IsSaveValid() = True Then
-                Dim dt As New DataTable
-                dt = ChangesToDT(dgvChanges)
+                Dim dt As DataTable = ChangesToDT(dgvChanges)
                 ' Forced and copied rows from the changes grid are merged before the main results,
                 ' each under its own name.
                 If dt.Columns.Count() < 1 Then

@@ -26,8 +26,7 @@ Partial Public Class IAEA288
             If IsSaveValid() Then
                 'need to get the changes from datagridview & write them to the database
 
-                Dim dtChanges As New DataTable
-                dtChanges = ChangesToDT(dgvChanges)
+                Dim dtChanges As DataTable = ChangesToDT(dgvChanges)
 
 
                 ' ChangesToDT returns a table with no columns when the changes grid has no rows,

@@ -127,8 +127,7 @@ Public Class InventoryProcessForm
                 .ProcedureName = "Com_InventoryImportData"
             End With
 
-            Dim ds As New DataSet
-            ds = Presentation.GetReport(RptReq)
+            Dim ds As DataSet = Presentation.GetReport(RptReq)
             Presentation.DropTemporaryTable(dtDupes.TableName)
             ' Each flag column holds "T" or "F". C rows with an open match are renumbered, and D
             ' rows with an open match are cleared. A closed match logs 1012 for C and 1010 for D,
