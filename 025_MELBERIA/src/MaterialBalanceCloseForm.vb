@@ -37,7 +37,7 @@ Public Class MaterialBalanceCloseForm
             Return CType(mvarCollection, BraroMex.MaterialBalance.MaterialBalanceClose.Collection)
         End Get
         Set(ByVal Value As BraroMex.MaterialBalance.MaterialBalanceClose.Collection)
-            mvarCollection = CType(Value, BraroMex.MaterialBalance.MaterialBalanceClose.Collection)
+            mvarCollection = Value
         End Set
     End Property
 

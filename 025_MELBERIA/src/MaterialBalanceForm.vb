@@ -148,7 +148,7 @@ Public Class MaterialBalanceForm
             ' Newest process runs first, so rows added before a save sit at the top.
             For ctrDate As Integer = 0 To .Count - 1
                 For ctrMaterial As Integer = 0 To .Item(ctrDate).MaterialBalanceMaterials.Count - 1
-                    CType(.Item(ctrDate).MaterialBalanceMaterials(ctrMaterial), Material.Obj).MaterialBalanceProcesses.Sort("WorkDate Desc, RunNumber Desc")
+                    .Item(ctrDate).MaterialBalanceMaterials(ctrMaterial).MaterialBalanceProcesses.Sort("WorkDate Desc, RunNumber Desc")
                 Next
             Next
         End With

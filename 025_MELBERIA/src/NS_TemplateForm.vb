@@ -174,7 +174,7 @@ Public Class NS_TemplateForm
                   If .MyCollection.Dirty Then
                      Dim f As New NS_ChangesPendingForm
                      With f
-                        .ShowDialog(CType(Me, Control))
+                        .ShowDialog(Me)
                         Select Case .Response
                            Case ChangesPendingForm.UserResponse.SaveChanges
                               ' Returns to the caller where cancel = false and OK is returned.
@@ -220,7 +220,7 @@ Public Class NS_TemplateForm
                   If .MyCollection.Dirty Then
                      Dim f As New NS_ChangesPendingForm
                      With f
-                        .ShowDialog(CType(Me, Control))
+                        .ShowDialog(Me)
                         Select Case .Response
                            ' SaveChanges and CancelChanges leave the grid as it is; only Discard
                            ' or a clean collection reloads it.

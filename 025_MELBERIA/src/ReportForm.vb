@@ -259,7 +259,7 @@ Public Class ReportForm
       ' "NewReport.txt" for a TEXT stylesheet.
       Parameters(4) = "NewReport." & .DefaultExt
       For i = 0 To Parameters.Length - 1
-        ReportParameters.Add(i.ToString, CType(Parameters(i), Object))
+        ReportParameters.Add(i.ToString, Parameters(i))
       Next
       With rptRequest   'Assigns the values of the report parameters
         .Parameters.Add("ReportID", Parameters(0))

@@ -493,7 +493,7 @@ Public Class ReportLogForm
                           System.Reflection.MethodBase.GetCurrentMethod.Name)
 
             If ex.FormProducingError Is Nothing Or ex.FormProducingError = "" Then
-                ex.FormProducingError = CType(Me, Form).Text
+                ex.FormProducingError = Me.Text
             End If
             Throw ex
         Catch Exp As Exception
@@ -503,7 +503,7 @@ Public Class ReportLogForm
                                                        System.Reflection.MethodBase.GetCurrentMethod.Name, _
                                                        "A error has occured during the ProduceReport.", _
                                                        Err.Description, _
-                                                       CType(Me, Form).Text)
+                                                       Me.Text)
             Throw ex
         Finally
             Cursor = Cursors.Default

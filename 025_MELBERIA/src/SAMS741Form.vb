@@ -73,8 +73,8 @@ Public Class SAMS741Form
         ' so that name is still empty there.
         DrataNix.UserPreferences.GetFormPreferences(NS_Utility.Utility.APPLICATIONNAME, Me.Transaction741Grid.FormName, Me.Size, Me.Location, Me.WindowState)
 
-        Me.HelpProvider1.SetHelpNavigator(CType(Me, Control), System.Windows.Forms.HelpNavigator.KeywordIndex)
-        Me.HelpProvider1.SetHelpKeyword(CType(Me, Control), "741 Form")
+        Me.HelpProvider1.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.KeywordIndex)
+        Me.HelpProvider1.SetHelpKeyword(Me, "741 Form")
 
     End Sub
 

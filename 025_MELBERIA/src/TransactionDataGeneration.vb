@@ -79,9 +79,9 @@ Public Class TransactionDataGeneration
 
     Protected Overrides Sub GetCurrentProcessPeriod()
         ' Builds YYYYMM to match the entered period, as year * 100 + month.
-        CurrentProcessPeriod = CInt(Now.Year) * 100 + CInt(Now.Month)
+        CurrentProcessPeriod = Now.Year * 100 + Now.Month
         Try
-            MyCollection.ProcessData.CurrentProcessPeriod = CInt(CurrentProcessPeriod)
+            MyCollection.ProcessData.CurrentProcessPeriod = CurrentProcessPeriod
         Catch ex As CyviLio.CyviLio.Obj
             With ex
                 .AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodInfo.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodInfo.GetCurrentMethod.Name)

@@ -104,7 +104,7 @@ Public Class rptTJ_003AWinForm
                     ' Drops the last four characters and appends .pdf, so "TJ003B.xml" gives
                     ' "TJ003B.pdf". A value shorter than four characters, including an empty one,
                     ' makes Left throw.
-                    mFileNameOnly = Strings.Left(CStr(strValue), Len(CStr(strValue)) - 4) + ".pdf"
+                    mFileNameOnly = Strings.Left(strValue, Len(strValue) - 4) + ".pdf"
                 End If
                 If myCounter = 5 Then
                     myParameterField5.ParameterFieldName = mParameterName
@@ -133,7 +133,7 @@ Public Class rptTJ_003AWinForm
                     CrystalReportViewer1.Refresh()
 
                 Case Else
-                    rptTJ_003A1.ExportToDisk(ExportFormatType.PortableDocFormat, CStr(mDisplayType & mFileNameOnly))
+                    rptTJ_003A1.ExportToDisk(ExportFormatType.PortableDocFormat, mDisplayType & mFileNameOnly)
                     Me.Close()
             End Select
             rptTJ_003A1.Refresh()
