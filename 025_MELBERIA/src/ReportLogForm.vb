@@ -573,13 +573,11 @@ Public Class ReportLogForm
 
     Public Shared Function GetNotepadPath() As String
         Dim notepadKey As Microsoft.Win32.RegistryKey = Nothing
-        Dim val As String = Nothing
         ' Reads the default open command for text files from HKLM. Returns "" when the key is
         ' absent.
         notepadKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Classes\SystemFileAssociations\text\shell\open\command", False)
         If Not notepadKey Is Nothing Then
-            val = CStr(notepadKey.GetValue(""))
-            Return val
+            Return CStr(notepadKey.GetValue(""))
         Else
             Return ""
         End If
