@@ -3,7 +3,7 @@
 -- now fails and was not logged on the record's latest process (flag 'Y': the CLR logs it) or that
 -- was logged there and now passes (flag 'C': the CLR writes a new process record without it).
 -- The checks are the client's own rules (026_NSBusinessLogic) done on the whole set at once:
---   transactions 311 (TransactionEditCheck.2: Number of Lines must equal the material lines),
+--   transactions 311 (TransactionEditCheck.HeaderChecks: Number of Lines must equal the material lines),
 --   inventory 10 (InventoryRules: blank ANSI scrap code with a comp code not in CompCode),
 --   material balance 1 (MaterialBalanceRules.ValTypeCode: type code must be 3 or 4).
 -- WorkDate comes as the client's short date text (M/d/yyyy) or as a date; lists (process IDs,
