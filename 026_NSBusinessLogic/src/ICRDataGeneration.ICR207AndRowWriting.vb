@@ -187,7 +187,7 @@ Partial Public Class ICRDataGeneration
             ex.AddRouting(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name)
             Throw ex
         Catch ex As Exception
-            Throw New CyviLio.Obj(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name, "An Error has occured in GenerateICR207Data", CStr(Err.Description))
+            Throw New CyviLio.Obj(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name, "An Error has occured in GenerateICR207Data", Err.Description)
         End Try
     End Sub
 
@@ -289,7 +289,7 @@ Partial Public Class ICRDataGeneration
             ex.AddRouting(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name)
             Throw ex
         Catch ex As Exception
-            Throw New CyviLio.Obj(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name, "An Error has occured in ProcessICR207Transactions", CStr(Err.Description))
+            Throw New CyviLio.Obj(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name, "An Error has occured in ProcessICR207Transactions", Err.Description)
         End Try
     End Sub
 
@@ -359,7 +359,7 @@ Partial Public Class ICRDataGeneration
 
             .Item("BackReferenceChangeDigit") = sBackReferenceChangeDigit
             ' Action codes A, B, E and N carry no back-reference line. All others are padded to 3.
-            .Item("BackReferenceLineNumber") = CStr(IIf("A,B,E,N".Contains(sActionCode), "", sBackReferenceLineNumber.PadLeft(3, "0"))).ToString
+            .Item("BackReferenceLineNumber") = CStr(IIf("A,B,E,N".Contains(sActionCode), "", sBackReferenceLineNumber.PadLeft(3, "0")))
 
             .Item("NumberOfItems") = sNumberofItems
             .Item("co_cor_ln") = sco_cor_ln
@@ -425,7 +425,7 @@ Partial Public Class ICRDataGeneration
             .Item("NumberOfLines") = sNumberofLines
             .Item("ProcessPeriod") = ProcessPeriod
             .Item("ConciseNoteFlag") = ConciseNoteFlag
-            .Item("mcon_memo") = CStr(MyMcon_memo.ToString())
+            .Item("mcon_memo") = MyMcon_memo.ToString()
             .Item("ExclusionProcessPeriod") = 0
             .Item("TableIndex") = trData.Tables(IAEAHeader).Rows.Count
         End With
@@ -466,7 +466,7 @@ Partial Public Class ICRDataGeneration
             .Item("TotalLines") = IAEALineNumber
             ' The period is the month after the end date, as year*100+month. An end date in month
             ' 12 gives the next year*100+1.
-            .Item("ProcessPeriod") = CInt((IAEAEndDatePlusOne.Year * 100) + IAEAEndDatePlusOne.Month)
+            .Item("ProcessPeriod") = (IAEAEndDatePlusOne.Year * 100) + IAEAEndDatePlusOne.Month
             .Item("DateGenerated") = Date.Now.ToShortDateString
             .Item("BeginDate") = IAEAStartDate.ToShortDateString
             .Item("EndDate") = IAEAEndDate.ToShortDateString
@@ -478,7 +478,7 @@ Partial Public Class ICRDataGeneration
             ex.AddRouting(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name)
             Throw ex
         Catch ex As Exception
-            Throw New CyviLio.Obj(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name, "An Error has occured in WriteReportNumber", CStr(Err.Description))
+            Throw New CyviLio.Obj(Assembly.GetExecutingAssembly().GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name, "An Error has occured in WriteReportNumber", Err.Description)
         End Try
     End Sub
 

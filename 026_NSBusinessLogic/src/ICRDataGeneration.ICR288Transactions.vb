@@ -337,7 +337,7 @@ Partial Public Class ICRDataGeneration
         'find the matching shippers writing line in the staging table and update the correction value
         For Each tHeaderRow As DataRow In trData.Tables(IAEAHeader).Select("SeriesID = " & SeriesID.ToString & " And IAEAActionCode = 'W'")
 
-            For Each IAEAMatlRow As DataRow In trData.Tables(IAEAMaterial).Select("IAEAVersionID = " & CStr(tHeaderRow("IAEAVersionID")).ToString, "LineNumber")
+            For Each IAEAMatlRow As DataRow In trData.Tables(IAEAMaterial).Select("IAEAVersionID = " & CStr(tHeaderRow("IAEAVersionID")), "LineNumber")
                 ' Matches by LineNumber within the series, so the 'W' lines and the B/E lines
                 ' must share the same numbering. If several rows match, the last one copied
                 ' wins. If none match, the 'W' line keeps its values.

@@ -830,7 +830,7 @@ Public Class InventoryRules
             ' A new group stores the MaterialID of the first material seen, and ValidateTotals
             ' later logs any mismatch against that material. Later materials in the same group
             ' only add to the sums.
-            If Add Then WorkTable.Rows.Add(New Object() {CInt(InventoryPeriodID), CStr(RIS), CInt(MaterialID), CStr(GenericMaterialType), ElemTot, IsoTot, Elem899Tot, Iso899Tot})
+            If Add Then WorkTable.Rows.Add(New Object() {InventoryPeriodID, RIS, MaterialID, GenericMaterialType, ElemTot, IsoTot, Elem899Tot, Iso899Tot})
         Catch ex As CyviLio.Obj
             ex.AddRouting([Assembly].GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
             Throw ex
@@ -1509,8 +1509,8 @@ Public Class InventoryRules
                     ' testlow is 5.9/99.1*100 = 5.95, testup is 4.1/100.9*100 = 4.06, lowup is
                     ' 5+1.5 = 6.5 and lowlow is 5-1.5 = 3.5. Because testlow is below lowup, the
                     ' band 3.5 to 6.5 is compared with the table assay limits times 100.
-                    testlow = CDec(Math.Round(((Math.Abs(IsotopeWeight) + tol) / (Math.Abs(ElementWeight) - tol)) * 100, 2))
-                    testup = CDec(Math.Round(((Math.Abs(IsotopeWeight) - tol) / (Math.Abs(ElementWeight) + tol)) * 100, 2))
+                    testlow = Math.Round(((Math.Abs(IsotopeWeight) + tol) / (Math.Abs(ElementWeight) - tol)) * 100, 2)
+                    testup = Math.Round(((Math.Abs(IsotopeWeight) - tol) / (Math.Abs(ElementWeight) + tol)) * 100, 2)
                     lowup = CDec(Math.Round((Math.Abs(IsotopeWeight) / Math.Abs(ElementWeight)) * 100 + 1.5, 2))
                     lowlow = CDec(Math.Round((Math.Abs(IsotopeWeight) / Math.Abs(ElementWeight)) * 100 - 1.5, 2))
                 Else

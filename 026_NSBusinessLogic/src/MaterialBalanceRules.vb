@@ -556,12 +556,12 @@ Public Class MaterialBalanceRules
             For Each dtRow In WorkTable.Select("MaterialBalancePeriodID = " & MaterialBalancePeriodID.ToString & " and RIS = '" & RIS & "' and MaterialType = '" & MaterialType & "'")
                 newrow = False
                 With dtRow
-                    .Item("BegElem") = CDec(GetNumericValue(dtRow, "BegElem") + ElemBegangoff)
-                    .Item("BegIso") = CDec(GetNumericValue(dtRow, "BegIso") + IsoBegangoff)
-                    .Item("OblElem") = CDec(GetNumericValue(dtRow, "OblElem") + ElemOblOff)
-                    .Item("OblIso") = CDec(GetNumericValue(dtRow, "OblIso") + IsoOblOff)
-                    .Item("ChgElem") = CDec(GetNumericValue(dtRow, "ChgElem") + ElemChgOff)
-                    .Item("ChgIso") = CDec(GetNumericValue(dtRow, "ChgIso") + IsoChgOff)
+                    .Item("BegElem") = GetNumericValue(dtRow, "BegElem") + ElemBegangoff
+                    .Item("BegIso") = GetNumericValue(dtRow, "BegIso") + IsoBegangoff
+                    .Item("OblElem") = GetNumericValue(dtRow, "OblElem") + ElemOblOff
+                    .Item("OblIso") = GetNumericValue(dtRow, "OblIso") + IsoOblOff
+                    .Item("ChgElem") = GetNumericValue(dtRow, "ChgElem") + ElemChgOff
+                    .Item("ChgIso") = GetNumericValue(dtRow, "ChgIso") + IsoChgOff
                     ' An 80 or 81 row stamps its MaterialID and ProcessID on the group.
                     ' ValidateTotals later finds the group through that MaterialID and reports
                     ' against that ProcessID.
@@ -654,13 +654,13 @@ Public Class MaterialBalanceRules
                         MaterialType = GetStringValue(workrow, "MaterialType")
                         For Each ElemRow As DataRow In mbData.Tables("MaterialBalanceElement").Select("MaterialID = " & MaterialID.ToString)
                             If BegangElemTotal <> GetNumericValue(ElemRow, "ElementWeight") Then
-                                LogMaterialBalanceError(mbData, ProcessDetailTable, CInt(ProcessIDTotal), 75, Nothing)
+                                LogMaterialBalanceError(mbData, ProcessDetailTable, ProcessIDTotal, 75, Nothing)
                                 ' After an element mismatch, its isotopes are not compared.
                                 Continue For
                             End If
                             For Each IsoRow As DataRow In mbData.Tables("MaterialBalanceIsotope").Select("ElementID = " & CStr(GetNumericValue(ElemRow, "ElementID")))
                                 If BegangIsoTotal <> GetNumericValue(IsoRow, "IsotopeWeight") Then
-                                    LogMaterialBalanceError(mbData, ProcessDetailTable, CInt(ProcessIDTotal), 75, Nothing)
+                                    LogMaterialBalanceError(mbData, ProcessDetailTable, ProcessIDTotal, 75, Nothing)
                                 End If
                             Next
                         Next

@@ -362,7 +362,7 @@ Public Class TransactionBackReferenceEdit
             If Trim(Split).Length = 0 Then
                 Splitvalue = ""
             Else
-                Splitvalue = CStr("S")
+                Splitvalue = "S"
             End If
 
             If BackReferenceChangeDigit = "0" Then

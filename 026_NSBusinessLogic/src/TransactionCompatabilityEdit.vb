@@ -181,7 +181,7 @@ Public Class TransactionCompatabilityEdit
         ' deleted or historical header.
         If RowDeleted(HeaderRow) OrElse IsHistorical Then Return
 
-        With trData.Tables(CStr("TRANSACTIONPROCESS"))
+        With trData.Tables("TRANSACTIONPROCESS")
 
             ' Looks for this version's process row of the current run whose WorkDate falls on the
             ' same calendar day as MyWorkDate, from 00:00:00 to 23:59:59. Results are sorted by
