@@ -2677,10 +2677,10 @@ Public Class NSDataLogic
           ' containing "HasErrors", which are removed later. Any other extended property except
           ' "DataSignature" is read as one more key name, in enumeration order.
           If TypeOf extendedProp.Value Is NS_Utility.Utility.ExtendedProperty_Struct Then
-            If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = "PrimaryKeys" Then
+            If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = NS_Utility.Utility.ExtendedProperty_Struct.Key_PrimaryKeys Then
               PrimaryKeys = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
             Else
-              If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = "ExtendedFields" Then
+              If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = NS_Utility.Utility.ExtendedProperty_Struct.Key_ExtendedFields Then
                 Dim listExtenFields As String() = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
                 For Each extendedfield As String In listExtenFields
                   ' HasErrors columns are kept here and removed just before the final bulk copy.
