@@ -18,7 +18,7 @@ namespace InventorySetBasedProcesses
         }
 
         [Microsoft.SqlServer.Server.SqlProcedure()]
-        public static void a(string ConnectionString, int RunNumber, DateTime WorkDate, string InventoryProcessIDs, string MaterialTypes)
+        public static void InventoriesSetProcesses(string ConnectionString, int RunNumber, DateTime WorkDate, string InventoryProcessIDs, string MaterialTypes)
         {
             InventoryBusinessLogic biInventoryBusinessLogic = new InventoryBusinessLogic();
 

@@ -33,7 +33,7 @@ Module ClrExamples
                 Console.WriteLine("Returned " & MaterialBalanceSetBasedProcesses.MaterialBalanceSetProcesses.CalculateMaterialBalance(ConnectionString, 2, workDate, "", ""))
                 Show("Select p.ProcessID, p.MaterialID, p.ProcessCode, p.RunNumber, p.WorkDate, p.SequenceNumber, d.ErrorID, d.LineNumber From MaterialBalanceProcess p Left Join MaterialBalanceProcessDetail d On d.ProcessID = p.ProcessID Where p.MaterialID = 9001 Order By p.ProcessID")
             Case "InventorySetProcesses"
-                InventorySetBasedProcesses.InventorySetProcesses.a(ConnectionString, 2, workDate, "", "")
+                InventorySetBasedProcesses.InventorySetProcesses.InventoriesSetProcesses(ConnectionString, 2, workDate, "", "")
                 Show("Select p.ProcessID, p.MaterialID, p.ProcessCode, p.RunNumber, p.WorkDate, p.SequenceNumber, d.ErrorID, d.LineNumber From InventoryProcess p Left Join InventoryProcessDetail d On d.ProcessID = p.ProcessID Where p.MaterialID = 9001 Order By p.ProcessID")
             Case Else
                 Console.WriteLine("Unknown example " & args(0))
