@@ -13,16 +13,12 @@ Public Class StoredProcedures
     <SqlProcedure()> _
     Public Shared Sub UpdateReportADC(ByVal UserID As String, ByVal ADCName As String, ByVal ADCJobTitle As String, ByVal ADCDate As Date, ByRef returnMessage As String)
 
-        'DE7451 05/07/2010 Only change the ADC Name on the xml file when the 
+        'Only change the ADC Name on the xml file when the 
         'date/time stamp INFERENCE flag in that xml file been marked: first the USER selects, 
         'the Date/Time stamp INFERENCE flag in a specific xml, second validates the Date/Time stamp, 
         'then the ADC Name can be changed in that xml (by another user).
-        ' DE8897 
         'SQLServer When UserID is passed in, then it's possible for a Super User (or User at facility) 
         'to change what another user has validated (already) on the xml file under consideration. 
-        'DE12766 Inference Flag was automatically changing ADCDate on other users checked inference flags
-        'DE12796 During inferencing: user X can modify the content of Report "C3165Inf"
-        '        Report is failing after saving the changes to the file (also some data is missing)
 
         Dim pipe As SqlPipe = SqlContext.Pipe
         Dim cmd As SqlCommand
@@ -72,7 +68,6 @@ Public Class StoredProcedures
                 End Try
 
                 If Convert.ToString(reportLogRow("ADCChecked")) = "T" Then  ' User is going to be the first to make the ADCName available to change
-                    'DE8897 
                     Try
                         xmlANode = xmlDocument.SelectSingleNode("/DataSet/NewDataSet/*[TableName = 'REPORTDATA']/ADCName")
                         xmlANode.InnerXml = ADCName
@@ -114,7 +109,6 @@ Public Class StoredProcedures
                                       ByVal ReceiverID As Int32, ByVal ReceiverRIS As String, _
                                       ByVal reportDestination As String, ByVal BatchNumber As String, _
                                       ByVal SaveBlankReport As String, ByRef returnMessage As String)
-        'DE3094 01/17/07 Added SaveBlankReport parameter
         Dim pipe As SqlPipe = SqlContext.Pipe
 
         Dim ds As New DataSet
@@ -363,9 +357,7 @@ Public Class StoredProcedures
             XMLWriteSerializeWithXSL(sTarget, styleSheetName, p_XMLDoc)
 
             'Copy the Stylesheet to the directory
-            ' DE9363 [Halfway fix]  Change Started...
             Dim sStylesheetLocation As String = DetermineStylesheetLocation()
-            ' DE9363 [Halfway fix]  ...Change End
 
             For i As Integer = 0 To stylesheetFileName.Length - 1
                 CopyFile(sStylesheetLocation & stylesheetFileName(i), sTargetDir & stylesheetFileName(i))
@@ -517,7 +509,6 @@ Public Class StoredProcedures
 
         xmlStreamWriter.Close()
     End Sub
-    'Dec 15 2006 SSIS issue resolution
     Private Shared Sub WriteDataSetToExcelFile(ByVal fileName As String, ByRef ds As DataSet)
         Dim xmlFileStream As FileStream
         Dim xmlStreamWriter As StreamWriter
@@ -788,7 +779,7 @@ Public Class StoredProcedures
             Dim ParamCounter As Integer = 0
             Dim ParamHasData As Boolean = False
 
-            'DE9833- check if the parameter is equal to Y
+            'check if the parameter is equal to Y
             da.Fill(ds)
 
             For Each dr As DataRow In ds.Tables(0).Rows
