@@ -117,7 +117,7 @@ Public MustInherit Class BaseProcessor
 
     Protected Overridable Sub InitXMLAfter()
         ' Version 1 output gets no VERSION attribute.
-        If mvarVersion = 1 Then Exit Sub
+        If mvarVersion = Utilities.XmlVersion.Version1 Then Exit Sub
 
         ' set VERSION here
         ' Note: it is too late to use mvarRootNode to set VERSION

@@ -4,7 +4,7 @@ Public Class Main
     Private Const INVENTORYEXTENSION As String = "742"
     Private Const MATERIALBALANCEEXTENSION As String = "txt"
 
-    Private mvarVersion As Integer = 2
+    Private mvarVersion As Integer = Utilities.XmlVersion.Version2
 
     Private Sub btnProcessXac_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcessXac.Click
         Attended(Main.XACEXTENSION)

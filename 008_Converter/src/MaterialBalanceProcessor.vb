@@ -27,9 +27,9 @@ Public NotInheritable Class MaterialBalanceProcessor
         ' Only versions 1 and 2 are written. Any other value returns False and adds nothing to the
         ' document.
         Select Case mvarVersion
-            Case 1
+            Case Utilities.XmlVersion.Version1
                 Return WriteXMLVersion1(fileName, header)
-            Case 2
+            Case Utilities.XmlVersion.Version2
                 Return WriteXMLVersion2(fileName, header)
             Case Else
                 Return False
