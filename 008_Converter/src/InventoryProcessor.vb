@@ -492,8 +492,8 @@ Public NotInheritable Class InventoryProcessor
                 If Not readString Is Nothing Then
                     ' Padding and then cutting at 80 gives every line exactly the 80 columns the
                     ' Substring offsets expect, whether it was short or long.
-                    readString = readString.PadRight(80, CHR(32))
-                    readString = readString.Substring(0, 80)
+                    readString = readString.PadRight(INVENTORYCARDWIDTH, CHR(32))
+                    readString = readString.Substring(0, INVENTORYCARDWIDTH)
                     readString = readString.Trim
                 End If
             Loop While readString.Trim.Length = 0
@@ -501,7 +501,7 @@ Public NotInheritable Class InventoryProcessor
             If Not readString Is Nothing Then
                 ' Padded again after the trim so Substring calls reaching column 80 do not run
                 ' past the end.
-                readString = readString.PadRight(80, CHR(32))
+                readString = readString.PadRight(INVENTORYCARDWIDTH, CHR(32))
                 ' The first non-blank line gives the date and RIS of the first report and the line
                 ' ID used to spot the next one. The loop below then parses this same line as a
                 ' record.
@@ -515,7 +515,7 @@ Public NotInheritable Class InventoryProcessor
 
                 If readString.Trim.Length > 0 Then
 
-                    readString = readString.PadRight(80, CHR(32))
+                    readString = readString.PadRight(INVENTORYCARDWIDTH, CHR(32))
 
                     ' Column 0 holds the record type; types other than 1, 2, 3 and 6 are skipped.
                     Select Case readString.Chars(0)
@@ -561,8 +561,8 @@ Public NotInheritable Class InventoryProcessor
                 Do
                     readString = inputFile.ReadLine
                     If Not readString Is Nothing Then
-                        readString = readString.PadRight(80, CHR(32))
-                        readString = readString.Substring(0, 80)
+                        readString = readString.PadRight(INVENTORYCARDWIDTH, CHR(32))
+                        readString = readString.Substring(0, INVENTORYCARDWIDTH)
                         readString = readString.Trim
                     End If
                     PrintIt = False

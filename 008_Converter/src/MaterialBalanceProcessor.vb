@@ -452,20 +452,20 @@ Public NotInheritable Class MaterialBalanceProcessor
             Do
                 theRecord = theStream.ReadLine()
                 If theRecord IsNot Nothing Then
-                    theRecord = theRecord.PadRight(87).Substring(0, 87).Trim
+                    theRecord = theRecord.PadRight(MATERIALBALANCECARDWIDTH).Substring(0, MATERIALBALANCECARDWIDTH).Trim
                 End If
             Loop While theRecord.Trim.Length = 0
             If theRecord IsNot Nothing Then
                 ' Padding back to 87 keeps every fixed offset in range after the trim. The widest
                 ' read, Substring(80, 6), ends at column 85.
-                theRecord = theRecord.PadRight(87)
+                theRecord = theRecord.PadRight(MATERIALBALANCECARDWIDTH)
                 mustContinue = GetCommonLineInfo(theRecord, theBalance, prevLineIdentifier)
             End If
             ' Read the other lines until a new header line is encountered.
             While theRecord IsNot Nothing AndAlso mustContinue
                 resetWriteFile = False
                 If theRecord.Trim.Length > 0 Then
-                    theRecord = theRecord.PadRight(87)
+                    theRecord = theRecord.PadRight(MATERIALBALANCECARDWIDTH)
                     ' Column 0 is the record type: 3 or 4 is a material line, 6 is a concise note,
                     ' and anything else is skipped. The line that opened the balance also passes
                     ' through here, so it is imported too if its type is 3, 4 or 6.
@@ -479,7 +479,7 @@ Public NotInheritable Class MaterialBalanceProcessor
                 Do
                     theRecord = theStream.ReadLine()
                     If theRecord IsNot Nothing Then
-                        theRecord = theRecord.PadRight(87).Substring(0, 87).Trim
+                        theRecord = theRecord.PadRight(MATERIALBALANCECARDWIDTH).Substring(0, MATERIALBALANCECARDWIDTH).Trim
                     End If
                 Loop While theRecord IsNot Nothing AndAlso theRecord.Trim.Length = 0
                 ' Length is checked on the trimmed line. Fewer than 23 characters cannot hold the
