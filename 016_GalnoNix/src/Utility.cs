@@ -135,7 +135,7 @@ namespace GalnoNix
 		/// </summary>
 		public static void FilterStringPieces(string filterString, ref string fieldName, ref string matchValue)
 		{
-			int delimiterIndex = filterString.IndexOf(':');
+			int delimiterIndex = filterString.IndexOf(FILTERDELIMITER);
 			fieldName = filterString.Substring(0, delimiterIndex);
 			matchValue = filterString.Substring(delimiterIndex + 1);
 		}
@@ -146,7 +146,7 @@ namespace GalnoNix
 		/// </summary>
 		public static void FilterStringPieces(string filterString, ref string matchValue)
 		{
-			int delimiterIndex = filterString.IndexOf(':');
+			int delimiterIndex = filterString.IndexOf(FILTERDELIMITER);
 			matchValue = filterString.Substring(delimiterIndex + 1);
 		}
 
@@ -185,7 +185,7 @@ namespace GalnoNix
 				string[] sortParts = sorts[i].Trim().Split(SORTDELIMITER);
 				// A missing direction defaults to ascending. Any other word is kept in upper case
 				// without checking it is ASC or DESC.
-				string direction = (checked(sortParts.Length - 1) != 0) ? sortParts[1].ToUpper().Trim() : "ASC";
+				string direction = (checked(sortParts.Length - 1) != 0) ? sortParts[1].ToUpper().Trim() : SORTDIRECTIONASCENDING;
 				parsedArray[i, 0] = sortParts[0];
 				parsedArray[i, 1] = direction;
 			}
