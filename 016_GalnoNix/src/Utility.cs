@@ -81,8 +81,7 @@ namespace GalnoNix
 			string typeName = (Value == null) ? "" : Value.GetType().Name.ToUpper();
 			if (Operators.CompareString(typeName, "BYTE", TextCompare: false) == 0)
 			{
-				byte byteValue = Convert.ToByte(Value);
-				if (byteValue == 0)
+				if (Convert.ToByte(Value) == 0)
 				{
 					return DBNull.Value;
 				}
@@ -159,7 +158,7 @@ namespace GalnoNix
 			string matchValue = "";
 			string fieldName = "";
 			string[] filters = filterString.Split(FILTERSEPARATOR);
-			parsedArray = new string[checked(filters.Length - 1 + 1), 2];
+			parsedArray = new string[filters.Length, 2];
 			int upperBound = Information.UBound(parsedArray, 1);
 			for (int i = 0; i <= upperBound; i = checked(i + 1))
 			{
@@ -178,7 +177,7 @@ namespace GalnoNix
 		public static void ParseSortString(string sortString, ref string[,] parsedArray)
 		{
 			string[] sorts = sortString.Split(SORTSEPARATOR);
-			parsedArray = new string[checked(sorts.Length - 1 + 1), 2];
+			parsedArray = new string[sorts.Length, 2];
 			int upperBound = Information.UBound(parsedArray, 1);
 			for (int i = 0; i <= upperBound; i = checked(i + 1))
 			{
@@ -213,9 +212,8 @@ namespace GalnoNix
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				string result = "";
 				ProjectData.ClearProjectError();
-				return result;
+				return "";
 			}
 		}
 
