@@ -65,20 +65,14 @@ namespace Annex_Data
             Database Conn = new Database();
             // Returns an empty string when the lookup throws, so callers then build file paths
             // with no folder part.
-            string fullPath = Conn.Report_GetReportFIleOutput();
-
-
-            return fullPath;
+            return Conn.Report_GetReportFIleOutput();
 
         }
 
         public static string Report_DailySummaryProcess()
         {
             Database Conn = new Database();
-            string result = Conn.Report_DailySummaryProcess();
-
-
-            return result;
+            return Conn.Report_DailySummaryProcess();
 
         }
     }

@@ -15,7 +15,6 @@ namespace Annex_Data
     /// </summary>
     public class Database
     {
-        string connection;
         SqlConnection con;
         
         SqlCommand cmd;
@@ -154,7 +153,6 @@ namespace Annex_Data
         {
 
             SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt= new DataTable();
 
             cmd = new SqlCommand("[Form_GetAnnex1ADetailsByIdx]", con);
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
@@ -245,7 +243,6 @@ namespace Annex_Data
         {
 
             SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt = new DataTable();
 
             cmd = new SqlCommand("[Form_GetAnnex2DetailsByIdx]", con);
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
@@ -322,7 +319,6 @@ namespace Annex_Data
         {
 
             SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt = new DataTable();
 
             cmd = new SqlCommand("[Form_GetAnnex3DetailsByIdx]", con);
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
@@ -340,7 +336,6 @@ namespace Annex_Data
         {
 
             SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt = new DataTable();
 
             cmd = new SqlCommand("[Form_GetAnnex3ADetailsByIdx]", con);
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
@@ -417,7 +412,6 @@ namespace Annex_Data
         {
 
             SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt = new DataTable();
 
             cmd = new SqlCommand("[Form_GetAnnex4DetailsByIdx]", con);
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
@@ -435,7 +429,6 @@ namespace Annex_Data
         {
 
             SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt = new DataTable();
 
             cmd = new SqlCommand("[Form_GetAnnex5DetailsByIdx]", con);
             cmd.Parameters.Add("@Idx", SqlDbType.Int).Value = idx;
@@ -550,7 +543,6 @@ namespace Annex_Data
         public DataTable getTransactionHeader()
         {
             DataTable tableResult = new DataTable();
-            DataSet dsResult = new DataSet();
 
             cmd = new SqlCommand("Get_TransactionHeader", con);
             cmd.CommandType = CommandType.StoredProcedure;
@@ -566,7 +558,6 @@ namespace Annex_Data
         public DataTable getGUIMetadata()
         {
             DataTable tableResult = new DataTable();
-            DataSet dsResult = new DataSet();
 
             cmd = new SqlCommand("[Get_GUIMetaData]", con);
             cmd.CommandType = CommandType.StoredProcedure;
@@ -582,8 +573,6 @@ namespace Annex_Data
         public int Execute_DailyProcess(int period)
         {
             int result;
-            SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt = new DataTable();
 
             cmd = new SqlCommand("iTRAC_DailyProcess", con);
             cmd.Parameters.Add("@Processperiod", SqlDbType.Int).Value = period ;
@@ -601,8 +590,6 @@ namespace Annex_Data
         public int Report_UpdateFileUpload(int idx, string refNumber, string ReportType)
         {
             int result;
-            SqlDataAdapter sda = new SqlDataAdapter();
-            DataTable dt = new DataTable();
 
             cmd = new SqlCommand("Form_UpdateFileUpload", con);
             cmd.Parameters.Add("@FileLinkID", SqlDbType.Int).Value = idx;
@@ -626,8 +613,6 @@ namespace Annex_Data
 
             SqlDataAdapter da = new SqlDataAdapter();
 
-            SqlParameter parProcId = new SqlParameter();
-            DataSet ds = new DataSet();
             DataTable tableResult = new DataTable();
 
             string strReportProduced = string.Empty;
