@@ -95,7 +95,6 @@ namespace CALVALIO
         /// </summary>
         public static bool Merge288MBR(DataTable dt)
         {
-            DataSet dt2 = new DataSet();
             clsConn conn = new clsConn();
             string connStr = ""; 
            
@@ -133,7 +132,6 @@ namespace CALVALIO
         {
             clsConn conn = new clsConn();
 
-            DataSet dt = new DataSet();
 
             try
             {
@@ -168,7 +166,6 @@ namespace CALVALIO
         public static int GetLastMBR(string RIS, Boolean submitted= false)
         {
             clsConn conn = new clsConn();
-            DataSet dt = new DataSet();
             int MBRNo = 0; 
 
             string SQLStr = "";
@@ -210,7 +207,6 @@ namespace CALVALIO
         public static int CheckIfAllSubmitted(string RIS)
         {
             clsConn conn = new clsConn();
-            DataSet dt = new DataSet();
             int MBRNo = 0;
 
             string SQLStr = "";
@@ -248,7 +244,6 @@ namespace CALVALIO
         public static DateTime? is288MBRClosed(int reportNumber, string ris)
         {
             clsConn conn = new clsConn();
-            DataSet dt = new DataSet();
             DateTime? submittedDt = null;
             try
             {

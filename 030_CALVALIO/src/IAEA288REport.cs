@@ -24,7 +24,6 @@ namespace CALVALIO
         public static DateTime LstReconInv(string RIS)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             DateTime dateStored = DateTime.MinValue;
             try
             {
@@ -73,7 +72,6 @@ namespace CALVALIO
         public static DateTime LstClosed(string RIS)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             DateTime dateStored = DateTime.MinValue;
             try
             {
@@ -116,7 +114,6 @@ namespace CALVALIO
         public static int getForcedCount(string RIS)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             int count = 0;
             try
             {
@@ -155,7 +152,6 @@ namespace CALVALIO
         public static int materialExists(string RIS, int materialID)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             int count = 0;
             try
             {
@@ -194,7 +190,6 @@ namespace CALVALIO
         public static int GetLast288(string RIS)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             int count = 0;
             try
             {
@@ -379,7 +374,6 @@ namespace CALVALIO
         /// </summary>
         public static bool Merge288Report(DataTable dt, string dbName)
         {
-            DataSet ds = new DataSet();
             clsConn con = new clsConn();
             string Conn = "";
             Conn = con.getSQLConn();
@@ -708,7 +702,6 @@ namespace CALVALIO
         public static void Update288SubmittedDate(int reportNumber, string RIS)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             try
             {
                 OleDbConnection MyConnection;
@@ -743,7 +736,6 @@ namespace CALVALIO
         public static DateTime? is288Closed(int reportNumber, string ris)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             DateTime? isSubmitted = null;
             try
             {
@@ -857,7 +849,6 @@ namespace CALVALIO
         public static void Update288Version(int reportNumber, string RIS)
         {
             clsConn con = new clsConn();
-            DataSet dAdapt = new DataSet();
             try
             {
                 OleDbConnection MyConnection;
