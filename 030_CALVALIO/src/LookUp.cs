@@ -249,7 +249,7 @@ try{
      if (compCode.Length >0) cmd.Parameters.AddWithValue("@compCode",compCode);  else cmd.Parameters.AddWithValue("@compCode", DBNull.Value);  
      if (project.Length > 0) cmd.Parameters.AddWithValue("@project", project);  else cmd.Parameters.AddWithValue("@project", DBNull.Value);   
      if (batch.Length > 0) cmd.Parameters.AddWithValue("@batch", batch);  else cmd.Parameters.AddWithValue("@batch", DBNull.Value);   
-     cmd.Parameters.AddWithValue("@lastInvOnly",(object)lastInvOnly); 
+     cmd.Parameters.AddWithValue("@lastInvOnly",lastInvOnly); 
        
  
      cnn.Open();
