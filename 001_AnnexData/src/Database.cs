@@ -668,7 +668,7 @@ namespace Annex_Data
             con.Open();
             cmd = new SqlCommand("SELECT name FROM dbo.ref_Country_iTRAC where NMid=@countryCode", con);
             // A null code is sent as an empty string, so the lookup finds no row and returns null.
-            cmd.Parameters.Add("@countryCode", SqlDbType.VarChar).Value = (object)countryCode ?? string.Empty;
+            cmd.Parameters.Add("@countryCode", SqlDbType.VarChar).Value = countryCode ?? string.Empty;
 
             cmd.CommandType = CommandType.Text;
             // No match yields null, which the callers pass on as the @country value of the XML
