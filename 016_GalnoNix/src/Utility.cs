@@ -81,8 +81,7 @@ namespace GalnoNix
 			string typeName = (Value == null) ? "" : Value.GetType().Name.ToUpper();
 			if (Operators.CompareString(typeName, "BYTE", TextCompare: false) == 0)
 			{
-				byte byteValue = Convert.ToByte(Value);
-				if (byteValue == 0)
+				if (Convert.ToByte(Value) == 0)
 				{
 					return DBNull.Value;
 				}
@@ -135,7 +134,7 @@ namespace GalnoNix
 		/// </summary>
 		public static void FilterStringPieces(string filterString, ref string fieldName, ref string matchValue)
 		{
-			int delimiterIndex = filterString.IndexOf(':');
+			int delimiterIndex = filterString.IndexOf(FILTERDELIMITER);
 			fieldName = filterString.Substring(0, delimiterIndex);
 			matchValue = filterString.Substring(delimiterIndex + 1);
 		}
@@ -146,7 +145,7 @@ namespace GalnoNix
 		/// </summary>
 		public static void FilterStringPieces(string filterString, ref string matchValue)
 		{
-			int delimiterIndex = filterString.IndexOf(':');
+			int delimiterIndex = filterString.IndexOf(FILTERDELIMITER);
 			matchValue = filterString.Substring(delimiterIndex + 1);
 		}
 
@@ -159,7 +158,7 @@ namespace GalnoNix
 			string matchValue = "";
 			string fieldName = "";
 			string[] filters = filterString.Split(FILTERSEPARATOR);
-			parsedArray = new string[checked(filters.Length - 1 + 1), 2];
+			parsedArray = new string[filters.Length, 2];
 			int upperBound = Information.UBound(parsedArray, 1);
 			for (int i = 0; i <= upperBound; i = checked(i + 1))
 			{
@@ -178,14 +177,14 @@ namespace GalnoNix
 		public static void ParseSortString(string sortString, ref string[,] parsedArray)
 		{
 			string[] sorts = sortString.Split(SORTSEPARATOR);
-			parsedArray = new string[checked(sorts.Length - 1 + 1), 2];
+			parsedArray = new string[sorts.Length, 2];
 			int upperBound = Information.UBound(parsedArray, 1);
 			for (int i = 0; i <= upperBound; i = checked(i + 1))
 			{
 				string[] sortParts = sorts[i].Trim().Split(SORTDELIMITER);
 				// A missing direction defaults to ascending. Any other word is kept in upper case
 				// without checking it is ASC or DESC.
-				string direction = (checked(sortParts.Length - 1) != 0) ? sortParts[1].ToUpper().Trim() : "ASC";
+				string direction = (checked(sortParts.Length - 1) != 0) ? sortParts[1].ToUpper().Trim() : SORTDIRECTIONASCENDING;
 				parsedArray[i, 0] = sortParts[0];
 				parsedArray[i, 1] = direction;
 			}
@@ -213,9 +212,8 @@ namespace GalnoNix
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				string result = "";
 				ProjectData.ClearProjectError();
-				return result;
+				return "";
 			}
 		}
 
