@@ -515,7 +515,6 @@ Public Class Import
         ' it needs a Concise Note obj, since all values are assigned to it, and a Header Obj to log errors
 
         'Change Import Logic including import history with mismatch facility component
-        ' this is the older sub modified by change 11455 on 1/15/2018
 
         Try
 
@@ -574,7 +573,6 @@ Public Class Import
         ' note that MaterialType is located in the Isotopes, not in the Material as it used to be in the old MAterial import
 
         'Change Import Logic including import history with mismatch facility component
-        ' this is the older sub modified by change 11455 on 1/15/2018
 
         Try
             Dim lChar As String
@@ -661,7 +659,6 @@ Public Class Import
         ' it needs a Header obj, since all values are assigned to it, 
         ' and a Series obj since it is needed to validate the process against the other headers
         'Change Import Logic including import history with mismatch facility component
-        ' this is the older sub modified by change 11455 on 1/15/2018
 
         Try
 
@@ -1081,7 +1078,7 @@ Public Class Import
                     End If
 
                     ' now we load the line number component into the back reference line number attribute
-                    If lTempString.Length = 3 Then p_Material.BackReferenceLineNumber = lTempString.Substring(1, 2) ' Decrement by 1 was removed as per CR-871
+                    If lTempString.Length = 3 Then p_Material.BackReferenceLineNumber = lTempString.Substring(1, 2) ' Decrement by 1 was removed
                     ' finally, if there is a valid digit, then we load it into the back reference C/No attribute
                     If lTempString.Length > 0 Then p_Material.BackReferenceChangeDigit = lTempString.Substring(0, 1)
 

@@ -137,24 +137,22 @@ Namespace Transaction.Header
                 .GeneratedDetailLines = ""
                 .IAEACountry = ""
                 .PairKey = ""
-                .TransactionType = New NullableInt32(0) 'Mod E21 Update - Transaction Window
-                .FieldOfficeRIS = ""  'Mod E21 Update - Transaction Window
-                .ReportedByRIS = ""   'Mod E21 Update - Transaction Window
-                .SealedSource = "" 'Mod E21 Update - Transaction Window
-                .cgen_melberia = "" 'Mod E21 Update - Transaction Window
-                .ChangeComment = "" 'Mod E21 Update - Transaction Window
+                .TransactionType = New NullableInt32(0)
+                .FieldOfficeRIS = ""
+                .ReportedByRIS = ""
+                .SealedSource = ""
+                .cgen_melberia = ""
+                .ChangeComment = ""
                 ' A new header is non-historical, so a series Delete will make it editable.
                 .Historical = False
-                .ProcessPeriodClosed = New NullableInt32(0) 'Mod E21 Update - Transaction Window
-                .TransactionClosed = New NullableInt32(0) ' Mod E21 Update - Transaction Window
+                .ProcessPeriodClosed = New NullableInt32(0)
+                .TransactionClosed = New NullableInt32(0)
 
-                'Mod Start TTP-298 - Allocate Shipper/Receiver and Process to Tables
                 If ProcessData.ImportedData _
                     Or ProcessData.AddButton Then
                     .TransactionProcesses.AddDefault()
                     .SetProcessRis()
                 End If
-                'Mod End TTP-298 - Allocate Shipper/Receiver and Process to Tables
 
             End With
         End Sub
@@ -202,14 +200,14 @@ Namespace Transaction.Header
                 .Add("GeneratedDetailLines", "GeneratedDetailLines")
                 .Add("IAEACountry", "IAEACountry")
                 .Add("PairKey", "PairKey")
-                .Add("TransactionType", "TransactionType") 'Mod E21 Update - Transaction Window
-                .Add("FieldOfficeRIS", "FieldOfficeRIS") 'Mod E21 Update - Transaction Window
-                .Add("ReportedByRIS", "ReportedByRIS") 'Mod E21 Update - Transaction Window
-                .Add("SealedSource", "SealedSource") 'Mod E21 Update - Transaction Window
-                .Add("cgen_melberia", "cgen_melberia") 'Mod E21 Update - Transaction Window
-                .Add("ProcessPeriodClosed", "ProcessPeriodClosed")  'Mod E21 Update - Transaction Window
-                .Add("TransactionClosed", "TransactionClosed")  'Mod E21 Update - Transaction Window
-                .Add("ChangeComment", "ChangeComment")  'Mod E21 Update - Transaction Window
+                .Add("TransactionType", "TransactionType")
+                .Add("FieldOfficeRIS", "FieldOfficeRIS")
+                .Add("ReportedByRIS", "ReportedByRIS")
+                .Add("SealedSource", "SealedSource")
+                .Add("cgen_melberia", "cgen_melberia")
+                .Add("ProcessPeriodClosed", "ProcessPeriodClosed")
+                .Add("TransactionClosed", "TransactionClosed")
+                .Add("ChangeComment", "ChangeComment")
                 .Add("Historical", "Historical")
             End With
         End Sub

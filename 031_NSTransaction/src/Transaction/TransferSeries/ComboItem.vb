@@ -132,7 +132,6 @@ Namespace Transaction.TransferSeries
                  TransferNumber, FiscalYear, ProcessPeriod, UserName, ReturnNoRows, BackReference)
             AssignDataSet(MyBusinessService.FindTransaction(Criteria))
             FindData = True
-            'Mod End TTP-299
         End Function
         Public Overrides Sub Refresh()
             'Call Refresh and request processing of comments
@@ -172,7 +171,6 @@ Namespace Transaction.TransferSeries
             End If
         End Sub
 
-        'Mod Satrt TTP-301-Backreference Changes
         Public Sub ValidateBackReference(ByRef tempData As DataSet)
             If Not tempData Is Nothing Then
                 Try
@@ -183,9 +181,7 @@ Namespace Transaction.TransferSeries
                 MergeErrors(tempData)
             End If
         End Sub
-        'Mod Completed TTP-301-Backreference Changes
 
-        'Start - INC0045505 - Code fix for ssms 740/741 Issue
         Public Sub ValidateTRED(ByRef tempData As DataSet)
             If Not tempData Is Nothing Then
                 Try
@@ -197,7 +193,6 @@ Namespace Transaction.TransferSeries
                 MergeErrors(tempData)
             End If
         End Sub
-        'End - INC0045505 - Code fix for ssms 740/741 Issue
 
 
     End Class
