@@ -139,7 +139,7 @@ Public NotInheritable Class Obj
                 mvarCompCodeMaterials = New CompCodeMaterial.Collection(MyParent.AUDIT_FLAG)
                 With mvarCompCodeMaterials
                     .Errors = MyParent.Errors
-                    .ParentObject = CType(Me, Base.BaseObject)
+                    .ParentObject = Me
                     .AssignDataSet(MyParent.Data)
                     .SetFilterCriteria()
                     .Refresh(False)

@@ -134,7 +134,7 @@ Namespace ProjectNumber
                 Return Convert.ToInt32(GetValue("ProjectNumberID"))
             End Get
             Set(ByVal value As Integer)
-                SetValue("ProjectNumberID", CInt(value))
+                SetValue("ProjectNumberID", value)
             End Set
         End Property
 
@@ -176,7 +176,7 @@ Namespace ProjectNumber
                 Return Convert.ToInt32(GetValue("TitleClassification"))
             End Get
             Set(ByVal value As Integer)
-                SetValue("TitleClassification", CInt(value))
+                SetValue("TitleClassification", value)
             End Set
         End Property
 
@@ -185,7 +185,7 @@ Namespace ProjectNumber
                 Return Convert.ToInt32(GetValue("ProjectClassification"))
             End Get
             Set(ByVal value As Integer)
-                SetValue("ProjectClassification", CInt(value))
+                SetValue("ProjectClassification", value)
             End Set
         End Property
 
@@ -194,7 +194,7 @@ Namespace ProjectNumber
                 Return Convert.ToInt32(GetValue("QuantitiesClassification"))
             End Get
             Set(ByVal value As Integer)
-                SetValue("QuantitiesClassification", CInt(value))
+                SetValue("QuantitiesClassification", value)
             End Set
         End Property
 
@@ -230,7 +230,7 @@ Namespace ProjectNumber
                 Return Convert.ToInt32(GetValue("DescriptionClassification"))
             End Get
             Set(ByVal value As Integer)
-                SetValue("DescriptionClassification", CInt(value))
+                SetValue("DescriptionClassification", value)
             End Set
         End Property
 

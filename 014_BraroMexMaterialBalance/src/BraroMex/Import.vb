@@ -219,9 +219,9 @@ Public Class Import
                             Case "LINEITEM", "MATERIAL"
                                 Dim lMBC As String = ""
                                 If lXMLNode.Attributes("MATERIALBALANCECATEGORY") IsNot Nothing Then
-                                    lMBC = lXMLNode.Attributes("MATERIALBALANCECATEGORY").Value.ToString()
+                                    lMBC = lXMLNode.Attributes("MATERIALBALANCECATEGORY").Value
                                 ElseIf lXMLNode.Attributes("MBC") IsNot Nothing Then
-                                    lMBC = lXMLNode.Attributes("MBC").Value.ToString()
+                                    lMBC = lXMLNode.Attributes("MBC").Value
                                 End If
 
                                 ' Lines with category 40 or 82 are skipped completely: no material

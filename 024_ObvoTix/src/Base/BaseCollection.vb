@@ -1107,7 +1107,7 @@ Partial Public MustInherit Class BaseCollection
         ' The collection order follows Table.DefaultView, so the view's RowFilter and Sort decide
         ' which rows appear and in what order.
         For Each drv As DataRowView In Table.DefaultView
-            Add(CType(drv.Row, DataRow))
+            Add(drv.Row)
         Next
 
     End Sub
