@@ -153,8 +153,7 @@ Partial Public Class ContactControl
                 If ex.FormProducingError Is Nothing Or ex.FormProducingError = "" Then ex.FormProducingError = Me.Text
                 Throw ex
             Catch ex As Exception
-                Dim lsEx As New CyviLio.Obj(GetExecutingAssembly.GetName.Name, GetCurrentMethod.DeclaringType.Name, GetCurrentMethod.Name, "Unable to retrieve the contact's identifier. Contact MELBERIA DBA", Err.Description, Me.Text)
-                Throw lsEx
+                Throw New CyviLio.Obj(GetExecutingAssembly.GetName.Name, GetCurrentMethod.DeclaringType.Name, GetCurrentMethod.Name, "Unable to retrieve the contact's identifier. Contact MELBERIA DBA", Err.Description, Me.Text)
             End Try
 
         End If

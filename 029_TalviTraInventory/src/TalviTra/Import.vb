@@ -61,8 +61,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Function
 
@@ -84,8 +83,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Function
 
@@ -110,8 +108,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Function
 
@@ -400,8 +397,7 @@ Namespace Global.TalviTra
         ex.ErrorText = ex.ErrorText & vbCr & "RIS: " & risValue & " Report Date: " & dte & " Mat Type: " & xmlMaterialType
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process. " & vbCr & "RIS: " & risValue & " Report Date: " & dte & " Mat Type: " & xmlMaterialType, Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process. " & vbCr & "RIS: " & risValue & " Report Date: " & dte & " Mat Type: " & xmlMaterialType, Err.Description)
       End Try
     End Function
 
@@ -424,8 +420,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Sub
 
@@ -464,8 +459,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Sub
 
@@ -581,8 +575,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Sub 'MaterialXML
 
@@ -653,8 +646,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Sub
 
@@ -718,8 +710,7 @@ Namespace Global.TalviTra
         ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name)
         Throw ex
       Catch ex As Exception
-        Dim lo = New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
-        Throw lo
+        Throw New CyviLio.Obj(Assembly.GetExecutingAssembly.GetName.Name, MethodInfo.GetCurrentMethod.DeclaringType.Name, MethodInfo.GetCurrentMethod.Name, "A fatal error has occured during the Inventory import XML process.", Err.Description)
       End Try
     End Sub
 
