@@ -42,11 +42,11 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
                     End If
                     If Not dataLogicRemoted Then
                         Dim assy As [Assembly] = [Assembly].LoadFrom(DATALOGICDLLNAME)
-                        dataLogic = CType(assy.CreateInstance("LSDataLogic.DataLogic"), LSInterface.IDataLogic)
+                        dataLogic = CType(assy.CreateInstance(DATALOGICNAME), LSInterface.IDataLogic)
                     End If
                 Catch remEx As RemotingException
                     Dim assy As [Assembly] = [Assembly].LoadFrom(DATALOGICDLLNAME)
-                    dataLogic = CType(assy.CreateInstance("LSDataLogic.DataLogic"), LSInterface.IDataLogic)
+                    dataLogic = CType(assy.CreateInstance(DATALOGICNAME), LSInterface.IDataLogic)
                 End Try
                 mvarDataService = dataLogic
             End If
@@ -414,8 +414,8 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
         '  than 01/01/1753, then the date is invalid and
         '  an error is recorded.
         If value <> EMPTYDATE Then
-            If Not value >= #1/1/1753# Then
-                errorMsg = " - Dates cannot precede the year " & #1/1/1753#.ToShortDateString & "."
+            If Not value >= MINIMUMDATE Then
+                errorMsg = " - Dates cannot precede the year " & MINIMUMDATE.ToShortDateString & "."
                 Return True
             End If
         End If

@@ -124,7 +124,7 @@ Partial Public MustInherit Class BaseCollection
 						' When no matching remoting entry exists, or remoting fails, the business
 						' logic is loaded in-process from the configured assembly.
 						Dim dyn As Assembly = Assembly.LoadFrom(BUSINESSLOGICDLLNAME)
-						retBusLogic = CType(dyn.CreateInstance("LSBusinessLogic.BusinessLogic"), IBusinessLogic)
+						retBusLogic = CType(dyn.CreateInstance(BUSINESSLOGICNAME), IBusinessLogic)
 
 					End If
 
@@ -132,7 +132,7 @@ Partial Public MustInherit Class BaseCollection
 
 					'REMOTING ERROR - must be skipping remoting
 					Dim dyn As Assembly = Assembly.LoadFrom(BUSINESSLOGICDLLNAME)
-					retBusLogic = CType(dyn.CreateInstance("LSBusinessLogic.BusinessLogic"), IBusinessLogic)
+					retBusLogic = CType(dyn.CreateInstance(BUSINESSLOGICNAME), IBusinessLogic)
 
 				End Try
 
@@ -1843,7 +1843,7 @@ Partial Public MustInherit Class BaseCollection
                 If compareVal <> 0 Then
 
                     ' Check the sort order to determine whether to reverse the sort
-                    If String.Compare(criteria(counter, 1), "ASC", True) <> 0 Then
+                    If String.Compare(criteria(counter, 1), SORTDIRECTIONASCENDING, True) <> 0 Then
                         compareVal *= -1
                     End If
 
