@@ -46,13 +46,13 @@ Public Class DateDropDown
         Get
             ' Returns the stored field, not the control's Value; the two are brought back in line
             ' on LostFocus.
-            Return CType(mvarDateSelected, Date)
+            Return mvarDateSelected
         End Get
         Set(ByVal Value As DateTime)
             mvarDateSelected = Value
             ' EMPTYDATE stays in the field, but the control receives DBNull so that it shows
             ' NullText rather than that date.
-            If CType(Value, Date) = EMPTYDATE Then
+            If Value = EMPTYDATE Then
                 c1DropDown.Value = DBNull.Value
             Else
                 c1DropDown.Value = Value

@@ -271,7 +271,7 @@ Public Class DataLogic
 		Dim results As DataSet = New DataSet
 
 		If Me.ServerType = DataServerTypes.Oracle Then
-			With CType(cmd, DbCommand)
+			With cmd
 				.CommandType = CommandType.Text
 				.CommandText = "Select UserName As Name, 0 As IsNTGroup From All_Users"
 			End With
@@ -280,7 +280,7 @@ Public Class DataLogic
 			adapter.SelectCommand = cmd
 			adapter.Fill(results)
 		Else
-			With CType(cmd, DbCommand)
+			With cmd
 				.CommandType = CommandType.Text
 				.CommandText = "Select Name, UID, IsNTGroup From SysUsers Where HasDBAccess = 1"
 			End With
@@ -307,7 +307,7 @@ Public Class DataLogic
 					.Value = "members"
 				End With
 
-				With CType(cmd, DbCommand)
+				With cmd
 					.CommandType = CommandType.StoredProcedure
 					.CommandText = "master..xp_logininfo"
 					.Parameters.Add(acctNameParameter)
@@ -327,7 +327,7 @@ Public Class DataLogic
 		Dim parameter As DbParameter
 
 		If Me.ServerType = DataServerTypes.Oracle Then
-			With CType(reportRequest, ReportRequest)
+			With reportRequest
 				If (Not .ProcedureName = "Get_NewPassword") Then
 					.ProcedureName = .ProcedureName & ".GetReport"
 				End If
@@ -335,7 +335,7 @@ Public Class DataLogic
 
 		End If
 
-		With CType(cmd, DbCommand)
+		With cmd
 			.CommandTimeout = Me.CommandTimeout
 			.CommandType = CommandType.StoredProcedure
 			.CommandText = reportRequest.ProcedureName

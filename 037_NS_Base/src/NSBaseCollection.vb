@@ -62,7 +62,7 @@ Namespace NSBase
         ''' </summary>
         Protected Overrides ReadOnly Property BusinessService() As IBusinessLogic
             Get
-                Return CType(MyBusinessService, IBusinessLogic)
+                Return MyBusinessService
             End Get
         End Property
 
