@@ -427,12 +427,9 @@ Public Class DataLogic
 	End Function
 	Public Function GetTable(ByVal tableName As String, ByVal dataSignature As String) As DataTable Implements IDataLogic.GetTable
 		Dim table As DataTable = Me.GetTable(tableName)
-		Dim tableDataSignature As String = LSInterface.DataCache.GetDataSignature(table)
-		Dim exists As Boolean = True
 
 		Me.DataCache.Tables.Remove(tableName)
 		table = Me.GetTableFromDatabase(tableName)
-		tableDataSignature = LSInterface.DataCache.GetDataSignature(table)
 
 		Return table.Copy
 	End Function

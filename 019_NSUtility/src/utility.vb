@@ -284,7 +284,6 @@ Public Class Utility
         'database and the error log file created during validation.
         Dim pNow As Date = Now()
         Dim pPrefix As String = ""
-        Dim pRetVal As String = ""
 
         ' An unknown module type leaves the prefix empty and leaves runType as the caller passed
         ' it.
@@ -304,8 +303,7 @@ Public Class Utility
         ' clock, then the unpadded run number and the extension. For example, "INV" + 8 date
         ' digits + 6 time digits + "7" + ".xml". Two calls in the same second with the same run
         ' number give the same name.
-        pRetVal = pPrefix.Trim & pWorkDate.Year.ToString.Trim & IIf(pWorkDate.Month.ToString.Length < 2, "0" & pWorkDate.Month.ToString, pWorkDate.Month.ToString) & IIf(pWorkDate.Day.ToString.Length < 2, "0" & pWorkDate.Day.ToString, pWorkDate.Day.ToString) & IIf(pNow.Hour.ToString.Length < 2, "0" & pNow.Hour.ToString, pNow.Hour.ToString) & IIf(pNow.Minute.ToString.Length < 2, "0" & pNow.Minute.ToString, pNow.Minute.ToString) & IIf(pNow.Second.ToString.Length < 2, "0" & pNow.Second.ToString, pNow.Second.ToString) & pRunNumber.ToString.Trim & fileExtension
-        Return pRetVal
+        Return pPrefix.Trim & pWorkDate.Year.ToString.Trim & IIf(pWorkDate.Month.ToString.Length < 2, "0" & pWorkDate.Month.ToString, pWorkDate.Month.ToString) & IIf(pWorkDate.Day.ToString.Length < 2, "0" & pWorkDate.Day.ToString, pWorkDate.Day.ToString) & IIf(pNow.Hour.ToString.Length < 2, "0" & pNow.Hour.ToString, pNow.Hour.ToString) & IIf(pNow.Minute.ToString.Length < 2, "0" & pNow.Minute.ToString, pNow.Minute.ToString) & IIf(pNow.Second.ToString.Length < 2, "0" & pNow.Second.ToString, pNow.Second.ToString) & pRunNumber.ToString.Trim & fileExtension
     End Function
     Public Shared Sub CopyXMLImportFile(ByRef Presentation As NS_Presentation.Base, ByVal pModuleType As String, ByVal pDefaultPath As String, ByVal pSourceFileName As String, ByVal pRunNumber As Integer, ByVal pWorkDate As Date, ByRef pMsg As String)
         CopyImportFile(Presentation, pModuleType, pDefaultPath, pSourceFileName, pRunNumber, pWorkDate, pMsg, ".xml")

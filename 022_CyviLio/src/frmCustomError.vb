@@ -58,8 +58,7 @@ Public Class frmCustomError
 
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Me.SaveFileDialog1.Filter = "(*.xml)|*.xml|All Files (*.*)|*.*"
-        Dim tDa As DialogResult = Me.SaveFileDialog1.ShowDialog()
-        If tDa = DialogResult.OK Then
+        If Me.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             ' A file is written only after the user confirms a name.
             mvarException.CreateXML(Me.SaveFileDialog1.FileName)
         Else

@@ -173,8 +173,7 @@ Namespace GridSet
 
         Public Property Visible() As Boolean
             Get
-                Dim o As Object = GetValue("Visible")
-                Return Utility.ConvertToBoolean(o)
+                Return Utility.ConvertToBoolean(GetValue("Visible"))
             End Get
             Set(value As Boolean)
                 ' Booleans are stored as strings through Utility and read back with
@@ -185,8 +184,7 @@ Namespace GridSet
 
         Public Property ColumnEditable() As Boolean
             Get
-                Dim o As Object = GetValue("ColumnEditable")
-                Return Utility.ConvertToBoolean(o)
+                Return Utility.ConvertToBoolean(GetValue("ColumnEditable"))
 
             End Get
             Set(ByVal Value As Boolean)
