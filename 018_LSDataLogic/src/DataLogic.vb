@@ -1312,7 +1312,7 @@ Public Class DataLogic
 		timeout = CType(cmd.ExecuteScalar, Integer)
 
 		If timeout = 0 Then
-			timeout = 180
+			timeout = Utility.DEFAULTCOMMANDTIMEOUT
 		End If
 
 		Return timeout
@@ -1364,7 +1364,7 @@ Public Class DataLogic
 			Next
 
 			' Add extended property to each table.
-			table.ExtendedProperties.Add("DataSignature", Me.GenerateDataSignature(tableName))
+			table.ExtendedProperties.Add(Utility.DATASIGNATURE, Me.GenerateDataSignature(tableName))
 			table.AcceptChanges()
 
 			' Add the new DataTable object to the ObjectDataSet.
@@ -1408,7 +1408,7 @@ Public Class DataLogic
 				rowIndex += 1
 			Next
 
-			.ExtendedProperties.Add("DataSignature", Me.GenerateDataSignature(tableName))
+			.ExtendedProperties.Add(Utility.DATASIGNATURE, Me.GenerateDataSignature(tableName))
 			.AcceptChanges()
 		End With
 
