@@ -173,10 +173,8 @@ Public Class Utility
         Presentation.GetReport(report)
         Return Convert.ToString(report.Parameters("Value").Value)
     End Function
-    'MOD/TICKET 467 added input parameters, Also removed the code that checked if the default params
-    'is blank and also removed the Keyword(SaveBlankReport) when calling the ReportGenerator in 
-    'GenerateReport function . This is since we are giving the user an option to choose whether
-    'he wants to save a copy of the report with or without parameters. 
+    ' SaveBlankReport carries the user's choice whether to save a copy of the report with or
+    ' without parameters.
     ''' <summary>
     ''' Generate A pdf or rtf Report  
     ''' </summary>
@@ -187,7 +185,6 @@ Public Class Utility
     ''' <param name="ReceiverRIS"></param>
     ''' <param name="pDestination"></param> 
     ''' <returns></returns>
-    ''' <remarks>Modified for MOD/TICKET 467</remarks>
     Public Shared Function GenerateReport _
     (ByRef Presentation As NS_Presentation.Base, _
      ByVal pParameters As Parameter.Collection, _
@@ -195,12 +192,11 @@ Public Class Utility
      ByVal ReceiverID As Integer, _
      ByVal ReceiverRIS As String, _
      ByVal SaveBlankReport As String, _
-     ByVal pDestination As String) As String  'MOD/TICKET 467
+     ByVal pDestination As String) As String
 
         'Use the compound file name for the report generation
         Dim commandStr As New System.Text.StringBuilder(pProcedureName)
         Dim returnMessage As String = ""
-        'MOD/TICKET 467 start
         'Add the parameter string to the string builder
         For Each p As Parameter.Obj In pParameters
             commandStr.Append("; ")
@@ -217,16 +213,15 @@ Public Class Utility
                 commandStr.Append(p.Value)
             END SELECT
         Next
-        'MOD/TICKET 467 end 
 
-        Dim request As New ReportRequest("ReportGenerator")    'MOD/TICKET 467
+        Dim request As New ReportRequest("ReportGenerator")
         With request
             .Parameters.Add("commandToExecute", commandStr.ToString) 
-            .Parameters.Add("ReceiverID", ReceiverID)    'MOD/TICKET 467
-            .Parameters.Add("ReceiverRIS", ReceiverRIS)    'MOD/TICKET 467
+            .Parameters.Add("ReceiverID", ReceiverID)
+            .Parameters.Add("ReceiverRIS", ReceiverRIS)
             .Parameters.Add("reportDestination", pDestination)
-            .Parameters.Add("BatchNumber", "")  'MOD/TICKET 467
-            .Parameters.Add("SaveBlankReport", SaveBlankReport)     'MOD/TICKET 467
+            .Parameters.Add("BatchNumber", "")
+            .Parameters.Add("SaveBlankReport", SaveBlankReport)
             .Parameters.Add("returnMessage", returnMessage, ParameterDirection.Output, 4000)
         End With
         Presentation.GetReport(request)
