@@ -271,7 +271,7 @@ Public Class DataLogic
 		Dim results As DataSet = New DataSet
 
 		If Me.ServerType = DataServerTypes.Oracle Then
-			With CType(cmd, DbCommand)
+			With cmd
 				.CommandType = CommandType.Text
 				.CommandText = "Select UserName As Name, 0 As IsNTGroup From All_Users"
 			End With
@@ -280,7 +280,7 @@ Public Class DataLogic
 			adapter.SelectCommand = cmd
 			adapter.Fill(results)
 		Else
-			With CType(cmd, DbCommand)
+			With cmd
 				.CommandType = CommandType.Text
 				.CommandText = "Select Name, UID, IsNTGroup From SysUsers Where HasDBAccess = 1"
 			End With
@@ -307,7 +307,7 @@ Public Class DataLogic
 					.Value = "members"
 				End With
 
-				With CType(cmd, DbCommand)
+				With cmd
 					.CommandType = CommandType.StoredProcedure
 					.CommandText = "master..xp_logininfo"
 					.Parameters.Add(acctNameParameter)
@@ -327,7 +327,7 @@ Public Class DataLogic
 		Dim parameter As DbParameter
 
 		If Me.ServerType = DataServerTypes.Oracle Then
-			With CType(reportRequest, ReportRequest)
+			With reportRequest
 				If (Not .ProcedureName = "Get_NewPassword") Then
 					.ProcedureName = .ProcedureName & ".GetReport"
 				End If
@@ -335,7 +335,7 @@ Public Class DataLogic
 
 		End If
 
-		With CType(cmd, DbCommand)
+		With cmd
 			.CommandTimeout = Me.CommandTimeout
 			.CommandType = CommandType.StoredProcedure
 			.CommandText = reportRequest.ProcedureName
@@ -427,12 +427,9 @@ Public Class DataLogic
 	End Function
 	Public Function GetTable(ByVal tableName As String, ByVal dataSignature As String) As DataTable Implements IDataLogic.GetTable
 		Dim table As DataTable = Me.GetTable(tableName)
-		Dim tableDataSignature As String = LSInterface.DataCache.GetDataSignature(table)
-		Dim exists As Boolean = True
 
 		Me.DataCache.Tables.Remove(tableName)
 		table = Me.GetTableFromDatabase(tableName)
-		tableDataSignature = LSInterface.DataCache.GetDataSignature(table)
 
 		Return table.Copy
 	End Function
@@ -1315,7 +1312,7 @@ Public Class DataLogic
 		timeout = CType(cmd.ExecuteScalar, Integer)
 
 		If timeout = 0 Then
-			timeout = 180
+			timeout = Utility.DEFAULTCOMMANDTIMEOUT
 		End If
 
 		Return timeout
@@ -1367,7 +1364,7 @@ Public Class DataLogic
 			Next
 
 			' Add extended property to each table.
-			table.ExtendedProperties.Add("DataSignature", Me.GenerateDataSignature(tableName))
+			table.ExtendedProperties.Add(Utility.DATASIGNATURE, Me.GenerateDataSignature(tableName))
 			table.AcceptChanges()
 
 			' Add the new DataTable object to the ObjectDataSet.
@@ -1411,7 +1408,7 @@ Public Class DataLogic
 				rowIndex += 1
 			Next
 
-			.ExtendedProperties.Add("DataSignature", Me.GenerateDataSignature(tableName))
+			.ExtendedProperties.Add(Utility.DATASIGNATURE, Me.GenerateDataSignature(tableName))
 			.AcceptChanges()
 		End With
 
