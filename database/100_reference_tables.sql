@@ -510,7 +510,7 @@ CREATE TABLE [RISReportingUnits] (
   [EndDate] datetime
 );
 
--- PossessionLimits/PossessionLimitObj.PossessionLimits.vb
+-- PossessionLimits/PossessionLimits.vb
 CREATE TABLE [PossessionLimits] (
   [RIS] varchar(10),
   [MaterialType] varchar(10),
@@ -551,7 +551,7 @@ CREATE TABLE [ProjectNumber] (
   PRIMARY KEY ([ProjectNumberID])
 );
 
--- PreviousProjectNumber/PossessionLimitObj.PreviousProjectNumber.vb
+-- PreviousProjectNumber/PreviousProjectNumber.vb
 CREATE TABLE [PreviousProjectNumber] (
   [PreviousProjectNumberID] int NOT NULL AUTO_INCREMENT,
   [ProjectNumberID] int DEFAULT 0,
@@ -652,7 +652,7 @@ CREATE TABLE [FieldOffice] (
   PRIMARY KEY ([FieldOfficeID])
 );
 
--- Personnel/PossessionLimitObj.Personnel.vb
+-- Personnel/Personnel.vb
 CREATE TABLE [Personnel] (
   [PersonnelID] int NOT NULL AUTO_INCREMENT,
   [UserID] varchar(50),

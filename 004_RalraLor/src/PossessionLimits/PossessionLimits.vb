@@ -1,4 +1,4 @@
-#Region " PossessionLimitObj.PossessionLimits.vb Option Strict On option "
+#Region " PossessionLimits.vb Option Strict On option "
 
 Option Strict On
 Option Explicit On 

@@ -1,4 +1,4 @@
-#Region " PossessionLimitObj.ProcessRun.vb Option Strict On option "
+#Region " Collection.vb Option Strict On option "
 
 Option Strict On
 Option Explicit On 

@@ -1,4 +1,4 @@
-#Region " PossessionLimitObj.PreviousProjectNumber.vb Option Strict On option "
+#Region " PreviousProjectNumber.vb Option Strict On option "
 
 Option Strict On
 Option Explicit On 

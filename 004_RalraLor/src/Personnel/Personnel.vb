@@ -1,4 +1,4 @@
-#Region " PossessionLimitObj.Personnel.vb Option Strict On option "
+#Region " Personnel.vb Option Strict On option "
 
 Option Strict On
 Option Explicit On 
