@@ -115,9 +115,9 @@ Public Class MaterialBalanceAuditForm
     Private Sub MaterialBalanceAuditForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         With TabControl1
             .Height = CInt(Math.Round(Me.Height * 0.35))
-            grdProcess.Top = .Top + .Height + 10
+            grdProcess.Top = .Top + .Height + CONTROLPADDING
         End With
-        grdProcessDetail.Top = grdProcess.Top + grdProcess.Height + 10
+        grdProcessDetail.Top = grdProcess.Top + grdProcess.Height + CONTROLPADDING
     End Sub
 
     Private Sub BaseForm_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

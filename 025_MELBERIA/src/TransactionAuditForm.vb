@@ -246,10 +246,10 @@ Public Class TransactionAuditForm
             ' The process grid goes 10 pixels below it and the detail grid 10 pixels below that.
             ' Their own heights do not change.
             .Height = Math.Round(Me.Height * 0.35)
-            grdProcess.Top = .Top + .Height + 10
+            grdProcess.Top = .Top + .Height + CONTROLPADDING
         End With
         With grdProcessDetail
-            .Top = grdProcess.Top + grdProcess.Height + 10
+            .Top = grdProcess.Top + grdProcess.Height + CONTROLPADDING
         End With
     End Sub
 
