@@ -280,8 +280,6 @@ Public Class NotificationOfThirdPartyOnRetransfer
                 Dim Ctry As String = Convert.ToString(dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Cells("MELBERIA_Country_Code").Value)
                 Dim refNumber = Convert.ToString(dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Cells("ReferenceNumber").Value)
                 Dim filepath As String = reportOutput & refNumber & "_Rev_" & revision & ".xml"
-                Dim arx As AnnexReport = New AnnexReport()
-                Dim ReportName = "4_" & Ctry
                 ' XML generation and the write to disk both happen in the data layer. Here only
                 ' the result is checked, and 1 means success.
                 result = ds.Generate_Annex4XML(idx, Ctry, refNumber, revision)

@@ -260,10 +260,8 @@ Public Class PriorNotificationOfShipment
                 Dim revision As Integer = System.Convert.ToInt32(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("Revision").Value)
                 Dim refNum As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("ReferenceNumber").Value)
                 Dim cCode As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("MELBERIA_Country_Code").Value)
-                Dim ar As New AnnexReport()
                 ' This path is used only for the message; it is not passed to Generate_Annex1AXML.
                 Dim dReferenceNumber As String = reportOutput + refNum + "_Rev_" & revision & ".xml"
-                Dim annexLayout As String = "1A_" + cCode
                 ' A return code of 1 is treated as success.
                 rc = db.Generate_Annex1AXML(idx, cCode, refNum, revision)
                 If rc = 1 Then

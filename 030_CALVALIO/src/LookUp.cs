@@ -201,7 +201,7 @@ public DataTable TransSearch(string recRIS=null, string shipRIS=null,  string Af
 }
 
 
-public DataTable InvSearchP112(string repRIS=null, string invDt=null, string invClosedDt=null, string searchType=null, char openOnly='N', char incG='N'){ 
+public DataTable InvSearchP112(string repRIS=null, string invDt=null, string invClosedDt=null, string searchType=null, char openOnly='N', char includeGenerated='N'){ 
 DataSet dts=new DataSet();
 try{
  OleDbConnection cnn = new OleDbConnection(cCon.getConn());
@@ -215,7 +215,7 @@ try{
      if (searchType.Length > 0) cmd.Parameters.AddWithValue("@searchType", searchType);  else cmd.Parameters.AddWithValue("@searchType", DBNull.Value);     
      if (invDt.Length > 0) cmd.Parameters.Add("@invDt",OleDbType.VarChar,10).Value=invDt; else cmd.Parameters.Add("@invDt",OleDbType.VarChar,10).Value=DBNull.Value;     
      if (openOnly.ToString().Length > 0) cmd.Parameters.AddWithValue("@openOnly", openOnly);  else cmd.Parameters.AddWithValue("@openOnly", DBNull.Value);     
-     if (incG.ToString().Length >0) cmd.Parameters.AddWithValue("@GeneratedData",incG);  else cmd.Parameters.AddWithValue("@GeneratedData", DBNull.Value);  
+     if (includeGenerated.ToString().Length >0) cmd.Parameters.AddWithValue("@GeneratedData",includeGenerated);  else cmd.Parameters.AddWithValue("@GeneratedData", DBNull.Value);  
      if (invClosedDt.Length >0) cmd.Parameters.AddWithValue("@invClosedDt",invClosedDt);  else cmd.Parameters.AddWithValue("@invClosedDt", DBNull.Value);  
 
      cnn.Open();
