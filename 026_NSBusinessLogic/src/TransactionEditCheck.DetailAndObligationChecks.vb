@@ -132,17 +132,12 @@ Partial Public Class TransactionEditCheck
         Try
             'These checks should only happen if the value is true and it is contained in the README for V2R11M10 changes
             'If the action code that originally corrected the series does not exist for a process "D" correction
-            'LSCR 20-01 Confirmed
-            'LSCR 20-04 Confirmed
-            'LSCR 23-40
 
             Dim HistoricalOrNewData As Boolean = False
             Dim HDRCorrectsProcessA As Boolean = False
             Dim HDRRows() As DataRow
-            ' 2020/12/02 LSCR M542
             If String.Equals(ProcessCode, "D") Then
                 ' Migrated data
-                '#1254
                 If trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " AND CorrectionNumber = 'B' And ActionCode = '" & ActionCode & "'").Length = 0 AndAlso _
                      trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " AND CorrectionNumber = 'B' And ActionCode = '" & ActionCode & "'").Length = 0 Then
                     ' Error 255 is logged when the series has no header with correction number "B"
@@ -150,11 +145,7 @@ Partial Public Class TransactionEditCheck
                     LogHeaderError(trData, ProcessDetailTable, ProcessID, 255)
                 End If
             End If
-            ' 2020/12/23 LSCR M542
             If String.Equals(ProcessCode, "C") AndAlso ActivityDate > Date.Now Then LogHeaderError(trData, ProcessDetailTable, ProcessID, 256)
-            'LSCR 20-01 Confirmed
-            'LSCR 20-04 Confirmed
-            'LSCR 23-40
             If String.Equals(ProcessCode, "C") Then
                 ' IIf evaluates both of its branches, so the Asc branch runs even for a blank
                 ' correction number, and PadRight(1) keeps Asc from failing on an empty string. A
@@ -166,9 +157,6 @@ Partial Public Class TransactionEditCheck
                         If (CInt(CorrectionNumber) - 1) <> 0 Then
                             'For numbers 1 to 9, find and validate
                             'LSCR corrections to prior series require the prior series be set with a transaction process code 'A'.
-                            'LSCR 20-01 Confirmed
-                            'LSCR 20-04 Confirmed
-                            'LSCR 23-40
                             Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(CorrectionNumber = "1", "", CStr(CInt(CorrectionNumber) - 1))) & "'")
                             ' The flag is set by the first earlier header, with the same series
                             ' and action code, whose VersionID has a process with code 'A'.
@@ -206,9 +194,6 @@ Partial Public Class TransactionEditCheck
                     If Char.IsDigit(CorrectionNumber) Then 'Numbers 1 to 9
                         If (CInt(CorrectionNumber) - 1) <> 0 Then
                             'LSCR corrections to prior series require the prior series be set with a transaction process code 'A'.
-                            'LSCR 20-01 Confirmed
-                            'LSCR 20-04 Confirmed
-                            'LSCR 23-40
                             Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(CorrectionNumber = "1", "", CStr(CInt(CorrectionNumber) - 1))) & "'")
                             For Each HDR As DataRow In correctedHDRs
                                 If trData.Tables("TransactionProcess").Select("VersionID = " & HDR("VersionID").ToString & " And ProcessCode = 'A'").Length > 0 Then
@@ -220,9 +205,6 @@ Partial Public Class TransactionEditCheck
                     ElseIf Char.IsLetter(CorrectionNumber) Then 'Letters A to Y
                         If Not (Asc(CorrectionNumber) - 1) = 40 Then
                             'LSCR corrections to prior series require the prior series be set with a transaction process code 'A'.
-                            'LSCR 20-01 Confirmed
-                            'LSCR 20-04 Confirmed
-                            'LSCR 23-40
                             Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(CorrectionNumber = "A", "", CStr(Asc(CorrectionNumber) - 1))) & "'")
                             For Each HDR As DataRow In correctedHDRs
                                 If trData.Tables("TransactionProcess").Select("VersionID = " & HDR("VersionID").ToString & " And ProcessCode = 'A'").Length > 0 Then
@@ -233,9 +215,6 @@ Partial Public Class TransactionEditCheck
                         End If
                     ElseIf String.IsNullOrEmpty(CorrectionNumber.Trim) Then
                         'LSCR corrections to prior series require the prior series be set with a transaction process code 'A'.
-                        'LSCR 20-01 Confirmed
-                        'LSCR 20-04 Confirmed
-                        'LSCR 23-40
                         Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = ''")
                         For Each HDR As DataRow In correctedHDRs
                             If trData.Tables("TransactionProcess").Select("VersionID = " & HDR("VersionID").ToString & " And ProcessCode = 'A'").Length > 0 Then
@@ -246,9 +225,6 @@ Partial Public Class TransactionEditCheck
                     End If
                 End If
 
-                'LSCR 20-01 Confirmed
-                'LSCR 20-04 Confirmed
-                'LSCR 23-40
                 If Not HDRCorrectsProcessA Then
                     'There is no Process A for the Header
                     LogHeaderError(trData, ProcessDetailTable, ProcessID, 254)
@@ -277,7 +253,6 @@ Partial Public Class TransactionEditCheck
                 If HistoricalOrNewData Then
                     If NumberofLines <> 0 Then
                         'If header isn't original no lines are allowed.
-                        'LSCR 21-23
                         LogHeaderError(trData, ProcessDetailTable, ProcessID, 258)
                     End If
                     For Each row As DataRow In HDRRows
@@ -393,49 +368,39 @@ Partial Public Class TransactionEditCheck
             ' the receiver, and codes 32, 82, 92 and 85 need a "CA" one. Each failing test logs
             ' 617.
             If Not (StrIndexOf(CountryOfObligation, "31,81") = -1) And ForReceiver And Not FoundBilateralAgreement(RecShortName, "AU") Then
-                'LSCR 20-01 Confirmed
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 617, OblLineNumber, ObligationID)
             End If
 
             If Not (StrIndexOf(CountryOfObligation, "91,84") = -1) And ForReceiver And Not FoundBilateralAgreement(RecShortName, "AU") Then
-                'LSCR 20-01 Confirmed
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 617, OblLineNumber, ObligationID)
             End If
 
             If Not (StrIndexOf(CountryOfObligation, "32,82") = -1) And ForReceiver And Not FoundBilateralAgreement(RecShortName, "CA") Then
-                'LSCR 20-01 Confirmed
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 617, OblLineNumber, ObligationID)
             End If
 
             If Not (StrIndexOf(CountryOfObligation, "92,85") = -1) And ForReceiver And Not FoundBilateralAgreement(RecShortName, "CA") Then
-                'LSCR 20-01 Confirmed
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 617, OblLineNumber, ObligationID)
             End If
 
             If (Not StrIndexOf(ReceiverCategory, "9D") = -1 Or Not StrIndexOf(ShipperCategory, "9D") = -1) And Not CountryOfObligation = "" Then
-                'LSCR 20-01 Confirmed
-                '#1302
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 618, OblLineNumber, ObligationID)
             End If
 
             If Not (StrIndexOf(ActionCode, "PI") = -1) And Not (CountryOfObligation = "") Then
-                'LSCR 20-01 Confirmed
-                'LSCR 20-21 Confirmed
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 620, OblLineNumber, ObligationID)
             End If
 
-            'M543
             If String.Equals(ActionCode, "R") And Not (CountryOfObligation = "WR") Then
                 ' Action "R" requires country WR. Actions X and Y forbid WR (637) and forbid a
                 ' shipper or receiver RIS starting with "R" (1848).
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 636, OblLineNumber, ObligationID)
             End If
 
-            If (Not (StrIndexOf(ActionCode, "XY") = -1)) And (CountryOfObligation = "WR") Then 'M543
+            If (Not (StrIndexOf(ActionCode, "XY") = -1)) And (CountryOfObligation = "WR") Then
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 637, OblLineNumber, ObligationID)
             End If
 
-            'M543
             If Not (StrIndexOf(ActionCode, "XY") = -1) And ((String.Equals(Left(ReceiverRIS, 1), "R")) Or (String.Equals(Left(ShipperRIS, 1), "R"))) Then
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 1848, OblLineNumber, ObligationID)
             End If
@@ -459,8 +424,6 @@ Partial Public Class TransactionEditCheck
             ElementDecimalPlaces = GetMaterialTypeIntValue(OblMaterialType, "XNTR_EL_DP")
             ' Error 607 is logged only when both weights are zero; one nonzero weight passes.
             If OblElementWeight = 0 And OblIsotopeWeight = 0 Then
-                'LSCR 20-01 Confirmed
-                'LSCR 23-40
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 607, OblLineNumber, ObligationID)
             End If
             'Check Decimal Place
@@ -472,19 +435,13 @@ Partial Public Class TransactionEditCheck
             Dim dpIndex As Integer = If(tempWeight.IndexOf(".") = -1, tempWeight.Length - 1, tempWeight.IndexOf("."))
             Dim tempDPLen As Integer = tempWeight.Substring(dpIndex + 1).Length
             If tempDPLen > ElementDecimalPlaces Then
-                'LSCR 20-01 Confirmed
-                'LSCR 23-40
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 609, OblLineNumber, ObligationID)
             End If
 
-            'LSCR 21-41 Confirmed
-            'LSCR 23-40
             If Not ("ABEJRXY".IndexOf(ActionCode) = -1) And OblElementWeight < 0 Then
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 610, OblLineNumber, ObligationID)
             End If
 
-            ' 2019/07/03 LSCR M536 #1069
-            'LSCR 23-40
             If Not ("ABEJRXY".IndexOf(ActionCode) = -1) And ((OblElementWeight < 0 And OblIsotopeWeight > 0) Or (OblElementWeight > 0 And OblIsotopeWeight < 0)) Then
                 ' Error 611 is logged when the element and isotope weights have opposite signs. A
                 ' zero on either side never logs it.
@@ -494,7 +451,6 @@ Partial Public Class TransactionEditCheck
                 ' Material types 47 and 48 must carry no element weight.
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 612, OblLineNumber, ObligationID)
             End If
-            'LSCR 21-41 Confirmed
             If Not ("ABEJRXY".IndexOf(ActionCode) = -1) And (OblElementWeight = 0) Then
                 'Missing Element Weight on Shipper Obligation
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 614, OblLineNumber, ObligationID)
