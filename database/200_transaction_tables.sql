@@ -602,7 +602,7 @@ INSERT INTO [TransactionErrorCode] ([ErrorID], [Description], [ShortDescription]
 (1859, 'PROCESS CODE', 'EDIT CHECK'),
 (1860, 'ACTION CODE', 'EDIT CHECK');
 
--- The validators of 026 TransactionEditCheck.Added.vb.
+-- The validators of 026 TransactionEditCheck.DetailLineChecks.vb.
 INSERT INTO [TransactionErrorCode] ([ErrorID], [Description], [ShortDescription]) VALUES
 (127, 'BATCH NUMBER', 'EDIT CHECK'),
 (186, 'ELEMENT WEIGHT', 'EDIT CHECK'),
