@@ -667,6 +667,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
         errMsg = ""
         Dim strValue As String = Value.ToString
         PointLoc = InStr(strValue, ".")
+        If PointLoc = 0 Then PointLoc = Len(strValue) + 1
 
         If Not IsNumeric(strValue) Then
             errMsg = "must be numeric"
@@ -884,7 +885,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
 
     Private Sub ValidateRIS(ByRef row As DataRow, ByVal RIS As String, ByVal table As DataTable)
         If Not ValueExistsInTable("Account", "RIS", RIS, table) Then
-            Call WriteError(row, "RIS (" & RIS & ") does not exist.")
+            Call ValidateRIS(row, RIS)
         End If
     End Sub
 
@@ -1847,7 +1848,11 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
             If Not RowDeleted(row) Then
                 Call ValidateBaseRecord(row)
                 searchCriteria = "IDCID = " & GetIntValue(row, "IDCID")
-                findRow = IDCTable.Select(searchCriteria)
+                If IDCTable Is Nothing Then
+                    findRow = New DataRow() {}
+                Else
+                    findRow = IDCTable.Select(searchCriteria)
+                End If
                 If findRow.Length = 0 Then
                     If borrowedTable Is Nothing Then
                         borrowedTable = GetTable("ItemDescrCode")
@@ -1856,6 +1861,8 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
                 End If
                 If findRow.Length <> 0 Then
                     COEI = GetStringValue(findRow(0), "COEI")
+                Else
+                    COEI = ""
                 End If
                 If Not COEI Is Nothing AndAlso (COEI <> String.Empty) Then
                     If String.Compare(COEI, "721") >= 0 AndAlso String.Compare(COEI, "729") <= 0 Then
@@ -3127,7 +3134,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
         Dim boolDeleted As Boolean
 
         errMsg = ""
-        Call CheckForDuplicates(table, "AccountID, TIDTypeID, FromStatusCode, ToStatusCode")
+        Call CheckForDuplicates(table, "AccountID, TIDTypeID, FromTIDStatus, ToTIDStatus")
 
         For Each row In table.Rows
             boolDeleted = False
@@ -3212,7 +3219,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
         Dim boolDeleted As Boolean
 
         errMsg = ""
-        Call CheckForDuplicates(table, "TIDOperationID, SecurityUserID, AccountID, TIC")
+        Call CheckForDuplicates(table, "OperationID, SecurityUserID, AccountID, TIC")
 
         For Each row In table.Rows
             boolDeleted = False
