@@ -107,6 +107,8 @@ Public Class AddressControl
             txtAddress.Text = ""
             lblStreetAddress.Text = ""
             lblCityStateZip.Text = ""
+            txtOuterEnvelope.Text = ""
+            txtInnerEnvelope.Text = ""
             txtUnclassifiedEnvelope.Text = ""
         Else
             With Address
