@@ -45,7 +45,7 @@ Public Class AuditTests
         Dim materials As New CompCodeMaterial.Collection(True)
         materials.ParentObject = compCodes(0)
 
-        Assert.Equal("KeyFields Like '%CompCodeID=12%'", materials.ParentCriteria)
+        Assert.Equal("(KeyFields Like '%CompCodeID=12' OR KeyFields Like '%CompCodeID=12;%')", materials.ParentCriteria)
     End Sub
 
 End Class

@@ -45,10 +45,10 @@ Public NotInheritable Class Collection : Inherits TeltaLia.Collection
       If ParentCompCode Is Nothing Then Return(MyBase.ParentCriteria)
       With ParentCompCode
         ' Audit rows keep their keys as text in KeyFields, so the parent is matched by pattern;
-        ' for CompCodeID 12 the filter is KeyFields Like '%CompCodeID=12%'. Column names come from
-        ' DataFieldName.
+        ' for CompCodeID 12 the text CompCodeID=12 must end KeyFields or be followed by the ; of
+        ' the next key. Column names come from DataFieldName.
         If AUDIT_FLAG Then
-            Return(DataFieldName("KeyFields") & " Like '%" & DataFieldName("CompCodeID") & "=" & .CompCodeID & "%'")
+            Return("(" & DataFieldName("KeyFields") & " Like '%" & DataFieldName("CompCodeID") & "=" & .CompCodeID & "' OR " & DataFieldName("KeyFields") & " Like '%" & DataFieldName("CompCodeID") & "=" & .CompCodeID & ";%')")
         Else
             Return(DataFieldName("CompCodeID") & " = " & .CompCodeID.ToString)
         End If
