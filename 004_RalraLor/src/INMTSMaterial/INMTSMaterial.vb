@@ -28,8 +28,8 @@ Public NotInheritable Class Collection
 	
 	''' <summary>
 	''' With no parent this uses the base criteria. For an audit table it matches the parent key
-	''' inside the KeyFields text. For example, INMTSID 42 gives a Like pattern of '%', the INMTSID
-	''' field name, '=42%'.
+	''' inside the KeyFields text. For example, INMTSID 42 matches the INMTSID field name and '=42'
+	''' at the end of the text or followed by the ; of the next key.
 	''' </summary>
 	Public Overrides ReadOnly Property ParentCriteria() As String
 		Get
@@ -38,7 +38,7 @@ Public NotInheritable Class Collection
 			Else
 				With ParentAuthorityIdentity
 					If AUDIT_FLAG Then
-						Return DataFieldName("KeyFields") & " Like '%" & DataFieldName("INMTSID") & "=" & CStr(.INMTSID) & "%'"
+						Return "(" & DataFieldName("KeyFields") & " Like '%" & DataFieldName("INMTSID") & "=" & CStr(.INMTSID) & "' Or " & DataFieldName("KeyFields") & " Like '%" & DataFieldName("INMTSID") & "=" & CStr(.INMTSID) & ";%')"
 					Else
                         Return DataFieldName("INMTSID") & " = " & .INMTSID.ToString()
                     End If
