@@ -37,7 +37,7 @@ Public NotInheritable Class Collection
 			Else
 				With ParentAuthorityIdentity
 					If AUDIT_FLAG Then
-						Return DataFieldName("KeyFields") & " Like '%" & DataFieldName("INMTSID") & "=" & CStr(.INMTSID) & "%'"
+						Return "(" & DataFieldName("KeyFields") & " Like '%" & DataFieldName("INMTSID") & "=" & CStr(.INMTSID) & ";%' Or " & DataFieldName("KeyFields") & " Like '%" & DataFieldName("INMTSID") & "=" & CStr(.INMTSID) & "')"
 					Else
                         Return DataFieldName("INMTSID") & " = " & .INMTSID.ToString()
                     End If
