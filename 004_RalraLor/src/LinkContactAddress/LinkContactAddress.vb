@@ -115,7 +115,7 @@ Public NotInheritable Class Collection
 	End Function
 
 	Public Function TranslateFilter(ByVal filterCriteria As String) As String
-		Return MyBase.TranslateFilter(filterCriteria, "LinkContactKeyID")
+		Return MyBase.TranslateFilter(filterCriteria, "LinkContactAddressID")
 	End Function
 End Class
 
