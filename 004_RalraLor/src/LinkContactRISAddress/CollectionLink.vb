@@ -320,7 +320,7 @@ Public NotInheritable Class Obj
         End Get
         Set(ByVal value As Integer)
             SetValue("UnClassifiedAddressKey", value)
-            mvarAddress = CType(MyParent.Contacts.FindObjectInCollection("UnClassifiedAddressKey", value), Address.Obj)
+            mvarAddress = CType(MyParent.Addresses.FindObjectInCollection("AddressKey", value), Address.Obj)
         End Set
     End Property
 
@@ -330,7 +330,7 @@ Public NotInheritable Class Obj
         End Get
         Set(ByVal value As Integer)
             SetValue("ClassifiedAddressKey", value)
-            mvarAddress = CType(MyParent.Contacts.FindObjectInCollection("ClassifiedAddressKey", value), Address.Obj)
+            mvarAddress = CType(MyParent.Addresses.FindObjectInCollection("AddressKey", value), Address.Obj)
         End Set
     End Property
 
