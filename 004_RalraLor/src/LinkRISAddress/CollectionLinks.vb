@@ -68,8 +68,8 @@ Public NotInheritable Class Collection
     End Property
 
     ''' <summary>
-    ''' Loaded once on first use and sharing Errors. The AddressKey setter goes through here, so the
-    ''' first key set triggers this load.
+    ''' Loaded once on first use and sharing Errors. The AddressKey setter goes through Addresses,
+    ''' not through here, so a key set does not trigger this load.
     ''' </summary>
     Public ReadOnly Property Contacts() As Contact.Collection
         Get
@@ -293,7 +293,7 @@ Public NotInheritable Class Obj
         End Get
         Set(ByVal value As Integer)
             SetValue("AddressKey", value)
-            mvarAddress = CType(MyParent.Contacts.FindObjectInCollection("AddressKey", value), Address.Obj)
+            mvarAddress = CType(MyParent.Addresses.FindObjectInCollection("AddressKey", value), Address.Obj)
         End Set
     End Property
 
