@@ -144,7 +144,7 @@ Public NotInheritable Class Collection
             .COEISpecialUse = objMaterialType.COEISpecialUse
             .AssetType = objMaterialType.AssetType
             .ReferenceNumber = objMaterialType.ReferenceNumber
-            .TransactionApplicable = objMaterialType.TransactionApplicable
+            .TransactionAssayApplicable = objMaterialType.TransactionAssayApplicable
             .ElementName = objMaterialType.ElementName
             .IsotopeName = objMaterialType.IsotopeName
             .ElementWeightApplicable = objMaterialType.ElementWeightApplicable
