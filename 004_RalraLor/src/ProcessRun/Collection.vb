@@ -94,7 +94,7 @@ Namespace ProcessRun
         End Function
 
         Public Function TranslateFilter(ByVal filterCriteria As String) As String
-            TranslateFilter = MyBase.TranslateFilter(filterCriteria, "ProcessRun")
+            TranslateFilter = MyBase.TranslateFilter(filterCriteria, "RunNumber")
         End Function
     End Class
 
