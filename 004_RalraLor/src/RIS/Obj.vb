@@ -337,6 +337,7 @@ Namespace RIS
                 .XNRCRegion = XNRCRegion
                 .OperationType = OperationType
                 .Category = Category
+                .RISType = RISType
                 .XReceiptCode = XReceiptCode
                 .XRemovalCode = XRemovalCode
                 .XResponsibleInspection = XResponsibleInspection
