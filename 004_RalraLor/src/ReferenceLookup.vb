@@ -813,8 +813,8 @@ NextRow:
     Public ReadOnly Property GenericMaterialType(ByVal MaterialType As String) As String
         Get
             With MaterialTypes
-                ' The filter is applied to the cached MaterialTypes instance itself. Later readers
-                ' of MaterialTypes see it narrowed to this type until it is filtered again.
+                ' The filter is applied to the cached MaterialTypes instance itself and is reset to
+                ' the default filter before returning.
                 .Filter("MaterialType:" & MaterialType)
 
                 If .Count > 0 Then
@@ -822,6 +822,7 @@ NextRow:
                     ' When several items match, the last one supplies the generic type. An empty
                     ' generic type, or no match at all, returns the input unchanged.
                     lGenericMaterialType = CType(.Item(.Count - 1), MaterialType.Obj).GenericMaterialType
+                    .Filter()
 
                     If lGenericMaterialType.Length > 0 Then
                         Return lGenericMaterialType
@@ -829,6 +830,7 @@ NextRow:
                         Return MaterialType
                     End If
                 Else
+                    .Filter()
                     Return MaterialType
                 End If
             End With
@@ -937,7 +939,8 @@ NextRow:
     End Property
     ''' <summary>
     ''' Shares the StaticData cache with StaticDataList, so whichever is called first does the load.
-    ''' A lookup here follows whatever filter StaticDataList last applied.
+    ''' A lookup here first filters the shared instance to the given field name, then looks for
+    ''' Val among that field's codes.
     ''' </summary>
     Public ReadOnly Property StaticDataNotFound(ByVal FieldName As String, ByVal Val As String) As Boolean
         Get
@@ -950,7 +953,8 @@ NextRow:
                 End With
             End If
 
-            If mvarStaticData.FindObjectInCollection("FieldName", Val) Is Nothing Then
+            mvarStaticData.Filter("FieldName:" & FieldName)
+            If mvarStaticData.FindObjectInCollection("IDCode", Val) Is Nothing Then
                 Return True
             Else
                 Return False
@@ -959,22 +963,22 @@ NextRow:
         End Get
     End Property
     ''' <summary>
-    ''' SMT shares the mvarMaterialTypes cache with MaterialTypes and re-applies the generic filter
-    ''' on every call. That changes what MaterialTypes returns afterwards as well.
+    ''' SMT shares the mvarGenericMaterialTypes cache with GenericMaterialTypes and re-applies the
+    ''' generic filter on every call. MaterialTypes is not affected.
     ''' </summary>
     Public ReadOnly Property SMT() As MaterialType.Collection
         Get
-            If mvarMaterialTypes Is Nothing Then
-                mvarMaterialTypes = New MaterialType.Collection
+            If mvarGenericMaterialTypes Is Nothing Then
+                mvarGenericMaterialTypes = New MaterialType.Collection
 
-                With mvarMaterialTypes
+                With mvarGenericMaterialTypes
                     .Errors = Errors
                     .Refresh()
                 End With
 
             End If
-            mvarMaterialTypes.Filter("IsGenericMaterialType:T")
-            Return mvarMaterialTypes
+            mvarGenericMaterialTypes.Filter("IsGenericMaterialType:T")
+            Return mvarGenericMaterialTypes
         End Get
     End Property
     Public ReadOnly Property UserIDs() As Personnel.Collection
