@@ -69,10 +69,13 @@ Public NotInheritable Class Obj
   ''' </summary>
   Public Property ParameterName() As String
     Get
-      ParameterName = DirectCast(ParameterNameList.FindObjectInCollection("ReportIDParametersID", ReportIDParametersID), ReportIDParameters.Obj).ParameterName
+      Dim param As ReportIDParameters.Obj = Nothing
+      If Not IsDBNull(GetValue("ReportIDParametersID")) Then param = DirectCast(ParameterNameList.FindObjectInCollection("ReportIDParametersID", ReportIDParametersID), ReportIDParameters.Obj)
+      If param Is Nothing Then ParameterName = String.Empty Else ParameterName = param.ParameterName
     End Get
     Set(ByVal value As String)
-      ReportIDParametersID = DirectCast(ParameterNameList.FindObjectInCollection("ParameterName", value), ReportIDParameters.Obj).ReportIDParametersID
+      Dim param As ReportIDParameters.Obj = DirectCast(ParameterNameList.FindObjectInCollection("ParameterName", value), ReportIDParameters.Obj)
+      If param IsNot Nothing Then ReportIDParametersID = param.ReportIDParametersID
     End Set
   End Property
 
