@@ -40,9 +40,10 @@ Public Overrides ReadOnly Property ParentCriteria() As String
 			Dim parent As ReportID.Obj = ParentReportID
 			' Audit rows keep their keys as text in KeyFields, so they are matched with a LIKE
 			' pattern containing the ReportKeyID field name, an equals sign and the key. Key 12,
-			' for example, gives a pattern ending in =12.
+			' for example, matches =12 at the end of KeyFields or followed by the ; of the next key.
 			If AUDIT_FLAG Then
-				Return DataFieldName("KeyFields") + " Like '%" + DataFieldName("ReportKeyID") + "=" + parent.ReportKeyID.ToString.Trim + "%'"
+				Dim keyPattern As String = DataFieldName("ReportKeyID") + "=" + parent.ReportKeyID.ToString.Trim
+				Return "(" + DataFieldName("KeyFields") + " Like '%" + keyPattern + "' OR " + DataFieldName("KeyFields") + " Like '%" + keyPattern + ";%')"
 			Else
 				Return DataFieldName("ReportKeyID") + " = '" + parent.ReportKeyID.ToString.Trim + "'"
 			End If
