@@ -22,7 +22,7 @@ Public Class Collection
 
   Public Overrides ReadOnly Property TableName As String
     Get
-      Return "Isotope"
+      Return "ConciseNote"
     End Get
   End Property
 
