@@ -75,7 +75,7 @@ Public Class Collection
   Public Overrides ReadOnly Property TableNames As String
     Get
       ' Includes the isotope table below the elements.
-      Return "ObligationElement, ObligationIsotope"
+      Return "ObligationElement, Isotope"
     End Get
   End Property
 
