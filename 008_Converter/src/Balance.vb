@@ -58,6 +58,7 @@ Public Class Balance
             ' Eight characters after trimming are taken as MMDDYYYY and given slashes, so
             ' "12345678" becomes "12/34/5678". Any other length is kept as given, only
             ' trimmed.
+            value = value.Trim
             If value.Trim.Length = 8 Then
                 value = value.Substring(0, 2) & "/" & value.Substring(2, 2) & "/" & value.Substring(4)
             End If
@@ -71,6 +72,7 @@ Public Class Balance
         End Get
         Set(value As String)
             ' Same conversion as StartDate.
+            value = value.Trim
             If value.Trim.Length = 8 Then
                 value = value.Substring(0, 2) & "/" & value.Substring(2, 2) & "/" & value.Substring(4)
             End If
