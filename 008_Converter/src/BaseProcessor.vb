@@ -63,6 +63,7 @@ Public MustInherit Class BaseProcessor
         End Select
         ' This skips leading blank lines. An empty file leaves textLine as Nothing, so the main
         ' loop never runs and an empty work file is written.
+        Try
         Do
             textLine = fileReader.ReadLine()
             ' Each line is padded and then cut to the card width, so any columns past it are
@@ -98,7 +99,9 @@ Public MustInherit Class BaseProcessor
                 If textLine IsNot Nothing Then textLine = textLine.PadRight(recordLength).Substring(0, recordLength).Trim
             Loop While textLine IsNot Nothing AndAlso textLine.Trim.Length = 0
         Loop
-        fileReader.Close()
+        Finally
+            fileReader.Close()
+        End Try
 
         Using fileWriter As New IO.StreamWriter(sortFileName)
             ' The SortedDictionary yields records in ID key order, not file order.
