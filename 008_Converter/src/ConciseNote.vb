@@ -6,7 +6,7 @@
 Public Class ConciseNote
     Private mvarEntryReference As String
     Private mvarLineNumber As String
-    Private mvarSequenceNumber As String
+    Private mvarSequenceNumber As String = ""
     Private mvarConciseNoteText As String
 
     Public Property EntryReference() As String

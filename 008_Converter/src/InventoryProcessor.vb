@@ -314,8 +314,26 @@ Public NotInheritable Class InventoryProcessor
                            End Select
                     Next
 
-                    ' Every child node of INVENTORY, whatever its name, starts a new material.
+                    ' Every child node of INVENTORY other than a CONCISENOTE starts a new material.
                     For Each lineItemNode In inventoryNode.ChildNodes
+                        If lineItemNode.Name = "CONCISENOTE" Then
+                            .ConciseNotes.Add(New ConciseNote)
+                            With CType(.ConciseNotes.Item(.ConciseNotes.Count), ConciseNote)
+                                For Each conciseNoteAttribute In lineItemNode.Attributes
+                                    Select Case conciseNoteAttribute.Name.ToUpper
+                                        Case "LINENUMBER"
+                                            .LineNumber = conciseNoteAttribute.Value
+                                        Case "ENTRYREFERENCE"
+                                            .EntryReference = conciseNoteAttribute.Value
+                                        Case "TEXTOFCONCISENOTE"
+                                            .ConciseNoteText = conciseNoteAttribute.Value
+                                        Case "SEQUENCENUMBER"
+                                            .SequenceNumber = conciseNoteAttribute.Value
+                                    End Select
+                                Next
+                            End With
+                            Continue For
+                        End If
                         .Materials.Add(New InventoryMaterial)
                         ' Item(.Count) is the material added on the line above, so all attributes
                         ' below land on it.
@@ -496,7 +514,7 @@ Public NotInheritable Class InventoryProcessor
                     readString = readString.Substring(0, INVENTORYCARDWIDTH)
                     readString = readString.Trim
                 End If
-            Loop While readString.Trim.Length = 0
+            Loop While Not readString Is Nothing AndAlso readString.Trim.Length = 0
 
             If Not readString Is Nothing Then
                 ' Padded again after the trim so Substring calls reaching column 80 do not run
@@ -523,6 +541,9 @@ Public NotInheritable Class InventoryProcessor
                             'Inventory and Lineitem
                             result = ImportHeader(readString, inventoryDate)
                             caughtNewHeader = True
+                            ' The pending records belong to the previous material.
+                            secondRecord = Nothing
+                            thirdRecord = Nothing
 
                         Case "2"
                             'Material/Concise Note
@@ -566,7 +587,7 @@ Public NotInheritable Class InventoryProcessor
                         readString = readString.Trim
                     End If
                     PrintIt = False
-                    If String.IsNullOrEmpty(readString) AndAlso result AndAlso Not readString Is Nothing AndAlso Not importLineSeqNum.Equals(readString.Substring(1, 12)) Then
+                    If Not String.IsNullOrEmpty(readString) AndAlso result AndAlso Not readString Is Nothing AndAlso Not importLineSeqNum.Equals(readString.Substring(1, 12)) Then
                         If Not secondRecord Is Nothing OrElse Not thirdRecord Is Nothing Then
                             result = ImportDetail2And3(secondRecord, thirdRecord, inventoryDate)
                             secondRecord = Nothing
@@ -813,7 +834,12 @@ Public NotInheritable Class InventoryProcessor
                     .EntryReference = record.Substring(19, 14)
                     .LineNumber = record.Substring(33, 2)
                     .ConciseNoteText = record.Substring(35, 40)
-                    .SequenceNumber = record.Substring(SEQUENCENUMBERSTART, SEQUENCENUMBERLENGTH)
+                    If (Utilities.gFileType = Utilities.FileType.Column80Version1) Then
+                        .SequenceNumber = record.Substring(SEQUENCENUMBERSTART, SEQUENCENUMBERLENGTH)
+                    Else
+                        .ConciseNoteText = record.Substring(35, 39)
+                        .SequenceNumber = record.Substring(74, 6)
+                    End If
 
                 End With
             End With
