@@ -332,11 +332,30 @@ Public NotInheritable Class MaterialBalanceProcessor
                     Next
                     ' Get the details
                     For Each theDetailNode As Xml.XmlNode In theChildNode.ChildNodes
+                        ' Balance-wide concise notes
+                        If theDetailNode.Name = "CONCISENOTE" Then
+                            .ConciseNotes.Add(New ConciseNote)
+                            With DirectCast(.ConciseNotes(.ConciseNotes.Count), ConciseNote)
+                                For Each theAttribute As Xml.XmlAttribute In theDetailNode.Attributes
+                                    Select Case theAttribute.Name.ToUpper
+                                        Case "SEQUENCENUMBER"
+                                            .SequenceNumber = theAttribute.Value
+                                        Case "LINENUMBER"
+                                            .LineNumber = theAttribute.Value
+                                        Case "ENTRYREFERENCE"
+                                            .EntryReference = theAttribute.Value
+                                        Case "TEXTOFCONCISENOTE"
+                                            .ConciseNoteText = theAttribute.Value
+                                    End Select
+                                Next
+                            End With
+                            Continue For
+                        End If
                         ' Items
                         .Materials.Add(New BalanceMaterial)
-                        ' Every child of MATERIALBALANCE, whatever its name, is taken as a line
-                        ' item. Indexing by Count fetches the item just added, so the collection
-                        ' is indexed from 1.
+                        ' Every other child of MATERIALBALANCE, whatever its name, is taken as a
+                        ' line item. Indexing by Count fetches the item just added, so the
+                        ' collection is indexed from 1.
                         With DirectCast(.Materials(.Materials.Count), BalanceMaterial)
                             For Each theAttribute As Xml.XmlAttribute In theDetailNode.Attributes
                                 Select Case theAttribute.Name.ToUpper
