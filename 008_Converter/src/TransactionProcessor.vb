@@ -742,7 +742,7 @@ Public NotInheritable Class TransactionProcessor
                     End If
                     chunkWrite = False
 
-                    If (String.IsNullOrEmpty(line)) Then
+                    If Not (String.IsNullOrEmpty(line)) Then
                         If [Continue] AndAlso Not (line Is Nothing OrElse xferDescr.Equals(line.Substring(0, 18))) Then
                             If Not topRecord Is Nothing OrElse bottomRecord IsNot Nothing Then
                                 With series.Version.Materials
