@@ -179,6 +179,11 @@ Public Class DateDropDown
 
                 'if control does not display an empty string (null)
                 Try
+                    ' Passing DateSelected ByRef above writes it back, so the control shows the earlier
+                    ' date again; the typed text itself must translate.
+                    Dim enteredDate As DateTime = EMPTYDATE
+                    Calendar.TranslateTextToDate(e.Text, AllowNullEntry, enteredDate)
+                    If enteredDate = EMPTYDATE Then Throw New FormatException(e.Text)
                     With e.ErrorInfo
                         .BeepOnError = False                    'disable beeping
                         .ShowErrorMessage = False               'do not show error messages 
