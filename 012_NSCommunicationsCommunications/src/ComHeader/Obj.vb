@@ -153,10 +153,9 @@ Namespace ComHeader
                 ' The date is stored before ActivityPeriod is derived from it. Any ActivityPeriod
                 ' set directly is overwritten the next time ActivityDate is set.
                 SetValue("ActivityDate", GalnoNix.Utility.TranslateToNull(Value))
-                ' A value equal to Now at this instant gives period 1 rather than a year-month
-                ' number.
-                If Value = Now Then
-                    ActivityPeriod = 1
+                ' An empty date leaves the period empty rather than a year-month number.
+                If Value = Nothing Then
+                    Me.SetValue("ActivityPeriod", DBNull.Value)
                 Else
                     ' The month fills the last two digits, e.g. year 2000 and month 7 give 200007,
                     ' so periods sort correctly as integers.
