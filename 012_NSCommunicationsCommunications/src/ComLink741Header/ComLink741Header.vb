@@ -147,7 +147,7 @@ Namespace ComLink741Header
 
 #Region "Private Variables"
         Private mvarClose As Boolean
-        Private mvarSetEditable As Boolean = False
+        Private mvarSetEditable As Boolean = True
         Private mvarComLink741Material As ComLink741Material.Collection
         Private mvarComLink741Obligation As ComLink741Obligation.Collection
 #End Region
@@ -337,11 +337,11 @@ Namespace ComLink741Header
             End Set
         End Property
         ''' <summary>
-        ''' This always returns True, whatever the row's deleted state or editable flag.
+        ''' This returns the editable flag, which is True until SetNonEditable is called.
         ''' </summary>
         Public Overrides ReadOnly Property Editable() As Boolean
             Get
-                Return True
+                Return mvarSetEditable
             End Get
         End Property
 
