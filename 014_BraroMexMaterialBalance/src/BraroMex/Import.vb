@@ -156,7 +156,7 @@ Public Class Import
             lXMLDocument.XmlResolver = Nothing
             lXMLDocument.Load(fileName)
             'Get the version from the tag
-            If lXMLDocument.SelectSingleNode("MATERIALBALANCEREPORT").Attributes.Count <> 0 Then
+            If lXMLDocument.SelectSingleNode("MATERIALBALANCEREPORT").Attributes("VERSION") IsNot Nothing Then
                 lXMLVersion = lXMLDocument.SelectSingleNode("MATERIALBALANCEREPORT").Attributes("VERSION").Value
             ElseIf NS_Utility.Utility.XMLDATE <> "" AndAlso NS_Utility.Utility.XMLDATE <= Now() Then
                 lXMLVersion = "New"
@@ -175,6 +175,7 @@ Public Class Import
                 'Reset the invalid date flags
                 lIsImportStartValid = False
                 lIsImportEndValid = False
+                lIsPseudoMaterialCreated = False
 
                 Try
                     lActivityDate = lXMLMaterialBalance.Attributes("STARTDATE").Value
@@ -275,19 +276,14 @@ Public Class Import
                                                     End With
                                                 End With
                                             End If
+                                            Dim lIsotopeRead As Boolean = False
                                             For Each lXMLIsotopeNode As Xml.XmlNode In lXMLElementNode.ChildNodes
 
                                                 If lXMLIsotopeNode.Name = "ISOTOPE" Then
                                                     For Each lXMLAttributes As Xml.XmlAttribute In lXMLIsotopeNode.Attributes
                                                         IsotopeXML(lXMLAttributes, .MaterialBalanceIsotopes(.MaterialBalanceIsotopes.Count - 1), lMaterial)
                                                     Next
-                                                    ' This runs after the isotope's attributes are read,
-                                                    ' so the conversion uses that isotope's material
-                                                    ' type and weight. The period end date is passed as
-                                                    ' the activity date.
-                                                    ConvertUnits(lRIS, lEndDate,
-                                                    lMaterial, lMaterial.MaterialBalanceElements(lMaterial.MaterialBalanceElements.Count - 1),
-                                                    .MaterialBalanceIsotopes(.MaterialBalanceIsotopes.Count - 1))
+                                                    lIsotopeRead = True
                                                 ElseIf lXMLIsotopeNode.Name = "CONCISENOTE" Then
                                                     With lMaterial.MaterialBalanceConciseNotes
                                                         .AddDefault()
@@ -299,6 +295,15 @@ Public Class Import
                                                     End With
                                                 End If
                                             Next
+                                            If lIsotopeRead Then
+                                                ' This runs once after the isotopes' attributes are read,
+                                                ' so the conversion uses the last isotope's material
+                                                ' type and weight. The period end date is passed as
+                                                ' the activity date.
+                                                ConvertUnits(lRIS, lEndDate,
+                                                lMaterial, lMaterial.MaterialBalanceElements(lMaterial.MaterialBalanceElements.Count - 1),
+                                                .MaterialBalanceIsotopes(.MaterialBalanceIsotopes.Count - 1))
+                                            End If
                                         Next
                                     End With
                                 End With
@@ -335,8 +340,8 @@ Public Class Import
                                 If lis_Numeric Then
                                     lMBConciseNoteCol = MaterialBalanceReportDates(lReportDateIndex).MaterialBalanceMaterials
 
-                                    ' lMaterial is replaced by the lookup result, which is Nothing
-                                    ' when no line matches.
+                                    ' lMaterial is replaced by the lookup result, or by the first
+                                    ' material of the period when no line matches.
                                     lMaterial = FindMaterialByLineNumber(lMBConciseNoteCol, lSequenceNumber)
                                     ' A note whose line number matches no material is attached to
                                     ' the first material of the period. A pseudo material is
@@ -350,7 +355,8 @@ Public Class Import
                                             lIsPseudoMaterialCreated = True
 
                                         End If
-                                        lConciseNotesCol = lMBMaterialsCol(0).MaterialBalanceConciseNotes
+                                        lMaterial = lMBMaterialsCol(0)
+                                        lConciseNotesCol = lMaterial.MaterialBalanceConciseNotes
                                     Else
                                         lConciseNotesCol = lMaterial.MaterialBalanceConciseNotes
                                     End If
@@ -480,7 +486,7 @@ Public Class Import
                 Case "ELEMENTWEIGHT"
                     'Log error if an element weight is given where the material type does not apply it
                     If lXMLVersion = "" Then
-                        If MaterialTyperow.Length > 0 Then
+                        If MaterialTyperow IsNot Nothing AndAlso MaterialTyperow.Length > 0 Then
                             If Not String.IsNullOrEmpty(p_Attr.Value.Trim) And String.Equals(MaterialTyperow(0)("ElementWeightApplicable").ToString, "X") Then
                                 p_Material.LogError(20, 0)
                             End If
@@ -551,7 +557,7 @@ Public Class Import
                     ' leaves the stored weight as it was.
                     If (p_Attr.Value.TrimStart("0"c).TrimEnd) <> "" Then
                         'Log error if an isotope weight is given where the material type does not apply it
-                        If MaterialTyperow.Length > 0 Then
+                        If MaterialTyperow IsNot Nothing AndAlso MaterialTyperow.Length > 0 Then
                             ' Unversioned files flag any non-blank weight. Versioned files flag
                             ' only a numeric, non-zero weight. Both flag it only when the type
                             ' marks isotope weights "X".
