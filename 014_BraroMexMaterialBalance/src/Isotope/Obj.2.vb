@@ -38,12 +38,12 @@ Public Class Obj
             If value.Trim.Length = 0 Then
                 SetValue("GenericMaterialType", value.Trim)
             Else
-                If MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & value.Trim & "' And IsGenericMaterialType = 'T'").Length > 0 Then
-                    SetValue("GenericMaterialType", value.Trim)
-                ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & value.Trim & "' And IsGenericMaterialType is Null").Length > 0 Then
-                    SetValue("GenericMaterialType", MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & value.Trim & "'")(0)("GenericMaterialType").ToString)
+                If MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & value.Trim.ToUpper & "' And IsGenericMaterialType = 'T'").Length > 0 Then
+                    SetValue("GenericMaterialType", value.Trim.ToUpper)
+                ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & value.Trim.ToUpper & "' And IsGenericMaterialType is Null").Length > 0 Then
+                    SetValue("GenericMaterialType", MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & value.Trim.ToUpper & "'")(0)("GenericMaterialType").ToString)
                 Else
-                    SetValue("GenericMaterialType", value.Trim)
+                    SetValue("GenericMaterialType", value.Trim.ToUpper)
                 End If
             End If
 
