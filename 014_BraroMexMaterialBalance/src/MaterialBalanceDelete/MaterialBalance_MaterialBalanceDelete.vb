@@ -28,7 +28,6 @@ Namespace MaterialBalanceDelete
         End Sub
 
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             Add(New Obj())
         End Sub
 
