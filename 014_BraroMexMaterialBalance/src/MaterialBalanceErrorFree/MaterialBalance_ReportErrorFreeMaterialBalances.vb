@@ -33,7 +33,6 @@ Namespace MaterialBalanceErrorFree
         End Sub
 
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             Add(New Obj())
         End Sub
 
