@@ -150,7 +150,9 @@ Public Class DataLogic
 
 	Public Function TestConnection() As Boolean Implements IDataLogic.TestConnection
 		Try
-			Me.MyConnection.Open()
+			If Not Me.MyConnection.State = ConnectionState.Open Then
+				Me.MyConnection.Open()
+			End If
 			Return True
 
 		Catch ex As Exception
@@ -180,6 +182,7 @@ Public Class DataLogic
 		Dim xac As DbTransaction
 		Dim table As DataTable
 
+		Me.mvarCommandTimeout = Me.CommandTimeout
 		xac = Me.MyConnection.BeginTransaction(IsolationLevel.RepeatableRead)
 
 		For Each table In data.Tables
@@ -189,8 +192,9 @@ Public Class DataLogic
 
 		Me.CallStoredProcedure(data, userName, storedProcedureName, xac)
 
-		For i As Integer = 0 To data.Tables.Count - 1
-			table = data.Tables.Item(i)
+		Dim tables As DataTable() = data.Tables.Cast(Of DataTable)().ToArray()
+		For i As Integer = 0 To tables.Length - 1
+			table = tables(i)
 
 			If Not data.HasErrors Then
 				Me.ReplaceDataTableWithTemporaryTable(data, table.TableName, xac)
@@ -206,6 +210,7 @@ Public Class DataLogic
 		Dim cmd As DbCommand = Me.DBFactory.CreateCommand
 
 		With cmd
+			.Connection = Me.MyConnection
 			.CommandTimeout = Me.CommandTimeout
 			.CommandType = CommandType.StoredProcedure
 
@@ -256,7 +261,8 @@ Public Class DataLogic
 			adapter.Fill(results)
 
 		Catch ex As Exception
-			MsgBox(ex.Message)
+			xac.Rollback()
+			Throw
 
 		End Try
 
@@ -403,7 +409,8 @@ Public Class DataLogic
 			adapter.Fill(results)
 
 		Catch ex As Exception
-			MsgBox(ex.Message)
+			xac.Rollback()
+			Throw
 
 		End Try
 
@@ -726,7 +733,7 @@ Public Class DataLogic
 
 	Public Function KeyFieldExistsInTable(ByVal tableName As String, ByVal fieldName As String, value As String) As Boolean Implements IDataLogic.KeyFieldExistsInTable
 		Dim table As DataTable = Me.GetTable(tableName)
-		Dim rows As DataRow() = table.Select(fieldName & " = '" & value & "'")
+		Dim rows As DataRow() = table.Select(fieldName & " = '" & Replace(value, "'", "''") & "'")
 
 		If rows.Length = 0 Then
 			Return False
@@ -736,7 +743,7 @@ Public Class DataLogic
 	End Function
 	Public Function KeyFieldExistsInTable(ByVal tableName As String, ByVal field1Name As String, value1 As String, ByVal field2Name As String, value2 As String) As Boolean Implements IDataLogic.KeyFieldExistsInTable
 		Dim table As DataTable = Me.GetTable(tableName)
-		Dim rows As DataRow() = table.Select(field1Name & " = '" & value1 & "' And " & field2Name & " = '" & value2 & "'")
+		Dim rows As DataRow() = table.Select(field1Name & " = '" & Replace(value1, "'", "''") & "' And " & field2Name & " = '" & Replace(value2, "'", "''") & "'")
 		If rows.Length = 0 Then
 			Return False
 		Else
@@ -746,6 +753,9 @@ Public Class DataLogic
 
 	Public Function RefreshConnection() As String Implements IDataLogic.RefreshConnection
 		' re-initialize local variables
+		If Not Me.mvarConnection Is Nothing Then
+			Me.mvarConnection.Dispose()
+		End If
 		Me.mvarConnection = Nothing
 		Me.mvarDataBaseName = Nothing
 		Me.mvarDataCache = Nothing
@@ -1426,18 +1436,18 @@ Public Class DataLogic
 					Dim updateCommand As DbCommand = Me.DBFactory.CreateCommand
 					updateCommand.CommandText = "Update SecurityUser " &
 																			"Set " &
-																			"  SecurityUserID = ?, " &
-																			"     SecurityUserType = ?, " &
-																			"     SecurityUserName = ?, " &
-																			"     SecurityUserDescr = ?, " &
-																			"     AllowFrozenAccount = ?, " &
-																			"     AllowFrozenLocation = ?, " &
-																			"     AllowLockedAcctPeriod = ?, " &
-																			"     VerificationPassword = pwdencrypt(?), " &
-																			"     StartDate = ?, " &
-																			"     EndDate = ?, " &
-																			"     Active = ? " &
-																			"Where SecurityUserID = ?"
+																			"  SecurityUserID = @NewSecurityUserID, " &
+																			"     SecurityUserType = @SecurityUserType, " &
+																			"     SecurityUserName = @SecurityUserName, " &
+																			"     SecurityUserDescr = @SecurityUserDescr, " &
+																			"     AllowFrozenAccount = @AllowFrozenAccount, " &
+																			"     AllowFrozenLocation = @AllowFrozenLocation, " &
+																			"     AllowLockedAcctPeriod = @AllowLockedAcctPeriod, " &
+																			"     VerificationPassword = pwdencrypt(@PasswordText), " &
+																			"     StartDate = @StartDate, " &
+																			"     EndDate = @EndDate, " &
+																			"     Active = @Active " &
+																			"Where SecurityUserID = @SecurityUserID"
 
 					updateCommand.Connection = Me.MyConnection
 
@@ -1594,7 +1604,7 @@ Public Class DataLogic
 																				"  StartDate," &
 																				"  EndDate," &
 																				"  Active)" &
-																				" Values(?, ?, ?, ?, ?, ?, ?, pwdencrypt(?), ?, ?, ?)"
+																				" Values(@SecurityUserID, @SecurityUserType, @SecurityUserName, @SecurityUserDescr, @AllowFrozenAccount, @AllowFrozenLocation, @AllowLockedAcctPeriod, pwdencrypt(@PasswordText), @StartDate, @EndDate, @Active)"
 					insertCommand.Connection = Me.MyConnection
 					adapter.InsertCommand = insertCommand
 					Dim parameters2 As DbParameterCollection = adapter.InsertCommand.Parameters
@@ -1789,10 +1799,10 @@ Public Class DataLogic
 			'Try assuming it is SQL Server with Integrated Security
 			mvarServerType = DataLogic.DataServerTypes.SQLServer
 			Dim Val As String = "Integrated Security=SSPI;"
-			Dim n As Integer = LineText.IndexOf(Val) + Len(Val)
+			Dim n As Integer = LineText.IndexOf(Val)
 			If n = -1 Then
 			Else
-				LineText = LineText.Substring(n)
+				LineText = LineText.Substring(n + Len(Val))
 			End If
 
 			LineText = "Integrated Security=SSPI;" & LineText
