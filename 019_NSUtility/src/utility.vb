@@ -203,11 +203,13 @@ Public Class Utility
             ' The command is one text line, with values in collection order, so they must follow
             ' the procedure's parameter order.
             SELECT CASE TypeName(p.Value)          
-                CASE "String", "Date"
-                    ' Strings and dates are trimmed, quoted and have single quotes doubled. For
-                    ' example, "O'Neil" and 12 become "Proc; 'O''Neil'; 12". Dates are written in
-                    ' the current culture's format.
+                CASE "String"
+                    ' Strings are trimmed, quoted and have single quotes doubled. For
+                    ' example, "O'Neil" and 12 become "Proc; 'O''Neil'; 12".
                     commandStr.Append("'" & CStr(p.Value).Trim.Replace("'", "''") & "'")
+                CASE "Date"
+                    ' Dates are quoted and written as yyyy-MM-ddTHH:mm:ss, whatever the culture.
+                    commandStr.Append("'" & CDate(p.Value).ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'")
                 CASE ELSE
                 ' Any other type is appended in its default text form, without quotes.
                 commandStr.Append(p.Value)
@@ -365,7 +367,7 @@ Public Class Utility
         If pYear >= 1977 Then
             ' The fiscal year starts on 1 October, so October to December count toward the next
             ' year.
-            If pDate >= CDate("01/01/" & pYear.ToString) And pDate <= CDate("09/30/" & pYear.ToString) Then
+            If pDate < New Date(pYear, 10, 1) Then
                 GetFiscalYear = pYear
             Else
                 GetFiscalYear = pYear + 1
@@ -406,10 +408,10 @@ Public Class Utility
                     ' "{  /  /    }", "*" and blank all mean no date entered, and they get
                     ' 1900-01-01.
                     If pDefaultValue.Trim <> "{  /  /    }" And pDefaultValue.Trim <> "*" And pDefaultValue.Trim <> "" Then
-                        ' The parse only checks the value. The trimmed text, not the Date, is
-                        ' passed on.
+                        ' The Date, not the text, is passed on, so it is sent in one format
+                        ' whatever the culture.
                         Dim pDate As Date = Convert.ToDateTime(pDefaultValue.Trim)
-                        pParamVal = pDefaultValue.Trim
+                        pParamVal = pDate
                     Else
                         pParamVal = CDate("01/01/1900")
                     End If
@@ -438,11 +440,11 @@ Public Class Utility
                         pParamVal = 0
                     Else
                         ' The value is only checked as an Int32 and is kept as text. A value too
-                        ' large for Int32 raises an OverflowException, which is not caught here.
+                        ' large for Int32 is reported as not a valid number.
                         Dim pNum As Integer = Convert.ToInt32(pDefaultValue.Trim)
                         pParamVal = pDefaultValue.Trim
                     End If
-                Catch ex As System.FormatException
+                Catch ex As System.Exception When TypeOf ex Is System.FormatException OrElse TypeOf ex Is System.OverflowException
                     MsgBox(pDefaultValue.Trim & " is not a valid number for parameter " & pParameterName, MsgBoxStyle.OkOnly, "Invalid Number")
                     Return -1
                 End Try
