@@ -21,6 +21,7 @@ Public Class Utility
 
             ' Modal: the call returns only after the dialog is closed.
             Call .ShowDialog()
+            Call .Dispose()
         End With
     End Sub
 End Class
