@@ -65,14 +65,14 @@ Public Class InventoryBusinessLogic
 
     ''' <summary>
     ''' The database is read only while the cache is 0. Later calls add 1 in memory, so a table
-    ''' maximum of 41 gives 42 and then 43. After a failed Fill, 0 is returned and the next call
-    ''' retries.
+    ''' maximum of 41 gives 42 and then 43. After a failed Fill, the error is rethrown and the next
+    ''' call retries.
     ''' </summary>
     Private ReadOnly Property getMaxProcessID()
         Get
             If MaxProcessID = 0 Then
                 Dim Results As New DataSet
-                Dim cmd As New SqlCommand("Select Max(ProcessID) + 1 from InventoryProcess")
+                Dim cmd As New SqlCommand("Select IsNull(Max(ProcessID), 0) + 1 from InventoryProcess")
 
                 cmd.Connection = New SqlConnection(MyConnectionString)
 
@@ -81,6 +81,7 @@ Public Class InventoryBusinessLogic
                     da.Fill(Results)
                 Catch ex As Exception
                     SqlContext.Pipe.Send(ex.Message)
+                    Throw
                      
                 Finally
                     da.Dispose()
@@ -217,11 +218,12 @@ Public Class InventoryBusinessLogic
     ''' <summary>
     ''' The new ProcessID replaces the row's, so later details point to this header. Run and work
     ''' date come from the current run. The sequence number is the row's plus one, so 3 becomes 4.
-    ''' On failure no header is added, and the message carries the current ProcessID.
+    ''' A failed ProcessID query reaches the caller. If the row cannot be added, no header is added,
+    ''' and the message carries the current ProcessID.
     ''' </summary>
     Private Sub AddInventoryProcessRecord()
+        ProcessID = CInt(getMaxProcessID)
         Try
-            ProcessID = CInt(getMaxProcessID)
             InventoryProcessTable.Rows.Add(New Object() {InventoryPeriodID, MaterialID, ProcessID, "", "", "", MyRunNumber, RIS, MyWorkdate, SequenceNumber + 1, "C"})
 
 
