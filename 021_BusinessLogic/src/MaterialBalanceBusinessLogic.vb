@@ -67,13 +67,13 @@ Public Class MaterialBalanceBusinessLogic
     ''' <summary>
     ''' The database is queried only while the cache is 0. Later calls add 1 in memory. If the table
     ''' maximum is 41, the first call returns 42 and the next returns 43. If Fill fails, the message
-    ''' goes to the client and 0 is returned, so the next call queries again.
+    ''' goes to the client and the error is raised again.
     ''' </summary>
     Private ReadOnly Property getMaxProcessID()
         Get
             If MaxProcessID = 0 Then
                 Dim Results As New DataSet
-                Dim cmd As New SqlCommand("Select Max(ProcessID) + 1 from MaterialBalanceProcess")
+                Dim cmd As New SqlCommand("Select IsNull(Max(ProcessID), 0) + 1 from MaterialBalanceProcess")
                 cmd.Connection = New SqlConnection(MyConnectionString)
                 Dim da As New SqlDataAdapter(cmd)
 
@@ -81,6 +81,7 @@ Public Class MaterialBalanceBusinessLogic
                     da.Fill(Results)
                 Catch ex As Exception
                     SqlContext.Pipe.Send(ex.Message)
+                    Throw
                 Finally
                     da.Dispose()
                 End Try
@@ -214,8 +215,8 @@ Public Class MaterialBalanceBusinessLogic
     End Sub
 
     ''' <summary>
-    ''' Without parentheses, And binds before Or. A differing run number alone adds a header, while
-    ''' a differing date adds one only for a new material.
+    ''' A header is added only when the run number or work date differs from the current run and the
+    ''' material is new.
     ''' </summary>
     Public Sub ClearMaterialBalanceError(ByRef row As DataRow)
 
@@ -223,7 +224,7 @@ Public Class MaterialBalanceBusinessLogic
 
         'insert material balance process header if it doesn't exist
         'insert detail row into material balance process detail
-        If Not MyRunNumber = RunNumber Or Not MyWorkdate.ToShortDateString = WorkDate.ToShortDateString And NewProcess Then
+        If (Not MyRunNumber = RunNumber Or Not MyWorkdate.ToShortDateString = WorkDate.ToShortDateString) And NewProcess Then
             AddMaterialBalanceProcessRecord()
 
         End If
