@@ -68,14 +68,14 @@ Public Class TransactionBusinessLogic
 
     ''' <summary>
     ''' The database is read only while the cache is 0. Later calls add 1 in memory, so a table
-    ''' maximum of 41 gives 42 and then 43. After a failed Fill, 0 is returned and the next call
+    ''' maximum of 41 gives 42 and then 43. After a failed Fill, the error is raised and the next call
     ''' retries.
     ''' </summary>
     Private ReadOnly Property getMaxProcessID()
         Get
             If MaxProcessID = 0 Then
                 Dim Results As New DataSet
-                Dim cmd As New SqlCommand("Select Max(ProcessID) + 1 from TransactionProcess")
+                Dim cmd As New SqlCommand("Select IsNull(Max(ProcessID), 0) + 1 from TransactionProcess")
 
                 cmd.Connection = New SqlConnection(MyConnectionString)
 
@@ -84,6 +84,7 @@ Public Class TransactionBusinessLogic
                     da.Fill(Results)
                 Catch ex As Exception
                     SqlContext.Pipe.Send(ex.Message)
+                    Throw
 
                 Finally
                     da.Dispose()
@@ -227,13 +228,14 @@ Public Class TransactionBusinessLogic
 
     ''' <summary>
     ''' The new ProcessID replaces the row's, so later details point to this header. Line counts
-    ''' come from the row that triggered the header. There is no sequence number here. On failure
-    ''' the message carries the current ProcessID.
+    ''' come from the row that triggered the header. There is no sequence number here. A failed
+    ''' ProcessID query reaches the caller. If the row cannot be added, the message carries the
+    ''' current ProcessID.
     ''' </summary>
     Private Sub AddTransactionProcessRecord()
 
+        ProcessID = CInt(getMaxProcessID)
         Try
-            ProcessID = CInt(getMaxProcessID)
             TransactionProcessTable.Rows.Add(New Object() {"C", ReportedLines, ObligatedLines, "", "", CurrentRunNumber, RIS, CurrentWorkDate, "", ProcessID, VersionID})
 
         Catch ex As Exception
