@@ -749,6 +749,7 @@ Namespace Header
       If rowList.Length = 0 Then
         ' An RIS shorter than three characters must match exactly, because Substring(0, 3) throws
         ' ArgumentOutOfRangeException on it.
+        If RIS.Length < 3 Then Return ""
         rowList = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS.Substring(0, 3).Replace("'", "''") & "'")
         If rowList.Length = 0 Then Return ""
       End If
@@ -766,6 +767,7 @@ Namespace Header
       rowList = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS.Replace("'", "''") & "'")
 
       If rowList.Length = 0 Then
+        If RIS.Length < 3 Then Return ""
         rowList = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS.Substring(0, 3).Replace("'", "''") & "'")
         If rowList.Length = 0 Then Return ""
       End If
@@ -774,11 +776,11 @@ Namespace Header
     End Function
 
     Protected Function LinkRISAddress(RIS As String) As Integer
-      If RIS Is Nothing OrElse RIS.Length = 0 Then Return -1
+      If RIS Is Nothing OrElse RIS.Length < 3 Then Return -1
 
       Dim rowList As DataRow()
-      ' The address link is looked up only by the first three characters of the RIS, so the RIS
-      ' must be at least three characters long.
+      ' The address link is looked up only by the first three characters of the RIS, so a shorter
+      ' RIS has no address link.
       rowList = LinkRISAddressDataSet.Tables("LinkRISAddress").Select("RIS = '" & RIS.Substring(0, 3).Replace("'", "''") & "'")
 
       ' -1 means no address link, and the other lookups treat it that way.
