@@ -3,6 +3,7 @@ Imports LSInterface
 Imports GalnoNix
 Imports System.ComponentModel
 Imports System.Text
+Imports System.Globalization
 Imports System.Reflection
 Imports System.Net.Sockets
 Imports System.Runtime.Remoting
@@ -520,10 +521,21 @@ Public MustInherit Class BaseCollection
             If Me.Count > 0 Then
                 objdefault = Me(0)
             Else
+                ' The rows AddDefault appends, here and in child tables, are removed again; other
+                ' pending changes stay for the save.
+                Dim rowCounts As New Hashtable
+                For Each dtTable As DataTable In Data.Tables
+                    rowCounts(dtTable) = dtTable.Rows.Count
+                Next
                 AddDefault()
                 objdefault = Me(0)
                 Clear()
-                Data.AcceptChanges()
+                IndexMappings.Clear()
+                For Each dtTable As DataTable In Data.Tables
+                    For intRow As Integer = dtTable.Rows.Count - 1 To CInt(rowCounts(dtTable)) Step -1
+                        dtTable.Rows.RemoveAt(intRow)
+                    Next
+                Next
             End If
             obj = CType(objdefault.GetType.InvokeMember(Nothing, BindingFlags.CreateInstance, Nothing, Nothing, New Object() {drRows(0)}), BaseObject)
             obj.Parent = Me
@@ -695,7 +707,7 @@ Public MustInherit Class BaseCollection
                         blnDoNegate = True
                         If arrCrit(I, 1).Length = 1 Then
                             strWork.Append(DataFieldName(arrCrit(I, 0)) & " Is Not Null")
-                            GoTo ReturnSection
+                            Continue For
                         Else
                             arrCrit(I, 1) = arrCrit(I, 1).Substring(1)
                         End If
@@ -703,7 +715,7 @@ Public MustInherit Class BaseCollection
                     strWork.Append(DataFieldName(arrCrit(I, 0)))
                     If arrCrit(I, 1).IndexOf("%"c) >= 0 Then
                         If blnDoNegate Then strWork.Append(" Not ")
-                        strWork.Append(" Like '" & arrCrit(I, 1) & "'")
+                        strWork.Append(" Like '" & arrCrit(I, 1).Replace("'", "''") & "'")
                     Else
                         index = arrCrit(I, 1).IndexOf("#"c)
                         If index >= 0 Then
@@ -730,7 +742,6 @@ Public MustInherit Class BaseCollection
             Me.NullEntryExists = False
         End If
 
-ReturnSection:
         Return strWork.ToString
     End Function
 
@@ -845,7 +856,7 @@ ReturnSection:
                 For Each dtTemp As DataTable In dsTemp.Tables
                     For Each drSave As DataRow In dtTemp.Rows
                         For Each Row As DataRow In Table.Rows
-                            If Convert.ToInt32(drSave.Item("TableIndex")) = Convert.ToInt32(Row.Item("TableIndex")) Then
+                            If RowTableIndex(drSave) = RowTableIndex(Row) Then
                                 Row.AcceptChanges()
                                 Exit For
                             End If
@@ -939,7 +950,7 @@ ReturnSection:
             If Count > 0 Then
                 strWork.Append(DataFieldName(idPropertyName) & " In (")
                 For Each obj As BaseObject In Me
-                    ApplyQuotesIfNeeded(obj.GetType, strWork, DataFieldName(idPropertyName), obj.GetValue(idPropertyName).ToString, ControlChars.NullChar)
+                    ApplyQuotesIfNeeded(obj.GetType, strWork, idPropertyName, obj.GetValue(idPropertyName).ToString, ControlChars.NullChar)
                     strWork.Append(",")
                 Next
                 ' Drops the comma after the last id.
@@ -1015,19 +1026,19 @@ ReturnSection:
         With filterString
             For intFilter As Integer = 0 To arrValue.Length - 1
                 If blnSingleQuoteRequired Then
-                    .Append("'" & arrValue(intFilter).Trim & "',")
+                    .Append("'" & arrValue(intFilter).Trim.Replace("'", "''") & "',")
                 ElseIf blnDoubleQuoteRequired Then
                     Dim strCriteria As String = .ToString
                     ' Date.Parse reads the text using the current culture.
                     Dim dtFirstDate As Date = Date.Parse(arrValue(intFilter).Trim)
                     Dim dtSecondDate As Date = DateAdd(DateInterval.Day, 1, dtFirstDate)
 
-                    If strCriteria.IndexOf("<>") >= 0 Then
-                        .Replace("<>", String.Empty)
-                        .Append("< #" & dtFirstDate & "# Or " & fieldName & " >= #" & dtSecondDate & "#,")
+                    If strCriteria.TrimEnd.EndsWith("<>") Then
+                        .Remove(strCriteria.LastIndexOf("<>"), 2)
+                        .Append("< #" & dtFirstDate.ToString(CultureInfo.InvariantCulture) & "# Or " & DataFieldName(fieldName) & " >= #" & dtSecondDate.ToString(CultureInfo.InvariantCulture) & "#,")
                     Else
-                        .Replace("=", String.Empty)
-                        .Append(">= #" & dtFirstDate & "# And " & fieldName & " < #" & dtSecondDate & "#,")
+                        If strCriteria.TrimEnd.EndsWith("=") Then .Remove(strCriteria.LastIndexOf("="), 1)
+                        .Append(">= #" & dtFirstDate.ToString(CultureInfo.InvariantCulture) & "# And " & DataFieldName(fieldName) & " < #" & dtSecondDate.ToString(CultureInfo.InvariantCulture) & "#,")
                     End If
                 Else
                     .Append(arrValue(intFilter).Trim & ",")
@@ -1051,6 +1062,13 @@ ReturnSection:
             If drRow.RowState = DataRowState.Detached Then intTotal += 1
         Next
         Return intTotal
+    End Function
+
+    Private Function RowTableIndex(row As DataRow) As Integer
+        If row.RowState = DataRowState.Deleted Then
+            Return Convert.ToInt32(row.Item("TableIndex", DataRowVersion.Original))
+        End If
+        Return Convert.ToInt32(row.Item("TableIndex"))
     End Function
 
     ''' <summary>
