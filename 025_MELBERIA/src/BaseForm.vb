@@ -116,6 +116,7 @@ Public Class BaseForm
             ' harm inside IN.
             Dim rejectRowFilter As New System.Text.StringBuilder(1330)
             For Each dt As System.Data.DataTable In Collection.Data.Tables
+                Dim rowsToReject As New System.Collections.Generic.List(Of System.Data.DataRow)
                 For i As Integer = 0 To Collection.Errors.Count - 1
                     rowToBeReject = Collection.Errors(i).Index - 1
                     ' Tables listed in pairs or triples share one key, so a rejected parent or
@@ -159,11 +160,15 @@ Public Class BaseForm
                                 rejectRowFilter.Append(", " & dt.Rows(rowToBeReject)("ReportAutoRunID").ToString)
                             End If
                         Case Else
-                            ' RejectChanges drops an added row from its table and restores a
-                            ' modified or deleted row to its last accepted values.
-                            dt.Rows(rowToBeReject).RejectChanges()
+                            ' Rows are rejected after the pass, because RejectChanges drops an added
+                            ' row from its table and restores a modified or deleted row to its last
+                            ' accepted values.
+                            If Not rowsToReject.Contains(dt.Rows(rowToBeReject)) Then rowsToReject.Add(dt.Rows(rowToBeReject))
 
                     End Select
+                Next
+                For Each row As System.Data.DataRow In rowsToReject
+                    row.RejectChanges()
                 Next
                 ' The error list is cleared at the end of each table's pass, so only the pass that
                 ' runs first sees the errors.
