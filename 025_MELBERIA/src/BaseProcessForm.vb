@@ -290,9 +290,17 @@ Public Class BaseProcessForm
             Else
                 .Text = ""
                 .Refresh()
+                dlgFileOpen.FileName = ""
             End If
         End With
     End Sub
+
+    Private Function GetControlText(ByVal ctl As Control) As String
+        If ctl.InvokeRequired Then
+            Return CStr(Me.Invoke(New Func(Of Control, String)(AddressOf GetControlText), ctl))
+        End If
+        Return ctl.Text
+    End Function
 
     ''' <summary>
     ''' With no file chosen, the name is built from OperationType, run number and work date.
@@ -422,13 +430,13 @@ Public Class BaseProcessForm
             PreProcessingCommands()
             ' An empty file box means edit checks only. ClearImportFileText empties it after every
             ' completed run, so each import needs a new selection.
-            If txtFileName.Text.Length = 0 Then
+            If GetControlText(txtFileName).Length = 0 Then
                 ''| run all edit checks but no imports 
-                msgResult = MessageBox.Show("NO IMPORT FILE HAS BEEN SELECTED." & ControlChars.NewLine & _
+                msgResult = DirectCast(Me.Invoke(New Func(Of System.Windows.Forms.DialogResult)(Function() MessageBox.Show(Me, "NO IMPORT FILE HAS BEEN SELECTED." & ControlChars.NewLine & _
                                             "PRESS OK TO CONTIUE WITH DAILY RUN." & ControlChars.NewLine & _
                                             "PRESS CANCEL TO RETURN AND SELECT AN IMPORT FILE BEFORE CONTINUING WITH THE DAILY RUN.", _
                                             "SELECT IMPORT FILE?", _
-                                            MessageBoxButtons.OKCancel)
+                                            MessageBoxButtons.OKCancel))), System.Windows.Forms.DialogResult)
                 ''| if cancel then exit sub
                 If msgResult = DialogResult.Cancel Then
                     cancelImport = True
@@ -439,7 +447,7 @@ Public Class BaseProcessForm
             Else
                 RunImport()
             End If
-            Dim runNum As String = lblRunNumber.Text
+            Dim runNum As String = GetControlText(lblRunNumber)
             ' Captured before RunEditChecks, which reloads the run number through
             ' GetRunNumberWorkDate, and before SetRunNumberWorkDate advances it. Int32.Parse
             ' throws if the label is not numeric.
@@ -459,7 +467,7 @@ Public Class BaseProcessForm
                 End Try
 
                 If SamsDB Then
-                    RunReport(PostProcessingReportName)
+                    Me.Invoke(New Action(Of String)(AddressOf RunReport), PostProcessingReportName)
                 End If
 
                 AdditionalWorkAfterProcessing()
@@ -470,17 +478,17 @@ Public Class BaseProcessForm
 
                 If Errors.Count > 0 Then
                     UpdateStatusText(" With Errors")
-                    UpdateStatusLabel(lblStatus.Text & " With Errors")
+                    UpdateStatusLabel(GetControlText(lblStatus) & " With Errors")
                     Dim errFrm As New TelmeNo.ErrorForm
                     With errFrm
                         .Errors = Errors
-                        .ShowDialog()
+                        Me.Invoke(New Func(Of System.Windows.Forms.DialogResult)(Function() errFrm.ShowDialog(Me)))
                     End With
                     ' Cleared after display so the next run starts with an empty error list.
                     Errors.Clear()
                 Else
                     UpdateStatusText(" Without Errors")
-                    UpdateStatusLabel(lblStatus.Text & " Without Errors")
+                    UpdateStatusLabel(GetControlText(lblStatus) & " Without Errors")
                 End If
             End If
 
