@@ -206,6 +206,7 @@ Public Class Collection
         Get
             Dim description As String
             PopulateAdditionalRecordsets("StaticData")
+            DestinationCode = ReportDestinationCode
             mvarReportDestination.Filter("IDCode:" + DestinationCode)
             description = mvarReportDestination(0).Description
             ReportDestinationDescription = description
