@@ -156,7 +156,7 @@ Partial Public Class BatchReportForm
             Me.Cursor = Cursors.Default
         Else
             If txtRunNumber.Text <> "" Then
-                If Not IsNumeric(txtRunNumber.Text) Then
+                If Not IsNumeric(txtRunNumber.Text) OrElse Math.Round(CDbl(txtRunNumber.Text)) < Integer.MinValue OrElse Math.Round(CDbl(txtRunNumber.Text)) > Integer.MaxValue Then
                     MessageBox.Show("Invalid value for the Run Number. Please re-enter the value.", "Invalid Value", MessageBoxButtons.OK)
                     txtRunNumber.Focus()
                     Me.Cursor = Cursors.Default
