@@ -491,7 +491,7 @@ Partial Public Class CommunicationsForm
             IndexID = IsotopeDT.Rows.Count - 1
 
             newRow = IsotopeDT.Rows(IndexID)
-            NewID = CInt(newRow.Item("IsotopeID"))
+            NewID = MaxID()
             newRow.ItemArray = oldIsotope.ItemArray
             newRow.Item("TableIndex") = IndexID
             newRow.Item("ElementID") = NewElementID
