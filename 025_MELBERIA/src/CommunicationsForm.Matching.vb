@@ -115,8 +115,9 @@ Partial Public Class CommunicationsForm
         Dim mycollection As NS_Communications.Communications.ComHeader.Collection
         mycollection = grdComHeader.CurrentItemCollection
 
-        ' Only the first item's HeaderId is taken. With no current item, lHeaderId stays 0 and the
-        ' lookup below then needs a ComHeader row with HeaderId 0.
+        ' Only the first item's HeaderId is taken. With no current item there is no header to
+        ' search for, so nothing is done.
+        If mycollection.MyCount = 0 Then Exit Sub
         For i = 0 To mycollection.MyCount - 1
             lHeaderId = mycollection(i).HeaderId
             Exit For
