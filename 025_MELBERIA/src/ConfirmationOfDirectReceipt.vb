@@ -49,19 +49,22 @@ Public Class ConfirmationOfDirectReceipt
         If bgWorker3.CancellationPending = True Then
             e.Cancel = True
         Else
-            MsgBox("Worker process Generating report, you will be notified when report generation is completed.")
-            GenerateReport(sender, e)
+            Me.Invoke(New Action(Sub() MsgBox("Worker process Generating report, you will be notified when report generation is completed.")))
+            Me.Invoke(New Action(Sub() GenerateReport(sender, e)))
         End If
     End Sub
 
     Private Sub bgWorker3_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorker3.RunWorkerCompleted
         If e.Cancelled = True Or Not [IsNothing](e.Error) Then
+            MessageBox.Show("Report generation did not complete." & If(e.Error IsNot Nothing, " " & e.Error.Message, ""))
         Else
+            MessageBox.Show("Report generation is completed.")
         End If
     End Sub
 
     Private Sub GenerateReport(sender As Object, e As EventArgs)
         Dim database As Annex_Data.Database = New Annex_Data.Database()
+        If dgConfirmationOfDirectReceipt.CurrentRow Is Nothing Then Return
         Dim sIdx As Integer = Convert.ToInt32(dgConfirmationOfDirectReceipt.CurrentRow.Cells("idx").Value)
         Dim sRevision As Integer = Convert.ToInt32(dgConfirmationOfDirectReceipt.CurrentRow.Cells("Revision").Value)
         Dim sCountry As String = Convert.ToString(dgConfirmationOfDirectReceipt.CurrentRow.Cells("MELBERIA_Country_Code").Value)
