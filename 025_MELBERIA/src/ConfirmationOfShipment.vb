@@ -42,7 +42,7 @@ Public Class ConfirmationOfShipment
 
     Private Sub btnLoadDetails_Click(sender As Object, e As EventArgs) Handles btnLoadDetails.Click
 
-        If dgConfirmationOfShipment.RowCount > 0 And dgConfirmationOfShipment.CurrentRow.Selected = True Then
+        If dgConfirmationOfShipment.RowCount > 0 AndAlso dgConfirmationOfShipment.CurrentRow.Selected = True Then
             Dim db As New Annex_Data.Database
             Dim annexID As Int32 = Convert.ToInt32(dgConfirmationOfShipment.CurrentRow.Cells("idx").Value)
             ' The eight tables are bound by position, so their order must match the tabs:
@@ -61,7 +61,7 @@ Public Class ConfirmationOfShipment
     End Sub
 
     Private Sub btnGenerateReport_Click(sender As Object, e As EventArgs) Handles btnGenerateReport_Annex2.Click
-        If dgConfirmationOfShipment IsNot Nothing Then
+        If dgConfirmationOfShipment.CurrentRow IsNot Nothing Then
             If Not bgWorker2.IsBusy = True Then
                 bgWorker2.RunWorkerAsync()
             Else
@@ -85,9 +85,9 @@ Public Class ConfirmationOfShipment
         If bgWorker2.CancellationPending Then
             e.Cancel = True
         Else
-            ' GenerateReport runs on the worker thread. Cancellation is checked only once, before
-            ' it starts.
-            GenerateReport(sender, e)
+            ' GenerateReport runs on the UI thread, since it reads the grid and shows dialogs.
+            ' Cancellation is checked only once, before it starts.
+            Me.Invoke(New Action(Sub() GenerateReport(sender, e)))
         End If
     End Sub
 
@@ -118,12 +118,12 @@ Public Class ConfirmationOfShipment
                     Select Case result
                         Case Windows.Forms.DialogResult.Yes
                             i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                            db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
+                            If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
                         Case Windows.Forms.DialogResult.No
                     End Select
                 Else
                     i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                    db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
+                    If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
                 End If
 
                 ' generateReport returns 1 on success. Any other value is reported as a failure.
@@ -179,12 +179,12 @@ Public Class ConfirmationOfShipment
                             Select Case result
                                 Case Windows.Forms.DialogResult.Yes
                                     i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                                    db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
+                                    If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
                                 Case Windows.Forms.DialogResult.No
                             End Select
                         Else
                             i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                            db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
+                            If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
                         End If
                     End If
 
@@ -208,6 +208,7 @@ Public Class ConfirmationOfShipment
     ''' </summary>
     Private Sub dgConfirmationOfShipment_RowStateChanged(sender As Object, e As DataGridViewRowStateChangedEventArgs) Handles dgConfirmationOfShipment.RowStateChanged
         dgMaterial.DataSource = Nothing
+        dgBatch.DataSource = Nothing
         dgObligation.DataSource = Nothing
         dgPurpose.DataSource = Nothing
         dgEndUse.DataSource = Nothing
