@@ -359,9 +359,16 @@ Partial Public Class ContractorDirectoryForm
             Case "txtCost".ToUpper
                 ' Only the box side is trimmed. If the item holds 1500 and the box holds "1500 ",
                 ' the strings match and nothing is written. The stored cost is an Integer, so the
-                ' box must hold text that CInt accepts.
+                ' box must hold text that CInt accepts. Text that CInt rejects is replaced by the
+                ' stored cost.
                 If CStr(CurrentItem.NCOST_IN_C) <> txtCost.Text.Trim Then
-                    CurrentItem.NCOST_IN_C = CInt(txtCost.Text)
+                    Try
+                        CurrentItem.NCOST_IN_C = CInt(txtCost.Text)
+                    Catch ex As InvalidCastException
+                        txtCost.Text = CStr(CurrentItem.NCOST_IN_C)
+                    Catch ex As OverflowException
+                        txtCost.Text = CStr(CurrentItem.NCOST_IN_C)
+                    End Try
                     txtCost.Text = txtCost.Text.ToUpper
                     txtCost.Refresh()
                 End If
