@@ -181,7 +181,7 @@ Public Class DeleteIAEA2015DataForm
             'Verify start date selected is valid
             '----------------------------------
             If IsDate(cbo_StartDate.DateSelected) AndAlso _
-                    cbo_StartDate.DateSelected.ToString <> "1/1/0001 12:00:00 AM" Then
+                    Not cbo_StartDate.DateSelected.Equals(Date.MinValue) Then
                 RSIStartDate = cbo_StartDate.DateSelected
             Else
                 MsgBox("ERROR:" & vbCrLf & "You Must Enter a Valid Start Date")
@@ -192,7 +192,7 @@ Public Class DeleteIAEA2015DataForm
             'Verify end date selected is valid
             '----------------------------------
             If IsDate(cbo_EndDate.DateSelected) AndAlso _
-                    cbo_EndDate.DateSelected.ToString <> "1/1/0001 12:00:00 AM" Then
+                    Not cbo_EndDate.DateSelected.Equals(Date.MinValue) Then
                 RSIEndDate = cbo_EndDate.DateSelected
             Else
                 MsgBox("ERROR:" & vbCrLf & "You Must Enter a Valid End Date")
@@ -287,6 +287,15 @@ Public Class DeleteIAEA2015DataForm
         End If
     End Sub
     Private Sub LoadIAEAReportGrid()
+        If txt_ReportNumber.Text.Length <> 0 AndAlso Not IsNumeric(txt_ReportNumber.Text) Then
+            MsgBox("ERROR:" & vbCrLf & "You Must Enter a Valid Report Number")
+            Exit Sub
+        End If
+        If (cbo_FromPeriod.Text.Length <> 0 AndAlso Not IsNumeric(cbo_FromPeriod.Text)) OrElse _
+                (cbo_ToPeriod.Text.Length <> 0 AndAlso Not IsNumeric(cbo_ToPeriod.Text)) Then
+            MsgBox("ERROR:" & vbCrLf & "You Must Enter a Valid Period")
+            Exit Sub
+        End If
         ' Empty text counts as report number 0 in the search.
         ReportNumber = CInt(IIf(txt_ReportNumber.Text.Length = 0, "0", txt_ReportNumber.Text))
         ReportName = cbo_ReportName.Text
