@@ -163,7 +163,12 @@ Public Class DeleteIAEADataForm
         End If
     End Sub
     Private Sub LoadIAEAReportGrid()
-        ReportNumber = CInt(IIf(txt_ReportNumber.Text.Length = 0, "0", txt_ReportNumber.Text))
+        Try
+            ReportNumber = CInt(IIf(txt_ReportNumber.Text.Length = 0, "0", txt_ReportNumber.Text))
+        Catch ex As InvalidCastException
+            MsgBox("ERROR:" & vbCrLf & "Report Number Must Be Numeric")
+            Exit Sub
+        End Try
         ReportName = cbo_ReportName.Text
         RIS = cbo_RIS.Text
         ' Date.MinValue means no date was picked. The wide bounds 1/1/1800 and 12/31/2199 keep the
