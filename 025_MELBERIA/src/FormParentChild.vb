@@ -70,10 +70,10 @@ Partial Public NotInheritable Class FormParentChild
         Dim FormName As String
         Dim ParentName As String = Collection.ObjectName
         ParentName = ParentName.Replace(".Collection", "")
-        ' The index comes from the untrimmed ObjectName. With "NS_X.Foo.Collection", the trim
+        ' The index comes from the trimmed name. With "NS_X.Foo.Collection", the trim
         ' gives "NS_X.Foo", IndexOf is 4, and "Foo" remains. With no dot, IndexOf is -1 and the
         ' whole name is kept.
-        ParentName = ParentName.Substring(Collection.ObjectName.IndexOf(".") + 1)
+        ParentName = ParentName.Substring(ParentName.IndexOf(".") + 1)
 
         FormName = ParentName
         Dim GridName As String = Collection.TableName
@@ -84,7 +84,7 @@ Partial Public NotInheritable Class FormParentChild
             .Refresh()
             Me.Text = .ObjectName
             Me.Text = Me.Text.Replace(".Collection", "")
-            Me.Text = Me.Text.Substring(.ObjectName.IndexOf(".") + 1)
+            Me.Text = Me.Text.Substring(Me.Text.IndexOf(".") + 1)
         End With
 
         With ChildCollection
