@@ -144,6 +144,7 @@ Public Class IAEA2015ExclusionForm
     End Sub
     Private Sub btnExclude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim myDR As DataRow
+        If Me.GridDS Is Nothing Then Exit Sub
         LogAction(NS_Utility.Utility.LogActionType.MODIFY, "")
         ' Select returns a snapshot array, so changing row states inside the loop does not disturb
         ' the iteration.
