@@ -47,11 +47,11 @@ Public Class IAEA207
                 MessageBox.Show(intReportNumber.ToString)
                 ' Stats record the row count, the report number and the date range used.
                 IAEAReport.insertRepNumberStats("ALL", dt.Rows.Count, "ICR-207", intReportNumber, dtStart, dtEnd, "submitted by " & lblUser.Text, 0)
+                ' Runs only when a report came back, emptying the forced-line queue before the
+                ' labels refresh.
+                IAEA207Report.RemoveForced()
             End If
             Me.Cursor = Cursors.Default
-            ' Runs whether or not a report came back, emptying the forced-line queue before the
-            ' labels refresh.
-            IAEA207Report.RemoveForced()
             dgvChanges.DataSource = Nothing
             InitializeForm()
         End If
@@ -232,7 +232,7 @@ Public Class IAEA207
                     End If
                 End If
                 dt = MainChangesToDT(dgvResults)
-                If dt.Columns.Count() < 1 Then
+                If dt.Rows.Count < 1 Then
                     MessageBox.Show("No Changes Detected in Main Results")
                 Else
 
@@ -330,7 +330,7 @@ Public Class IAEA207
                     ' Matching is on the upper-cased name, and every other column turns grey and
                     ' read-only.
                     Case "T003_IAEAREPORTDATE", "T015_EARLIESTACTDATE_LATESTACTDATE",
-                         "T370_IAEASHIPPERRIS", "T372IAEARECEIVERRIS", "T430_IAEACOMPCODE",
+                         "T370_IAEASHIPPERRIS", "T372_IAEARECEIVERRIS", "T430_IAEACOMPCODE",
                          "T447_SHIPPERBATCHNAME", "ACTIVE", "T309_ENTRYSTATUS_REFLINE_REFREPORT", "T446_BATCHNUMBER",
                          "TAGELEMENT", "TAGELEMENTWEIGHT", "TAGISOTOPE", "TAGISOTOPEWEIGHT", "TAGELEMENTUNIT", "TAGISOTOPEUNIT", "T435_COMPCODE", "T436_COMPDESC", "T470_NUMBEROFITEMS"
                     Case Else
@@ -394,7 +394,7 @@ Public Class IAEA207
                 If cell.EditedFormattedValue.ToString.Length > 20 Then
                     MessageBox.Show("Max Length of " & cell.OwningColumn.Name & " is 20 ")
                 End If
-            Case "T370_IAEASHIPPERRIS", "T372IAEARECEIVERRIS", "T309_ENTRYSTATUS_REFLINE_REFREPORT"
+            Case "T370_IAEASHIPPERRIS", "T372_IAEARECEIVERRIS", "T309_ENTRYSTATUS_REFLINE_REFREPORT"
                 If cell.EditedFormattedValue.ToString.Length > 40 Then
                     MessageBox.Show("Max Length of " & cell.OwningColumn.Name & " is 40 ")
                 End If
