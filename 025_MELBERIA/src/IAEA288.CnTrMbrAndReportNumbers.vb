@@ -186,8 +186,8 @@ Partial Public Class IAEA288
         ' row count and the current user.
         reportNumber = CALVALIO.IAEA288CN.insertDummy(cbRIS.SelectedValue.ToString())
         Dim dt As DataTable = CALVALIO.IAEA288CN.GetTR(reportNumber, cbRIS.SelectedValue.ToString, "", "")
-        CALVALIO.IAEAReport.insertRepNumberStats(cbRIS.SelectedValue.ToString, dt.Rows.Count, "TR-288", reportNumber, Now.Date, Now.Date, "forced report number, by " & GalnoNix.Utility.USERNAME, 0)
         If dt IsNot Nothing Then
+            CALVALIO.IAEAReport.insertRepNumberStats(cbRIS.SelectedValue.ToString, dt.Rows.Count, "TR-288", reportNumber, Now.Date, Now.Date, "forced report number, by " & GalnoNix.Utility.USERNAME, 0)
             dgvTR.AutoGenerateColumns = True
             bs.DataSource = dt
             dgvTR.DataSource = bs
