@@ -42,10 +42,9 @@ Public Class IAEAExclusionForm
         cbo_IAEAType.Items.Add("288")
         cbo_IAEAType.Items.Add("2588")
         request = New ReportRequest("get_IAEAExclusionFormLoad")
-        Dim mainForm As New mdiMain
         ' FilterDS is fetched once, when the form is built. Changing the report type only re-reads
         ' it.
-        FilterDS = mainForm.Presentation.GetReport(request)
+        FilterDS = mdiMain.Presentation.GetReport(request)
         ' get the data
 
         ' assign the errors to the collection
