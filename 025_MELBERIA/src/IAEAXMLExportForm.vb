@@ -282,7 +282,6 @@ Public Class IAEAXMLExportForm
         Dim selectedFilename As String
 
         Dim KeyField As String = "XMLExportPath"
-        Dim MyDialog As New System.Windows.Forms.SaveFileDialog
         Dim DefaultPath As String = ""
         Dim request As New LSInterface.ReportRequest("Get_GlobalParameter")
         With request
@@ -296,6 +295,7 @@ Public Class IAEAXMLExportForm
         ' leaves InitialDirectory empty and the dialog picks its own folder.
         DefaultPath = Convert.ToString(request.Parameters("Value").Value)
 
+        Dim MyDialog As New System.Windows.Forms.SaveFileDialog
         Try
             With MyDialog
                 ' With dsTxt "ICR" the filter reads "DPICR Dataset (*.xml)".
@@ -318,6 +318,8 @@ Public Class IAEAXMLExportForm
             End With
         Catch ex As Exception
             selectedFilename = ""
+        Finally
+            MyDialog.Dispose()
         End Try
         Return selectedFilename
     End Function
