@@ -22,39 +22,39 @@ Public Class InTransit
     End Sub
 
     ''' <summary>
-    ''' A table with no rows leaves its grid or chart bound to the previous run's data, so old
-    ''' results stay on screen.
+    ''' A table with no rows is still bound, so its grid or chart shows no rows rather than the
+    ''' previous run's data.
     ''' </summary>
     Private Sub btnGenerate_Click(sender As Object, e As EventArgs) Handles btnGenerate.Click
         Me.Cursor = Cursors.WaitCursor
         ds = CALVALIO.InTransit.GetInTransitDetails(chkNRCMT.Checked)
-        If ds.Tables(0).Rows.Count > 0 Then
+        If ds.Tables(0) IsNot Nothing Then
             Dim bs As New BindingSource()
             bs.DataSource = ds.Tables(0)
             adgResults.DataSource = bs
         End If
 
-        If ds.Tables(1).Rows.Count > 0 Then
+        If ds.Tables(1) IsNot Nothing Then
             Dim bs As New BindingSource()
             bs.DataSource = ds.Tables(1)
             adgOblResults.DataSource = bs
         End If
 
-        If ds.Tables(2).Rows.Count > 0 Then
+        If ds.Tables(2) IsNot Nothing Then
             Chart1.DataSource = ds.Tables(2)
             Chart1.DataBind()
         End If
 
-        If ds.Tables(3).Rows.Count > 0 Then
+        If ds.Tables(3) IsNot Nothing Then
             Chart2.DataSource = ds.Tables(3)
             Chart2.DataBind()
         End If
 
-        If ds.Tables(4).Rows.Count > 0 Then
+        If ds.Tables(4) IsNot Nothing Then
             Chart3.DataSource = ds.Tables(4)
             Chart3.DataBind()
         End If
-        If ds.Tables(5).Rows.Count > 0 Then
+        If ds.Tables(5) IsNot Nothing Then
             Chart4.DataSource = ds.Tables(5)
             Chart4.DataBind()
         End If
