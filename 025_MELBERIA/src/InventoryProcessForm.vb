@@ -96,7 +96,7 @@ Public Class InventoryProcessForm
                 RIS = dr("RIS").ToString
                 For Each row As DataRow In MyCollection.Data.Tables("InventoryMaterial").Select("InventoryPeriodID = " & ImportInventoryPeriodID.ToString)
                     ImportMaterialID = Convert.ToInt32(row("MaterialID"))
-                    SequenceNumber = Convert.ToInt32(row("SequenceNumber"))
+                    SequenceNumber = If(IsDBNull(row("SequenceNumber")), 0, Convert.ToInt32(row("SequenceNumber")))
                     For Each rowElement As DataRow In MyCollection.Data.Tables("InventoryElement").Select("MaterialID = " & ImportMaterialID.ToString)
                         For Each rowIsotope As DataRow In MyCollection.Data.Tables("InventoryIsotope").Select("ElementID = " & rowElement("ElementID").ToString)
                             tmpGenericMaterialType = rowIsotope("GenericMaterialType").ToString
@@ -106,7 +106,7 @@ Public Class InventoryProcessForm
                                 ' date's colon-joined list, or when the process code is C or D.
                                 ' Corrections and deletions are therefore never dropped as
                                 ' repeats.
-                                If Not (outputString.ToString.IndexOf(tmpGenericMaterialType) <> -1 AndAlso tmpProcessCode <> "C") OrElse tmpProcessCode = "D" Then
+                                If Not ((outputString.ToString & ":").IndexOf(":" & tmpGenericMaterialType & ":") <> -1 AndAlso tmpProcessCode <> "C") OrElse tmpProcessCode = "D" Then
                                     ' InventoryPeriodID and MaterialID are written as 0 here.
                                     ' SetCProcessCodeIDS reads those columns back from the report
                                     ' rows.
@@ -204,13 +204,13 @@ Public Class InventoryProcessForm
                 If tmpGenericMaterialType <> "" Then
                     Dim NoIsotopesExist As Boolean = False
                     For Each rowMain As DataRow In MyCollection.Data.Tables("InventoryReportDate").Select("InventoryPeriodID = " & ImportInventoryPeriodID.ToString)
-                        For Each rowMaterial As DataRow In MyCollection.Data.Tables("InventoryMaterial").Select("InventoryPeriodID = " & ImportInventoryPeriodID.ToString)
+                        For Each rowMaterial As DataRow In MyCollection.Data.Tables("InventoryMaterial").Select("InventoryPeriodID = " & ImportInventoryPeriodID.ToString & " and MaterialID = " & ImportMaterialID.ToString)
                             For Each rowElement As DataRow In MyCollection.Data.Tables("InventoryElement").Select("MaterialID = " & ImportMaterialID.ToString)
                                 For Each rowIsotope As DataRow In MyCollection.Data.Tables("InventoryIsotope").Select("ElementID = " & rowElement("ElementID").ToString & " and GenericMaterialType = '" & tmpGenericMaterialType & "'")
                                     rowIsotope.AcceptChanges()
                                     ' This flag is never reset. Once any matching isotope is
-                                    ' found, every later element and material in the period is
-                                    ' also cleared.
+                                    ' found, every later element of this material is also
+                                    ' cleared.
                                     NoIsotopesExist = True
                                 Next
                                 If NoIsotopesExist = True Then
