@@ -240,7 +240,7 @@ Public Class MaterialBalanceCloseForm
 
     Public Sub resetGridDefaults()
         With MaterialBalanceReportDate
-            .GridName = .Name
+            .GridName = "MaterialBalanceClose"
             DrataNix.UserPreferences.DeleteGridPreferences(NS_Utility.Utility.APPLICATIONNAME, .FormName, .GridName)
         End With
     End Sub
