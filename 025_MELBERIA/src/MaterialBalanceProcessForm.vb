@@ -98,9 +98,11 @@ Public Class MaterialBalanceProcessForm : Inherits MELBERIA.BaseProcessForm
             End With
             Dim ds As New DataSet
 
-            ds = Presentation.GetReport(rr)
-
-            Presentation.DropTemporaryTable(work.TableName)
+            Try
+                ds = Presentation.GetReport(rr)
+            Finally
+                Presentation.DropTemporaryTable(work.TableName)
+            End Try
             Dim Matched As Boolean
 
             ' Result columns are read by position: period ID, RIS, start date, end date, material
