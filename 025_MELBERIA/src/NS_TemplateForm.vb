@@ -230,6 +230,7 @@ Public Class NS_TemplateForm
                            Case ChangesPendingForm.UserResponse.Discard
                               'Discards any changes and return to the caller yes to discard changes
                               myGrid.Refresh(False)
+                              Return True
                            Case ChangesPendingForm.UserResponse.CancelChanges
                               ' returns to the caller and the DialogResult was Cancel.
                               ' No to discard changes 
@@ -237,11 +238,13 @@ Public Class NS_TemplateForm
                      End With
                   Else
                      .Refresh(False)
+                     Return True
                   End If
                End If
             Else
                ' Report and special request grids reload without prompting.
                .Refresh(False)
+               Return True
             End If
          End With
       End If
