@@ -100,7 +100,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
         If bgWorker4.CancellationPending Then
             e.Cancel = True
         Else
-            GenerateReport(sender, e)
+            Me.Invoke(New MethodInvoker(Sub() GenerateReport(sender, e)))
 
         End If
     End Sub
@@ -112,8 +112,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
         End If
     End Sub
     ''' <summary>
-    ''' Reads the current row of the main grid, so the selection must not change while the worker
-    ''' runs.
+    ''' Reads the current row of the main grid. The worker runs it on the screen's thread.
     ''' </summary>
     Private Sub GenerateReport(ByVal sender As Object, e As System.EventArgs)
         Try
@@ -137,7 +136,9 @@ Public Class NotificationOfThirdPartyOnRetransfer
                     Dim response As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                     If response = DialogResult.Yes Then
                         result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                        ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                        If result = 1 Then
+                            ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                        End If
                     ElseIf response = DialogResult.No Then
                         'Cancel
                     ElseIf response = DialogResult.Cancel Then
@@ -145,7 +146,9 @@ Public Class NotificationOfThirdPartyOnRetransfer
                     End If
                 Else
                     result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                    ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                    If result = 1 Then
+                        ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                    End If
                 End If
 
                 ' Only a return value of 1 counts as success.
@@ -185,7 +188,9 @@ Public Class NotificationOfThirdPartyOnRetransfer
                             Dim response As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                             If response = DialogResult.Yes Then
                                 result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                                ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                                If result = 1 Then
+                                    ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                                End If
 
                             ElseIf response = DialogResult.No Then
                                 'Cancel
@@ -195,7 +200,9 @@ Public Class NotificationOfThirdPartyOnRetransfer
                         Else
 
                             result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                            ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                            If result = 1 Then
+                                ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                            End If
                         End If
 
                         If result = 1 Then
@@ -220,6 +227,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
     ''' </summary>
     Private Sub dgNotificationOfThirdPartyOnRetransfer_RowStateChanged(sender As Object, e As DataGridViewRowStateChangedEventArgs) Handles dgNotificationOfThirdPartyOnRetransfer.RowStateChanged
         dgMaterial.DataSource = Nothing
+        dgBatch.DataSource = Nothing
         dgObligation.DataSource = Nothing
         dgPurpose.DataSource = Nothing
         dgEndUse.DataSource = Nothing
