@@ -79,7 +79,7 @@ Public Class PriorNotificationOfShipment
         If bgWorker1A.CancellationPending = True Then
             e.Cancel = True
         Else
-            GenerateReport(sender, e)
+            Me.Invoke(New Action(Sub() GenerateReport(sender, e)))
         End If
     End Sub
 
@@ -112,13 +112,13 @@ Public Class PriorNotificationOfShipment
                     Select Case MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                         Case System.Windows.Forms.DialogResult.Yes
                             rc = ar.generateReport(dReferenceNumberActual, revision, dLayoutName, idx.ToString)
-                            db.Report_UpdateFileUpload(idx, dReferenceNumberActual, "1A")
-                        Case System.Windows.Forms.DialogResult.No
-                            Exit Select
+                            If rc = 1 Then db.Report_UpdateFileUpload(idx, dReferenceNumberActual, "1A")
+                        Case System.Windows.Forms.DialogResult.No, System.Windows.Forms.DialogResult.Cancel
+                            Exit Sub
                     End Select
                 Else
                     rc = ar.generateReport(dReferenceNumberActual, revision, dLayoutName, idx.ToString)
-                    db.Report_UpdateFileUpload(idx, dReferenceNumberActual, "1A")
+                    If rc = 1 Then db.Report_UpdateFileUpload(idx, dReferenceNumberActual, "1A")
 
                 End If
 
@@ -164,13 +164,13 @@ Public Class PriorNotificationOfShipment
                             Select Case MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                                 Case System.Windows.Forms.DialogResult.Yes
                                     rc = rObject.generateReport(refNum, revision, dAnnexLayout, idx.ToString)
-                                    db.Report_UpdateFileUpload(idx, refNum, annexTypeID.ToString)
-                                Case System.Windows.Forms.DialogResult.No
-                                    Exit Select
+                                    If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, annexTypeID.ToString)
+                                Case System.Windows.Forms.DialogResult.No, System.Windows.Forms.DialogResult.Cancel
+                                    Exit Sub
                             End Select
                         Else
                             rc = rObject.generateReport(refNum, revision, dAnnexLayout, idx.ToString)
-                            db.Report_UpdateFileUpload(idx, refNum, annexTypeID.ToString)
+                            If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, annexTypeID.ToString)
                         End If
 
                         If rc = 1 Then
@@ -223,7 +223,7 @@ Public Class PriorNotificationOfShipment
     End Sub
     Private Sub btnLast_Click(sender As Object, e As EventArgs) Handles btnLast.Click
         ' Uses the TotalPage computed at load.
-        CurrentPageIndex = TotalPage
+        CurrentPageIndex = Math.Max(TotalPage, 1)
         Dim db As New Annex_Data.Database
         Me.dgPriorNotificationOfShipment.DataSource = db.Report_AnnexByAnnexType(CurrentPageIndex.ToString(), PgSize.ToString(), "1A")
     End Sub
