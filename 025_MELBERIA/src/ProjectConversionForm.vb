@@ -14,6 +14,11 @@ Public Class ProjectConversionForm
             UserResponse = MessageBox.Show("Do you wish to continue?", "Convert Project Numbers", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
             If UserResponse = Windows.Forms.DialogResult.Yes Then
+                Dim intFiscalYear As Integer
+                If Not Integer.TryParse(txtFiscalYear.Text, intFiscalYear) Then
+                    MessageBox.Show("Please enter a numeric fiscal year.", "Convert Project Numbers", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End If
                 Me.Cursor = Cursors.WaitCursor
                 With Me.lblMessage
                     .Visible = True
@@ -25,7 +30,7 @@ Public Class ProjectConversionForm
                 objReportRequest = New LSInterface.ReportRequest("ProjectConversion")
                 With objReportRequest
                     .ProcedureName = "ProjectConversion"
-                    .Parameters.Add("FiscalYear", Convert.ToInt32(txtFiscalYear.Text), ParameterDirection.Input)
+                    .Parameters.Add("FiscalYear", intFiscalYear, ParameterDirection.Input)
                     .Parameters.Add("ResultStatus", intResult, ParameterDirection.Output)
                 End With
 
