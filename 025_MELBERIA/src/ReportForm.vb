@@ -154,7 +154,7 @@ Public Class ReportForm
         Required = CType(Grid.MyCollection.GridItem(i), RalraLor.ReportIDParameters.Obj).Required
 
         ' A True return aborts the whole run. Exit Sub still passes through Finally, so the cursor
-        ' is restored and the A-107 message is still shown.
+        ' is restored.
         If NS_Utility.Utility.GetReportParameterValue(DataType, DefaultValue, ParameterName, Required, theParameters(j + spcnt), True) Then
           Exit Sub
         End If
@@ -203,7 +203,7 @@ Public Class ReportForm
               ' Reads the row's DefaultValue, not the value collected above. After one trailing
               ' and one leading comma are stripped, "AL,BE," becomes "AL,BE" and is stored as
               ' ''AL'',''BE'' with doubled quotes.
-              theParameters(i + 5) = "''" & Value.Trim.Replace(",", "'',''") & "''" 'Wraps the parameter with single quotes and reformats the 
+              theParameters(i + spcnt) = "''" & Value.Trim.Replace(",", "'',''") & "''" 'Wraps the parameter with single quotes and reformats the 
               'parameter values.  e.g. Changing a string array from "AL,BE,CG" to "'AL','BE','CG'"
             End If
           End If
@@ -211,6 +211,8 @@ Public Class ReportForm
       End If
 
       Call PersistFiles(theParameters)
+      ' Shown only after the report has been produced.
+      If ReportID = "A-107" Then MsgBox("Allotment Builder Complete")
     Catch Ex As CyviLio.Obj
       LogAction(LogActionType.ReportGenerateError, Me.Text, "")
       Ex.AddRouting(Reflection.Assembly.GetExecutingAssembly.GetName.Name, Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, Reflection.MethodBase.GetCurrentMethod.Name)
@@ -221,8 +223,6 @@ Public Class ReportForm
       Throw New CyviLio.Obj(Reflection.Assembly.GetExecutingAssembly.GetName.Name, Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, Reflection.MethodBase.GetCurrentMethod.Name, "A error has occurred during the ProduceReport_Click.", Err.Description, Me.Text)
     Finally
       Cursor = System.Windows.Forms.Cursors.Default
-      ' Runs in Finally, so the message also appears after an error or an early exit.
-      If ReportID = "A-107" Then MsgBox("Allotment Builder Complete")
     End Try
   End Sub
 
@@ -304,6 +304,7 @@ Public Class ReportForm
             MyReportBrowser.txtFileName.Text = filenm
             MyReportBrowser.WebBrowser1.Navigate(filenm)
             MyReportBrowser.ShowDialog()
+            MyReportBrowser.Dispose()
           End If
         End If
 
