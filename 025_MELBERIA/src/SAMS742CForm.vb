@@ -131,6 +131,7 @@ Public Class SAMS742CForm
         If Work.Rows.Count > 0 Then
 
             Call MyMain.Presentation.SaveDataToTemp(Work, Work.TableName)
+            Try
 
             Dim aReportRequest As New ReportRequest("SAMS_RPT_INV742C")
             With aReportRequest
@@ -200,9 +201,12 @@ Public Class SAMS742CForm
                 End If
             End With
 
-            ' The "work" temp table is dropped on both the error and success branches. If anything
-            ' above throws, this line is not reached.
+            Finally
+            ' The "work" temp table is dropped on both the error and success branches, and also
+            ' when anything above throws.
             Call MyMain.Presentation.DropTemporaryTable(Work.TableName)
+            Me.Cursor = Cursors.Default
+            End Try
 
         End If
 
