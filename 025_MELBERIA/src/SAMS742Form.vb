@@ -125,13 +125,14 @@ Public Class SAMS742Form : Inherits NS_TemplateForm
 
         With Me.Collection
             For X As Integer = 0 To .Count - 1
+                lastMaterialType = ""
                 With .Item(X).SAMS742Materials
                     For i As Integer = 0 To .Count - 1
                         With .Item(i)
                             If .Print Then
                                 ' A report is built only when the material type differs from the
-                                ' last one printed, and that value carries across report dates, so
-                                ' only back-to-back repeats are skipped.
+                                ' last one printed, and that value is reset for each report date, so
+                                ' only back-to-back repeats within a date are skipped.
                                 If lastMaterialType <> .GMaterialType Then
                                     lastMaterialType = .GMaterialType
 
@@ -233,7 +234,9 @@ Public Class SAMS742Form : Inherits NS_TemplateForm
         DrataNix.UserPreferences.DeleteGridPreferences(NS_Utility.Utility.APPLICATIONNAME, "SAMS742Form", "MaterialBalanceReportDate")
         DrataNix.UserPreferences.DeleteGridPreferences(NS_Utility.Utility.APPLICATIONNAME, "SAMS742Form", "MaterialBalance742Grid")
         ' The window is always saved as Normal, whatever its current state.
-        DrataNix.UserPreferences.SaveFormPreferences(NS_Utility.Utility.APPLICATIONNAME, "SAMS742Form", Me.Size, Me.Location, FormWindowState.Normal)
+        If pSaveForm Then
+            DrataNix.UserPreferences.SaveFormPreferences(NS_Utility.Utility.APPLICATIONNAME, "SAMS742Form", Me.Size, Me.Location, FormWindowState.Normal)
+        End If
     End Sub
 
 End Class
