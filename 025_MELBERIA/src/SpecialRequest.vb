@@ -85,6 +85,7 @@ Public Class SpecialRequest
         End With
 
         Me.Cursor = Cursors.WaitCursor
+        Dim bReportProduced As Boolean = False
         Try
             Dim ParameterArray As Integer = 5
             Dim iOffset As Integer = 0
@@ -108,8 +109,8 @@ Public Class SpecialRequest
                 ParameterName = CType(ChildGrid.MyCollection.GridItem(iLoopCounter), ReportIDParameters.Obj).ParameterName
                 Required = CType(ChildGrid.MyCollection.GridItem(iLoopCounter), ReportIDParameters.Obj).Required
 
-                ' A nonzero result stops generation; the Finally block still resets the cursor and
-                ' still shows the A-107 message.
+                ' A nonzero result stops generation; the Finally block still resets the cursor but
+                ' does not show the A-107 message.
                 If Utility.GetReportParameterValue(DataType, DefaultValue, ParameterName, Required, Parameters(ParameterArray), False) <> 0 Then
                     Exit Sub
                 End If
@@ -171,6 +172,7 @@ Public Class SpecialRequest
             End If
 
             PersistFiles(Parameters)
+            bReportProduced = True
 
         Catch exLS As CyviLio.Obj
             exLS.AddRouting(Reflection.Assembly.GetExecutingAssembly.GetName.Name, Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, Reflection.MethodBase.GetCurrentMethod.Name)
@@ -184,8 +186,8 @@ Public Class SpecialRequest
             Throw (exLS)
         Finally
             Me.Cursor = Cursors.Default
-            ' Runs after success, an early exit or an exception alike.
-            If Me.ReportID = "A-107" Then
+            ' Runs after success, an early exit or an exception alike; the message only after success.
+            If Me.ReportID = "A-107" AndAlso bReportProduced Then
                 MsgBox("Allotment Builder Complete")
             End If
         End Try
