@@ -510,60 +510,48 @@ Public Class TransactionAuditForm
     End Sub
 
     ''' <summary>
-    ''' Each grid's GridName is set to its control name, its stored layout is deleted, and the form
+    ''' Each grid's stored layout is deleted under its own form and grid names, and the form
     ''' is saved at its current size and location in the Normal state.
     ''' </summary>
     Public Sub resetGridDefaults()
         With grdTransferSeries
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransferSeries", "TransferSeries")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdHeader
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionHeader", "TransactionHeader")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdProcess
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionProcess", "TransactionProcess")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdProcessDetail
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionProcessDetail", "TransactionProcessDetail")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdMaterial
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionMaterial", "TransactionMaterial")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdElement
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionElement", "TransactionElement")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdIsotope
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionIsotope", "TransactionIsotope")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdConciseNotes
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionConciseNotes", "TransactionConciseNotes")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grd741
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Transaction741", "Transaction741")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdObligationMaterial
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionObligationMaterial", "TransactionObligationMaterial")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdObligationElement
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionObligationElement", "TransactionObligationElement")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
         With grdObligationIsotope
-            .GridName = .Name
-            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "TransactionObligationIsotope", "TransactionObligationIsotope")
+            UserPreferences.DeleteGridPreferences(APPLICATIONNAME, .FormName, .GridName)
         End With
 
-        DrataNix.UserPreferences.SaveFormPreferences(APPLICATIONNAME, "TransferSeries", Me.Size, Me.Location, FormWindowState.Normal)
+        DrataNix.UserPreferences.SaveFormPreferences(APPLICATIONNAME, grdTransferSeries.FormName, Me.Size, Me.Location, FormWindowState.Normal)
     End Sub
 
 
