@@ -31,6 +31,10 @@ Public Class TransactionDataGeneration
     End Sub
     Protected Overrides Sub Process()
         Me.UpdateStatusTextToClear()
+        If Me.txtFileName.Text.Length = 0 Then
+            MsgBox("ProcessPeriod is required")
+            Return
+        End If
         Dim ProcessPeriod As Integer = CInt(Me.txtFileName.Text)
         ' Months before 200809 are refused before any job runs.
         If ProcessPeriod < 200809 Then
