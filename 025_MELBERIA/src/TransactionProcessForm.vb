@@ -365,8 +365,8 @@ Public Class TransactionProcessForm
         DeleteRows(ImportProcessDS.Tables("TransactionObligationIsotope"))
         DeleteRows(ImportProcessDS.Tables("TransactionConciseNotes"))
 
-        ' Exceptions inside this Try only show a message and return. Only failures in the
-        ' DeleteRows calls above reach the caller's exit handler.
+        ' Exceptions inside this Try show a message and are then passed on to the caller's exit
+        ' handler, as are failures in the DeleteRows calls above.
         Try
             For Each iRow As DataRow In ImportProcessDS.Tables("Results").Select("ProcessCode in ('C','D')")
                 With iRow
@@ -499,6 +499,7 @@ Public Class TransactionProcessForm
 
         Catch e As Exception
             MsgBox("Transaction ProcessCodes Error: " & e.Message)
+            Throw
         End Try
     End Sub
 
@@ -602,6 +603,7 @@ Public Class TransactionProcessForm
                             & GetTimeDifference(thetime, timeAfterChecksCompleted))
             End With
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
