@@ -200,7 +200,7 @@ As CrystalDecisions.Shared.ParameterField
                         ' The row layout is first-table values, then second-table values, matching
                         ' the column order built above.
                         Array.Copy(firstTableItems, 0, joinedTableItems, 0, firstTableItems.Length)
-                        Array.Copy(secondTableItems, 0, joinedTableItems, firstTableItems.Length, secondTableItems.Length - 1)
+                        Array.Copy(secondTableItems, 0, joinedTableItems, firstTableItems.Length, secondTableItems.Length)
                         ' With no primary key, LoadDataRow always appends. True leaves the row
                         ' Unchanged.
                         joinedTable.LoadDataRow(joinedTableItems, True)
