@@ -41,6 +41,7 @@ Public Class rptA200WinForm
                 Else : pvalue = ""
                 End If
                 crParameterFields.Add(NewRepParam(pname, pvalue))
+                If mDisplayType <> "V" Then rptA_200.SetParameterValue(pname, pvalue)
                 If indx = 4 Then
                     ' Drops the last four characters of the fifth parameter and adds ".pdf", so
                     ' "A200.xml" becomes "A200.pdf". A value shorter than four characters makes
