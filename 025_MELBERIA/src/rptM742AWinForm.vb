@@ -2,6 +2,8 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 
 Public Class rptM742AWinForm
+    Private mReportSource As rptM_742A
+
     Sub New(ByVal mFileName As String, ByVal mDisplayType As String)
 
         ' This call is required by the Windows Form Designer.
@@ -20,6 +22,7 @@ Public Class rptM742AWinForm
             mDataSet.Tables("REPORTDATA").Merge(mXSDDataSet.Tables("TABLE1"))
             mDataSet.Tables("Parameters").Merge(mXSDDataSet.Tables("TABLE2"))
             Dim mDefaultReportSource As rptM_742A = New rptM_742A
+            mReportSource = mDefaultReportSource
             Me.rptM_742A.SetDataSource(mDataSet)
             Me.rptM_742A.Refresh()
             mDefaultReportSource.SetDataSource(mDataSet)
@@ -66,6 +69,22 @@ Public Class rptM742AWinForm
 
 
         End Try
+    End Sub
+
+    Private Sub rptM742AWinForm_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If mReportSource IsNot Nothing Then
+            mReportSource.Close()
+            mReportSource.Dispose()
+            mReportSource = Nothing
+        End If
+        If Me.rptM_742A IsNot Nothing Then
+            Me.rptM_742A.Close()
+            Me.rptM_742A.Dispose()
+        End If
+        If Me.rptM_742A1 IsNot Nothing Then
+            Me.rptM_742A1.Close()
+            Me.rptM_742A1.Dispose()
+        End If
     End Sub
 
     Private Function NewRepParam(ByVal pname As String, ByVal pvalue As String) As ParameterField

@@ -65,6 +65,13 @@ namespace CrystalDecisions.CrystalReports.Engine
             field.CurrentValues.Add(new ParameterDiscreteValue { Value = val });
         }
 
+        /// <summary>Lets go of the data source and the sections built from it.</summary>
+        public void Close()
+        {
+            DataSource = null;
+            Refresh();
+        }
+
         /// <summary>Rebuilds the sections from the current data source: one per table.</summary>
         public virtual void Refresh()
         {
