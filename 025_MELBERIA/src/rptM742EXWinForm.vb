@@ -39,6 +39,7 @@ Public Class rptM742EXWinForm
                     Pvalue = ""
                 End If
                 paramFields.Add(NewRepParam(pname, Pvalue))
+                Me.rptM_742EX.SetParameterValue(pname, Pvalue)
                 ' Row 4's value has its last four characters replaced. For example, "abc.xml"
                 ' becomes "abc.pdf". A value shorter than four characters raises an error here.
                 If i = 4 Then
