@@ -31,6 +31,12 @@ Public Class rptSAMSI_002SWinForm
 			ds.Tables("Table3").Merge(dSet.Tables("TABLE3"))
 
 			Dim rptSAMSI_002S As New rptSAMS_I_002S
+			AddHandler Me.Disposed, Sub(sender As Object, e As System.EventArgs)
+										rptSAMSI_002S.Close()
+										rptSAMSI_002S.Dispose()
+										rptSAMS_I_002S1.Close()
+										rptSAMS_I_002S1.Dispose()
+									End Sub
 
 			rptSAMS_I_002S1.SetDataSource(ds)
 			rptSAMS_I_002S1.Refresh()
@@ -55,6 +61,7 @@ Public Class rptSAMSI_002SWinForm
 					mParamValue = ""
 				End If
 				ParameterFields1.Add(NewRepParam(mParamName, mParamValue))
+				rptSAMS_I_002S1.SetParameterValue(mParamName, mParamValue)
 
 				' Row 4 holds ReportFileName. Its last four characters are replaced, so "inv.xml"
 				' becomes "inv.pdf". A value shorter than four characters makes Left throw.
