@@ -37,6 +37,7 @@ Public Class rptTJ001SAMSWinForm
 
 
             Dim rptDoc As New rptTJ_001_SAMS
+            _Report = rptDoc
             rptTJ_001.SetDataSource(myDs)
             rptTJ_001.Refresh()
 
@@ -86,6 +87,9 @@ Public Class rptTJ001SAMSWinForm
                     End If
                     ' The export uses the designer's rptTJ_001, not the rptDoc that the viewer
                     ' shows.
+                    For Each pf As ParameterField In myParam
+                        rptTJ_001.SetParameterValue(pf.Name, CType(pf.CurrentValues(0), ParameterDiscreteValue).Value)
+                    Next
                     rptTJ_001.ExportToDisk(ExportFormatType.PortableDocFormat, mDisplayType & CaseNumber)
                     Me.Close()
             End Select
@@ -107,6 +111,13 @@ Public Class rptTJ001SAMSWinForm
         myParam.CurrentValues.Add(myDiscreteValue)
         Return myParam
     End Function
+    Private Sub ReleaseReport(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If _Report IsNot Nothing Then
+            _Report.Close()
+            _Report.Dispose()
+            _Report = Nothing
+        End If
+    End Sub
     'This function returs a string or an empty string depending of values in database
     Private Function CStrDBNull(ByVal item As Object) As String
         If Not IsDBNull(item) Then
