@@ -17,6 +17,10 @@ Public Class rptTJ002AWinForm
             mdsMain.Tables("Parameters").Merge(mdsTemp.Tables("TABLE2"))
             ' Purpose : Create instaces For Crystal Report and Assign dataset into it.
             Dim rptTJ_002A As New rptTJ_002A
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        rptTJ_002A.Close()
+                                        rptTJ_002A.Dispose()
+                                    End Sub
             Me.rptTJ_002A1.SetDataSource(mdsMain)
             Me.rptTJ_002A1.Refresh()
             rptTJ_002A.SetDataSource(mdsMain)
@@ -89,10 +93,12 @@ Public Class rptTJ002AWinForm
                     pscrParameters.Add(pscrParameter4)
                     Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
                     ' Drops the last four characters of parameter 4's value and appends ".pdf", so
-                    ' "report.xml" becomes "report.pdf". A value shorter than four characters,
-                    ' including the empty string used for a null, makes Strings.Left throw, which
-                    ' the Catch below reports.
-                    ps_OutputPath = Strings.Left(szValue, Len(szValue) - 4) + ".pdf"
+                    ' "report.xml" becomes "report.pdf". The path is built only when exporting; there
+                    ' a value shorter than four characters, including the empty string used for a
+                    ' null, makes Strings.Left throw, which the Catch below reports.
+                    If mDisplayType <> "V" Then
+                        ps_OutputPath = Strings.Left(szValue, Len(szValue) - 4) + ".pdf"
+                    End If
                 End If
                 If i = 5 Then
                     pscrParameter5.ParameterFieldName = ps_OutputFileName
