@@ -3,6 +3,8 @@ Imports System.Windows.Forms
 Imports CrystalDecisions.Shared
 Public Class rptTJ002BWinForm
 
+    Private mShownReport As ReportDocument
+
     ''' <summary>
     ''' mDisplayType "V" shows the report on screen. Any other value is used as the path prefix for
     ''' the exported PDF.
@@ -28,6 +30,7 @@ Public Class rptTJ002BWinForm
 
 
             Dim mReportToolTJB As rptTJ_002B = New rptTJ_002B
+            mShownReport = mReportToolTJB
             rptTJ_002B1.SetDataSource(ds)
             rptTJ_002B1.Refresh()
             mReportToolTJB.SetDataSource(ds)
@@ -161,6 +164,17 @@ Public Class rptTJ002BWinForm
         End Try
 
 
+    End Sub
+
+    Private Sub rptTJ002BWinForm_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If mShownReport IsNot Nothing Then
+            mShownReport.Close()
+            mShownReport.Dispose()
+        End If
+        If rptTJ_002B1 IsNot Nothing Then
+            rptTJ_002B1.Close()
+            rptTJ_002B1.Dispose()
+        End If
     End Sub
 
 End Class
