@@ -42,7 +42,7 @@ Public Class rptTJ003BWinForm
                 ' "ABC.xml" becomes "ABC.pdf".
                 If i = 4 Then
                     'Need to create the file name for the Pdf file
-                    FileName = Strings.Left(value, Len(value) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then FileName = Strings.Left(value, Len(value) - 4) & ".pdf"
                 End If
             Next i
 
