@@ -3,6 +3,7 @@ Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System.Data
 Partial Public Class rptTJ003CWinForm
+    Private myRpt As rptTJ_003C
 
     Public Sub New(ByVal mFileName As String, ByVal mDisplayType As String)
         MyBase.New()
@@ -23,7 +24,7 @@ Partial Public Class rptTJ003CWinForm
             ds.Tables("MAINREPORT").Merge(ds1.Tables("TABLE"))
             ds.Tables("REPORTDATA").Merge(ds1.Tables("TABLE1"))
             ds.Tables("Parameters").Merge(ds1.Tables("TABLE2"))
-            Dim myRpt As New rptTJ_003C
+            myRpt = New rptTJ_003C
             rptTJ_003C1.SetDataSource(ds)
             rptTJ_003C1.Refresh()
             myRpt.SetDataSource(ds)
@@ -136,6 +137,7 @@ Partial Public Class rptTJ003CWinForm
                 Case Else
                     rptTJ_003C1.ExportToDisk(CrystalDecisions.[Shared].ExportFormatType.PortableDocFormat, mDisplayType & myPDFFilename)
                     Me.Close()
+                    Exit Sub
 
             End Select
             rptTJ_003C1.Refresh()
@@ -145,6 +147,17 @@ Partial Public Class rptTJ003CWinForm
             ' only shows its message here.
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub rptTJ003CWinForm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        If myRpt IsNot Nothing Then
+            myRpt.Close()
+            myRpt.Dispose()
+        End If
+        If rptTJ_003C1 IsNot Nothing Then
+            rptTJ_003C1.Close()
+            rptTJ_003C1.Dispose()
+        End If
     End Sub
 
 End Class
