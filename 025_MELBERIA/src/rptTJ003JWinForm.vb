@@ -34,6 +34,10 @@ Public Class rptTJ003JWinForm
 
             Dim mReportObject As rptTJ_003J
             mReportObject = New rptTJ_003J
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        mReportObject.Close()
+                                        mReportObject.Dispose()
+                                    End Sub
 
             ' The designer report instance receives the data and the parameter values, and it is
             ' the one exported to disk.
@@ -117,9 +121,9 @@ Public Class rptTJ003JWinForm
                     myDefinedParameters.Add(myParam5)
                     rptTJ_003J1.SetParameterValue(myParameterName, myParameterValue)
                     ' Row 4 holds a file name, and its last four characters are swapped for
-                    ' ".pdf", so "TJ003J_1234.xml" becomes "TJ003J_1234.pdf". A value shorter than
-                    ' four characters makes Left throw.
-                    mFilterString = Microsoft.VisualBasic.Left(myParameterValue, Len(myParameterValue) - 4) & ".pdf"
+                    ' ".pdf", so "TJ003J_1234.xml" becomes "TJ003J_1234.pdf". In export mode a value
+                    ' shorter than four characters makes Left throw.
+                    If mDisplayType <> "V" Then mFilterString = Microsoft.VisualBasic.Left(myParameterValue, Len(myParameterValue) - 4) & ".pdf"
                 End If
                 If myColumnCount = 5 Then
                     myParam6.ParameterFieldName = myParameterName
