@@ -36,6 +36,10 @@ Public Class rptTJ006FCWinForm
 
             ' instantiate a new document
             Dim mainReportDss As New rptTJ_006F
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        mainReportDss.Close()
+                                        mainReportDss.Dispose()
+                                    End Sub
             ' now assign the DS to the report.
             rptTJ_003C1.SetDataSource(mainReportDs)
             rptTJ_003C1.Refresh()
