@@ -58,6 +58,7 @@ Public Class rptTJ006M
             ' ParameterFieldInfo set below. rptTJ_0061 gets them by SetParameterValue and is the
             ' one exported.
             Dim rptLoadedFromDB As New rptTJ_006
+            _Report = rptLoadedFromDB
 
             'Set the data source of the report to a the dataset we 
             'have constructed.
@@ -211,6 +212,18 @@ Public Class rptTJ006M
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub rptTJ006M_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ReleaseReport()
+    End Sub
+
+    Private Sub ReleaseReport()
+        If _Report IsNot Nothing Then
+            _Report.Close()
+            _Report.Dispose()
+            _Report = Nothing
+        End If
     End Sub
 
 
