@@ -16,6 +16,10 @@ Public Class rptTJ006MHDQWinForm
             dsMain.Tables("REPORTDATA").Merge(dsTemp.Tables("TABLE1"))
             dsMain.Tables("Parameters").Merge(dsTemp.Tables("TABLE2"))
             Dim rptSummary As New rptTJ_TJ006MHDQ
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        rptSummary.Close()
+                                        rptSummary.Dispose()
+                                    End Sub
             Me.rptTJ_0061.SetDataSource(dsMain)
             Me.rptTJ_0061.Refresh()
 
