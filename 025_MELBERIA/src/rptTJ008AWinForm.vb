@@ -51,6 +51,7 @@ Public Class rptTJ008AWinForm
             ' The viewer shows this separate document. The designer's rptTJ_008A1 takes the
             ' parameter values and does the export.
             Dim rptDocument As New rptTJ_008A
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs) ReleaseReport(rptDocument)
 
             'Remember to change the Dataset name on line 2 above
             rptTJ_008A1.SetDataSource(rptData)
@@ -114,5 +115,10 @@ Public Class rptTJ008AWinForm
         repparam.CurrentValues.Add(newvalue)
         NewRepParam = repparam
     End Function
+
+    Private Sub ReleaseReport(ByVal doc As ReportDocument)
+        doc.Close()
+        doc.Dispose()
+    End Sub
 
 End Class
