@@ -1,5 +1,6 @@
 Imports CrystalDecisions.Shared
 Public Class rptTJ008BWinForm
+    Private mViewRpt As rptTJ_008B
     Sub New(ByVal mFileName As String, ByVal mDisplayType As String)
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -14,6 +15,7 @@ Public Class rptTJ008BWinForm
             ObjDs.Tables("Parameters").Merge(ObjDs2.Tables("TABLE2"))
 
             Dim ObjRpt As New rptTJ_008B
+            mViewRpt = ObjRpt
             rptTJ_008B1.SetDataSource(ObjDs)
             rptTJ_008B1.Refresh()
 
@@ -67,4 +69,14 @@ FinishHim:
         Return pField
 
     End Function
+    Private Sub rptTJ008BWinForm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ReleaseViewReport()
+    End Sub
+    Private Sub ReleaseViewReport()
+        If mViewRpt IsNot Nothing Then
+            mViewRpt.Close()
+            mViewRpt.Dispose()
+            mViewRpt = Nothing
+        End If
+    End Sub
 End Class
