@@ -37,6 +37,7 @@ Public Class rptTJ045
             ' values, and it is the one that is exported. Report_Print receives only the data
             ' source before it is handed to the viewer.
             Dim Report_Print As New rptTJ_045
+            _Report = Report_Print
             Me.rptTJ_0451.SetDataSource(ds)
             Me.rptTJ_0451.Refresh()
 
@@ -218,5 +219,13 @@ Public Class rptTJ045
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub rptTJ045_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If _Report IsNot Nothing Then
+            _Report.Close()
+            _Report.Dispose()
+            _Report = Nothing
+        End If
     End Sub
 End Class
