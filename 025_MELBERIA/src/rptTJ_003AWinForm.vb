@@ -13,6 +13,10 @@ Public Class rptTJ_003AWinForm
         Dim myCounter As Integer
         ' This call is required by the Windows Form Designer.
         Me.InitializeComponent()
+        AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                    rptTJ_003A1.Close()
+                                    rptTJ_003A1.Dispose()
+                                End Sub
 
         ' Add any initialization after the InitializeComponent() call.
         Dim mdsCustomers As New rptTJ003Ads
@@ -26,6 +30,10 @@ Public Class rptTJ_003AWinForm
             mdsCustomers.Tables("Parameters").Merge(dsTemp.Tables("TABLE2"))
 
             Dim oCustomers As New rptTJ_003A
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        oCustomers.Close()
+                                        oCustomers.Dispose()
+                                    End Sub
 
             rptTJ_003A1.SetDataSource(mdsCustomers)
             rptTJ_003A1.Refresh()
@@ -135,6 +143,7 @@ Public Class rptTJ_003AWinForm
                 Case Else
                     rptTJ_003A1.ExportToDisk(ExportFormatType.PortableDocFormat, mDisplayType & mFileNameOnly)
                     Me.Close()
+                    Exit Sub
             End Select
             rptTJ_003A1.Refresh()
             CrystalReportViewer1.Refresh()
