@@ -995,8 +995,8 @@ Partial Public Class AuthorityReferenceRules
 
                 If KeyHasChanged(row, "FiscalYear,Division,KeyValue") Then blnKeyChanged = True
 
-                ' Accepts 0 to 9999 inclusive and rejects anything outside that range.
-                If GetIntValue(row, "FiscalYear") > 9999 Or GetIntValue(row, "FiscalYear") < 0 Then
+                ' Accepts 1 to 9999 inclusive and rejects anything outside that range.
+                If GetIntValue(row, "FiscalYear") > 9999 Or GetIntValue(row, "FiscalYear") < 1 Then
                     errMsg = "FiscalYear must be entered."
                     WriteError(row, errMsg)
                 End If
@@ -1043,10 +1043,11 @@ Partial Public Class AuthorityReferenceRules
                     WriteError(row, errMsg)
                 End If
 
-                ' Convert.ToInt32 on a String throws FormatException when StartPosition is not
-                ' whole-number text, so the column must hold digits before this range check can
-                ' run. The accepted range is 1 to 10.
-                If Not IntegerIsBetween(Convert.ToInt32(GetStringValue(row, "StartPosition")), errMsg, 1, 10) Then
+                ' StartPosition text that is not a whole number is read as 0, so it fails this
+                ' range check. The accepted range is 1 to 10.
+                Dim intStartPosition As Integer = 0
+                Integer.TryParse(GetStringValue(row, "StartPosition"), intStartPosition)
+                If Not IntegerIsBetween(intStartPosition, errMsg, 1, 10) Then
                     errMsg = "Start Position" & errMsg
                     WriteError(row, errMsg)
                 End If
@@ -2505,10 +2506,12 @@ Partial Public Class AuthorityReferenceRules
                 End If
 
 
-                ' The category rules read Substring on the RIS, so the RIS must be at least three
-                ' characters long by this point. The return value is not used, because the errors
+                ' The category rules read Substring on the RIS, so they run only when the RIS is
+                ' at least three characters long. The return value is not used, because the errors
                 ' are already on the row.
-                ValidateRISCategory(row, GetStringValue(row, "RIS"), GetStringValue(row, "Category"), errMsg)
+                If GetStringValue(row, "RIS").Length >= 3 Then
+                    ValidateRISCategory(row, GetStringValue(row, "RIS"), GetStringValue(row, "Category"), errMsg)
+                End If
 
                 If ValueDoesNotExistsInStaticData("COEI_MSR RPT STATUS", GetStringValue(row, "StatusInventory"), errMsg) Then
                     errMsg = "StatusInventory" & errMsg
@@ -2560,7 +2563,9 @@ Partial Public Class AuthorityReferenceRules
 
                 ' Runs last on the row. It needs a non-empty RIS, and it may add pairing errors
                 ' for IAEAMBA and IAEACountry.
-                ValidateIAEA(row, GetStringValue(row, "RIS"), GetStringValue(row, "IAEAMBA"), GetStringValue(row, "IAEACountry"), errMsg)
+                If GetStringValue(row, "RIS").Length > 0 Then
+                    ValidateIAEA(row, GetStringValue(row, "RIS"), GetStringValue(row, "IAEAMBA"), GetStringValue(row, "IAEACountry"), errMsg)
+                End If
             End If                  'Row Deleted
         Next
     End Sub
@@ -2570,7 +2575,7 @@ Partial Public Class AuthorityReferenceRules
     ''' matches several blocks is checked against each of them. Each failed block writes its own row
     ''' error, and errmsg ends up holding the last message written. RIS must be at least three
     ''' characters long. Substring(0, 3) and Substring(2, 1) throw ArgumentOutOfRangeException on
-    ''' anything shorter, and ValidateRIS calls this whatever the result of its RIS length check.
+    ''' anything shorter, so ValidateRIS calls this only for a RIS of at least three characters.
     ''' The function always returns True, so the result can only be read from the row errors.
     ''' </summary>
     Private Function ValidateRISCategory(ByRef row As DataRow, ByVal RIS As String, ByVal Category As String, ByRef errmsg As String) As Boolean
