@@ -496,13 +496,14 @@ Public Class IAEADataRules
         ErrorTagNumber = "002"
 
         'Missing Entries
-        If TblTagData.Rows.Count <> IAEATotalLines Then
+        Dim ReportRowCount As Integer = TblTagData.Select("ReferenceNumber = '" + ReferenceNumber + "'").Length
+        If ReportRowCount <> IAEATotalLines Then
             ErrorNumber = "00001"
             ErrorMessage = "Total Entries Do Not Match Total Recorded Entries"
             LogTagError()
         End If
 
-        If TblTagData.Rows.Count <> IAEADS.Tables(IAEAMaterialTable).Rows.Count Then
+        If ReportRowCount <> IAEADS.Tables(IAEAMaterialTable).Rows.Count Then
             ErrorNumber = "00002"
             ErrorMessage = "Total Entries Do Not Match Total Recorde Entries In DB"
             LogTagError()
@@ -798,6 +799,7 @@ Public Class IAEADataRules
     Private Sub IAEATagEdits()
 
         Dim SortedRows As DataRow()
+        Dim PriorReference As String = Nothing
 
         ' IAEALineNumber is a string column, so lines sort as text within a report, e.g. "10"
         ' before "2".
@@ -812,14 +814,16 @@ Public Class IAEADataRules
                 TagEntryNumberRules()
             Else
                 ' Stored data is reloaded, and the entry count rules run, only when the current
-                ' reference number is not in the data set already loaded. So per-report checks run
+                ' reference number differs from the previous entry's and is not in the data set
+                ' already loaded. So per-report checks run
                 ' once per report. CInt drops leading zeros so the number matches the stored
                 ' ReportNumber.
-                If IAEADS.Tables(IAEAHeaderTable).Select("RIS = '" + ReportingRIS + "' And ReportNumber = " + CInt(ReferenceNumber).ToString).Length = 0 Then
+                If ReferenceNumber <> PriorReference AndAlso IAEADS.Tables(IAEAHeaderTable).Select("RIS = '" + ReportingRIS + "' And ReportNumber = " + CInt(ReferenceNumber).ToString).Length = 0 Then
                     IAEADS = FindIAEARecords()
                     TagEntryNumberRules()
                 End If
             End If
+            PriorReference = ReferenceNumber
 
             TagEntryStatusRules()
 
