@@ -123,7 +123,7 @@ Partial Public Class ICRDataGeneration
                 '     references the previous modification.
                 If tmpEntryStatus = "V" And (CheckBlend() Or SkipBlendCheck) Then
                     'Check to see if there is one this word needs to reference
-                    If trData.Tables(IAEAMaterial).Select("SeriesID = " + SeriesID.ToString + " And co_cor_ln = '" + IIf("0".Contains(BackReferenceChangeDigit.Trim), " ", BackReferenceChangeDigit).ToString.PadLeft(1) + CInt(BackReferenceLineNumber).ToString.PadLeft(2) + "' And IAEAActionCode = '" + ActionCode + "' And GeneratedData='' And IAEAReportNumber <> " + IAEAReportNumber.ToString).Length <> 0 Then
+                    If trData.Tables(IAEAMaterial).Select("SeriesID = " + SeriesID.ToString + " And co_cor_ln = '" + IIf("0".Contains(BackReferenceChangeDigit.Trim), " ", BackReferenceChangeDigit).ToString.PadLeft(1) + CInt(IIf(BackReferenceLineNumber.Trim = "", "0", BackReferenceLineNumber)).ToString.PadLeft(2) + "' And IAEAActionCode = '" + ActionCode + "' And GeneratedData='' And IAEAReportNumber <> " + IAEAReportNumber.ToString).Length <> 0 Then
                         If Not GetIAEAReferencedRow(ActionCode, GeneratedData, tmpEntryStatus, BackReferenceChangeDigit, CInt(IIf(BackReferenceLineNumber = "", "0", BackReferenceLineNumber)), sco_cor_ln, scb_was_ln) Is Nothing Then
                             Dim trIAEAW As DataRow = GetIAEAReferencedRow(ActionCode, GeneratedData, "W", BackReferenceChangeDigit, CInt(IIf(BackReferenceLineNumber = "", "0", BackReferenceLineNumber)), sco_cor_ln, scb_was_ln)
                             ' An offset is only written when the referenced W line went out on an
@@ -272,7 +272,7 @@ Partial Public Class ICRDataGeneration
                 sIAEAActionCode = "W"
                 sGeneratedData = "G"
                 sEntryStatus = tmpEntryStatus
-                sco_cor_ln = sCorrectionNumber + LineNumber.ToString.PadLeft(2)
+                sco_cor_ln = sCorrectionNumber.PadLeft(1) + LineNumber.ToString.PadLeft(2)
 
                 ' This tests the EntryStatus field, not tmpEntryStatus from 248.
                 If EntryStatus = "V" Then
@@ -321,7 +321,7 @@ Partial Public Class ICRDataGeneration
             End If
         End If
         'if 1 then this is a W
-        trIAEAReference = GetIAEAReferencedRow(sActionCode, sGeneratedData, sEntryStatus, sBackReferenceChangeDigit, CInt(sBackReferenceLineNumber), sco_cor_ln, scb_was_ln)
+        trIAEAReference = GetIAEAReferencedRow(sActionCode, sGeneratedData, sEntryStatus, sBackReferenceChangeDigit, CInt(IIf(sBackReferenceLineNumber.Trim = "", 0, sBackReferenceLineNumber)), sco_cor_ln, scb_was_ln)
         If Not trIAEAReference Is Nothing Then
             If CheckMaterialType(GenericMaterialType) And (CheckBlend() Or SkipBlendCheck) Then 'Does Material Type need to covered
                 GetLineNumber()
