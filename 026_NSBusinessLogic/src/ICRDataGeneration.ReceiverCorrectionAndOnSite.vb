@@ -157,16 +157,18 @@ Partial Public Class ICRDataGeneration
                         For Each drmaterial As DataRow In trData.Tables("TransactionMaterial").Select("VersionID = " + drCur("VersionID").ToString + " And LineNumber = " + sBackReferenceLineNumber.ToString)
                             sCorrectionNumber = CurrIAEACorrectionNumber
                             For Each drElement As DataRow In trData.Tables("TransactionElement").Select("MaterialID = " + drmaterial("MaterialID").ToString)
-                                ' Each element is added to the running total and then the sign is
-                                ' applied again. For any action other than C, the sign flips on
-                                ' every pass. Starting from 0 with elements 5 and 3 under action
-                                ' D: (5 + 0) * -1 = -5, then (3 + -5) * -1 = 2. The isotope total
-                                ' behaves the same way.
-                                sElementWeight = (CDbl(drElement("ElementWeight")) + sElementWeight) * CDbl(IIf(sActionCode = "C", 1, -1))
+                                ' Each element is added to the running total, and the sign is
+                                ' applied once to the totals after the loop. For any action other
+                                ' than C the total is negated. Starting from 0 with elements 5 and 3
+                                ' under action D: 5 + 3 = 8, then -8. The isotope total behaves the
+                                ' same way.
+                                sElementWeight = CDbl(drElement("ElementWeight")) + sElementWeight
                                 For Each drIsotope As DataRow In trData.Tables("TransactionIsotope").Select("ElementID = " + drElement.Item("ElementID").ToString)
-                                    sIsotopeWeight = (CDbl(drIsotope("IsotopeWeight")) + sIsotopeWeight) * CDbl(IIf(sActionCode = "C", 1, -1))
+                                    sIsotopeWeight = CDbl(drIsotope("IsotopeWeight")) + sIsotopeWeight
                                 Next
                             Next
+                            sElementWeight = sElementWeight * CDbl(IIf(sActionCode = "C", 1, -1))
+                            sIsotopeWeight = sIsotopeWeight * CDbl(IIf(sActionCode = "C", 1, -1))
                             Exit For
                         Next
                     Next
