@@ -36,6 +36,7 @@ Partial Public Class ICRDataGeneration
                         lwasln = "00" & lwasln.Substring(2, 1)
                     End If
                     lFirstSeriesID = True
+                    lMaterialID = CInt(wasZrow("IAEAMaterialID"))
                 End If
             Next
         End If
@@ -136,28 +137,27 @@ Partial Public Class ICRDataGeneration
     End Sub
 
     Private Function GetCurrentIAEACorrectionNumber() As String
-        ' The sort is on a string, descending. Only the first row is looked at, because the loop
-        ' returns on its first pass.
+        ' The sort is on a string, descending, so every row is looked at and the highest value
+        ' is compared as a number.
         Dim MaterialRows() As DataRow = trData.Tables(IAEAMaterial).Select("SeriesID = " & SeriesID.ToString & " And IAEAActionCode = 'Z'", "IAEACorrectionNumber desc")
         Dim lCorrectionNumber As String
+        Dim lHighest As Integer = 0
         Dim i As Integer = 0
         While i < MaterialRows.Length
             Dim MatlRow As DataRow = MaterialRows(i)
             Dim OldCorrectionNumber As String = MatlRow("IAEACorrectionNumber").ToString.Trim
-            ' Blank or "0" gives "1". A single digit from 1 to 9 gives the next number, so "3"
-            ' gives "4" and "9" gives "10". Any other value is kept as it is. With no Z rows the
-            ' result is "1".
-            Select Case OldCorrectionNumber
-                Case "", "0"
-                    lCorrectionNumber = "1"
-                Case "1", "2", "3", "4", "5", "6", "7", "8", "9"
-                    lCorrectionNumber = (CInt(MatlRow("IAEACorrectionNumber").ToString.Trim) + 1).ToString
-                Case Else
-                    lCorrectionNumber = MatlRow("IAEACorrectionNumber").ToString.Trim
-            End Select
-            Return lCorrectionNumber
+            Dim lOld As Integer = 0
+            ' Blank or "0" counts as 0. The result is one more than the highest number, so "3"
+            ' gives "4" and "9" with "10" gives "11". Any other value is kept as it is. With no
+            ' Z rows the result is "1".
+            If OldCorrectionNumber <> "" AndAlso Not Integer.TryParse(OldCorrectionNumber, lOld) Then
+                lCorrectionNumber = OldCorrectionNumber
+                Return lCorrectionNumber
+            End If
+            If lOld > lHighest Then lHighest = lOld
+            i = i + 1
         End While
-        lCorrectionNumber = "1"
+        lCorrectionNumber = (lHighest + 1).ToString
         Return lCorrectionNumber
     End Function
 
