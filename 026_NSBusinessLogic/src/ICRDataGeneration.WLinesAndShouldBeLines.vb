@@ -457,10 +457,9 @@ Partial Public Class ICRDataGeneration
                 Dim sbackreferencelinenumber As String = GetStringValue(MatlRow, "BackReferenceLineNumber")
                 If sbackreferencelinenumber <> "" Then
                     ' A back-reference line number that starts with "0" becomes a space plus its
-                    ' third character, so "007" becomes " 7". A value of one or two characters
-                    ' that starts with "0" throws here.
+                    ' last character, so "007" and "07" both become " 7".
                     If sbackreferencelinenumber.Substring(0, 1) = "0" Then
-                        sbackreferencelinenumber = " " & sbackreferencelinenumber.Substring(2, 1)
+                        sbackreferencelinenumber = " " & sbackreferencelinenumber.Substring(sbackreferencelinenumber.Length - 1, 1)
                     End If
                 End If
                 ' A match means an existing material line already points back at this correction
@@ -503,8 +502,8 @@ Partial Public Class ICRDataGeneration
             Dim sbackreferencechangedigit As String = GetStringValue(MatlRow, "BackreferenceChangeDigit")
             Dim sbackreferencelinenumber As String = GetStringValue(MatlRow, "BackReferenceLineNumber")
             ' This checks the second character, so "A07" becomes " 7". Any value shorter than
-            ' three characters, including an empty one, throws.
-            If sbackreferencelinenumber.Substring(1, 1) = "0" Then
+            ' three characters, including an empty one, is left as it is.
+            If sbackreferencelinenumber.Length > 2 AndAlso sbackreferencelinenumber.Substring(1, 1) = "0" Then
                 sbackreferencelinenumber = " " & sbackreferencelinenumber.Substring(2, 1)
             End If
             ' A match means this line is already referenced by another material row of the same
@@ -522,15 +521,15 @@ Partial Public Class ICRDataGeneration
             For Each dtrMaterial As DataRow In trData.Tables("IAEA288").Select("SeriesID = " & SeriesID.ToString & " and co_cor_ln = '" & BackReferenceChangeDigit & BackReferenceLineNumber & "' and ActionCode = 'Z' and GeneratedData = 'G'", "VersionID")
                 Dim sIAEALineNumber As Integer = 0
                 Dim sIAEAReportNumber As Integer = 0
-                sIAEALineNumber = Convert.ToInt32(GetStringValue(dtrMaterial, "cB_Ref_Rpt").Substring(1, 5))
-                sIAEAReportNumber = Convert.ToInt32(GetStringValue(dtrMaterial, "cB_Ref_Rpt").Substring(6, 6))
+                sIAEALineNumber = Convert.ToInt32(dtrMaterial("cB_Ref_Rpt").ToString.Substring(0, 5))
+                sIAEAReportNumber = Convert.ToInt32(dtrMaterial("cB_Ref_Rpt").ToString.Substring(5))
                 Dim dtrMaterialZ As DataRow = Nothing
                 ' When several Z rows share this line and report number, the last one in VersionID
                 ' order is the row changed below.
                 For Each dtrMaterialZ In trData.Tables("IAEA288").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = 'Z' and IAEALineNumber = " & sIAEALineNumber.ToString & " and IAEAReportNumber = " & sIAEAReportNumber.ToString, "VersionID")
                     foundatleastone = True
-                    sIAEALineNumber = Convert.ToInt32(GetStringValue(dtrMaterialZ, "cB_Ref_Rpt").Substring(1, 5))
-                    sIAEAReportNumber = Convert.ToInt32(GetStringValue(dtrMaterialZ, "cB_Ref_Rpt").Substring(6, 6))
+                    sIAEALineNumber = Convert.ToInt32(dtrMaterialZ("cB_Ref_Rpt").ToString.Substring(0, 5))
+                    sIAEAReportNumber = Convert.ToInt32(dtrMaterialZ("cB_Ref_Rpt").ToString.Substring(5))
                 Next
                 If foundatleastone Then
                     With dtrMaterialZ
