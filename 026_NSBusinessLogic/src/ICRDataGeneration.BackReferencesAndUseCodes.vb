@@ -130,16 +130,16 @@ Partial Public Class ICRDataGeneration
             lcBR_EntryStatus = GetStringValue(row, "EntryStatus")
             lcBR_ActionCode = GetStringValue(row, "IAEAActionCode")
 
-            ' IndexOf(...) > 0 requires the code to appear after the first character, so a match
-            ' at position 0 does not count. Qualifying rows are BE lines with status N or CD lines
-            ' with status X.
-            If (lcBR_ActionCode.IndexOf("BECD") > 0 AndAlso lcBR_EntryStatus = "N" OrElse lcBR_ActionCode.IndexOf("CD") > 0 AndAlso lcBR_EntryStatus = "X") Then
-                If GetStringValue(row, "IAEAActionCode").IndexOf("BE") > 0 Then
+            ' The action code is looked up in the list, and padding turns an empty code into a
+            ' space so it matches nothing. Qualifying rows are B, E, C or D lines with status N, or
+            ' C or D lines with status X.
+            If ("BECD".IndexOf(lcBR_ActionCode.PadRight(1)) >= 0 AndAlso lcBR_EntryStatus = "N" OrElse "CD".IndexOf(lcBR_ActionCode.PadRight(1)) >= 0 AndAlso lcBR_EntryStatus = "X") Then
+                If "BE".IndexOf(GetStringValue(row, "IAEAActionCode").PadRight(1)) >= 0 Then
                     Dim lcLineNumberString As String = GetIntValue(row, "LineNumber").ToString()
                     lcMaterialsLineNo = lcLineNumberString.PadLeft(2, "0")
                 End If
 
-                If GetStringValue(row, "IAEAActionCode").IndexOf("CD") > 0 Then
+                If "CD".IndexOf(GetStringValue(row, "IAEAActionCode").PadRight(1)) >= 0 Then
                     If sBatchNumber = GetStringValue(row, "BatchNumber") OrElse _
                         (lcPreviousReportNumber = GetIntValue(row, "LineNumber") AndAlso lcPrinBackRefLineNo = GetStringValue(row, "ActionCode")) Then
                         lcMaterialsLineNo = GetStringValue(row, "cB_Ref_Ln")
@@ -156,7 +156,7 @@ Partial Public Class ICRDataGeneration
 
 
         ' lcBR_ActionCode still holds the code of the row the loop stopped on.
-        If lcBR_ActionCode.IndexOf("CD") > 0 And lcPrinBackRefFound Then
+        If "CD".IndexOf(lcBR_ActionCode.PadRight(1)) >= 0 And lcPrinBackRefFound Then
             ' Amounts are negated so the inserted line reverses the referenced one.
             sElementWeight = Convert.ToDouble(-GetNumericValue(rowC, "ElementWeight"))
             sIsotopeWeight = Convert.ToDouble(-GetNumericValue(rowC, "IsotopeWeight"))
@@ -316,9 +316,9 @@ Partial Public Class ICRDataGeneration
         ' This call sets HeaderRow and MatlRow as a side effect, and the next lines and the
         ' recursive call read them.
         lcValidated = SeekBackreferenceDetailLines(CDPairCode, ChangeDigit, CDLineNumber)
-        CDPairCode = FindPriorActionCode(MatlRow("BackReferenceChangeDigit").ToString(), _
-                          HeaderRow("ActionCode").ToString())
         If lcValidated Then
+            CDPairCode = FindPriorActionCode(MatlRow("BackReferenceChangeDigit").ToString(), _
+                          HeaderRow("ActionCode").ToString())
             Return FindOriginalDocument(Series, _
                 CStr(IIf(MatlRow("BackReferenceChangeDigit").ToString() = "", "0", MatlRow("BackReferenceChangeDigit").ToString())), _
                 MatlRow("BackReferenceLineNumber").ToString(), _
@@ -528,7 +528,7 @@ three:
             Return "RN"
         ElseIf (sNRCCode = "54" OrElse sUseCode = "54") Then
             Return "SN"
-        ElseIf ("22,71".IndexOf(sNRCCode) > 0 OrElse "22,71".IndexOf(sUseCode) > 0) Then
+        ElseIf (sNRCCode = "22" OrElse sNRCCode = "71" OrElse sUseCode = "22" OrElse sUseCode = "71") Then
             ' If sNRCCode is numeric and sUseCode is not blank, nothing is returned here and
             ' sUseCode is returned at the end.
             If Not (IsNumeric(sNRCCode)) Then
@@ -540,7 +540,7 @@ three:
             End If
         ElseIf (sNRCCode = "21" OrElse sUseCode = "21") Then
             Return "NP"
-        ElseIf ("72,73".IndexOf(sNRCCode) > 0 OrElse "72,73".IndexOf(sUseCode) > 0) Then
+        ElseIf (sNRCCode = "72" OrElse sNRCCode = "73" OrElse sUseCode = "72" OrElse sUseCode = "73") Then
             Return "LN"
         ElseIf ((sNRCCode = "74" OrElse sUseCode = "74") AndAlso Not (ReceiverRIS.Substring(0, 1) = "V")) Then
             Return "LD"
