@@ -78,7 +78,7 @@ Partial Public Class ICRDataGeneration
                         refPeriod = CDate(t("DateGenerated"))
                         ' If any report with this RIS and number was generated outside this fixed
                         ' window, the whole lookup is rejected.
-                        If refPeriod < CDate("09/01/2008") OrElse refPeriod > CDate("03/31/2010") Then
+                        If refPeriod < New Date(2008, 9, 1) OrElse refPeriod > New Date(2010, 3, 31) Then
                             resultRow = Nothing
                             Exit Function
                         End If
@@ -174,10 +174,10 @@ Proceed:
         Dim tReportNumber As Integer = 0
         If lRefRow("cb_ref_rpt").ToString.Trim.Length > 0 Then
             tLineNumber = lRefRow("cb_ref_rpt").ToString.Substring(0, 5)
-            tReportNumber = lRefRow("cb_ref_rpt").ToString.Substring(6)
+            tReportNumber = lRefRow("cb_ref_rpt").ToString.Substring(5)
             ' Walks the existing reference chain before this row is re-pointed at the current
             ' report line.
-            UpdatedReferencedRow(tLineNumber, tReportNumber, lRefRow)
+            UpdatedReferencedRow(tLineNumber, tReportNumber, (lRefRow))
         End If
         lRefRow("cb_ref_rpt") = IAEALineNumber.ToString.PadLeft(5) & IAEAReportNumber.ToString.PadLeft(6)
     End Sub
@@ -195,7 +195,7 @@ Proceed:
             ' An empty reference ends the chain.
             If row("cb_ref_rpt").ToString.Length = 0 Then Exit For
             tLineNumber = row("cb_ref_rpt").ToString.Substring(0, 5)
-            tReportNumber = row("cb_ref_rpt").ToString.Substring(6)
+            tReportNumber = row("cb_ref_rpt").ToString.Substring(5)
             UpdatedReferencedRow(tLineNumber, tReportNumber, row)
 
         Next
