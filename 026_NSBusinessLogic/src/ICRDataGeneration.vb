@@ -256,16 +256,16 @@ Partial Public Class ICRDataGeneration
             sIAEASelectedShipper = IIf(ShipperRIS.Substring(0, 1) = "R", False, True)
             sIAEASelectedReceiver = IIf(ReceiverRIS.Substring(0, 1) = "R", False, True)
         End If
-        If (IAEASelectedShipper) Then
+        If (sIAEASelectedShipper) Then
             ' When both sides are selected, the shipper's comp code type wins.
             sCompCodeType = IAEACompCodeType(ShipperRIS, sActivityDate)
-        ElseIf (IAEASelectedReceiver) Then
+        ElseIf (sIAEASelectedReceiver) Then
             sCompCodeType = IAEACompCodeType(ReceiverRIS, sActivityDate)
         Else
             sCompCodeType = ""
         End If
 
-        If IAEASelectedShipper Then
+        If sIAEASelectedShipper Then
             sShipperCompCodeType = IAEACompCodeType(ShipperRIS, sActivityDate)
         Else
             sShipperCompCodeType = ""
@@ -404,6 +404,7 @@ Partial Public Class ICRDataGeneration
         sIsotopeWeightPercent = 0
         sIsotopeLOE = 0
         sMaterialType = ""
+        sGenericMaterialType = ""
         sEntryStatus = ""        '' updated in AddnewICR286Record
         scB_Ref_Rpt = ""        '' written out in WriteConciseNoteFlag
         sIAEACorrectionNumber = ""        '' updated in AddNewICR286Record
