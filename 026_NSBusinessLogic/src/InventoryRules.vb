@@ -111,9 +111,8 @@ Public Class InventoryRules
     Private CompCode_InventoryApplicability As String = ""
     Private ProjectNotFound As Boolean = False
     ''' <summary>
-    ''' Not cleared per period, so the project found and validity results, including the validity
-    ''' evaluated for the InventoryDate current at lookup time, carry over while the project number
-    ''' repeats.
+    ''' Cleared per period in SetReportDate, because the project validity result depends on the
+    ''' InventoryDate current at lookup time.
     ''' </summary>
     Private PreviousProjectNumber As String = ""
     Private IsProjectNumber_Valid As String = ""
@@ -192,10 +191,11 @@ Public Class InventoryRules
         End If
         ' Cleared so that the first isotope and material of the new period re-query the IAEA flags
         ' and comp code values with the new RIS and date, even when the codes themselves repeat.
-        ' PreviousMaterialType, PreviousAnsiScrapCode and PreviousProjectNumber are not cleared
-        ' here.
+        ' PreviousProjectNumber is cleared as well, because project validity depends on the date.
+        ' PreviousMaterialType and PreviousAnsiScrapCode are not cleared here.
         PreviousGenericMaterialType = ""
         PreviousCompCode = ""
+        PreviousProjectNumber = ""
     End Sub
 
     Private Function GetBooleanValue(ByVal row As DataRow, ByVal fieldName As String) As Boolean
@@ -223,8 +223,8 @@ Public Class InventoryRules
         SequenceNumber = GetIntValue(row, "SequenceNumber")
 
         ' The validate button path uses the lowest ProcessID of the material and every other path
-        ' uses the highest. If the material has no process rows, ProcessID keeps the value left by
-        ' the previous material.
+        ' uses the highest. If the material has no process rows, ProcessID is 0.
+        ProcessID = 0
         If ValidatePressed Then
             DuplicateRecord = False
             For Each processRow As DataRow In invData.Tables("INVENTORYPROCESS").Select("MATERIALID = " & MaterialID, "ProcessID asc")
@@ -406,7 +406,8 @@ Public Class InventoryRules
     End Function
 
     ''' <summary>
-    ''' lMeasurementMethod is ByRef and the caller's variable is rewritten from the matching rows.
+    ''' lMeasurementMethod is ByRef and the matching rows' methods are appended to the caller's
+    ''' variable, so callers pass it empty.
     ''' The result is True when at least one attachment row matches the material type, the code
     ''' selected by lCompCodeType, the key measurement point, and an inventory date inside the
     ''' material type start and end dates.
@@ -423,9 +424,9 @@ Public Class InventoryRules
         End Select
         For Each row As DataRow In rows
             If lMeasurementMethod.Length > 0 Then
-                lMeasurementMethod = row("MeasurementMethod").ToString
-            Else
                 lMeasurementMethod = lMeasurementMethod & ", " & row("MeasurementMethod").ToString
+            Else
+                lMeasurementMethod = row("MeasurementMethod").ToString
             End If
         Next
         If rows Is Nothing OrElse rows.Length = 0 Then
@@ -448,9 +449,9 @@ Public Class InventoryRules
         End Select
         For Each row As DataRow In rows
             If lMeasurementMethod.Length > 0 Then
-                lMeasurementMethod = row("MeasurementMethod").ToString
-            Else
                 lMeasurementMethod = lMeasurementMethod & ", " & row("MeasurementMethod").ToString
+            Else
+                lMeasurementMethod = row("MeasurementMethod").ToString
             End If
         Next
         If rows Is Nothing OrElse rows.Length = 0 Then
@@ -482,6 +483,13 @@ Public Class InventoryRules
             Return False
         End If
 
+    End Function
+
+    Private Function MethodListContains(ByVal methodList As String, ByVal method As String) As Boolean
+        For Each item As String In methodList.Split(","c)
+            If String.Equals(item.Trim(), method.Trim()) Then Return True
+        Next
+        Return False
     End Function
 #End Region
 
@@ -901,8 +909,8 @@ Public Class InventoryRules
     End Function
 
     ''' <summary>
-    ''' IAEA-selected and NRC reporting units are exempt. All others must report on the last day of
-    ''' a month.
+    ''' IAEA-selected and NRC reporting units and the SAMS database are exempt. All others must
+    ''' report on the last day of a month.
     ''' </summary>
     Private Sub ValidateDate()
 
@@ -912,7 +920,7 @@ Public Class InventoryRules
             End If
             If NRCRIS Then
                 Exit Sub
-            ElseIf Month(InventoryDate) = Month(InventoryDate.AddDays(1)) Then
+            ElseIf Month(InventoryDate) = Month(InventoryDate.AddDays(1)) AndAlso Not SamsDB Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_Reporting_Unit_Invalid_Month, 0)
 
             ElseIf Day(InventoryDate) = (Date.DaysInMonth(InventoryDate.Year, InventoryDate.Month)) Then
@@ -1287,6 +1295,7 @@ Public Class InventoryRules
                 End If
 
                 '- Material Type/KMP must be in IAEA Facility Attachment!
+                myMeasurementMethods = ""
                 If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, myMeasurementMethods) = False Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Key_Measurement_Point_Missing_IAEA, SequenceNumber)
                 Else ' '+ Second call passed; check for 'Material Type Start/End' Date Test.
@@ -1405,13 +1414,17 @@ Public Class InventoryRules
 
             If IsIAEAAttachedRIS_Selected AndAlso "MT".IndexOf(MeasurementBasis.Trim()) <> -1 AndAlso Not (String.Equals((String.Empty), MeasurementMethod.Trim())) Then
 
-                ' MeasurementMethod is passed ByRef, so IAEA_KMP_MM rewrites the field from the
-                ' matching attachment rows before the dated call on the next line. Any check that
-                ' runs after this one sees the rewritten value.
-                If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, MeasurementMethod) = False Then
+                ' The attachment methods are collected into a local, so MeasurementMethod keeps the
+                ' reported value and is compared with the methods of the rows matching on the
+                ' inventory date.
+                Dim attachedMethods As String = ""
+                If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, attachedMethods) = False Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Measure_Method_Material_Conflict, SequenceNumber)
                 Else ' '+ Second call passed; check for 'Material Type Start/End' Date Test.
-                    If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, MeasurementMethod, InventoryDate) = False Then
+                    attachedMethods = ""
+                    If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, attachedMethods, InventoryDate) = False Then
+                        LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Measure_Method_Material_Conflict, SequenceNumber)
+                    ElseIf Not MethodListContains(attachedMethods, MeasurementMethod) Then
                         LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Measure_Method_Material_Conflict, SequenceNumber)
                     End If
                 End If
