@@ -105,9 +105,9 @@ Public Class InventorySetupParameters
     ''' </summary>
     Protected Function IsMaterialTypeFound(Category As String, OwnerCode As String, MaterialType As String) As Boolean
 
-        If "EL".IndexOf(Category) <> -1 _
+        If "EL".IndexOf(Category.PadRight(1)) <> -1 _
                 And "10,20,50,70".IndexOf(ConvertMaterialType(MaterialType)) <> -1 _
-                And "A,B,S,G".IndexOf(OwnerCode) = -1 Then
+                And "A,B,S,G".IndexOf(OwnerCode.PadRight(1)) = -1 Then
             Select Case ConvertMaterialType(MaterialType)
                 Case "10"
                     MaterialType = "11"
