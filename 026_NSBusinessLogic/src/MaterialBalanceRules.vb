@@ -571,10 +571,13 @@ Public Class MaterialBalanceRules
                     End If
                 End With
             Next
-            ' A newly added group row leaves ProcessID empty. The first pass of ValidateTotals
-            ' skips rows whose ProcessID is empty.
+            ' A newly added group row leaves ProcessID empty unless an 80 or 81 row starts it.
+            ' The first pass of ValidateTotals skips rows whose ProcessID is empty.
             If newrow Then
-                WorkTable.Rows.Add(MaterialBalancePeriodID, RIS, MaterialID, MaterialType, ElemBegangoff, IsoBegangoff, ElemOblOff, IsoOblOff, ElemChgOff, IsoChgOff)
+                dtRow = WorkTable.Rows.Add(MaterialBalancePeriodID, RIS, MaterialID, MaterialType, ElemBegangoff, IsoBegangoff, ElemOblOff, IsoOblOff, ElemChgOff, IsoChgOff)
+                If MBCat = "80" Or MBCat = "81" Then
+                    dtRow.Item("ProcessID") = ProcessID
+                End If
             End If
         Catch ex As CyviLio.Obj
             ex.AddRouting(Assembly.GetExecutingAssembly.GetName().Name, MethodBase.GetCurrentMethod().DeclaringType.Name, MethodBase.GetCurrentMethod().Name)
@@ -593,7 +596,6 @@ Public Class MaterialBalanceRules
     Private Sub ValidateTotals(ByRef WorkTable As DataTable, ByVal RunNumber As Integer, ByVal WorkDate As Date)
         Dim Blank As String = " "
         Dim data As New DataSet
-        Dim DuplicateRecord As Boolean = False
         Dim BegangElemTotal As Decimal = Nothing
         Dim BegangIsoTotal As Decimal = Nothing
         Dim filter As String = ""
@@ -614,11 +616,13 @@ Public Class MaterialBalanceRules
             For Each rdRow In mbData.Tables("MaterialBalanceReportDate").Rows
                 Dim sb As New Text.StringBuilder(1330)
                 sb.Append("")
-                SetReportDate(rdRow)
+                MaterialBalancePeriodID = GetIntValue(rdRow, "MaterialBalancePeriodID")
+                RIS = GetStringValue(rdRow, "RIS")
                 ' Only categories 80 and 81 are reconciled. TotMB tagged their WorkTable group
                 ' with their MaterialID.
                 For Each matlRow In mbData.Tables("MaterialBalanceMaterial").Select("MaterialBalancePeriodID = " & MaterialBalancePeriodID.ToString & " And MaterialBalanceCategory in ('81', '80')")
                     SetMatlValues(matlRow)
+                    DuplicateRecord = False
                     If ValidatePressed Then
                         For Each proRow In mbData.Tables("MaterialBalanceProcess").Select("MaterialID = " & MaterialID.ToString, "Workdate Desc, RunNumber Asc")
                             SetProcessValues(proRow)
@@ -642,7 +646,7 @@ Public Class MaterialBalanceRules
                         End If
                     Next
                     If DuplicateRecord Then
-                        Exit For
+                        Continue For
                     End If
                     For Each workrow As DataRow In WorkTable.Select("MaterialBalancePeriodID = " & MaterialBalancePeriodID.ToString & " And MaterialID = " & MaterialID.ToString)
                         ' The 80/81 material's own element weight must equal beginning plus change
@@ -848,10 +852,9 @@ Public Class MaterialBalanceRules
     Private Sub ValStartDate(rdRow As DataRow, matlRow As DataRow, elemRow As DataRow, isoRow As DataRow)
         validationProcess = "ValStartDate"
         Try
-            ' A start date of 01/01/1900 means no date was entered. The comparison is on
-            ' ToShortDateString text, so it matches only where the current culture renders that
-            ' date exactly that way.
-            If String.Equals(StartDate.ToShortDateString, "01/01/1900") Then
+            ' A start date of 01/01/1900 means no date was entered. The date value itself is
+            ' compared, whatever the current culture.
+            If StartDate.Date = New Date(1900, 1, 1) Then
                 LogMaterialBalanceError(mbData, ProcessDetailTable, ProcessID, 14, SequenceNumber)
             End If
             If StartDate > EndDate Then
@@ -892,7 +895,7 @@ Public Class MaterialBalanceRules
     Private Sub ValEndDate(rdRow As DataRow, matlRow As DataRow, elemRow As DataRow, isoRow As DataRow)
         validationProcess = "ValEndDate"
         Try
-            If CObj(EndDate) Is Nothing Then
+            If rdRow.IsNull("EndDate") Then
                 LogMaterialBalanceError(mbData, ProcessDetailTable, ProcessID, 17, SequenceNumber)
             End If
         Catch ex As CyviLio.Obj
