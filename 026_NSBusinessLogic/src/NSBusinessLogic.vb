@@ -1169,7 +1169,7 @@ Public Class NSBusinessLogic
     End Property
 
     Public Function RunStoredProcedure(ByVal sqlCommand As System.Data.SqlClient.SqlCommand) As Integer Implements INSBusinessLogic.RunStoredProcedure
-        MyDataService.RunStoredProcedure(sqlCommand)
+        Return MyDataService.RunStoredProcedure(sqlCommand)
     End Function
 
     Public Sub SaveDataSet(ByRef ds As System.Data.DataSet) Implements INSBusinessLogic.SaveDataSet
@@ -1374,7 +1374,7 @@ Public Class NSBusinessLogic
         Return False
     End Function
 
-    Protected Function ValueDoesNotExistsInCompCode(ByVal CompCode As String, ByVal errMsg As String) As Boolean
+    Protected Function ValueDoesNotExistsInCompCode(ByVal CompCode As String, ByRef errMsg As String) As Boolean
         Dim rows() As DataRow
 
         rows = CompCodeTable.Select("CompCode = '" & CompCode & "'")
@@ -1387,7 +1387,7 @@ Public Class NSBusinessLogic
         Return False
     End Function
 
-    Public Function ValueDoesNotExistsInScrapCode(ByVal ScrapCode As String, ByVal errMsg As String) As Boolean
+    Public Function ValueDoesNotExistsInScrapCode(ByVal ScrapCode As String, ByRef errMsg As String) As Boolean
         Dim rows() As DataRow
 
         rows = ScrapCodeTable.Select("ScrapCode = '" & ScrapCode & "'")
@@ -1835,12 +1835,11 @@ Public Class NSBusinessLogic
     End Function
 
     ''' <summary>
-    ''' ProcessPeriod is YYYYMM. 200006 gives month 6 and year 2000, read as "6/30/2000". CDate
-    ''' parses using the current culture, so a culture that puts the day first rejects it. A month
-    ''' with fewer than 30 days, such as 200002, cannot be parsed.
+    ''' ProcessPeriod is YYYYMM. 200006 gives month 6 and year 2000, read as 30 June 2000. A month
+    ''' with fewer than 30 days gives its last day, so 200002 gives 29 February 2000.
     ''' </summary>
     Protected Function PeriodToDate(ByVal ProcessPeriod As Integer) As Date
-        Return CDate((ProcessPeriod Mod 100).ToString & "/30/" & (ProcessPeriod \ 100).ToString)
+        Return New Date(ProcessPeriod \ 100, ProcessPeriod Mod 100, Math.Min(30, Date.DaysInMonth(ProcessPeriod \ 100, ProcessPeriod Mod 100)))
     End Function
 
 #End Region
