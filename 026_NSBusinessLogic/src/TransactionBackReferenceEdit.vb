@@ -582,7 +582,7 @@ Public Class TransactionBackReferenceEdit
             End If
 
             If FoundBackRef = True Then
-                DuplicateBackReference()
+                DuplicateReferenceCheck()
             Else
                 If String.IsNullOrEmpty(GeneratedData.Trim) = True Then
                     LogBackReferenceDetailError(trData, ProcessDetailTable, ProcessID, 483, LineNumber, MaterialID)
@@ -625,22 +625,28 @@ Public Class TransactionBackReferenceEdit
         Try
             Dim FoundBackRef As Boolean = False
             Dim FoundBackRefElement As Boolean = False
+            Dim BackReferenceLineNumberValue As Integer
+            Try
+                BackReferenceLineNumberValue = CInt(BackReferenceLineNumber)
+            Catch ex As Exception
+                BackReferenceLineNumberValue = -1
+            End Try
 
             'Split records need to backreference the generated record.  Action code E, J & S need to back reference the
             'Original forms.
             If trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " And ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(BackReferenceChangeDigit = "0", "", BackReferenceChangeDigit)) & "' And GeneratedData = '" & Split & "'", "Seriesid, VersionID").Length <> 0 Then
                 For Each hrow As DataRow In trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " And ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(BackReferenceChangeDigit = "0", "", BackReferenceChangeDigit)) & "' And GeneratedData = '" & Split & "'", "Seriesid, VersionID")
                     ' A back-reference line of 0 drops the LineNumber filter, so every line of the
-                    ' referenced version is compared. CInt has no fallback here: a blank or
-                    ' non-numeric line number throws and is rethrown as a MIP_ActionCode error.
-                    For Each mrow As DataRow In trData.Tables("TransactionMaterial").Select("VersionID = " & hrow.Item("VersionID").ToString() & CStr(IIf(CInt(BackReferenceLineNumber) = 0, "", " And LineNumber = " & CStr(CInt(BackReferenceLineNumber)))), "VersionID, MaterialID")
+                    ' referenced version is compared. A blank or non-numeric line number becomes
+                    ' -1, so no line matches and 483 is logged for non-generated records.
+                    For Each mrow As DataRow In trData.Tables("TransactionMaterial").Select("VersionID = " & hrow.Item("VersionID").ToString() & CStr(IIf(BackReferenceLineNumberValue = 0, "", " And LineNumber = " & CStr(BackReferenceLineNumberValue))), "VersionID, MaterialID")
                         FoundBackRef = True
                         BackReferenceCheck(hrow, mrow)
                     Next mrow
                 Next hrow
             Else
                 For Each hrow As DataRow In trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " And ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(BackReferenceChangeDigit = "0", "", BackReferenceChangeDigit)) & "' And GeneratedData = 'G'", "Seriesid, VersionID")
-                    For Each mrow As DataRow In trData.Tables("TransactionMaterial").Select("VersionID = " & hrow.Item("VersionID").ToString() & CStr(IIf(CInt(BackReferenceLineNumber) = 0, "", " And LineNumber = " & CStr(CInt(BackReferenceLineNumber)))), "VersionID, MaterialID")
+                    For Each mrow As DataRow In trData.Tables("TransactionMaterial").Select("VersionID = " & hrow.Item("VersionID").ToString() & CStr(IIf(BackReferenceLineNumberValue = 0, "", " And LineNumber = " & CStr(BackReferenceLineNumberValue))), "VersionID, MaterialID")
                         FoundBackRef = True
                         BackReferenceCheck(hrow, mrow)
                     Next
@@ -1034,8 +1040,8 @@ Public Class TransactionBackReferenceEdit
                     '               Error 624, previous processid and current obligation processid
                     If VersIDList.Length > 0 Then
                         q = 0
-                        For count As Integer = 0 To LogErroProcessID ' logerrorprocessid is incremented for each processid in previous processid list
-                            LogErroProcessID = CInt(PrevProcIDList.ToString.Substring(q, IIf(PrevProcIDList.ToString.IndexOf(",") <> -1, PrevProcIDList.ToString.IndexOf(","), PrevProcIDList.ToString.Length - q)))
+                        For Each procID As String In PrevProcIDList.ToString.Split(","c) ' logerrorprocessid is set for each processid in previous processid list
+                            LogErroProcessID = CInt(procID)
                             ' SPLIT log error processid based on COMMA position in the processid list,
                             ' if no comma then logerrorprocessid = all if comma exist, 
                             q = PrevProcIDList.ToString.IndexOf(",")
@@ -1082,8 +1088,8 @@ Public Class TransactionBackReferenceEdit
                     Next
                     If VersIDList.Length > 0 Then
                         q = 0
-                        For count As Integer = 0 To LogErroProcessID
-                            LogErroProcessID = CInt(PrevProcIDList.ToString.Substring(q, IIf(PrevProcIDList.ToString.IndexOf(",") <> -1, PrevProcIDList.ToString.IndexOf(","), PrevProcIDList.ToString.Length - q)))
+                        For Each procID As String In PrevProcIDList.ToString.Split(","c)
+                            LogErroProcessID = CInt(procID)
                             q = PrevProcIDList.ToString.IndexOf(",")
                             If (PrevElemWt < ElemWt Or PrevIsoWt < IsoWt) Then
                                 LogHeaderError(trData, ProcessDetailTable, LogErroProcessID, 624)
@@ -1092,6 +1098,7 @@ Public Class TransactionBackReferenceEdit
                     End If
                 End If
                 VersIDList = New StringBuilder(1330)
+                PrevProcIDList = New StringBuilder(1330)
                 LogErroProcessID = 0
                 PrevElemWt = 0
                 PrevIsoWt = 0
