@@ -472,6 +472,7 @@ Public Class TransactionCompatabilityEdit
                 ' Everything below runs once for each process row of the D's version with
                 ' ProcessCode Z. A D with no such row gets no Z copies and no generated record.
                 For Each ProRow In trData.Tables("TRANSACTIONPROCESS").Select("ProcessCode = 'Z' And VersionID = " & VersionID.ToString)
+                    Crow = Nothing
 
                     ' Each matching C row goes through the clone calls for the same D version, so
                     ' several C rows mean several copies on that version.
@@ -2725,7 +2726,8 @@ Public Class TransactionCompatabilityEdit
                             'make sure elements and Isotopes match between the J/B
                             For Each ElemRow In trData.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & MaterialID.ToString, "MaterialID, ElementID")
                                 SetElemValues()
-                                PairedElemRow = trData.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & PairedMaterialID.ToString, "MaterialID, ElementID")(0)
+                                Dim PairedElemRows() As DataRow = trData.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & PairedMaterialID.ToString, "MaterialID, ElementID")
+                                If PairedElemRows.Length > 0 Then PairedElemRow = PairedElemRows(0) Else PairedElemRow = Nothing
 
                                 If Not PairedElemRow Is Nothing Then
                                     SetPairedElemValues()
