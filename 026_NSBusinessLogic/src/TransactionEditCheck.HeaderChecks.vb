@@ -275,7 +275,7 @@ Partial Public Class TransactionEditCheck
 
                 '414	Error		SPECIAL IAEA CODE NR must be used, if receiving/Shipping category is IR.
                 If StrIndexOf(strSpecialIAEACode, "NR") = -1 Then
-                    If StrIndexOf(ReceiverCategory, "IR") = -1 OrElse StrIndexOf(ShipperCategory, "IR") = -1 Then
+                    If StrIndexOf(ReceiverCategory, "IR") <> -1 OrElse StrIndexOf(ShipperCategory, "IR") <> -1 Then
                         LogHeaderError(trData, ProcessDetailTable, ProcessID, 414)
                     End If
 
@@ -293,7 +293,7 @@ Partial Public Class TransactionEditCheck
                 End If
 
                 '416	Error		SPECIAL IAEA CODE must not be R on an RUS-IAEA or RUK-IAEA transfer 
-                If strSpecialIAEACode <> "R" Then
+                If strSpecialIAEACode = "R" Then
                     If IAEASelectedReceiver OrElse IAEASelectedShipper Then
                         'Instead of RUS and RUK checl both the Receiver and Shipper is IAEA
                         LogHeaderError(trData, ProcessDetailTable, ProcessID, 416)
