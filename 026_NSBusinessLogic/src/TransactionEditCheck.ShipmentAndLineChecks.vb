@@ -301,7 +301,7 @@ Partial Public Class TransactionEditCheck : Inherits TransactionRulesBase
             End If
 
             If EEBlendCheck Then
-                If lBlendMatched(LineNumber - 1) Then
+                If LineNumber <> 0 AndAlso lBlendMatched(LineNumber - 1) Then
                     LogDetailError(trData, ProcessDetailTable, ProcessID, 569, LineNumber, MaterialID)
                 End If
                 If lBlendEnrichError Then
