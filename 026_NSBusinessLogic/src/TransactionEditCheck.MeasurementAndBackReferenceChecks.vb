@@ -27,7 +27,7 @@ Partial Public Class TransactionEditCheck
                 If (Not OriginSwap OrElse (OriginSwap AndAlso MeasurementBasis <> "")) Then
                     ' NRCCode is compared as a string, not a number, so "9" sorts above "83", and
                     ' an empty NRCCode sorts below "83" and can still reach error 154.
-                    If (StrIndexOf(MeasurementBasis, "NLMT") = (-1) AndAlso StrIndexOf(UseCode, "65,75,76") = (-1)) AndAlso NRCCode <= "83" Then
+                    If (StrIndexOf(MeasurementBasis, "NLMT") = (-1) AndAlso StrIndexOf(NRCCode, "65,75,76") = (-1)) AndAlso NRCCode <= "83" Then
                         LogDetailError(trData, ProcessDetailTable, ProcessID, 154, LineNumber, MaterialID)
                     End If
                 End If
@@ -400,7 +400,7 @@ Partial Public Class TransactionEditCheck
                 End If
             End If
             If (V_VToCompCode.Length = 0) Then
-                If Not (ActionCode = "M" AndAlso StrIndexOf(NRCCode, "76,77,65") = (-1)) OrElse ActionCode = "I" Then
+                If Not (ActionCode = "M" AndAlso StrIndexOf(NRCCode, "76,77,65") = (-1)) AndAlso ActionCode <> "I" Then
                     LogDetailError(trData, ProcessDetailTable, ProcessID, 241, LineNumber, MaterialID)
                 End If
             End If
@@ -469,7 +469,7 @@ Partial Public Class TransactionEditCheck
                 End If
 
                 ' Same to Project and Project, throw error
-                If String.IsNullOrEmpty(ToProject.Trim()) OrElse ToProject = Project Then
+                If Not String.IsNullOrEmpty(ToProject.Trim()) AndAlso ToProject = Project Then
                     LogDetailError(trData, ProcessDetailTable, ProcessID, 247, LineNumber, MaterialID)
                 End If
 
