@@ -111,7 +111,7 @@ Partial Public Class TransactionEditCheck
                 ' Applies only to periods before 200310. From 200310 on, this rule is not
                 ' checked.
                 If StrIndexOf(TiCode, "BC") <> -1 AndAlso Not ValuesAreNotFoundInTransactionMaterial(SeriesID, VersionID, "OwnerCode", "'S'", "") AndAlso
-                     ((String.IsNullOrEmpty(ToAccount.Trim) OrElse ForAccountNotFound) OrElse (Not ForAccountNotFound AndAlso StrIndexOf(ForAccountCategory, "FIR") = -1)) Then
+                     ((String.IsNullOrEmpty(ForAccount.Trim) OrElse ForAccountNotFound) OrElse (Not ForAccountNotFound AndAlso StrIndexOf(ForAccountCategory, "FIR") = -1)) Then
                     LogDetailError(trData, ProcessDetailTable, ProcessID, 345, LineNumber, MaterialID)
                 End If
             End If
