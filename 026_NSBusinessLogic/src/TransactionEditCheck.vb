@@ -624,9 +624,9 @@ Partial Public Class TransactionEditCheck
 
                 If Not StrIndexOf(ReceiverCategory, "CV") = -1 Then
                     ' A non-blank fourth character means the RIS has at least four characters.
-                    ' Substring(0, 1) is reached only when it does not, and throws on an empty
-                    ' RIS.
-                    If (Not String.IsNullOrEmpty(ReceiverRIS.PadRight(4).Substring(3, 1).Trim)) OrElse String.Equals(ReceiverRIS.Substring(0, 1), "V") Then
+                    ' Left(ReceiverRIS, 1) is reached only when it does not, and returns "" for
+                    ' an empty RIS.
+                    If (Not String.IsNullOrEmpty(ReceiverRIS.PadRight(4).Substring(3, 1).Trim)) OrElse String.Equals(Left(ReceiverRIS, 1), "V") Then
                         LogHeaderError(trData, ProcessDetailTable, ProcessID, 582)
                     End If
                 End If
