@@ -30,13 +30,12 @@ Partial Public Class TransactionEditCheck
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 614, OblLineNumber, ObligationID)
             End If
 
-            ' Membership is a substring test on the list text, so any fragment of it, such as "8",
-            ' also matches.
-            If OblIsotopeWeight <> 0 And "81,82,87,88".IndexOf(OblMaterialType) <> -1 Then
+            ' Membership is an exact match against the items of the list text.
+            If OblIsotopeWeight <> 0 And Array.IndexOf("81,82,87,88".Split(","c), OblMaterialType) <> -1 Then
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 633, OblLineNumber, ObligationID)
             End If
 
-            If OblIsotopeWeight <> 0 And "10,50".IndexOf(OblMaterialType) <> -1 Then
+            If OblIsotopeWeight <> 0 And Array.IndexOf("10,50".Split(","c), OblMaterialType) <> -1 Then
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 632, OblLineNumber, ObligationID)
             End If
         Catch obj As CyviLio.Obj
@@ -63,9 +62,8 @@ Partial Public Class TransactionEditCheck
             Dim IsObligationMaterialTypePresent As Boolean = False
 
             'Edit 622
-            If "10,20,50,70,81,88,D,EG,P,EK,N,T".IndexOf(OblMaterialType) = -1 OrElse OblMaterialType = "" Then
-                ' The empty check is needed because the substring test above accepts an empty
-                ' type.
+            If Array.IndexOf("10,20,50,70,81,88,D,EG,P,EK,N,T".Split(","c), OblMaterialType) = -1 OrElse OblMaterialType = "" Then
+                ' The empty check rejects an empty type explicitly.
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 622, OblLineNumber, ObligationID)
             ElseIf Not IsIsotopeWeightPercentInRange(OblMaterialType, OblElementWeight, OblIsotopeWeight) Then
                 ' 1847 is checked only when the type passes 622.
