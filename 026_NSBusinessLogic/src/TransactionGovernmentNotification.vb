@@ -404,22 +404,26 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                                          AndAlso ShipperRIS.Substring(0, 1) = "R" _
                                         AndAlso GetStaticDataValue("OBLGD COUNTRY RIS", ShipperRISShortName).Length > 0 _
                                          AndAlso String.Equals(GeneratedData, "")) And GetStaticDataValue("OBLG MATERIAL TYPE", GenericMaterialType).Length > 0 _
+                                        AndAlso CountryTable.Select("RIS = '" & ShipperRIS & "'").Length > 0 _
+                                        AndAlso CountryTable.Select("OriginalCode = '" & CountryOfObligation & "'").Length > 0 _
                                         AndAlso CountryTable.Select("RIS = '" & ShipperRIS & "'")(0)("ObligationCode").ToString() <> CountryTable.Select("OriginalCode = '" & CountryOfObligation & "'")(0)("ObligationCode").ToString() Then  ' Run Condition  for Type 3
                                         ' This branch is reached only when the Type 1 and Type 2
                                         ' conditions failed. The condition indexes its Select
-                                        ' results with (0), which throws when ShipperRIS or
-                                        ' CountryOfObligation has no row in CountryTable. That
-                                        ' exception ends the whole run before SaveData.
-                                        ' ShipperRIS.Substring(0, 1) likewise throws on an empty
-                                        ' ShipperRIS whenever it is evaluated.
+                                        ' results with (0) only after checking that ShipperRIS and
+                                        ' CountryOfObligation each have a row in CountryTable.
+                                        ' ShipperRIS.Substring(0, 1) throws on an empty ShipperRIS
+                                        ' whenever it is evaluated, and that exception ends the
+                                        ' whole run before SaveData.
                                         RunNotificationType3(gnData.Tables("GovernmentNotification"), LineCounter)
                                     ElseIf ("A,C".IndexOf(ActionCode.PadRight(1)) <> -1 _
                                          AndAlso GetStaticDataValue("OBLGD COUNTRY RIS", ReceiverRISShortName, "CL1").Length <> 0 _
                                          AndAlso String.Equals(GeneratedData, "")) _
                                         AndAlso GetStaticDataValue("OBLG MATERIAL TYPE", GenericMaterialType).Length > 0 _
+                                        AndAlso CountryTable.Select("RIS = '" & ReceiverRIS & "'").Length > 0 _
+                                        AndAlso CountryTable.Select("OriginalCode = '" & CountryOfObligation & "'").Length > 0 _
                                         AndAlso CountryTable.Select("RIS = '" & ReceiverRIS & "'")(0)("ObligationCode").ToString() <> CountryTable.Select("OriginalCode = '" & CountryOfObligation & "'")(0)("ObligationCode").ToString() Then ' Run Condition  for Type 4
-                                        ' The (0) indexing here throws the same way when
-                                        ' ReceiverRIS or CountryOfObligation has no CountryTable
+                                        ' The (0) indexing here is reached only when ReceiverRIS
+                                        ' and CountryOfObligation each have a CountryTable
                                         ' row.
                                         RunNotificationType4(gnData.Tables("GovernmentNotification"), LineCounter)
                                     End If ' End Of Condition Check
@@ -490,12 +494,14 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                 Else
 
 
-                    If Mass.Length() > 0 Then
-                        Mass = Mass & ", "
-                    End If
-                    Mass = Mass & " (" & ElementName.TrimEnd() & " " & ElementWt.ToString() & Unit
-                    If StrIndexOf(GenericMaterialType, "20,70") <> -1 Then
-                        Mass = Mass & " ( " & IsotopeName.TrimEnd() & " " & IsotopeWeight.ToString() & Unit
+                    If (ElementWt <> 0 OrElse IsotopeWt <> 0) Then
+                        If Mass.Length() > 0 Then
+                            Mass = Mass & ", "
+                        End If
+                        Mass = Mass & ElementName.TrimEnd() & " " & ElementWt.ToString() & Unit
+                        If StrIndexOf(GenericMaterialType, "20,70") <> -1 Then
+                            Mass = Mass & " (" & IsotopeName.TrimEnd() & " " & IsotopeWt.ToString() & Unit & ")"
+                        End If
                     End If
 
                     ElementName = GetMaterialTypeStringValue(GenericMaterialType, "ElementName")
@@ -731,9 +737,9 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                 End If
                 If PreviousMaterialType = GenericMaterialType Then
                     ElementName = GetMaterialTypeStringValue(GenericMaterialType, "ElementName")
-                    ElementWt += ElementWt
+                    ElementWt += Convert.ToDouble(ElementWeight)
                     IsotopeName = GetMaterialTypeStringValue(GenericMaterialType, "IsotopeName")
-                    IsotopeWt += IsotopeWt
+                    IsotopeWt += Convert.ToDouble(IsotopeWeight)
                 Else
                     If Mass.Length() > 0 Then
                         Mass = Mass & ", "
@@ -822,9 +828,9 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
 
                                 ElseIf PreviousMaterialType = GenericMaterialType AndAlso PreviousCountry = CountryOfObligation Then
                                     ElementName = GetMaterialTypeStringValue(GenericMaterialType, "ElementName")
-                                    IsotopeName = GetMaterialTypeStringValue(GenericMaterialType, "IsotopeNeme")
-                                    ElementWt = ElementWt + Convert.ToDouble(ElementWeight)
-                                    IsotopeWt = IsotopeWt + Convert.ToDouble(IsotopeWeight)
+                                    IsotopeName = GetMaterialTypeStringValue(GenericMaterialType, "IsotopeName")
+                                    ElementWt = ElementWt + Convert.ToDouble(OblElementWeight)
+                                    IsotopeWt = IsotopeWt + Convert.ToDouble(OblIsotopeWeight)
                                 Else
                                     ' Third Party Obligations
                                     If ThirdParty.Length > 0 Then
@@ -832,7 +838,7 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                                     End If
                                     PreviousMaterialType = GenericMaterialType
                                     Country = GetStaticDataValue("OBLGD COUNTRY RIS", ShipperRISShortName, "Description")
-                                    If Country.Length() < 0 Then
+                                    If Country.TrimEnd().Length() = 0 Then
                                         Country = "UNKNOWN"
                                     End If
                                     ThirdParty.Append("-" & GenericMaterialType & "-" & GetMaterialTypeStringValue(GenericMaterialType, "NAME") & " ")
@@ -868,13 +874,13 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
             End If
 
             If Skip = False Then
-                NotificationIndex = GNTable.Select("GovernmentNotification = '" & Annex & "' And Country = '" & PreviousCountry & "' And NotificationNumber like 'US" & PreviousCountry & "-1-" & ProcessPeriod.ToString() & "%'").Length - 1
+                NotificationIndex = GNTable.Select("GovernmentNotification = '" & Annex & "' And Country = '" & PreviousCountry & "' And NotificationNumber like 'US" & PreviousCountry & "-2-" & ProcessPeriod.ToString() & "%'").Length - 1
                 GNTable.Rows.Add()
                 NotificationIndex = NotificationIndex + 1
                 LineCounter = GNTable.Rows.Count - 1
                 GNTable.Rows(LineCounter)("GovernmentNotification") = Annex
                 GNTable.Rows(LineCounter)("Country") = PreviousCountry
-                Notification = "US" & Trim(PreviousCountry) & "-1-" & ProcessPeriod.ToString() & NotificationIndex.ToString()
+                Notification = "US" & Trim(PreviousCountry) & "-2-" & ProcessPeriod.ToString() & NotificationIndex.ToString()
                 GNTable.Rows(LineCounter)("NotificationNumber") = Notification.PadRight(17 - Notification.Length(), "0"c)
                 GNTable.Rows(LineCounter)("LicenseNumber") = ""
                 GNTable.Rows(LineCounter)("USReference") = ShipperRIS & " " & ReceiverRIS & " " & TransferNumber & " " & CorrectionNumber & " " & ActionCode
@@ -952,12 +958,14 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                     IsotopeWt = IsotopeWt + Convert.ToDouble(IsotopeWeight)
 
                 Else
-                    If Mass.Length() > 0 Then
-                        Mass = Mass & ", "
-                    End If
-                    Mass = Mass & " (" & ElementName.TrimEnd() & " " & ElementWt.ToString() & Unit
-                    If StrIndexOf(GenericMaterialType, "20,70") <> -1 Then
-                        Mass = Mass & " ( " & IsotopeName.TrimEnd() & " " & IsotopeWeight.ToString() & Unit
+                    If (ElementWt <> 0 OrElse IsotopeWt <> 0) Then
+                        If Mass.Length() > 0 Then
+                            Mass = Mass & ", "
+                        End If
+                        Mass = Mass & ElementName.TrimEnd() & " " & ElementWt.ToString() & Unit
+                        If StrIndexOf(GenericMaterialType, "20,70") <> -1 Then
+                            Mass = Mass & " (" & IsotopeName.TrimEnd() & " " & IsotopeWt.ToString() & Unit & ")"
+                        End If
                     End If
 
                     ElementName = GetMaterialTypeStringValue(GenericMaterialType, "ElementName")
@@ -1066,7 +1074,7 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                 ' Country is taken from the shipper's description after the obligation pass. The
                 ' closing entry below uses it even when the loop wrote no third-party entry.
                 Country = GetStaticDataValue("OBLGD COUNTRY RIS", ShipperRISShortName, "Description")
-                If Country.Length() < 0 Then
+                If Country.TrimEnd().Length() = 0 Then
                     Country = "UNKNOWN"
                 End If
                 If Skip = False Then
@@ -1152,9 +1160,9 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
 
             If PreviousMaterialType = GenericMaterialType Then
                 ElementName = GetMaterialTypeStringValue(GenericMaterialType, "ElementName")
-                ElementWt = ElementWt + ElementWt
+                ElementWt = ElementWt + Convert.ToDouble(ElementWeight)
                 IsotopeName = GetMaterialTypeStringValue(GenericMaterialType, "IsotopeName")
-                IsotopeWt = IsotopeWt + IsotopeWt
+                IsotopeWt = IsotopeWt + Convert.ToDouble(IsotopeWeight)
             Else
                 If Mass.Length() > 0 Then
                     Mass = Mass & ", "
@@ -1236,9 +1244,9 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
 
                                 ElseIf PreviousMaterialType = GenericMaterialType AndAlso PreviousCountry = CountryOfObligation Then
                                     ElementName = GetMaterialTypeStringValue(GenericMaterialType, "ElementName")
-                                    IsotopeName = GetMaterialTypeStringValue(GenericMaterialType, "IsotopeNeme")
-                                    ElementWt = ElementWt + Convert.ToDouble(ElementWeight)
-                                    IsotopeWt = IsotopeWt + Convert.ToDouble(IsotopeWeight)
+                                    IsotopeName = GetMaterialTypeStringValue(GenericMaterialType, "IsotopeName")
+                                    ElementWt = ElementWt + Convert.ToDouble(OblElementWeight)
+                                    IsotopeWt = IsotopeWt + Convert.ToDouble(OblIsotopeWeight)
                                 Else
                                     ' Third Party Obligations
                                     If ThirdParty.Length > 0 Then
@@ -1248,7 +1256,7 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                                     ' This annex prefixes third-party entries with the receiver's
                                     ' description, not the shipper's.
                                     Country = GetStaticDataValue("OBLGD COUNTRY RIS", ReceiverRISShortName, "Description")
-                                    If Country.Length() < 0 Then
+                                    If Country.TrimEnd().Length() = 0 Then
                                         Country = "UNKNOWN"
                                     End If
                                     ThirdParty.Append("-" & GenericMaterialType & "-" & GetMaterialTypeStringValue(GenericMaterialType, "NAME") & " ")
@@ -1441,8 +1449,8 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                             ElseIf PreviousMaterialType = GenericMaterialType AndAlso PreviousCountry = CountryOfObligation Then
                                 ElementName = GetMaterialTypeStringValue(GenericMaterialType, "ElementName")
                                 IsotopeName = GetMaterialTypeStringValue(GenericMaterialType, "IsotopeName")
-                                ElementWt = ElementWt + Convert.ToDouble(ElementWeight)
-                                IsotopeWt = IsotopeWt + Convert.ToDouble(IsotopeWeight)
+                                ElementWt = ElementWt + Convert.ToDouble(OblElementWeight)
+                                IsotopeWt = IsotopeWt + Convert.ToDouble(OblIsotopeWeight)
                             Else
                                 ' Third Party Obligations
                                 If ThirdParty.Length > 0 Then
