@@ -740,8 +740,8 @@ Public Class TransactionRulesBase
         i = 0
         For Each Row1 In Me.trData.Tables("TRANSACTIONMATERIAL").Select("VersionID = " & Me.VersionID.ToString, "VersionID")
 
-            For Each Row2 In Me.trData.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & Me.MaterialID.ToString, "MaterialID, ElementID")
-                For Each Row3 In Me.trData.Tables("TRANSACTIONISOTOPE").Select("ElementID = " & Me.ElementID.ToString, "ElementID, IsotopeID")
+            For Each Row2 In Me.trData.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & GetIntValue(Row1, "MaterialID").ToString, "MaterialID, ElementID")
+                For Each Row3 In Me.trData.Tables("TRANSACTIONISOTOPE").Select("ElementID = " & GetIntValue(Row2, "ElementID").ToString, "ElementID, IsotopeID")
 
                     If StrIndexOf(GetStringValue(Row1, "NRCCode"), "71,22") <> -1 Then
                         ' A blended line starts unmatched and in error. The pairing pass below
@@ -758,7 +758,7 @@ Public Class TransactionRulesBase
                         lBlendElementConverted(i) = lBlendElementWeight(i) * CDec(IIf(lBlendElementWeight(i) = 1, 0.001, IIf(lBlendElementWeight(i) = 2, 1, 0)))
                         lBlendIsotopeConverted(i) = lBlendIsotopeWeight(i) * CDec(IIf(lBlendIsotopeWeight(i) = 1, 0.001, IIf(lBlendIsotopeWeight(i) = 2, 1, 0)))
                         lBlendError(i) = True
-                        lBlendMTPct(i) = GetMaterialTypeStringValue(MaterialType, "AssayWeightTitle")
+                        lBlendMTPct(i) = GetMaterialTypeStringValue(lBlendMaterialType(i), "AssayWeightTitle")
 
                     Else
                         ' Non-blended lines start matched and without error, so the pairing
@@ -791,7 +791,7 @@ Public Class TransactionRulesBase
                     ' after i are searched.
                     If lBlended(j) AndAlso Not lBlendMatched(j) AndAlso ((lBlendUseCode(i) = "22" AndAlso lBlendUseCode(j) = "71") OrElse (lBlendUseCode(i) = "71" AndAlso lBlendUseCode(j) = "22")) Then
                         lLOE = True
-                        If lBlendElementWeight(i) = 0 OrElse lBlendElementWeight(j) = 0 OrElse lBlendMaterialType.Equals("86") Then
+                        If lBlendElementWeight(i) = 0 OrElse lBlendElementWeight(j) = 0 OrElse lBlendMaterialType(i) = "86" OrElse lBlendMaterialType(j) = "86" Then
                             lLOE = False
                         ElseIf lBlendElementWeight(i) = 1 AndAlso lBlendElementWeight(j) = 2 OrElse (lBlendElementWeight(i) = 2 AndAlso lBlendElementWeight(j) = 1) Then
                             lLOE = Math.Abs(lBlendElementConverted(i) - lBlendElementConverted(j)) > 1
@@ -800,7 +800,6 @@ Public Class TransactionRulesBase
                         ElseIf lBlendElementWeight(i) = 2 AndAlso lBlendElementWeight(j) = 2 Then
                             lLOE = Math.Abs(lBlendElementConverted(i) - lBlendElementConverted(j)) > 1
                         End If
-                    End If
                     lWT = True
                     ' Isotope weights with different weight codes (1 against 2) are not
                     ' compared and count as agreeing. Weights with equal codes must differ by
@@ -822,6 +821,7 @@ Public Class TransactionRulesBase
                         lBlendError(j) = False
                         lBlendMatched(j) = True
                         j = 100
+                    End If
                     End If
                 Next
 
@@ -918,7 +918,7 @@ Public Class TransactionRulesBase
             If coeFirstSrc - coeSecondSrc <> 0 Then
                 lstrEnrichMath2.Append(MTRow("Xcccn").ToString.PadRight(5).Substring(2, 2) & ",")
                 If MTRow("Xcccn").ToString.PadRight(9).Substring(6, 2) <> "00" Then
-                    lstrEnrichMath3.Append(MTRow("Xcccn").ToString.PadRight(6).Substring(6, 2) & ",")
+                    lstrEnrichMath3.Append(MTRow("Xcccn").ToString.PadRight(8).Substring(6, 2) & ",")
                 End If
             End If
 
@@ -926,10 +926,10 @@ Public Class TransactionRulesBase
         If StrIndexOf(XCCCN.PadRight(2).Substring(0, 2), lstrSourceMath1.ToString) <> -1 Then
             lBlendSourceError = True
         End If
-        If StrIndexOf(XCCCN.PadRight(2).Substring(2, 2), lstrEnrichMath2.ToString) <> -1 Then
+        If StrIndexOf(XCCCN.PadRight(4).Substring(2, 2), lstrEnrichMath2.ToString) <> -1 Then
             lBlendEnrichError = True
         End If
-        If StrIndexOf(XCCCN.PadRight(2).Substring(6, 2), lstrEnrichMath3.ToString) <> -1 Then
+        If StrIndexOf(XCCCN.PadRight(8).Substring(6, 2), lstrEnrichMath3.ToString) <> -1 Then
             lBlendInvalid1 = True
         End If
         ' lBlendInvalid2 is set whenever the version has any qualifying line at all.
@@ -1241,7 +1241,7 @@ Public Class TransactionRulesBase
                     ' and written back. The assignment changes the row of
                     ' IAEAFacilityAttachmentTable itself before the copy is taken. Later
                     ' lookups on that table therefore see the converted code.
-                    If Char.IsLetter(CompWithDate, 0) = True Then
+                    If CompWithDate.Length > 0 AndAlso Char.IsLetter(CompWithDate, 0) = True Then
                         LookUp.ConvertCompCode(Row("RIS").ToString, Row("Applicability").ToString, Row("KeyMeasurementPoint").ToString, _
                                                 Compcode, IAEACompcode, FacompCode, Row("MaterialType").ToString, Costartdate)
                         Row("CompCode") = Compcode
@@ -1258,7 +1258,7 @@ Public Class TransactionRulesBase
                     IAEACompcode = Row("IAEACompCode").ToString
                     FacompCode = Row("FacCompCode").ToString
 
-                    If Char.IsLetter(CompWithDate, 0) = True Then
+                    If CompWithDate.Length > 0 AndAlso Char.IsLetter(CompWithDate, 0) = True Then
                         LookUp.ConvertCompCode(Row("RIS").ToString, Row("Applicability").ToString, Row("KeyMeasurementPoint").ToString, _
                                                 Compcode, IAEACompcode, FacompCode, Row("MaterialType").ToString, Costartdate)
                         Row("CompCode") = Compcode
