@@ -69,12 +69,12 @@ Namespace TransactionSetupParameters
                     End If
 
                 Case StrIndexOf(ActionCode, "AC") <> -1 AndAlso ReceiverRIS.Length = 4 AndAlso StrIndexOf(ReceiverRIS.Substring(3, 1), "AGR") <> -1 AndAlso Not FORReceiverRis AndAlso
-                    (ShipperRIS.Substring(0, 3) = ReceiverRIS.Substring(0, 3) OrElse PairedRISs) AndAlso ShipperRIS.Length < 4
+                    ((ShipperRIS.Length >= 3 AndAlso ShipperRIS.Substring(0, 3) = ReceiverRIS.Substring(0, 3)) OrElse PairedRISs) AndAlso ShipperRIS.Length < 4
                     NOLSetupReturned = 3
                     NOLSetupSatisfied = True
 
                 Case StrIndexOf(ActionCode, "AC") <> -1 AndAlso ReceiverRIS.Length = 4 AndAlso StrIndexOf(ReceiverRIS.Substring(3, 1), "HIL") <> -1 AndAlso Not FORReceiverRis AndAlso
-                    (ShipperRIS.Substring(0, 3) = ReceiverRIS.Substring(0, 3) OrElse PairedRISs) AndAlso ShipperRIS.Length < 4
+                    ((ShipperRIS.Length >= 3 AndAlso ShipperRIS.Substring(0, 3) = ReceiverRIS.Substring(0, 3)) OrElse PairedRISs) AndAlso ShipperRIS.Length < 4
                     NOLSetupReturned = 4
                     NOLSetupSatisfied = True
 
@@ -91,7 +91,7 @@ Namespace TransactionSetupParameters
                     NOLSetupSatisfied = True
 
                 Case StrIndexOf(ActionCode, "BDE") <> -1 AndAlso ShipperRIS.Length = 4 AndAlso StrIndexOf(ShipperRIS.Substring(3, 1), "HIL") <> -1 AndAlso Not FORShipperRIS AndAlso
-                    (ShipperRIS.Substring(0, 3) = ReceiverRIS.Substring(0, 3) OrElse PairedRISs) AndAlso ReceiverRIS.Length < 4
+                    ((ReceiverRIS.Length >= 3 AndAlso ShipperRIS.Substring(0, 3) = ReceiverRIS.Substring(0, 3)) OrElse PairedRISs) AndAlso ReceiverRIS.Length < 4
                     NOLSetupReturned = 9
                     NOLSetupSatisfied = True
 
