@@ -23,9 +23,9 @@ Public Class Collection
                 workParentCriteria = MyBase.ParentCriteria
             Else
                 With ParentMaterial
-                    ' Filters on the parent material's InventoryPeriodID only, e.g.
-                    ' "InventoryPeriodID = 12"; the material ID is not part of the criteria.
-                    workParentCriteria = DataFieldName("InventoryPeriodID") & " = " & .InventoryPeriodID
+                    ' Filters on the parent material's MaterialID and InventoryPeriodID, e.g.
+                    ' "MaterialID = 5 AND InventoryPeriodID = 12".
+                    workParentCriteria = DataFieldName("MaterialID") & " = " & .MaterialID & " AND " & DataFieldName("InventoryPeriodID") & " = " & .InventoryPeriodID
 
                 End With
             End If
