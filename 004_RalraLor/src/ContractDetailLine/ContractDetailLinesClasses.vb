@@ -42,7 +42,8 @@ Namespace ContractDetailLine
       ''' <summary>
       ''' With no parent contract, the base criteria apply. Column names come from DataFieldName.
       ''' For ContractID 42 the filter reads "&lt;ContractID column&gt; = 42". Under auditing it
-      ''' reads "&lt;KeyFields column&gt; Like '%&lt;ContractID column&gt;=42%'".
+      ''' reads "&lt;KeyFields column&gt; Like '%&lt;ContractID column&gt;=42'", or the same pattern
+      ''' followed by ";%" where a next key follows.
       ''' </summary>
       Public Overrides ReadOnly Property ParentCriteria() As String
             Get
@@ -55,7 +56,7 @@ Namespace ContractDetailLine
                               ' than a ContractID column, so the match is a pattern search.
                               If Me.AUDIT_FLAG Then
                                     'Audit version of column is named differently and is flagged.
-                                    Return DataFieldName("KeyFields") & " Like '%" & DataFieldName("ContractID") & "=" & .ContractID & "%'"
+                                    Return "(" & DataFieldName("KeyFields") & " Like '%" & DataFieldName("ContractID") & "=" & .ContractID & "' Or " & DataFieldName("KeyFields") & " Like '%" & DataFieldName("ContractID") & "=" & .ContractID & ";%')"
                               Else
                                      Return DataFieldName("ContractID") & " = " & .ContractID.ToString
                               End If
