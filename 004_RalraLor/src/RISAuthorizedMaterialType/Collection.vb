@@ -67,8 +67,8 @@ Namespace RISAuthorizedMaterialType
 
         ''' <summary>
         ''' With no parent RIS the base criteria apply. Otherwise, for RIS "ABC", the normal filter
-        ''' is RIS = 'ABC' and the audit filter is KeyFields Like '%RIS=ABC%'. Both column names are
-        ''' passed through DataFieldName.
+        ''' is RIS = 'ABC' and the audit filter is KeyFields Like '%RIS=ABC', or '%RIS=ABC;%' where a
+        ''' next key follows. Both column names are passed through DataFieldName.
         ''' </summary>
         Public Overrides ReadOnly Property ParentCriteria() As String
             Get
@@ -77,7 +77,7 @@ Namespace RISAuthorizedMaterialType
                 Else
                     With ParentRIS
                         If AUDIT_FLAG Then
-                            Return DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + "%'"
+                            Return "(" + DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + "' Or " + DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + ";%')"
                         Else
                             Return DataFieldName("RIS") + " = '" + .RIS.ToString + "'"
                         End If
