@@ -38,8 +38,7 @@ Namespace RISAuthorizedMaterialType
         End Property
 
         ''' <summary>
-        ''' Must stay in step with TranslateFilter, which repeats the same three table names. A
-        ''' value outside the enum yields an empty name.
+        ''' A value outside the enum yields an empty name.
         ''' </summary>
         Public Overrides ReadOnly Property TableName() As String
             Get
@@ -137,11 +136,11 @@ Namespace RISAuthorizedMaterialType
         Public Function TranslateFilter(ByVal filterCriteria As String) As String
             Select Case mvarMaterialTypeAuthorizedFor
                 Case MaterialTypeAuthorizedFor_Enum.Inventory
-                    Return MyBase.TranslateFilter(filterCriteria, "RISMaterialTypeInventory")
+                    Return MyBase.TranslateFilter(filterCriteria, "MaterialType")
                 Case MaterialTypeAuthorizedFor_Enum.MaterialBalance
-                    Return MyBase.TranslateFilter(filterCriteria, "RISMaterialTypeMaterialBalance")
+                    Return MyBase.TranslateFilter(filterCriteria, "MaterialType")
                 Case MaterialTypeAuthorizedFor_Enum.Transaction
-                    Return MyBase.TranslateFilter(filterCriteria, "RISMaterialTypeTransaction")
+                    Return MyBase.TranslateFilter(filterCriteria, "MaterialType")
             End Select
             Return ""
         End Function
