@@ -101,7 +101,7 @@ Namespace ReportDate
         End Function
 
         Public Function TranslateFilter(ByVal filterCriteria As String) As String
-            Return MyBase.TranslateFilter(filterCriteria, "IDCID")
+            Return MyBase.TranslateFilter(filterCriteria, "MaterialBalancePeriodID")
         End Function
 
         ''' <summary>
