@@ -159,7 +159,7 @@ Public Class Collection
 
     Public Function TranslateFilter(ByVal filterCriteria As String) As String
 
-        Return MyBase.TranslateFilter(filterCriteria, "IDCID")
+        Return MyBase.TranslateFilter(filterCriteria, "InventoryPeriodID")
 
     End Function
 
