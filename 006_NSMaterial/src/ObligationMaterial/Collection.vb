@@ -57,7 +57,7 @@ Public MustInherit Class Collection
   Public Overrides ReadOnly Property TableNames As String
     Get
       ' Lists the element and isotope tables as well as this table.
-      Return "ObligationMaterial, ObligationElement, ObligationIsotope"
+      Return "ObligationMaterial, ObligationElement, Isotope"
     End Get
   End Property
 
