@@ -48,4 +48,20 @@ Public Class AuditTests
         Assert.Equal("(KeyFields Like '%CompCodeID=12' OR KeyFields Like '%CompCodeID=12;%')", materials.ParentCriteria)
     End Sub
 
+    <Fact>
+    Public Sub AuditChildCollection_LeavesOutAParentWhoseKeyStartsTheSame()
+        Dim data As DataSet = AuditRows("CompCode", ";CompCodeID=12", ";aCompCode=AB")
+        Dim materials As DataTable = AuditRows("CompCodeMaterial", ";CompCodeMaterialID=1;CompCodeID=12", ";aMaterialType=Z1;b").Tables(0).Copy()
+        materials.Rows.Add("8", "CompCodeMaterial", ";CompCodeMaterialID=2;CompCodeID=120", ";aMaterialType=Z2;b", "JDOE", "U", #1/2/2020#)
+        materials.AcceptChanges()
+        data.Tables.Add(materials)
+
+        Dim compCodes As New CompCode.Collection(True)
+        compCodes.AssignDataSet(data)
+        compCodes.Refresh(False)
+
+        Assert.Equal(1, compCodes(0).CompCodeMaterial.Count)
+        Assert.Equal("Z1", compCodes(0).CompCodeMaterial(0).MaterialType)
+    End Sub
+
 End Class
