@@ -220,6 +220,16 @@ Public Class ReferenceScreenTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub MaterialType_Copy_KeepsTheTransactionAssayFlag()
+        Dim types = Open(Of MaterialType.Collection)()
+        Dim source = Find(Of MaterialType.Obj)(types, Function(m) m.MaterialType = "Z1")
+        source.TransactionAssayApplicable = "T"
+        types.AddDefault()
+        types.Clone(source)
+        Assert.Equal("T", types(types.Count - 1).TransactionAssayApplicable)
+    End Sub
+
     ''' <summary>
     ''' Cost Copy of a row the screen saved with its flags, Cost and Total left blank: Clone reads
     ''' them with Convert and no null check, and the copy is saved.
