@@ -164,4 +164,17 @@ Public Class ReferenceDataTests
         Assert.Equal(1.0, lookup.ConvertTransElementReportingUnits(TESTRIS, "10", #6/1/1980#))
     End Sub
 
+    <Fact>
+    Public Sub MaterialTypes_KeepEveryTypeAfterTheGenericLookups()
+        ' ConvertCompCode reads GenericMaterialType; the CompCodeMaterial grid's list is SMT.
+        Dim lookup As New ReferenceLookup
+        Dim all As Integer = lookup.MaterialTypes.Count
+        Assert.Equal("Z1", lookup.GenericMaterialType("Z1"))
+        Assert.Equal(all, lookup.MaterialTypes.Count)
+
+        lookup = New ReferenceLookup
+        Assert.True(lookup.SMT.Count < all)
+        Assert.Equal(all, lookup.MaterialTypes.Count)
+    End Sub
+
 End Class
