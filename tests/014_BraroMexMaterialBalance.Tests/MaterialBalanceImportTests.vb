@@ -85,4 +85,90 @@ Public Class MaterialBalanceImportTests
         End With
     End Sub
 
+    Private Function Saved(doc As XmlDocument) As String
+        Dim fileName As String = Path.Combine(mWork, "edited.xml")
+        doc.Save(fileName)
+        Return fileName
+    End Function
+
+    ''' <summary>
+    ''' A root that carries an attribute other than VERSION is read as unversioned.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportFromXML_ReadsARootWithoutVersion()
+        Dim doc As New XmlDocument
+        doc.Load(Data("mb.xml"))
+        CType(doc.DocumentElement, XmlElement).RemoveAttribute("VERSION")
+        CType(doc.DocumentElement, XmlElement).SetAttribute("SOURCE", "CONVERTER")
+
+        Assert.Equal(1, Import(Saved(doc))(0).MaterialBalanceMaterials.Count)
+    End Sub
+
+    ''' <summary>
+    ''' Attribute order carries no meaning in XML: a weight before the material type reads the same.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportFromXML_ReadsAnIsotopeWeightGivenBeforeItsMaterialType()
+        Dim doc As New XmlDocument
+        doc.Load(Data("mb.xml"))
+        Dim isotope As XmlElement = CType(doc.SelectSingleNode("//ISOTOPE"), XmlElement)
+        isotope.RemoveAttribute("MATERIALTYPE")
+        isotope.SetAttribute("MATERIALTYPE", "81")
+
+        With Import(Saved(doc))(0).MaterialBalanceMaterials(0).MaterialBalanceElements(0).MaterialBalanceIsotopes(0)
+            Assert.Equal("81", .MaterialType)
+            Assert.Equal(10.25, .IsotopeWeight.Value, 6)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' A balance holding only a note, then one with a line: the line makes a material of its own
+    ''' period.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportFromXML_AfterABalanceWithOnlyANote_TheNextBalanceGetsItsOwnMaterial()
+        Dim doc As New XmlDocument
+        doc.Load(Data("mb.xml"))
+        Dim first As XmlNode = doc.SelectSingleNode("//MATERIALBALANCE")
+        Dim noteOnly As XmlElement = CType(first.CloneNode(False), XmlElement)
+        noteOnly.SetAttribute("STARTDATE", "01/01/2022")
+        noteOnly.SetAttribute("ENDDATE", "12/31/2022")
+        noteOnly.AppendChild(first.SelectSingleNode("MATERIAL/CONCISENOTE").CloneNode(True))
+        doc.DocumentElement.InsertBefore(noteOnly, first)
+
+        Dim reportDates As ReportDate.Collection = Import(Saved(doc))
+
+        Assert.Equal(2, reportDates.Count)
+        Assert.Equal(1, reportDates(1).MaterialBalanceMaterials.Count)
+        Assert.Equal("BI", reportDates(1).MaterialBalanceMaterials(0).MaterialBalanceCategory)
+    End Sub
+
+    ''' <summary>
+    ''' With reporting unit 1 (a factor of 0.001) for the RIS, the weights of an element with two
+    ''' isotopes are scaled once.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportFromXML_ConvertsTheWeightsOnceForAnElementWithTwoIsotopes()
+        Dim doc As New XmlDocument
+        doc.Load(Data("mb.xml"))
+        CType(doc.SelectSingleNode("//MATERIALBALANCE"), XmlElement).SetAttribute("RIS", "UNIT")
+        Dim isotope As XmlNode = doc.SelectSingleNode("//ISOTOPE")
+        isotope.ParentNode.AppendChild(isotope.CloneNode(True))
+
+        Using connection As New SqlClient.SqlConnection(NS_DataLogic.NSDataLogic.GetNSDataLogic().GetConnectionString())
+            connection.Open()
+            Dim command As New SqlClient.SqlCommand("Insert Into RISReportingUnits (RIS, MaterialType, ReportingUnit, ApplicableToElementWt, ApplicableToIsotopeWt, MaterialApplicability, StartDate, EndDate) Values ('UNIT', '81', '1', 'T', 'T', 'T', '2000-01-01', '2099-12-31')", connection)
+            command.ExecuteNonQuery()
+            Try
+                With Import(Saved(doc))(0).MaterialBalanceMaterials(0).MaterialBalanceElements(0)
+                    Assert.Equal(0.12345, .ElementWeight.Value, 9)
+                    Assert.Equal(0.01025, .MaterialBalanceIsotopes(0).IsotopeWeight.Value, 9)
+                End With
+            Finally
+                command.CommandText = "Delete From RISReportingUnits Where RIS = 'UNIT'"
+                command.ExecuteNonQuery()
+            End Try
+        End Using
+    End Sub
+
 End Class
