@@ -172,6 +172,24 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
+    Public Sub InventoryXmlVersion1_KeepsAnInventoryWideNoteAsANote()
+        Dim doc As XmlDocument = ConvertFile(New InventoryProcessor, Utilities.FileType.XMLVersion1, "inv_v1_note.xml")
+
+        Dim inventory As String = "/PHYSICALINVENTORY/INVENTORY"
+        Assert.Equal(1, doc.SelectNodes(inventory & "/MATERIAL").Count)
+        Assert.Equal("WHOLE INVENTORY NOTE", Attr(doc, inventory & "/CONCISENOTE/@TEXTOFCONCISENOTE"))
+    End Sub
+
+    <Fact>
+    Public Sub MaterialBalanceXmlVersion1_KeepsABalanceWideNoteAsANote()
+        Dim doc As XmlDocument = ConvertFile(New MaterialBalanceProcessor, Utilities.FileType.XMLVersion1, "mb_v1_note.xml")
+
+        Dim balance As String = "/MATERIALBALANCEREPORT/MATERIALBALANCE"
+        Assert.Equal(1, doc.SelectNodes(balance & "/MATERIAL").Count)
+        Assert.Equal("BALANCE WIDE NOTE", Attr(doc, balance & "/CONCISENOTE/@TEXTOFCONCISENOTE"))
+    End Sub
+
+    <Fact>
     Public Sub InventoryCardFileVersion2_ReadsLocationFromTypeThreeRecord()
         Dim doc As XmlDocument = ConvertFile(New InventoryProcessor, Utilities.FileType.Column80Version2, "inv2.742")
 
@@ -185,6 +203,35 @@ Public Class ConverterTests
         ' Version 2 cards carry their own decimal points.
         Assert.Equal("123.45", Attr(doc, material & "/ELEMENT/@ELEMENTWEIGHT"))
         Assert.Equal("3.5000", Attr(doc, material & "/ELEMENT/ISOTOPE/@WEIGHTPERCENT"))
+    End Sub
+
+    ''' <summary>
+    ''' The second material has type 1 and 2 records only: the first one's type 3 record stays
+    ''' with the first.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryCardFileVersion2_AMaterialWithoutTypeThreeRecordKeepsItsOwnLocationAndNumber()
+        Dim doc As XmlDocument = ConvertFile(New InventoryProcessor, Utilities.FileType.Column80Version2, "inv2_two.742")
+
+        Dim materials As XmlNodeList = doc.SelectNodes("/PHYSICALINVENTORY/INVENTORY/MATERIAL")
+        Assert.Equal(2, materials.Count)
+        Assert.Equal("VAULT 3 SHELF 2", materials(0).Attributes("LOCATION").Value)
+        Assert.Equal("000008", materials(1).Attributes("SEQUENCENUMBER").Value)
+        Assert.Equal("BATCH-INV-2", materials(1).Attributes("BATCH").Value)
+        Assert.Equal("", materials(1).Attributes("LOCATION").Value)
+        Assert.Equal("", materials(1).Attributes("SITEMBA").Value)
+    End Sub
+
+    ''' <summary>
+    ''' A version 2 note record carries the six-digit sequence number of its material.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryCardFileVersion2_WritesANoteUnderItsMaterial()
+        Dim doc As XmlDocument = ConvertFile(New InventoryProcessor, Utilities.FileType.Column80Version2, "inv2_two.742")
+
+        Dim material As String = "/PHYSICALINVENTORY/INVENTORY/MATERIAL[@SEQUENCENUMBER='000007']"
+        Assert.Equal("REF-INV-1", Attr(doc, material & "/CONCISENOTE/@ENTRYREFERENCE"))
+        Assert.Equal("INVENTORY NOTE", Attr(doc, material & "/CONCISENOTE/@TEXTOFCONCISENOTE"))
     End Sub
 
     <Fact>
