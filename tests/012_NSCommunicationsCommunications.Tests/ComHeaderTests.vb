@@ -84,6 +84,17 @@ Public Class ComHeaderTests
     End Sub
 
     <Fact>
+    Public Sub ActivityDate_ClearedLeavesTheActivityPeriodEmpty()
+        Dim headers As ComHeader.Collection = Search("", "", "Y")
+        headers.AddDefault()
+        headers(0).ActivityDate = New Date(2024, 7, 15)
+
+        headers(0).ActivityDate = Utility.EMPTYDATE
+
+        Assert.Equal(0, headers(0).ActivityPeriod)
+    End Sub
+
+    <Fact>
     Public Sub Delete_TakesTheHeadersChildrenAlongAndUnDeleteBringsThemBack()
         Dim headers As ComHeader.Collection = Search("", "", "Y")
         headers.AddDefault()
