@@ -63,10 +63,10 @@ Public Class Obj
         SetValue("GenericMaterialType", Value.Trim)
       Else
         ' Single quotes are doubled so the value stays inside the Select string literal. An
-        ' unknown type stores the type itself as its generic type, keeping the caller's casing,
-        ' while MaterialType is upper-cased.
+        ' unknown type stores the type itself, upper-cased like MaterialType, as its generic
+        ' type.
         If Not MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "'").Length > 0 Then
-          SetValue("GenericMaterialType", Value.Trim)
+          SetValue("GenericMaterialType", Value.Trim.ToUpper)
         Else
           ' When several reference rows match, the first row's GenericMaterialType is used.
           SetValue("GenericMaterialType", MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "'")(0)("GenericMaterialType").ToString)
