@@ -532,7 +532,7 @@ Namespace Isotope
                 If Value.Trim.Length = 0 Then
                     SetValue("GenericMaterialType", Value.Trim)
                 ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "' And IsGenericMaterialType = 'T'").Length > 0 Then
-                    SetValue("GenericMaterialType", Value.Trim)
+                    SetValue("GenericMaterialType", Value.Trim.ToUpper)
                 ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "' And IsGenericMaterialType is Null").Length > 0 Then
                     ' The previous Select found a row with this type, so index 0 exists here. That
                     ' row's GenericMaterialType is copied.
@@ -540,7 +540,7 @@ Namespace Isotope
                 Else
                     ' Types not in the lookup, or with any other flag value, are used as their own
                     ' generic type.
-                    SetValue("GenericMaterialType", Value.Trim)
+                    SetValue("GenericMaterialType", Value.Trim.ToUpper)
                 End If
             End Set
         End Property
