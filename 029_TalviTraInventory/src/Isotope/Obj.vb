@@ -37,16 +37,16 @@ Public Class Obj
         Set(ByVal Value As String)
             ' Nothing throws. Empty input clears GenericMaterialType. A type flagged 'T' is its
             ' own generic type. A type with a null flag takes the GenericMaterialType of its first
-            ' match. Anything else is used as is.
+            ' match. Anything else is used as is, upper-cased.
             SetValue("MaterialType", Value.Trim.ToUpper)
             If Value.Trim.Length = 0 Then
                 SetValue("GenericMaterialType", Value.Trim)
             ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "' And IsGenericMaterialType = 'T'").Length > 0 Then
-                SetValue("GenericMaterialType", Value.Trim)
+                SetValue("GenericMaterialType", Value.Trim.ToUpper)
             ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "' And IsGenericMaterialType is Null").Length > 0 Then
                 SetValue("GenericMaterialType", MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "'")(0)("GenericMaterialType").ToString)
             Else
-                SetValue("GenericMaterialType", Value.Trim)
+                SetValue("GenericMaterialType", Value.Trim.ToUpper)
             End If
 
         End Set
