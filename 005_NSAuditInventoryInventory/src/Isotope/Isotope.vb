@@ -123,7 +123,7 @@ End Property
                 ' Single quotes are doubled for the DataTable filter. A type flagged 'T' as
                 ' generic is its own generic type.
                 If MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & value.Trim.Replace("'", "''") & "' And IsGenericMaterialType = 'T'").Length > 0 Then
-                    SetValue("GenericMaterialType", value.Trim)
+                    SetValue("GenericMaterialType", value.Trim.ToUpper)
                 Else
                     ' A type with no flag takes the generic type from the first lookup row of that
                     ' name.
@@ -132,7 +132,7 @@ End Property
                     Else
                         ' Types absent from the lookup, or flagged other than 'T', keep their own
                         ' name as the generic type.
-                        SetValue("GenericMaterialType", value.Trim)
+                        SetValue("GenericMaterialType", value.Trim.ToUpper)
                     End If
                 End If
             End If
