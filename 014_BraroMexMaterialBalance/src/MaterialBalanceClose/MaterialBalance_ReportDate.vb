@@ -43,7 +43,6 @@ Namespace MaterialBalanceClose
         End Sub
 
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             Add(New Obj())
         End Sub
 
