@@ -551,7 +551,9 @@ Partial Public Class CommunicationsForm
         Objs = Me.grdComHeader.CurrentItemCollection
         Dim dsCalcs As New DataSet
 
-        ' Only the first item of the current collection is used. With no items, Headerid stays 0.
+        ' Only the first item of the current collection is used. With no items there is no header
+        ' to search for, so nothing is done.
+        If Objs.MyCount = 0 Then Exit Sub
         For i As Integer = 0 To Objs.MyCount - 1
             Headerid = Objs(i).Headerid
             Exit For
