@@ -183,6 +183,11 @@ Public Class DeleteIAEADataForm
         Else
             EndDate = cbo_EndDate.DateSelected()
         End If
+        If (cbo_FromPeriod.Text.Length <> 0 AndAlso Not IsNumeric(cbo_FromPeriod.Text)) OrElse
+                (cbo_ToPeriod.Text.Length <> 0 AndAlso Not IsNumeric(cbo_ToPeriod.Text)) Then
+            MsgBox("ERROR:" & vbCrLf & "Period Must Be Numeric")
+            Exit Sub
+        End If
         ' An empty period is passed as 0.
         If (cbo_FromPeriod.Text.Length) = 0 Then
             FromPeriod = 0
