@@ -42,16 +42,20 @@ Public Class IAEA207
             dt = oIAEA207.IAEA207(dtStart, dtEnd)
             If dt Is Nothing = False Then
                 BindGrid(dt)
-                ' The report number is taken from the first generated row and shown to the user.
-                Integer.TryParse(dt.Rows(0)("IAEAReportNumber").ToString, intReportNumber)
-                MessageBox.Show(intReportNumber.ToString)
-                ' Stats record the row count, the report number and the date range used.
-                IAEAReport.insertRepNumberStats("ALL", dt.Rows.Count, "ICR-207", intReportNumber, dtStart, dtEnd, "submitted by " & lblUser.Text, 0)
-                ' Runs only when a report came back, emptying the forced-line queue before the
-                ' labels refresh.
-                IAEA207Report.RemoveForced()
+                If dt.Rows.Count > 0 Then
+                    ' The report number is taken from the first generated row and shown to the user.
+                    Integer.TryParse(dt.Rows(0)("IAEAReportNumber").ToString, intReportNumber)
+                    MessageBox.Show(intReportNumber.ToString)
+                    ' Stats record the row count, the report number and the date range used.
+                    IAEAReport.insertRepNumberStats("ALL", dt.Rows.Count, "ICR-207", intReportNumber, dtStart, dtEnd, "submitted by " & lblUser.Text, 0)
+                Else
+                    MessageBox.Show("No data found for the selected date range.")
+                End If
             End If
             Me.Cursor = Cursors.Default
+            ' Runs whether or not a report came back, emptying the forced-line queue before the
+            ' labels refresh.
+            IAEA207Report.RemoveForced()
             dgvChanges.DataSource = Nothing
             InitializeForm()
         End If
