@@ -159,7 +159,7 @@ Partial Public Class IAEA288
                     ' are locked and grayed.
                     Select Case col.Name.ToUpper
                         Case "T003_IAEAREPORTDATE", "T015_EARLIESTACTDATE_LATESTACTDATE",
-                        "T370_IAEASHIPPERRIS", "T372IAEARECEIVERRIS", "T430_IAEACOMPCODE",
+                        "T370_IAEASHIPPERRIS", "T372_IAEARECEIVERRIS", "T430_IAEACOMPCODE",
                          "T447_SHIPPERBATCHNAME", "ACTIVE", "T309_ENTRYSTATUS_REFLINE_REFREPORT"
                         Case Else
                             If col.Name.ToUpper.StartsWith("TAG") Then
