@@ -44,8 +44,8 @@ Partial Public Class IAEA288
                 End If
                 dtChanges = MainChangesToDT(dgvResults)
 
-                ' A table with no columns means the results grid had no typed columns to copy.
-                If dtChanges.Columns.Count < 1 Then
+                ' A table with no rows means no main result row was changed.
+                If dtChanges.Rows.Count < 1 Then
                     MessageBox.Show("No Changes Detected in Main Results")
                     Exit Sub
                 End If
