@@ -111,12 +111,26 @@ Public Class IAEA288DeleteEntriesForm
 
     Private Sub LoadClick()
         Me.Cursor = Cursors.WaitCursor
+        Dim BeginElementWeight, EndElementWeight, BeginIsotopeWeight, EndIsotopeWeight As Double
+        Dim BeginReportNumber, EndReportNumber As Integer
+        Try
+            BeginElementWeight = CDbl(IIf(txtBeginElementWeight.Text = "", "0", txtBeginElementWeight.Text))
+            EndElementWeight = CDbl(IIf(txtEndElementWeight.Text = "", "0", txtEndElementWeight.Text))
+            BeginIsotopeWeight = CDbl(IIf(txtBeginIsotopeWeight.Text = "", "0", txtBeginIsotopeWeight.Text))
+            EndIsotopeWeight = CDbl(IIf(txtEndIsotopeWeight.Text = "", "0", txtEndIsotopeWeight.Text))
+            BeginReportNumber = CInt(IIf(txtBeginReportNumber.Text = "", "0", txtBeginReportNumber.Text))
+            EndReportNumber = CInt(IIf(txtEndreportNumber.Text = "", "0", txtEndreportNumber.Text))
+        Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            Me.Cursor = Cursors.Default
+            MessageBox.Show("Weights and report numbers must be numeric.")
+            Return
+        End Try
         ' Previous results are cleared first so a new search never mixes with the last one.
         Me.Collection.Clear()
         With Me.Collection
             ' Blank weight and report-number boxes are passed as 0; any other text must convert
             ' with CDbl or CInt before the search runs.
-            .FindData("IAEA288Data", Me.cboShipperRIS.Text, Me.cboReceiverRIS.Text, Me.cboBeginActionDate.DateSelected, Me.cboEndActionDate.DateSelected, Me.txtBatchNumber.Text, CDbl(IIf(txtBeginElementWeight.Text = "", "0", txtBeginElementWeight.Text)), CDbl(IIf(txtEndElementWeight.Text = "", "0", txtEndElementWeight.Text)), CDbl(IIf(txtBeginIsotopeWeight.Text = "", "0", txtBeginIsotopeWeight.Text)), CDbl(IIf(txtEndIsotopeWeight.Text = "", "0", txtEndIsotopeWeight.Text)), CInt(IIf(txtBeginReportNumber.Text = "", "0", txtBeginReportNumber.Text)), CInt(IIf(txtEndreportNumber.Text = "", "0", txtEndreportNumber.Text)), 0, 0, Me.cboReportingRIS.Text)
+            .FindData("IAEA288Data", Me.cboShipperRIS.Text, Me.cboReceiverRIS.Text, Me.cboBeginActionDate.DateSelected, Me.cboEndActionDate.DateSelected, Me.txtBatchNumber.Text, BeginElementWeight, EndElementWeight, BeginIsotopeWeight, EndIsotopeWeight, BeginReportNumber, EndReportNumber, 0, 0, Me.cboReportingRIS.Text)
             .Refresh(False)
         End With
         Me.grdMaterial.Rebind()
