@@ -57,15 +57,17 @@ Public Class ConfirmationOfIndirectReceipt
         If ((Me.bgWorker3a.CancellationPending = True)) Then
             e.Cancel = True
         Else
-            MsgBox("Worker process Generating report, you will be notified when report generation is completed.")
-            GenerateReport(sender, e)
+            Me.Invoke(New Action(Sub() MsgBox("Worker process Generating report, you will be notified when report generation is completed.")))
+            Me.Invoke(New Action(Sub() GenerateReport(sender, e)))
 
         End If
     End Sub
     Private Sub bgWorker3a_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorker3a.RunWorkerCompleted
 
         If e.Cancelled Or Not IsNothing(e.Error) Then
+            MessageBox.Show("Report generation did not complete." & If(e.Error IsNot Nothing, " " & e.Error.Message, ""))
         Else
+            MessageBox.Show("Report generation is completed.")
         End If
 
     End Sub
@@ -78,6 +80,7 @@ Public Class ConfirmationOfIndirectReceipt
         Dim annexCode As String
         Dim licenseNumber As String
 
+        If dgConfirmationOfIndrectReceipt.CurrentRow Is Nothing Then Return
         annexID = Convert.ToInt32(dgConfirmationOfIndrectReceipt.CurrentRow.Cells.Item("idx").Value)
         annexRevision = Convert.ToInt32(dgConfirmationOfIndrectReceipt.CurrentRow.Cells.Item("Revision").Value)
         stateCode = Convert.ToString(dgConfirmationOfIndrectReceipt.CurrentRow.Cells.Item("MELBERIA_Country_Code").Value)
