@@ -43,7 +43,7 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
 
     Private Sub btnLoadDetails_Click(sender As Object, e As EventArgs) Handles btnLoadDetails.Click
         'if selected index is not null
-        If (dgConfirmationOfThirdPartyOnRetransfer.RowCount > 0) And (dgConfirmationOfThirdPartyOnRetransfer.CurrentRow().Selected = True) Then
+        If (dgConfirmationOfThirdPartyOnRetransfer.RowCount > 0) AndAlso (dgConfirmationOfThirdPartyOnRetransfer.CurrentRow().Selected = True) Then
             Dim report As Annex_Data.Database = New Annex_Data.Database()
             Dim ds As DataSet
             Dim keyValue As Integer = Convert.ToInt32(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("idx").Value)
@@ -83,11 +83,11 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
 
     Private Sub bgWorker4_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgWorker5.DoWork
         ' Cancellation is checked only before the work starts. Once GenerateReport begins, it runs
-        ' to the end.
+        ' to the end, on the UI thread, since it reads the grid and shows dialogs.
         If Me.bgWorker5.CancellationPending = True Then
             e.Cancel = True
         Else
-            GenerateReport(sender, e)
+            Me.Invoke(New Action(Sub() GenerateReport(sender, e)))
         End If
     End Sub
 
@@ -130,14 +130,12 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                     Select Case (MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel))
                         Case Windows.Forms.DialogResult.Yes
                             isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
-                            ' Runs whatever generateReport returned, so the upload record is
-                            ' updated even when isSuccess is not 1.
-                            report.Report_UpdateFileUpload(keyValue, referencenumber, "5")
+                            If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, "5")
                         Case Windows.Forms.DialogResult.No
                     End Select
                 Else
                     isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
-                    report.Report_UpdateFileUpload(keyValue, referencenumber, "5")
+                    If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, "5")
                 End If
                 If (isSuccess = 1) Then
                     MsgBox("Report generated successfully; See report in: " & documentOutputPath)
@@ -178,12 +176,12 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
 
                                 Case Windows.Forms.DialogResult.Yes
                                     isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
-                                    report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
+                                    If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
                                 Case Windows.Forms.DialogResult.No
                             End Select
                         Else
                             isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
-                            report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
+                            If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
                         End If
                         If (isSuccess = 1) Then
                             MsgBox("Report generated successfully; See report in: " & documentOutputPath)
@@ -207,6 +205,7 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
     ''' </summary>
     Private Sub dgConfirmationOfThirdPartyOnRetransfer_RowStateChanged(sender As Object, e As DataGridViewRowStateChangedEventArgs) Handles dgConfirmationOfThirdPartyOnRetransfer.RowStateChanged
         dgMaterial.DataSource = Nothing
+        dgBatch.DataSource = Nothing
         dgObligation.DataSource = Nothing
         dgPurpose.DataSource = Nothing
         dgEndUse.DataSource = Nothing
