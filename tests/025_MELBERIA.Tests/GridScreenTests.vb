@@ -32,6 +32,37 @@ Public Class GridScreenTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Save Valid drops the rows Validate flags and saves the rest: two new rows in error are
+    ''' dropped, each itself, and the valid change beside them is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub StaticData_SaveValid_DropsTwoFlaggedNewRowsAndSavesTheValidChange()
+        Execute("DELETE FROM StaticData WHERE FieldName LIKE 'ZR TEST%'")
+        Execute("INSERT INTO StaticData (FieldName, IDCode, Description) VALUES ('ZR TEST', 'Z', 'SHORT')")
+        Try
+            Dim screen As BaseForm = OpenFromMenu(Of BaseForm)("Authority Reference/Static Data")
+            Dim rows = CType(Member(screen, "Collection"), RalraLor.StaticData.Collection)
+            StaticDataRow(screen).Description = "SHORTENED"
+            For Each code As String In {"1", "2"}
+                Press(screen, "cmdAdd")
+                With rows(rows.Count - 1)
+                    .FieldName = "ZR TEST " & code
+                    .IDCode = code
+                    .Description = New String("X"c, 260)
+                End With
+            Next
+
+            Press(screen, "cmdSaveValid")
+
+            Assert.Equal("SHORTENED", CStr(Query("SELECT Description FROM StaticData WHERE FieldName = 'ZR TEST'").Rows(0)(0)))
+            Assert.Equal(0, Query("SELECT FieldName FROM StaticData WHERE FieldName LIKE 'ZR TEST %'").Rows.Count)
+            Leave(screen)
+        Finally
+            Execute("DELETE FROM StaticData WHERE FieldName LIKE 'ZR TEST%'")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub StaticData_ColumnLayoutKeptAfterClose_UntilResetGridDefaults()
         Dim columns As Func(Of BaseForm, DataGridViewColumnCollection) = Function(f) CType(Member(Member(f, "Grid"), "dgvGrid"), DataGridView).Columns
