@@ -111,6 +111,25 @@ Public Class InventoryJobTests
     End Sub
 
     ''' <summary>
+    ''' INVPROCESS: a run without an import file after an import keeps the import's log beside its
+    ''' file; its own log takes the run's name.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryProcessing_ARunWithoutAFileKeepsTheLogOfTheImportBefore()
+        ClearInventory("ZIP1")
+
+        Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
+        ChooseFile(screen, "inv_owner.xml")
+        Dim log As String = Path.ChangeExtension(CType(Member(screen, "dlgFileOpen"), OpenFileDialog).FileName, ".log")
+        Run(screen, "Process")
+        Dim importLog As String = System.IO.File.ReadAllText(log)
+        Run(screen, "Process")
+        Leave(screen)
+
+        Assert.Equal(importLog, System.IO.File.ReadAllText(log))
+    End Sub
+
+    ''' <summary>
     ''' INVPROCESS: after the first Inventory Processing window is closed, the edit checks of a
     ''' second one report their status to the open window only, none to the closed one (in the
     ''' program the run, on its worker, stopped there: the closed window has no handle).
