@@ -134,6 +134,27 @@ Public Class CommunicationJobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' COMEDIT, Transit Match Mass tab: a search with no document loaded has no document to list
+    ''' the lines under and leaves the screen as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub CommunicationsEdit_TransitSearchWithNoDocumentLeavesTheScreenAsItIs()
+        AddTransfer()
+        Try
+            Dim screen As CommunicationsForm = OpenFromMenu(Of CommunicationsForm)("Communications/Communications Edit")
+            Try
+                CType(Member(screen, "txtShipper"), TextBox).Text = Shipper
+                Press(screen, "btnTransitMatchMass")
+                Assert.Equal(0, CType(Member(screen, "Collection"), ComHeader.Collection).Count)
+            Finally
+                screen.Close()
+            End Try
+        Finally
+            RemoveTestData()
+        End Try
+    End Sub
+
     ''' <summary>Makes the row of that reference the grid's current, selected row.</summary>
     Private Shared Sub SelectRow(ByVal grid As DataGridView, ByVal reference As String)
         Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells("ReferenceNumber").Value) = reference)
