@@ -150,6 +150,24 @@ Public Class InventoryJobTests
     End Sub
 
     ''' <summary>
+    ''' INVPROCESS: a deletion line (process code D, sequence 0) of a material type on file is not
+    ''' stored itself; the new line beside it in the file is.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryProcessing_ADeletionLineKeepsTheOtherLinesOfTheFile()
+        ClearInventory("ZIP1")
+        AddInventory("ZIP1", New Date(2022, 12, 31))
+
+        Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
+        ChooseFile(screen, "inv_delete.xml")
+        Run(screen, "Process")
+        Leave(screen)
+
+        Dim lines As DataTable = Query("SELECT m.SequenceNumber FROM InventoryMaterial m JOIN InventoryReportDate r ON r.InventoryPeriodID = m.InventoryPeriodID WHERE r.RIS = 'ZIP1' AND m.SequenceNumber IN (0, 2)")
+        Assert.Equal({2}, lines.Rows.Cast(Of DataRow)().Select(Function(row) CInt(row(0))).ToArray())
+    End Sub
+
+    ''' <summary>
     ''' INVEDIT: the facility's inventory is loaded into the edit screen, a line's batch is changed
     ''' and saved.
     ''' </summary>
