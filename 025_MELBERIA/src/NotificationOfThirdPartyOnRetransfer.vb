@@ -131,7 +131,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
             Dim result As Integer = 0
             If dgNotificationOfThirdPartyOnRetransfer.RowCount > 0 And dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Selected = True Then
                 ' A row marked "Y" already has a report. Only a Yes answer overwrites it; No and
-                ' Cancel leave result at 0, which then shows the failure message.
+                ' Cancel end here without a message.
                 If Convert.ToString(dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Cells("Generated").Value) = "Y" Then
                     Dim response As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                     If response = DialogResult.Yes Then
@@ -141,8 +141,10 @@ Public Class NotificationOfThirdPartyOnRetransfer
                         End If
                     ElseIf response = DialogResult.No Then
                         'Cancel
+                        Exit Sub
                     ElseIf response = DialogResult.Cancel Then
                         'Cancel
+                        Exit Sub
                     End If
                 Else
                     result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
@@ -194,8 +196,10 @@ Public Class NotificationOfThirdPartyOnRetransfer
 
                             ElseIf response = DialogResult.No Then
                                 'Cancel
+                                Exit Sub
                             ElseIf response = DialogResult.Cancel Then
                                 'Cancel
+                                Exit Sub
                             End If
                         Else
 
@@ -246,7 +250,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
     Private Sub btnLast_Click(sender As Object, e As EventArgs) Handles btnLast.Click
         ' Uses the page count from load time, so a record added since then may fall past the last
         ' page reached here.
-        CurrentPageIndex = TotalPage
+        CurrentPageIndex = Math.Max(TotalPage, 1)
         Dim ds As Annex_Data.Database = New Annex_Data.Database()
 
         dgNotificationOfThirdPartyOnRetransfer.DataSource = ds.Report_AnnexByAnnexType(CurrentPageIndex.ToString(), PgSize.ToString(), "4")
