@@ -127,8 +127,12 @@ Public Class InventoryProcessForm
                 .ProcedureName = "Com_InventoryImportData"
             End With
 
-            Dim ds As DataSet = Presentation.GetReport(RptReq)
-            Presentation.DropTemporaryTable(dtDupes.TableName)
+            Dim ds As DataSet
+            Try
+                ds = Presentation.GetReport(RptReq)
+            Finally
+                Presentation.DropTemporaryTable(dtDupes.TableName)
+            End Try
             ' Each flag column holds "T" or "F". C rows with an open match are renumbered, and D
             ' rows with an open match are cleared. A closed match logs 1012 for C and 1010 for D,
             ' and no match logs 1011 for C and 1009 for D. Any other code logs 99 only when
