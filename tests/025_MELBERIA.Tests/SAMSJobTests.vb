@@ -402,6 +402,37 @@ Public Class SAMSJobTests
     End Sub
 
     ''' <summary>
+    ''' 742SIM: marked lines of the same generic material type in two material balances of the
+    ''' facility give a form for each.
+    ''' </summary>
+    <Fact>
+    Public Sub SimulatedForm742_IsGeneratedForEachMarkedMaterialBalance()
+        AddMaterialBalance("ZSF2")
+        Execute("INSERT INTO MaterialBalanceReportDate (RIS, StartDate, EndDate) VALUES ('ZSF2', '2025-04-01', '2025-09-30')")
+        Execute("INSERT INTO MaterialBalanceMaterial (MaterialBalancePeriodID, TypeCode, MaterialBalanceCategory, InventoryChangeType, SequenceNumber) SELECT MAX(MaterialBalancePeriodID), 'M', '01', 'BI', 1 FROM MaterialBalanceReportDate WHERE RIS = 'ZSF2'")
+        Dim material As Integer = CInt(Query("SELECT MAX(m.MaterialID) FROM MaterialBalanceMaterial m JOIN MaterialBalanceReportDate r ON r.MaterialBalancePeriodID = m.MaterialBalancePeriodID WHERE r.RIS = 'ZSF2'").Rows(0)(0))
+        Execute("INSERT INTO MaterialBalanceElement (MaterialID, ElementWeight) VALUES (@p0, 100)", material)
+        Execute("INSERT INTO MaterialBalanceIsotope (ElementID, MaterialType, GenericMaterialType, IsotopeWeight) SELECT e.ElementID, '20', '20', 5 FROM MaterialBalanceElement e WHERE e.MaterialID = @p0", material)
+        Execute("INSERT INTO MaterialBalanceProcess (MaterialBalancePeriodID, MaterialID, RunNumber, RIS, WorkDate, SequenceNumber, ProcessCode) SELECT m.MaterialBalancePeriodID, m.MaterialID, 1, 'ZSF2', '2025-10-01', 1, 'A' FROM MaterialBalanceMaterial m WHERE m.MaterialID = @p0", material)
+        IExploreOnPath()
+        Dim before As List(Of String) = NewForms("FORM-742", Nothing)
+
+        InSAMSMode(Sub()
+                       Dim screen As SAMS742Form = OpenFromHandler(Of SAMS742Form)("mnuReport742Simulated_Click")
+                       CType(Member(screen, "cboRIS"), Control).Text = "ZSF2"
+                       Press(screen, "btnLoad")
+                       Dim periods = CType(Member(screen, "Collection"), BraroMex.MaterialBalance.ReportDate.Collection)
+                       Assert.Equal(2, periods.Count)
+                       periods.Item(0).SAMS742Materials(0).Print = True
+                       periods.Item(1).SAMS742Materials(0).Print = True
+                       Run(screen, "btnSave_Click", Member(screen, "btnPrint"), EventArgs.Empty)
+                       screen.Close()
+                   End Sub)
+
+        Assert.Equal(2, NewForms("FORM-742", before).Count)
+    End Sub
+
+    ''' <summary>
     ''' 741SIM: a marked transfer header is printed by TransactionForm.BuildXMLSams741 as the
     ''' simulated form FORM-741.
     ''' </summary>
