@@ -27,6 +27,10 @@ Public Class rpt742SAMSWinForm
             GetMainReport(ds, dSet, mFileName)
 
             Dim rptSAMS742 As New rpt742_SAMS
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        rptSAMS742.Close()
+                                        rptSAMS742.Dispose()
+                                    End Sub
 
             rptMain.SetDataSource(ds)
 
