@@ -24,6 +24,10 @@ Public Class rptA200WinForm
             myDataSet.Tables("Parameters").Merge(mydata.Tables("TABLE2"))
 
             Dim newReport As New MELBERIA.rptA_200
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        newReport.Close()
+                                        newReport.Dispose()
+                                    End Sub
             rptA_200.SetDataSource(myDataSet)
             rptA_200.Refresh()
             ' The viewer shows newReport, while export uses rptA_200, so both get the data set.
@@ -44,9 +48,9 @@ Public Class rptA200WinForm
                 If mDisplayType <> "V" Then rptA_200.SetParameterValue(pname, pvalue)
                 If indx = 4 Then
                     ' Drops the last four characters of the fifth parameter and adds ".pdf", so
-                    ' "A200.xml" becomes "A200.pdf". A value shorter than four characters makes
+                    ' "A200.xml" becomes "A200.pdf". In export mode a value shorter than four characters makes
                     ' Left throw.
-                    mpdf = Microsoft.VisualBasic.Strings.Left(pvalue, Len(pvalue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then mpdf = Microsoft.VisualBasic.Strings.Left(pvalue, Len(pvalue) - 4) + ".pdf"
                 End If
 
             Next
@@ -61,6 +65,7 @@ Public Class rptA200WinForm
                     ' so it must end with a path separator.
                     rptA_200.ExportToDisk(ExportFormatType.PortableDocFormat, mDisplayType & mpdf)
                     Me.Close()
+                    Exit Sub
             End Select
             rptA_200.Refresh()
             CrystalReportViewer1.Refresh()
