@@ -20,6 +20,10 @@ Public Class rptM742EXWinForm
             ds.Tables("Table5").Merge(ds1.Tables("TABLE5"))
 
             Dim objrptCurrentReport As rptM_742EX = New rptM_742EX
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        objrptCurrentReport.Close()
+                                        objrptCurrentReport.Dispose()
+                                    End Sub
             Me.rptM_742EX.SetDataSource(ds)
             Me.rptM_742EX.Refresh()
             objrptCurrentReport.SetDataSource(ds)
@@ -41,9 +45,9 @@ Public Class rptM742EXWinForm
                 paramFields.Add(NewRepParam(pname, Pvalue))
                 Me.rptM_742EX.SetParameterValue(pname, Pvalue)
                 ' Row 4's value has its last four characters replaced. For example, "abc.xml"
-                ' becomes "abc.pdf". A value shorter than four characters raises an error here.
+                ' becomes "abc.pdf". In export mode a value shorter than four characters raises an error here.
                 If i = 4 Then
-                    pExportReportPath = Strings.Left(Pvalue, Len(Pvalue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then pExportReportPath = Strings.Left(Pvalue, Len(Pvalue) - 4) + ".pdf"
                 End If
             Next
             CrystalReportViewer1.ParameterFieldInfo = paramFields
