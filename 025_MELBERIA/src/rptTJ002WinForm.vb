@@ -35,6 +35,10 @@ Public Class rptTJ002WinForm
             ' through ParameterFieldInfo. rptTJ_0021 gets them by SetParameterValue and is the one
             ' exported.
             Dim rpt As New rptTJ_002
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        rpt.Close()
+                                        rpt.Dispose()
+                                    End Sub
 
             'Set the data source of the report to a the dataset we 
             'have constructed.
@@ -127,8 +131,8 @@ Public Class rptTJ002WinForm
                     rptTJ_0021.SetParameterValue(pName, pValue)
 
                     ' The PDF name is row 4's value minus its last four characters, so "ABC.xml"
-                    ' becomes "ABC.pdf". A value shorter than four characters throws here.
-                    FN = Microsoft.VisualBasic.Left(pValue, Len(pValue) - 4) & ".pdf"
+                    ' becomes "ABC.pdf". In export mode a value shorter than four characters throws here.
+                    If mDisplayType <> "V" Then FN = Microsoft.VisualBasic.Left(pValue, Len(pValue) - 4) & ".pdf"
 
                 End If
                 If i = 5 Then
