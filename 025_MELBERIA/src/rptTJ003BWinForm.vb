@@ -18,6 +18,10 @@ Public Class rptTJ003BWinForm
             ds.Tables("REPORTDATA").Merge(hdr.Tables("TABLE1"))
             ds.Tables("Parameters").Merge(hdr.Tables("TABLE2"))
             Dim rpt As rptTJ_003B = New rptTJ_003B
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        rpt.Close()
+                                        rpt.Dispose()
+                                    End Sub
             rptTJ_003B1.SetDataSource(ds)
             rptTJ_003B1.Refresh()
             rpt.SetDataSource(ds)
