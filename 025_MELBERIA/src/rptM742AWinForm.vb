@@ -44,8 +44,8 @@ Public Class rptM742AWinForm
                 Me.rptM_742A.SetParameterValue(mParameterFieldName, mParameterFieldValue)
                 If i = 4 Then
                     ' Row 4 holds a file name whose last four characters are replaced, so
-                    ' "M742A.xml" becomes "M742A.pdf". A value under four characters throws.
-                    mFileNameNoExt = Strings.Left(mParameterFieldValue, Len(mParameterFieldValue) - 4) & ".pdf"
+                    ' "M742A.xml" becomes "M742A.pdf". In export mode a value under four characters throws.
+                    If mDisplayType <> "V" Then mFileNameNoExt = Strings.Left(mParameterFieldValue, Len(mParameterFieldValue) - 4) & ".pdf"
                 End If
             Next i
             ' The viewer's report gets its parameter values only from this collection, because
