@@ -64,9 +64,9 @@ Public Class rptSAMSI_002SWinForm
 				rptSAMS_I_002S1.SetParameterValue(mParamName, mParamValue)
 
 				' Row 4 holds ReportFileName. Its last four characters are replaced, so "inv.xml"
-				' becomes "inv.pdf". A value shorter than four characters makes Left throw.
+				' becomes "inv.pdf". In export mode a value shorter than four characters makes Left throw.
 				If rcnt = 4 Then
-					mRptParam = Strings.Left(mParamValue, Strings.Len(mParamValue) - 4) & ".pdf"
+					If mDisplayType <> "V" Then mRptParam = Strings.Left(mParamValue, Strings.Len(mParamValue) - 4) & ".pdf"
 				End If
 			Next rcnt
 			CrystalReportViewer1.ParameterFieldInfo = ParameterFields1
