@@ -62,9 +62,9 @@ Public Class rptTJ001SAMSWinForm
                 myParam.Add(NewRepParam(ParamName, ParamValue))
                 If i = 4 Then
                     ' Drops the last four characters of the fifth parameter's value, so
-                    ' "C-1234abcd" becomes "C-1234.pdf". A value shorter than four characters
+                    ' "C-1234abcd" becomes "C-1234.pdf". In export mode a value shorter than four characters
                     ' makes Left throw.
-                    CaseNumber = Microsoft.VisualBasic.Left(ParamValue, Len(ParamValue) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then CaseNumber = Microsoft.VisualBasic.Left(ParamValue, Len(ParamValue) - 4) & ".pdf"
                 End If
 
 
