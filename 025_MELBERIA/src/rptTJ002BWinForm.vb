@@ -115,9 +115,9 @@ Public Class rptTJ002BWinForm
                     paramFields.Add(paramField5)
                     rptTJ_002B1.SetParameterValue(workStr, lastFileName)
                     ' The PDF name is the fifth parameter's value with its last four characters
-                    ' replaced, so "TJ002B.xml" becomes "TJ002B.pdf". A value shorter than four
+                    ' replaced, so "TJ002B.xml" becomes "TJ002B.pdf". In export mode a value shorter than four
                     ' characters makes Left throw, which ends in the Catch below.
-                    strNewDocName = Microsoft.VisualBasic.Left(lastFileName, Len(lastFileName) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then strNewDocName = Microsoft.VisualBasic.Left(lastFileName, Len(lastFileName) - 4) + ".pdf"
                 End If
 
                 If i = 5 Then
