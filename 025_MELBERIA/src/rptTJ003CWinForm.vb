@@ -104,10 +104,10 @@ Partial Public Class rptTJ003CWinForm
                     pField5.CurrentValues.Add(paramValue5)
                     pFields.Add(pField5)
                     rptTJ_003C1.SetParameterValue(sName, sCVal)
-                    ' The fifth parameter value must be at least four characters long, or Left
+                    ' In export mode the fifth parameter value must be at least four characters long, or Left
                     ' gets a negative length and throws. Its last four characters become ".pdf",
                     ' so "audit.xml" gives "audit.pdf".
-                    myPDFFilename = Microsoft.VisualBasic.Left(sCVal, Len(sCVal) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then myPDFFilename = Microsoft.VisualBasic.Left(sCVal, Len(sCVal) - 4) & ".pdf"
                 End If
 
                 If mIncr = 5 Then
