@@ -65,9 +65,9 @@ Public Class rptTJ006FCWinForm
                 rptTJ_003C1.SetParameterValue(repParamName, repParamValue)
                 If iLoop = 4 Then
                     ' Strips the last four characters, assumed to be an extension, and adds
-                    ' ".pdf", so "summary.xml" becomes "summary.pdf"; a value shorter than four
+                    ' ".pdf", so "summary.xml" becomes "summary.pdf"; in export mode a value shorter than four
                     ' characters throws and ends in the message box.
-                    lsParam = Strings.Left(repParamValue, Len(repParamValue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then lsParam = Strings.Left(repParamValue, Len(repParamValue) - 4) + ".pdf"
                 End If
             Next
 
