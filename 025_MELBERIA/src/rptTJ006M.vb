@@ -150,8 +150,8 @@ Public Class rptTJ006M
                         paramFields.Add(paramField5)
 
                         ' This drops the last four characters of row 4's value, so "ABC.xml"
-                        ' becomes "ABC.pdf". A value under four characters throws.
-                        FN = Microsoft.VisualBasic.Left(pValue, Len(pValue) - 4) & ".pdf"
+                        ' becomes "ABC.pdf". In export mode a value under four characters throws.
+                        If mDisplayType <> "V" Then FN = Microsoft.VisualBasic.Left(pValue, Len(pValue) - 4) & ".pdf"
 
                     Case 5
                         paramField6.ParameterFieldName = pName
