@@ -43,9 +43,9 @@ Public Class rptTJ006MHDQWinForm
                 Me.rptTJ_0061.SetParameterValue(paramName, paramValue)
                 If myCount = 4 Then
                     ' The fifth parameter holds a file name whose last four characters are
-                    ' replaced, so "ABC.xml" becomes "ABC.pdf". A value shorter than four
+                    ' replaced, so "ABC.xml" becomes "ABC.pdf". In export mode a value shorter than four
                     ' characters makes Left throw.
-                    myFileName = Microsoft.VisualBasic.Left(paramValue, Len(paramValue) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then myFileName = Microsoft.VisualBasic.Left(paramValue, Len(paramValue) - 4) & ".pdf"
                 End If
             Next
             CrystalReportViewer1.ParameterFieldInfo() = reppars
