@@ -77,9 +77,9 @@ Public Class rptTJ008AWinForm
                 rptTJ_008A1.SetParameterValue(mParamName, mParamValue)
 
                 If (i = 4) Then
-                    ' Swaps the last four characters for ".pdf", so "abc.xml" becomes "abc.pdf". A
+                    ' Swaps the last four characters for ".pdf", so "abc.xml" becomes "abc.pdf". In export mode a
                     ' value shorter than four characters makes Left throw.
-                    mPDF = Microsoft.VisualBasic.Left(mParamValue, Len(mParamValue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then mPDF = Microsoft.VisualBasic.Left(mParamValue, Len(mParamValue) - 4) + ".pdf"
                 End If
             Next
 
