@@ -37,10 +37,10 @@ Public Class rptTJ008BWinForm
                 rptTJ_008B1.SetParameterValue(pName, pValue)
                 If iPos = 4 Then
                     ' Builds the PDF name from the fifth parameter's value: the last four
-                    ' characters are replaced with .pdf, so "TJ008B.xml" becomes "TJ008B.pdf". A
+                    ' characters are replaced with .pdf, so "TJ008B.xml" becomes "TJ008B.pdf". In export mode a
                     ' value shorter than four characters makes Left throw, and the catch shows the
                     ' message.
-                    pSuffix = Microsoft.VisualBasic.Left(pValue, (Len(pValue) - 4)) & ".pdf"
+                    If mDisplayType <> "V" Then pSuffix = Microsoft.VisualBasic.Left(pValue, (Len(pValue) - 4)) & ".pdf"
                 End If
             Next
             CrystalReportViewer1.ParameterFieldInfo = p
