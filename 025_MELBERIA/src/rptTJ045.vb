@@ -130,10 +130,10 @@ Public Class rptTJ045
                         crParameterFields.Add(crParameterField5)
                         rptTJ_0451.SetParameterValue(pParameterName, pParameterValue)
                         ' Everything but the last four characters is kept and ".pdf" is appended,
-                        ' so "TJ045_001.xml" becomes "TJ045_001.pdf". A value shorter than four
+                        ' so "TJ045_001.xml" becomes "TJ045_001.pdf". In export mode a value shorter than four
                         ' characters gives Left a negative length, which throws and ends up in the
                         ' message box.
-                        FileName = Microsoft.VisualBasic.Left(pParameterValue, Len(pParameterValue) - 4) + ".pdf"
+                        If mDisplayType <> "V" Then FileName = Microsoft.VisualBasic.Left(pParameterValue, Len(pParameterValue) - 4) + ".pdf"
                     Case 5
                         crParameterField6.ParameterFieldName = pParameterName
                         crParameterDiscreteValue6.Value = pParameterValue
