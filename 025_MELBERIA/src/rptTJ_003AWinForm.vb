@@ -110,9 +110,9 @@ Public Class rptTJ_003AWinForm
                     myParameterFields.Add(myParameterField4)
                     rptTJ_003A1.SetParameterValue(mParameterName, (strValue))
                     ' Drops the last four characters and appends .pdf, so "TJ003B.xml" gives
-                    ' "TJ003B.pdf". A value shorter than four characters, including an empty one,
+                    ' "TJ003B.pdf". In export mode a value shorter than four characters, including an empty one,
                     ' makes Left throw.
-                    mFileNameOnly = Strings.Left(strValue, Len(strValue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then mFileNameOnly = Strings.Left(strValue, Len(strValue) - 4) + ".pdf"
                 End If
                 If myCounter = 5 Then
                     myParameterField5.ParameterFieldName = mParameterName
