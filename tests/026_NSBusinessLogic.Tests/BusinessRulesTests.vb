@@ -87,6 +87,45 @@ Public Class BusinessRulesTests
     End Sub
 
     ''' <summary>
+    ''' A new RIS row saved with its RIS still empty gets the RIS length error; the category and
+    ''' IAEA rules, which read parts of the RIS, leave it alone.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_RIS_EmptyRIS_LogsTheLengthError()
+        Dim data As DataSet = EmptyTables("RIS")
+        Dim row As DataRow = data.Tables("RIS").NewRow
+        row("RIS") = ""
+        row("Name") = "TEST NEW RIS"
+        data.Tables("RIS").Rows.Add(row)
+
+        Dim valid As Boolean = BusinessLogic.Validate(data)
+
+        Assert.False(valid)
+        Assert.Contains("RIS must be at least 1 and no more than 4 characters in length.", row.RowError)
+    End Sub
+
+    ''' <summary>
+    ''' A headquarters division row with no start position gets the start position range error.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_HeadQuartersDivision_NoStartPosition_LogsTheRangeError()
+        Dim data As DataSet = EmptyTables("HeadQuartersDivision")
+        Dim row As DataRow = data.Tables("HeadQuartersDivision").NewRow
+        row("FiscalYear") = 2025
+        row("Division") = "903"
+        row("Name") = "TEST DIVISION"
+        row("KeyLength") = 2
+        row("KeyValue") = "ZC"
+        row("SortOrder") = "3"
+        data.Tables("HeadQuartersDivision").Rows.Add(row)
+
+        Dim valid As Boolean = BusinessLogic.Validate(data)
+
+        Assert.False(valid)
+        Assert.Contains("Start Position-value is not between 1 and 10", row.RowError)
+    End Sub
+
+    ''' <summary>
     ''' The TR edits of a deletion (process code D): it must follow an earlier version of the same
     ''' series and action code, else error 255 is logged against its process.
     ''' </summary>
