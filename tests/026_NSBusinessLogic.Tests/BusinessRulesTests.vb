@@ -178,6 +178,56 @@ Public Class BusinessRulesTests
         Assert.Single(details.Select("ErrorID = 263 And ProcessID = 101"))
     End Sub
 
+    ''' <summary>
+    ''' A material-balance period saved without an end date logs error 17 against the process of
+    ''' its material.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_MaterialBalance_NoEndDate_Logs17()
+        Dim data As DataSet = EmptyTables("MaterialBalanceReportDate", "MaterialBalanceMaterial", "MaterialBalanceElement", "MaterialBalanceIsotope",
+                                          "MaterialBalanceConciseNotes", "MaterialBalanceProcess", "MaterialBalanceProcessDetail")
+        With data
+            Dim period As DataRow = .Tables("MaterialBalanceReportDate").NewRow
+            period("MaterialBalancePeriodID") = 1
+            period("RIS") = RIS1
+            period("GeneratedData") = " "
+            period("StartDate") = #1/1/2020#
+            .Tables("MaterialBalanceReportDate").Rows.Add(period)
+            Dim material As DataRow = .Tables("MaterialBalanceMaterial").NewRow
+            material("MaterialID") = 11
+            material("MaterialBalancePeriodID") = 1
+            material("TypeCode") = "3"
+            material("MaterialBalanceCategory") = "01"
+            material("SequenceNumber") = 1
+            .Tables("MaterialBalanceMaterial").Rows.Add(material)
+            Dim element As DataRow = .Tables("MaterialBalanceElement").NewRow
+            element("MaterialID") = 11
+            element("ElementID") = 21
+            element("ElementWeight") = 10
+            .Tables("MaterialBalanceElement").Rows.Add(element)
+            Dim isotope As DataRow = .Tables("MaterialBalanceIsotope").NewRow
+            isotope("ElementID") = 21
+            isotope("IsotopeID") = 31
+            isotope("MaterialType") = "10"
+            isotope("GenericMaterialType") = "10"
+            isotope("IsotopeWeight") = 1
+            .Tables("MaterialBalanceIsotope").Rows.Add(isotope)
+            Dim process As DataRow = .Tables("MaterialBalanceProcess").NewRow
+            process("MaterialBalancePeriodID") = 1
+            process("MaterialID") = 11
+            process("ProcessID") = 101
+            process("RIS") = RIS1
+            process("RunNumber") = 1
+            process("WorkDate") = #1/20/2020#
+            process("SequenceNumber") = 1
+            .Tables("MaterialBalanceProcess").Rows.Add(process)
+        End With
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Assert.Single(data.Tables("MaterialBalanceProcessDetail").Select("ErrorID = 17 And ProcessID = 101"))
+    End Sub
+
     Private Shared Sub AddHeader(ByVal headers As DataTable, ByVal seriesID As Integer, ByVal versionID As Integer, ByVal correctionNumber As String)
         Dim row As DataRow = headers.NewRow
         row("SeriesID") = seriesID
