@@ -1175,7 +1175,7 @@ Public Class InventoryRules
 
             ' Any non-blank product code on or after the cutoff is an error, so the field must be
             ' blank for later inventories.
-            If Not String.Equals(String.Empty, Trim(cuea_prod)) AndAlso Not (InventoryDate < Date.Parse("10/01/1986")) Then
+            If Not String.Equals(String.Empty, Trim(cuea_prod)) AndAlso Not (InventoryDate < New Date(1986, 10, 1)) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Ueaact_Product_Code_Invalid, SequenceNumber)
             End If
 
@@ -1203,7 +1203,7 @@ Public Class InventoryRules
 
             ' The leading space also accepts a single-space owner.
             If Not " GJ".IndexOf(OwnerCode) <> -1 Then
-                If Not InventoryDate < Date.Parse("10/01/2003") Then
+                If Not InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Other_Owner_Not_Allowed, SequenceNumber)
                 End If
             End If
@@ -1622,18 +1622,18 @@ Public Class InventoryRules
                 End If
             End If
             If "81,82,87,88".IndexOf(GenericMaterialType.PadRight(2)) <> -1 Then
-                If InventoryDate < Date.Parse("10/01/2003") Then
+                If InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, 24, SequenceNumber)
                 End If
             End If
             ' AndAlso binds tighter than OrElse. The condition reads as zero element weight with
             ' type 81, 82, 87 or 88 before the cutoff, or type 47 or 48 before the cutoff. Type 47
             ' or 48 logs error 24 whatever the weight.
-            If Not (ElementWeight <> 0) AndAlso "81,82,87,88".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < Date.Parse("10/01/2003") OrElse "47,48".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < Date.Parse("10/01/2003") Then
+            If Not (ElementWeight <> 0) AndAlso "81,82,87,88".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < New Date(2003, 10, 1) OrElse "47,48".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < New Date(2003, 10, 1) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, 24, SequenceNumber)
             End If
 
-            If (ElementWeight = 0) AndAlso (("47,48,86".IndexOf(GenericMaterialType.PadRight(2)) <> -1) AndAlso InventoryDate < Date.Parse("10/01/2003")) Then
+            If (ElementWeight = 0) AndAlso (("47,48,86".IndexOf(GenericMaterialType.PadRight(2)) <> -1) AndAlso InventoryDate < New Date(2003, 10, 1)) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, 24, SequenceNumber)
             End If
 
@@ -1641,18 +1641,18 @@ Public Class InventoryRules
             If Not String.Equals(CompCode, "899") Then
                 ' Every element weight rule here applies only before the cutoff. Type 86 may have
                 ' a zero element weight.
-                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < Date.Parse("10/01/2003")) Then
+                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < New Date(2003, 10, 1)) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
                 End If
-                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso Not String.Equals(MaterialType, "86") AndAlso InventoryDate < Date.Parse("10/01/2003") Then
+                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso Not String.Equals(MaterialType, "86") AndAlso InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
 
                 End If
             Else ' IS = 899
-                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < Date.Parse("10/01/2003")) Then
+                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < New Date(2003, 10, 1)) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
                 End If
-                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso (Not String.Equals(MaterialType, "86") AndAlso InventoryDate < Date.Parse("10/01/2003")) Then
+                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso (Not String.Equals(MaterialType, "86") AndAlso InventoryDate < New Date(2003, 10, 1)) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
                 End If
 
@@ -1661,7 +1661,7 @@ Public Class InventoryRules
                 ' AndAlso binds tighter than OrElse. The decimal-place test runs for any nonzero
                 ' isotope weight, or for a zero isotope weight of a listed material type dated
                 ' before the cutoff.
-                If Not (IsotopeWeight <> 0) AndAlso ("10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(MaterialType.PadRight(2)) <> -1) AndAlso Not InventoryDate >= Date.Parse("10/01/2003") OrElse Math.Abs(IsotopeWeight) > 0 Then
+                If Not (IsotopeWeight <> 0) AndAlso ("10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(MaterialType.PadRight(2)) <> -1) AndAlso Not InventoryDate >= New Date(2003, 10, 1) OrElse Math.Abs(IsotopeWeight) > 0 Then
                     ' XNIN_EL_DP gives the allowed decimal places, and * binds tighter than Mod.
                     ' With one place, 12.3 passes because 123 Mod 1 is 0, while 12.34 fails
                     ' because 123.4 Mod 1 is 0.4. Values of 3 or more are not tested.
@@ -1691,16 +1691,16 @@ Public Class InventoryRules
             End If
 
             If "47,48".IndexOf(GenericMaterialType) <> -1 Then
-                If InventoryDate < Date.Parse("10/01/2003") Then
+                If InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, 82, SequenceNumber)
                 End If
             End If
-            If (IsotopeWeight = 0) AndAlso ("47,48".IndexOf(GenericMaterialType) <> -1) AndAlso InventoryDate < Date.Parse("10/01/2003") Then
+            If (IsotopeWeight = 0) AndAlso ("47,48".IndexOf(GenericMaterialType) <> -1) AndAlso InventoryDate < New Date(2003, 10, 1) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, 82, SequenceNumber)
             End If
 
             If (IsotopeWeight = 0) AndAlso ("81,82,87,88".IndexOf(GenericMaterialType) = -1) Then
-                If InventoryDate < Date.Parse("10/01/2003") Then
+                If InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, 82, SequenceNumber)
                 End If
             End If
@@ -1708,9 +1708,9 @@ Public Class InventoryRules
             ' Before the cutoff, a non-899 row with a zero isotope weight where the table expects
             ' one logs the concise note error, except type 86. Rows on or after the cutoff fall to
             ' the Else branch but are excluded by its inner date test.
-            If Not String.Equals(CompCode.TrimEnd, "899") And InventoryDate < Date.Parse("10/01/2003") Then
+            If Not String.Equals(CompCode.TrimEnd, "899") And InventoryDate < New Date(2003, 10, 1) Then
                 If tableXNIN_ISO_WT <> 0 And IsotopeWeight = 0 Then
-                    If InventoryDate < Date.Parse("10/01/2003") And String.Equals(MaterialType, "86") Then
+                    If InventoryDate < New Date(2003, 10, 1) And String.Equals(MaterialType, "86") Then
                     Else
                         LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Concise_Note_Required_Missing, SequenceNumber)
                     End If
@@ -1718,15 +1718,15 @@ Public Class InventoryRules
             Else
                 ' Before the cutoff, 899 rows log the concise note error for any isotope weight,
                 ' except type 86.
-                If InventoryDate < Date.Parse("10/01/2003") Then  '- only for 899 reporting units 
+                If InventoryDate < New Date(2003, 10, 1) Then  '- only for 899 reporting units 
                     If IsotopeWeight <> 0 Then
-                        If InventoryDate < Date.Parse("10/01/2003") And String.Equals(MaterialType, "86") Then
+                        If InventoryDate < New Date(2003, 10, 1) And String.Equals(MaterialType, "86") Then
                         Else
                             LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Concise_Note_Required_Missing, SequenceNumber)
                         End If
                     End If
                     If IsotopeWeight = 0 Then
-                        If InventoryDate < Date.Parse("10/01/2003") And String.Equals(MaterialType, "86") Then
+                        If InventoryDate < New Date(2003, 10, 1) And String.Equals(MaterialType, "86") Then
                         Else
                             LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Concise_Note_Required_Missing, SequenceNumber)
                         End If
@@ -1738,7 +1738,7 @@ Public Class InventoryRules
             If tableMaterialType = MaterialType Then
                 ' Same precedence as the element check: any nonzero isotope weight qualifies, and
                 ' so does a zero weight of a listed type before the cutoff.
-                If Not IsotopeWeight <> 0 AndAlso "10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso Not InventoryDate >= Date.Parse("10/01/2003") OrElse Math.Abs(IsotopeWeight) > 0 Then
+                If Not IsotopeWeight <> 0 AndAlso "10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso Not InventoryDate >= New Date(2003, 10, 1) OrElse Math.Abs(IsotopeWeight) > 0 Then
                     If Not (GetRISReportingUnitsValue(RIS, MaterialType, InventoryDate, "InventoryApplicability") = "T" And GetRISReportingUnitsValue(RIS, MaterialType, InventoryDate, "ApplicableToIsotopeWt") = "T") Then
                         ' XNIN_ISO_DP gives the allowed decimal places. With 2 places, 1.25 passes
                         ' and 1.255 fails because 125.5 Mod 1 is 0.5.
