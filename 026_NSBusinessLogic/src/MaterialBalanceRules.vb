@@ -927,7 +927,7 @@ Public Class MaterialBalanceRules
             If GetRISReportingUnitsValue(RIS, MaterialType, EndDate, "MaterialApplicability") <> "T" Then
                 If Not ValueDoesNotExistsInMaterialType("MaterialType", MaterialType) Then
                     If Not (Convert.ToInt32(MaterialBalanceCategory) >= 85 AndAlso Convert.ToInt32(MaterialBalanceCategory) <= 93) Then
-                        If (ElemWeightDP AndAlso (ElementWeight = Nothing) AndAlso EndDate < CDate("10/01/2003")) OrElse (IsoWeightDP AndAlso IsotopeWeight = Nothing AndAlso EndDate < CDate("10/01/2003")) Then
+                        If (ElemWeightDP AndAlso (ElementWeight = Nothing) AndAlso EndDate < New Date(2003, 10, 1)) OrElse (IsoWeightDP AndAlso IsotopeWeight = Nothing AndAlso EndDate < New Date(2003, 10, 1)) Then
                             If (MaterialType <> "86" OrElse (MaterialType = "86" AndAlso IsotopeWeight = Nothing)) AndAlso "76,77,65,73,21".IndexOf(MaterialBalanceCategory.ToString) = -1 AndAlso
                                 "PB,PE".IndexOf(InventoryChangeType) <> -1 Then
                                 LogMaterialBalanceError(mbData, ProcessDetailTable, ProcessID, 20, SequenceNumber)
@@ -938,7 +938,7 @@ Public Class MaterialBalanceRules
 
                 If Not ValueDoesNotExistsInMaterialType("MaterialType", MaterialType) Then
                     If MaterialType <> "86" AndAlso "76,77,65,73,21".IndexOf(MaterialBalanceCategory.ToString) = -1 Then
-                        If (ElementWeight = Nothing AndAlso StartDate < CDate("10/01/2003")) OrElse Math.Abs(ElementWeight) > Nothing Then
+                        If (ElementWeight = Nothing AndAlso StartDate < New Date(2003, 10, 1)) OrElse Math.Abs(ElementWeight) > Nothing Then
                             If Not (GetRISReportingUnitsValue(RIS, MaterialType, EndDate, "MaterialApplicability") = "T" And GetRISReportingUnitsValue(RIS, MaterialType, EndDate, "ApplicableToIsotopeWt") = "T") Then
                                 ' The weight times 10 to the power EDec must be a whole number.
                                 ' With EDec 1, 12.3 gives 123 and passes, while 12.34 gives 123.4;
@@ -963,7 +963,7 @@ Public Class MaterialBalanceRules
                 End If
                 If Not ValueDoesNotExistsInMaterialType("MaterialType", MaterialType) Then
                     If MaterialType <> "86" AndAlso "76,77,65,73,21".IndexOf(MaterialBalanceCategory.ToString) = -1 Then
-                        If (IsotopeWeight = Nothing AndAlso StartDate < CDate("10/01/2003")) OrElse Math.Abs(IsotopeWeight) > Nothing Then
+                        If (IsotopeWeight = Nothing AndAlso StartDate < New Date(2003, 10, 1)) OrElse Math.Abs(IsotopeWeight) > Nothing Then
                             If Not (GetRISReportingUnitsValue(RIS, MaterialType, EndDate, "MaterialApplicability") = "T" And GetRISReportingUnitsValue(RIS, MaterialType, EndDate, "ApplicableToIsotopeWt") = "T") Then
                                 Select Case IDec
                                     Case 0
@@ -1007,7 +1007,7 @@ Public Class MaterialBalanceRules
 
                 ' Error 24 is a weight entered for a material type whose flag is 0, before the
                 ' cutoff start date, unless the change type is PB or PE.
-                If (ElementWeight <> Nothing AndAlso ElemWeightDP = Nothing AndAlso StartDate < CDate("10/01/2003")) OrElse (IsotopeWeight <> Nothing AndAlso IsoWeightDP = Nothing AndAlso StartDate < CDate("10/01/2003")) Then
+                If (ElementWeight <> Nothing AndAlso ElemWeightDP = Nothing AndAlso StartDate < New Date(2003, 10, 1)) OrElse (IsotopeWeight <> Nothing AndAlso IsoWeightDP = Nothing AndAlso StartDate < New Date(2003, 10, 1)) Then
                     If "PB,PE".IndexOf(InventoryChangeType) = -1 Then
                         LogMaterialBalanceError(mbData, ProcessDetailTable, ProcessID, 24, SequenceNumber)
                     End If
