@@ -137,12 +137,12 @@ Partial Public Class TransactionEditCheck
                         '</NonApplicableCompCode>
 
                     ElseIf String.IsNullOrEmpty(GetCompCodeValue("XCCODE_APP", CompCode).Trim) OrElse
-                    (String.Equals(GetCompCodeValue("TransactionRestrictCode", CompCode), "J") AndAlso ActivityDate < CDate("07/01/1976")) OrElse
-                    (String.IsNullOrEmpty(GetCompCodeValue("TransactionRestrictCode", CompCode).Trim) AndAlso ActivityDate >= CDate("07/10/1976")) Then
+                    (String.Equals(GetCompCodeValue("TransactionRestrictCode", CompCode), "J") AndAlso ActivityDate < New Date(1976, 7, 1)) OrElse
+                    (String.IsNullOrEmpty(GetCompCodeValue("TransactionRestrictCode", CompCode).Trim) AndAlso ActivityDate >= New Date(1976, 7, 10)) Then
                         ' A blank XCCODE_APP always fails. Restrict code J fails before
                         ' 07/01/1976, and a blank restrict code fails from 07/10/1976.
-                        ' Activity dates from 07/01 to 07/09/1976 pass both date tests. CDate
-                        ' parses these strings with the current culture.
+                        ' Activity dates from 07/01 to 07/09/1976 pass both date tests, whatever
+                        ' the current culture.
                         LogDetailError(trData, ProcessDetailTable, ProcessID, 106, LineNumber, MaterialID)
                     End If
 
