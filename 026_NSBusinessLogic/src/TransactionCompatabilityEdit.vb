@@ -2235,9 +2235,11 @@ Public Class TransactionCompatabilityEdit
                             SetElemValues()
                             ' Each element of this line is compared with the first element of the
                             ' paired line, and each isotope with the first isotope of that
-                            ' element. A paired line without element or isotope rows raises an
-                            ' exception here, which the handler wraps.
-                            PairedElemRow = trData.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & PairedMaterialID.ToString, "MaterialID, ElementID")(0)
+                            ' element. A paired line without element rows is not compared; one
+                            ' without isotope rows raises an exception here, which the handler wraps.
+                            Dim PairedElemRows() As DataRow = trData.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & PairedMaterialID.ToString, "MaterialID, ElementID")
+                            If PairedElemRows.Length = 0 Then Exit For
+                            PairedElemRow = PairedElemRows(0)
                             SetPairedElemValues()
 
                             For Each IsoRow In trData.Tables("TRANSACTIONISOTOPE").Select("ElementID = " & ElementID.ToString, "ElementID, IsotopeID")
