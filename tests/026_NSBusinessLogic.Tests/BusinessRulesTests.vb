@@ -10,6 +10,8 @@ Public Class BusinessRulesTests
 
     Private Const RIS1 As String = "ZZT1"
     Private Const RIS2 As String = "ZZT2"
+    Private Const RIS3 As String = "ZZT3"       ' a UK site: short name RUK...
+    Private Const RIS4 As String = "ZZT4"       ' category I
     Private Shared mvarDataReady As Boolean
 
     Public Sub New()
@@ -32,19 +34,21 @@ Public Class BusinessRulesTests
     End Property
 
     ''' <summary>
-    ''' Two RIS rows the tests rely on (written afresh once per run).
+    ''' The RIS rows the tests rely on (written afresh once per run): RIS, short name, category.
     ''' </summary>
     Private Shared Sub AddTestData()
         Using connection As New SqlConnection(ConnectionString)
             connection.Open()
-            For Each ris As String In {RIS1, RIS2}
+            For Each ris As String() In {({RIS1, RIS1, "D"}), ({RIS2, RIS2, "D"}), ({RIS3, "RUKT", "D"}), ({RIS4, RIS4, "I"})}
                 Using delete As New SqlCommand("DELETE FROM RIS WHERE RIS = @r", connection)
-                    delete.Parameters.AddWithValue("@r", ris)
+                    delete.Parameters.AddWithValue("@r", ris(0))
                     delete.ExecuteNonQuery()
                 End Using
-                Using insert As New SqlCommand("INSERT INTO RIS (RIS, Name, ShortName, Category, RISType, StatusTransaction) VALUES (@r, @n, @r, 'D', 'F', 'A')", connection)
-                    insert.Parameters.AddWithValue("@r", ris)
-                    insert.Parameters.AddWithValue("@n", "TEST " & ris)
+                Using insert As New SqlCommand("INSERT INTO RIS (RIS, Name, ShortName, Category, RISType, StatusTransaction) VALUES (@r, @n, @s, @c, 'F', 'A')", connection)
+                    insert.Parameters.AddWithValue("@r", ris(0))
+                    insert.Parameters.AddWithValue("@n", "TEST " & ris(0))
+                    insert.Parameters.AddWithValue("@s", ris(1))
+                    insert.Parameters.AddWithValue("@c", ris(2))
                     insert.ExecuteNonQuery()
                 End Using
             Next
@@ -228,6 +232,60 @@ Public Class BusinessRulesTests
         Assert.Single(data.Tables("MaterialBalanceProcessDetail").Select("ErrorID = 17 And ProcessID = 101"))
     End Sub
 
+    ''' <summary>
+    ''' Special IAEA code check 414 (NR must be used when a category is I or R) on transfers of a
+    ''' RUK site without a special code: not logged when both categories are ordinary, logged when
+    ''' the receiver's category is I.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_RUKTransferWithoutNRCode_Logs414OnlyForAnIRCategory()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS3, RIS2, "T0000001", 2020)
+            .Tables("TransferSeries").Rows.Add(2, RIS3, RIS4, "T0000002", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddHeader(.Tables("TransactionHeader"), 2, 21, " ")
+            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
+        End With
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Dim details As DataTable = data.Tables("TransactionProcessDetail")
+        Assert.Empty(details.Select("ErrorID = 414 And ProcessID = 101"))
+        Assert.Single(details.Select("ErrorID = 414 And ProcessID = 201"))
+    End Sub
+
+    ''' <summary>
+    ''' The back reference of a correction (action M, correction 2) to correction 1 whose
+    ''' back-reference line number is blank: no line matches, so 483 is logged against its process.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidateBackReference_BlankBackReferenceLineNumber_Logs483()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS1, RIS2, "T0000001", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, "1")
+            AddHeader(.Tables("TransactionHeader"), 1, 12, "2")
+            For Each header As DataRow In .Tables("TransactionHeader").Rows
+                header("ActionCode") = "M"
+                header("GeneratedData") = ""
+            Next
+            AddProcess(.Tables("TransactionProcess"), 111, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 121, 12, "A")
+        End With
+        AddLine(data, 11, 1101, "", "")
+        AddLine(data, 12, 1201, "1", "")
+
+        BusinessLogic.ValidateBackReference(data)
+
+        Assert.Single(data.Tables("TransactionProcessDetail").Select("ErrorID = 483 And ProcessID = 121 And LineNumber = 1"))
+    End Sub
+
     Private Shared Sub AddHeader(ByVal headers As DataTable, ByVal seriesID As Integer, ByVal versionID As Integer, ByVal correctionNumber As String)
         Dim row As DataRow = headers.NewRow
         row("SeriesID") = seriesID
@@ -255,6 +313,25 @@ Public Class BusinessRulesTests
         row("RunNumber") = 1
         row("WorkDate") = #1/20/2020#
         processes.Rows.Add(row)
+    End Sub
+
+    ''' <summary>
+    ''' Material line 1 of a version, with one element and one isotope.
+    ''' </summary>
+    Private Shared Sub AddLine(ByVal data As DataSet, ByVal versionID As Integer, ByVal materialID As Integer, ByVal backReferenceChangeDigit As String, ByVal backReferenceLineNumber As String)
+        Dim line As DataRow = data.Tables("TransactionMaterial").NewRow
+        line("VersionID") = versionID
+        line("MaterialID") = materialID
+        line("LineNumber") = 1
+        line("BackReferenceChangeDigit") = backReferenceChangeDigit
+        line("BackReferenceLineNumber") = backReferenceLineNumber
+        data.Tables("TransactionMaterial").Rows.Add(line)
+        data.Tables("TransactionElement").Rows.Add(materialID, materialID, 10)
+        Dim isotope As DataRow = data.Tables("TransactionIsotope").NewRow
+        isotope("ElementID") = materialID
+        isotope("IsotopeID") = materialID
+        isotope("IsotopeWeight") = 1
+        data.Tables("TransactionIsotope").Rows.Add(isotope)
     End Sub
 
 End Class
