@@ -1415,7 +1415,7 @@ Public Class NSBusinessLogic
 		Return False
 	End Function
 
-	Protected Function ValueDoesNotExistsInIAEACompCode(ByVal IAEACompCode As String, ByVal errMsg As String) As Boolean
+	Protected Function ValueDoesNotExistsInIAEACompCode(ByVal IAEACompCode As String, ByRef errMsg As String) As Boolean
 		Dim rows() As DataRow
 
 
