@@ -50,11 +50,11 @@ Partial Public Class TransactionEditCheck : Inherits TransactionRulesBase
             ' Transactions matching any of these pairings are excluded from the main weight rules:
             ' D9 shipper with ACRX, D9 receiver with BDEY, paired RISs, origin swap, V receiver
             ' with CT shipper, matching first three RIS characters, or NRC shipper on a non-A
-            ' action. Substring(0, 3) throws if either RIS is shorter than three characters.
+            ' action. A RIS shorter than three characters is padded with spaces for the comparison.
             If ((StrIndexOf(ShipperCategory, "D9") = -1) OrElse (StrIndexOf(ActionCode, "ACRX") = -1)) AndAlso
                 ((StrIndexOf(ReceiverCategory, "D9") = -1) OrElse (StrIndexOf(ActionCode, "BDEY") = -1)) AndAlso
                 (Not PairedRISs AndAlso Not OriginSwap) AndAlso (ReceiverCategory <> "V" OrElse StrIndexOf(ShipperCategory, "CT") = -1) AndAlso
-                (ShipperRIS.Substring(0, 3) <> ReceiverRIS.Substring(0, 3)) AndAlso Not (NRCShipper And ActionCode <> "A") Then
+                (ShipperRIS.PadRight(3).Substring(0, 3) <> ReceiverRIS.PadRight(3).Substring(0, 3)) AndAlso Not (NRCShipper And ActionCode <> "A") Then
                 ' A zero or negative weight is an error only on action A, or on B/E when the
                 ' shipper category matches D9. Action P never needs a weight.
                 If (GrossWeight <= 0) AndAlso (ActionCode <> "P") Then
@@ -141,13 +141,13 @@ Partial Public Class TransactionEditCheck : Inherits TransactionRulesBase
 
     ''' <summary>
     ''' There is no handler here, so exceptions leave this method unwrapped. PadRight(4) lets a
-    ''' short RIS yield a space as its fourth character instead of throwing, but Substring(0, 3)
-    ''' below has no padding.
+    ''' short RIS yield a space as its fourth character instead of throwing, and PadRight(3) does
+    ''' the same for Substring(0, 3) below.
     ''' </summary>
     Private Sub ValShipperRIS_DetailEdits()
         If StrIndexOf(ShipperRIS.PadRight(4).Substring(3, 1), "HL") = -1 OrElse (StrIndexOf(ReceiverCategory, "EL") = -1) Then
             If ((ForShipper = False) AndAlso (StrIndexOf(ShipperRIS.PadRight(4).Substring(3, 1), "GHIL") <> -1)) OrElse ((ForReceiver = False) AndAlso (StrIndexOf(ReceiverRIS.PadRight(4).Substring(3, 1), "AGHILR") <> -1)) Then
-                If (PairedRISs = False) AndAlso (NOLCase = 0) AndAlso (StrIndexOf(ReceiverCategory, "VW") = -1) AndAlso (StrIndexOf(ShipperCategory, "VW") = -1) AndAlso ((ShipperRIS.Substring(0, 3) <> ReceiverRIS.Substring(0, 3))) Then
+                If (PairedRISs = False) AndAlso (NOLCase = 0) AndAlso (StrIndexOf(ReceiverCategory, "VW") = -1) AndAlso (StrIndexOf(ShipperCategory, "VW") = -1) AndAlso ((ShipperRIS.PadRight(3).Substring(0, 3) <> ReceiverRIS.PadRight(3).Substring(0, 3))) Then
                     LogHeaderError(trData, ProcessDetailTable, ProcessID, 277)
                 End If
             End If
