@@ -286,6 +286,37 @@ Public Class BusinessRulesTests
         Assert.Single(data.Tables("TransactionProcessDetail").Select("ErrorID = 483 And ProcessID = 121 And LineNumber = 1"))
     End Sub
 
+    ''' <summary>
+    ''' The compatibility edits of a shipper's A and the receiver's B whose line 1 has no element
+    ''' rows: the line checks pass over the missing elements and the run goes on.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidateCompatability_PairedLineWithoutElements_CompletesTheRun()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS1, RIS2, "T0000001", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddHeader(.Tables("TransactionHeader"), 1, 12, " ")
+            .Tables("TransactionHeader").Rows(1)("ActionCode") = "B"
+            For Each header As DataRow In .Tables("TransactionHeader").Rows
+                header("NumberofLines") = 1
+            Next
+            AddProcess(.Tables("TransactionProcess"), 111, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 121, 12, "A")
+        End With
+        AddLine(data, 11, 1101, "", "")
+        AddLine(data, 12, 1201, "", "")
+        data.Tables("TransactionIsotope").Rows(1).Delete()
+        data.Tables("TransactionElement").Rows(1).Delete()
+        data.AcceptChanges()
+
+        BusinessLogic.ValidateCompatability(data, 202001, 1, #1/20/2020#, False)
+
+        Assert.Equal("B", data.Tables("TransactionHeader").Select("VersionID = 11")(0)("PairCode").ToString.Trim)
+    End Sub
+
     Private Shared Sub AddHeader(ByVal headers As DataTable, ByVal seriesID As Integer, ByVal versionID As Integer, ByVal correctionNumber As String)
         Dim row As DataRow = headers.NewRow
         row("SeriesID") = seriesID
