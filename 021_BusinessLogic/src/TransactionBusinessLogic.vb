@@ -246,14 +246,14 @@ Public Class TransactionBusinessLogic
     End Sub
 
     ''' <summary>
-    ''' NewProcess is not consulted here. A header is added whenever the run number or work date
-    ''' differs, and mvarVersionID is not updated. No detail row is written.
+    ''' A header is added only when the run number or work date differs from the current run and the
+    ''' version is new. No detail row is written.
     ''' </summary>
     Public Sub ClearTransactionError(ByRef row As DataRow)
 
         SetTransactionValues(row)
 
-        If Not MyRunNumber = RunNumber Or Not MyWorkdate.ToShortDateString = WorkDate.ToShortDateString Then
+        If (Not MyRunNumber = RunNumber Or Not MyWorkdate.ToShortDateString = WorkDate.ToShortDateString) And NewProcess Then
 
             AddTransactionProcessRecord()
 
