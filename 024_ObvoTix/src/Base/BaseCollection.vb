@@ -731,14 +731,24 @@ Partial Public MustInherit Class BaseCollection
 					' that takes a DataRow.
 					obj = Me(0)
 				Else
-					' On an empty collection a throwaway row supplies the prototype. Clear and
-					' AcceptChanges then leave no pending insert for the save.
+					' On an empty collection a throwaway row supplies the prototype. The rows AddDefault
+					' appends, here and in child tables, are removed again, so they leave no pending insert
+					' for the save, and the other pending changes stay.
+					Dim rowCounts As New Hashtable
+					For Each dt As DataTable In Data.Tables
+						rowCounts(dt) = dt.Rows.Count
+					Next
 					AddDefault()
 					obj = Me(0)
 					'None of the changes should be submitted to the database so
-					'reset the dataset to remove the row with no changes.
+					'remove the rows added for the default entry.
 					Me.Clear()
-					Data.AcceptChanges()
+					IndexMappings.Clear()
+					For Each dt As DataTable In Data.Tables
+						For i As Integer = dt.Rows.Count - 1 To CInt(rowCounts(dt)) Step -1
+							dt.Rows.RemoveAt(i)
+						Next
+					Next
 				End If
 
 				results = CType(obj.GetType.InvokeMember(Nothing, BindingFlags.CreateInstance, Nothing, Nothing,
@@ -1020,11 +1030,10 @@ Partial Public MustInherit Class BaseCollection
                         ' "COL Not Like 'ab%'", and "!5" gives "COL <> 5".
                         opParm = True
 
-                        ' '!' on its own means Is Not Null. The method returns here, so any later
-                        ' criteria are not appended.
+                        ' '!' on its own means Is Not Null, and the next criterion follows.
                         If filterArray(criterion, 1).Length = 1 Then
                             builder.Append(DataFieldName(filterArray(criterion, 0)) & " Is Not Null")
-                            Return builder.ToString
+                            Continue For
                         End If
 
                         filterArray(criterion, 1) = filterArray(criterion, 1).Substring(1)
@@ -1042,7 +1051,7 @@ Partial Public MustInherit Class BaseCollection
                             builder.Append(" Not ")
                         End If
 
-                        builder.Append(" Like '" & filterArray(criterion, 1) & "'")
+                        builder.Append(" Like '" & filterArray(criterion, 1).Replace("'", "''") & "'")
 
                     Else
 
@@ -1267,7 +1276,7 @@ Partial Public MustInherit Class BaseCollection
                         ' Only Table is updated here. Rows of other tables in Data stay pending
                         ' even after a successful save.
                         For Each row As DataRow In Table.Rows
-                            If Convert.ToInt32(deletee("TableIndex")) = Convert.ToInt32(row("TableIndex")) Then
+                            If RowTableIndex(deletee) = RowTableIndex(row) Then
                                 row.AcceptChanges()
                                 Exit For
                             End If
@@ -1427,7 +1436,7 @@ Partial Public MustInherit Class BaseCollection
                 result.Append(DataFieldName(idPropertyName) & " In (")
 
                 For Each Item As BaseObject In Me
-                    ApplyQuotesIfNeeded(Item.GetType, result, DataFieldName(idPropertyName), Item.GetValue(idPropertyName).ToString, ControlChars.NullChar)
+                    ApplyQuotesIfNeeded(Item.GetType, result, idPropertyName, Item.GetValue(idPropertyName).ToString, ControlChars.NullChar)
                     result.Append(",")
                 Next
 
@@ -1549,7 +1558,7 @@ Partial Public MustInherit Class BaseCollection
         With filterString
             For i As Integer = 0 To VBArray.Length - 1
                 If isString Then
-                    .Append("'" & VBArray(i).Trim & "',")
+                    .Append("'" & VBArray(i).Trim.Replace("'", "''") & "',")
                 ElseIf isDate Then
 
                     With .ToString
@@ -1560,15 +1569,15 @@ Partial Public MustInherit Class BaseCollection
 
                         ' A negated date matches outside the day: "< #D# Or field >= #D+1 day#".
                         ' The operator already in the builder is removed first.
-                        If .IndexOf("<>") >= 0 Then
+                        If .TrimEnd.EndsWith("<>") Then
 
-                            filterString.Replace("<>", "")
-                            filterString.Append("< " & "#" & temp1 & "#" & _
-                                " Or " & fieldName & " >= " & "#" & temp2 & "#,")
+                            filterString.Remove(.LastIndexOf("<>"), 2)
+                            filterString.Append("< " & "#" & temp1.ToString(Globalization.CultureInfo.InvariantCulture) & "#" & _
+                                " Or " & DataFieldName(fieldName) & " >= " & "#" & temp2.ToString(Globalization.CultureInfo.InvariantCulture) & "#,")
                         Else
-                            filterString.Replace("=", "")
-                            filterString.Append(">= " & "#" & temp1 & "#" &
-                                " And " & fieldName & " < " & "#" & temp2 & "#,")
+                            If .TrimEnd.EndsWith("=") Then filterString.Remove(.LastIndexOf("="), 1)
+                            filterString.Append(">= " & "#" & temp1.ToString(Globalization.CultureInfo.InvariantCulture) & "#" &
+                                " And " & DataFieldName(fieldName) & " < " & "#" & temp2.ToString(Globalization.CultureInfo.InvariantCulture) & "#,")
                         End If
 
                     End With
@@ -1601,6 +1610,14 @@ Partial Public MustInherit Class BaseCollection
 
 		Return detachedCount
 
+	End Function
+
+	' A deleted row's TableIndex is read from its original version.
+	Private Function RowTableIndex(ByVal row As DataRow) As Integer
+		If row.RowState = DataRowState.Deleted Then
+			Return Convert.ToInt32(row("TableIndex", DataRowVersion.Original))
+		End If
+		Return Convert.ToInt32(row("TableIndex"))
 	End Function
 
 	' GetData Procedure
