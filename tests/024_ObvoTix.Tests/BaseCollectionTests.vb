@@ -75,6 +75,52 @@ Public Class BaseCollectionTests
     End Sub
 
     <Fact>
+    Public Sub FilterKeepsTheCriteriaAfterALoneNegation()
+        Dim col = ItemCollection.Load("Alpha", "Beta", "Gamma")
+        col.Filter("Name:!;ItemID:2")
+        Assert.Equal(1, col.Count)
+        Assert.Equal("Beta", col(0).Name)
+    End Sub
+
+    <Fact>
+    Public Sub FilterFindsANameWithAnApostrophe()
+        Dim col = ItemCollection.Load("Alpha", "O'Neil")
+        col.Filter("Name:O'Neil")
+        Assert.Equal(1, col.Count)
+        Assert.Equal(2, col(0).ItemID)
+    End Sub
+
+    <Fact>
+    Public Sub FilterOnADateAfterAnotherCriterion()
+        Dim col = ItemCollection.Load("Alpha", "Beta", "Gamma")
+        col.Filter("Name:!Alpha;Added:2024-01-02")
+        Assert.Equal(1, col.Count)
+        Assert.Equal("Beta", col(0).Name)
+    End Sub
+
+    <Fact>
+    Public Sub TranslateFilterListsTheIdsOfTheMatches()
+        Dim col = ItemCollection.Load("Alpha", "Beta", "Gamma")
+        Assert.Equal("ITEM_ID In (2)", col.TranslateFilter("Name:Beta", "ItemID"))
+    End Sub
+
+    ''' <summary>
+    ''' A lookup on an empty collection (here filtered to nothing) leaves the data set's pending
+    ''' edits for the save and no row of its own.
+    ''' </summary>
+    <Fact>
+    Public Sub LookupOnAnEmptyCollectionKeepsThePendingChanges()
+        Dim col = ItemCollection.Load("Alpha", "Beta")
+        col(0).Name = "Alpha 2"
+        col.Filter("Name:Zeta")
+        Assert.Equal(0, col.Count)
+
+        Assert.Equal("Beta", col.Lookup("ITEM_ID = 2").Name)
+        Assert.Equal(2, col.Table.Rows.Count)
+        Assert.Equal("Alpha 2", col.Data.GetChanges.Tables("Item").Rows(0)("ITEM_NAME"))
+    End Sub
+
+    <Fact>
     Public Sub MergedRowErrorsLandAtTheRowsPosition()
         Dim col = ItemCollection.Load("Alpha", "Beta", "Gamma")
         col(2).Name = "Bad"
