@@ -85,4 +85,32 @@ Public Class InventoryImportTests
         Assert.Equal(3, materials(1).SequenceNumber.Value)
     End Sub
 
+    ''' <summary>
+    ''' Two line items with a note each: filtered as the inventory screens load them, each
+    ''' material's concise notes hold its own note only.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportFromXML_EachMaterialHasItsOwnConciseNotes()
+        Dim doc As New XmlDocument
+        doc.Load(Data("inv.xml"))
+        Dim first As XmlElement = CType(doc.SelectSingleNode("/PHYSICALINVENTORY/INVENTORY/MATERIAL"), XmlElement)
+        Dim second As XmlElement = CType(first.CloneNode(True), XmlElement)
+        second.SetAttribute("SEQUENCENUMBER", "4")
+        second.SetAttribute("BATCH", "BATCH-INV-2")
+        CType(second.SelectSingleNode("CONCISENOTE"), XmlElement).SetAttribute("TEXTOFCONCISENOTE", "SECOND NOTE")
+        first.ParentNode.AppendChild(second)
+        Dim fileName As String = Path.Combine(mWork, "two.xml")
+        doc.Save(fileName)
+
+        Dim materials As Material.Collection = Import(fileName)(0).InventoryMaterials
+
+        Assert.Equal(2, materials.Count)
+        For Each index As Integer In {0, 1}
+            Dim notes As ConciseNote.Collection = materials(index).InventoryConciseNotes
+            notes.Filter()
+            Assert.Equal(1, notes.Count)
+            Assert.Equal(If(index = 0, "INVENTORY NOTE", "SECOND NOTE"), notes(0).ConciseNoteText)
+        Next
+    End Sub
+
 End Class
