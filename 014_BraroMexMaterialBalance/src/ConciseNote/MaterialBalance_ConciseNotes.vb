@@ -5,8 +5,8 @@ Imports NS_Utility.Utility
 Namespace ConciseNote
 
     ''' <summary>
-    ''' Concise notes of a material balance, filtered by the reporting period of the parent material
-    ''' rather than by material.
+    ''' Concise notes of a material balance, filtered by the parent material and its reporting
+    ''' period.
     ''' </summary>
     Public Class Collection
         Inherits NS_Material.ConciseNote.Collection
@@ -21,12 +21,12 @@ Namespace ConciseNote
             Get
 
                 ' Without a parent material the base criteria apply. Otherwise the filter is the
-                ' period, so period 42 gives the mapped period field equal to 42.
+                ' material and its period, e.g. "MaterialID = 5 AND MaterialBalancePeriodID = 42".
                 If ParentMaterial Is Nothing Then
                     Return MyBase.ParentCriteria
                 Else
                     With ParentMaterial
-                        Return DataFieldName("MaterialBalancePeriodID") & " = " & .MaterialBalancePeriodID
+                        Return DataFieldName("MaterialID") & " = " & .MaterialID & " AND " & DataFieldName("MaterialBalancePeriodID") & " = " & .MaterialBalancePeriodID
                     End With
                 End If
 
