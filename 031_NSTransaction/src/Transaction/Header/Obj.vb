@@ -1539,7 +1539,7 @@ Namespace Transaction.Header
       Dim rRIS As System.Data.DataRow() = SAMSRISAddressDataSet.Tables("SAMSRISAddress").Select("RIS = '" & RIS & "'")
       If rRIS.Length = 0 Then
         'Look for a generic RIS code (i.e. 'AAA' for all 'AAA-***')
-        rRIS = SAMSRISAddressDataSet.Tables("SAMSRISAddress").Select("RIS = '" & RIS.Substring(0, 3) & "'")
+        If RIS.Length >= 3 Then rRIS = SAMSRISAddressDataSet.Tables("SAMSRISAddress").Select("RIS = '" & RIS.Substring(0, 3) & "'")
         If rRIS.Length = 0 Then
           rowFound = False
         Else
@@ -1571,7 +1571,7 @@ Namespace Transaction.Header
       Dim r As System.Data.DataRow() = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS & "'")
       If r.Length = 0 Then
         'Look for a generic RIS code (i.e. 'AAA' for all 'AAA-***')
-        r = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS.Substring(0, 3) & "'")
+        If RIS.Length >= 3 Then r = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS.Substring(0, 3) & "'")
         If r.Length = 0 Then
           Return ""
         End If
@@ -1589,7 +1589,7 @@ Namespace Transaction.Header
       Dim r As System.Data.DataRow() = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS & "'")
       If r.Length = 0 Then
         'Look for a generic RIS code (i.e. 'AAA' for all 'AAA-***')
-        r = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS.Substring(0, 3) & "'")
+        If RIS.Length >= 3 Then r = ReportRISDataSet.Tables("ReportRIS").Select("RIS = '" & RIS.Substring(0, 3) & "'")
         If r.Length = 0 Then
           Return ""
         End If
@@ -1600,7 +1600,7 @@ Namespace Transaction.Header
 
     ' Link RIS Address
     Protected Function LinkRISAddress(ByVal RIS As String) As Integer
-      If RIS Is Nothing OrElse RIS.Length = 0 Then
+      If RIS Is Nothing OrElse RIS.Length < 3 Then
         Return -1
       End If
       Dim LinkRISAddressRow As System.Data.DataRow
