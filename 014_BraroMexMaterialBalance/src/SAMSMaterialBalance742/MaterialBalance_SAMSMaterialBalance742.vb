@@ -256,10 +256,10 @@ Namespace SAMSMaterialBalance742
             Dim strAddress As String = ""
             Dim aFoundRows As DataRow()
             ' An exact RIS match is tried first, then a match on the first three characters of the
-            ' RIS. That fallback needs a RIS of at least three characters, or Substring throws.
+            ' RIS. That fallback is tried only for a RIS of at least three characters.
             aFoundRows = SAMSRISAddressDataSet.Tables("SAMSRISAddress").Select("RIS = '" + RIS + "'")
             If aFoundRows.Length = 0 Then 'not found, look for the first 3 digits of the RIS
-                aFoundRows = SAMSRISAddressDataSet.Tables("SAMSRISAddress").Select("RIS = '" + RIS.Substring(0, 3) + "'")
+                If RIS.Length >= 3 Then aFoundRows = SAMSRISAddressDataSet.Tables("SAMSRISAddress").Select("RIS = '" + RIS.Substring(0, 3) + "'")
                 If aFoundRows.Length = 0 Then
                     bFound = False
                 Else
