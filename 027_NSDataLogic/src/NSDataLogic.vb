@@ -3302,8 +3302,9 @@ Public Class NSDataLogic
     CallStoredProcedure(data, userName, storedProcedureName, theTransaction)
 
     'finish retrieval from temp to application tables
-    For tableCounter As Integer = 0 To data.Tables.Count - 1
-      theDataTable = data.Tables(tableCounter)
+    Dim theDataTables As DataTable() = data.Tables.Cast(Of DataTable)().ToArray()
+    For tableCounter As Integer = 0 To theDataTables.Length - 1
+      theDataTable = theDataTables(tableCounter)
       ' DataSet.HasErrors is True if any row in any table carries a RowError, including those set
       ' by FillTemporaryTable and CallStoredProcedure.
       If Not data.HasErrors Then
