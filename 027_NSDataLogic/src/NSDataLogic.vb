@@ -3291,6 +3291,8 @@ Public Class NSDataLogic
   Public Overrides Sub ExecuteExternal(ByRef data As DataSet, ByVal userName As String, ByVal storedProcedureName As String)
 
     Dim theDataTable As DataTable
+    ' Read before the transaction begins: the timeout's own lookup runs outside any transaction.
+    Dim theCommandTimeout As Integer = CommandTimeout
     Dim theTransaction As SqlTransaction = DirectCast(MyConnection.BeginTransaction(IsolationLevel.RepeatableRead), SqlTransaction)
     For Each theDataTable In data.Tables
       'create temp tables
