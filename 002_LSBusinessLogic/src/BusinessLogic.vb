@@ -633,7 +633,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
 
     Protected Function ValueExistsInTable(ByVal tableName As String, ByVal fieldName As String, ByVal value As String) As Boolean
         Dim table As DataTable = GetTable(tableName)
-        Dim rows() As DataRow = table.Select(fieldName & " = '" & value & "'")
+        Dim rows() As DataRow = table.Select(fieldName & " = '" & Replace(value, "'", "''") & "'")
 
         If rows Is Nothing OrElse rows.Length = 0 Then
             Return False
@@ -643,7 +643,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
     End Function
 
     Protected Function ValueExistsInTable(ByVal tableName As String, ByVal fieldName As String, ByVal value As String, ByVal table As DataTable) As Boolean
-        Dim rows() As DataRow = table.Select(fieldName & " = '" & value & "'")
+        Dim rows() As DataRow = table.Select(fieldName & " = '" & Replace(value, "'", "''") & "'")
 
         If rows Is Nothing OrElse rows.Length = 0 Then
             Return False
@@ -739,7 +739,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
 
     Private Function LookupSMTByDMT(ByVal DMT As String) As String
         Dim table As DataTable = GetTable("DetailMaterialType")
-        Dim rows() As DataRow = table.Select("DMT = '" & DMT & "'")
+        Dim rows() As DataRow = table.Select("DMT = '" & Replace(DMT, "'", "''") & "'")
 
         If rows Is Nothing OrElse rows.Length = 0 Then Return String.Empty
 
