@@ -218,6 +218,7 @@ Partial Public Class BatchReportForm
                 With ErrorFrm
                     .Errors = Errors
                     .ShowDialog()
+                    .Dispose()
                 End With
                 Errors.Clear()
             End If
