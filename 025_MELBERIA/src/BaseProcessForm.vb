@@ -483,6 +483,7 @@ Public Class BaseProcessForm
                     With errFrm
                         .Errors = Errors
                         Me.Invoke(New Func(Of System.Windows.Forms.DialogResult)(Function() errFrm.ShowDialog(Me)))
+                        Me.Invoke(New Action(AddressOf errFrm.Dispose))
                     End With
                     ' Cleared after display so the next run starts with an empty error list.
                     Errors.Clear()
