@@ -112,10 +112,12 @@ Public Class MaterialBalanceCloseForm
                     .ProcedureName = "Com_MaterialBalanceClosing"
                 End With
 
-                ds = MyMain.Presentation.GetReport(rr)
-
-                ' Remove the table from the database
-                MyMain.Presentation.DropTemporaryTable(myTable.TableName)
+                Try
+                    ds = MyMain.Presentation.GetReport(rr)
+                Finally
+                    ' Remove the table from the database
+                    MyMain.Presentation.DropTemporaryTable(myTable.TableName)
+                End Try
             End If
 
             LogAction(NS_Utility.Utility.LogActionType.Created, "MaterialBalanceClose")
