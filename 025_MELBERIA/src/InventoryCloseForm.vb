@@ -125,9 +125,11 @@ Public Class InventoryCloseForm
                 End With
 
                 GetDataSet = New DataSet
-                GetDataSet = MyMain.Presentation.GetReport(rpClose)
-
-                MyMain.Presentation.DropTemporaryTable(tmpTable.TableName)
+                Try
+                    GetDataSet = MyMain.Presentation.GetReport(rpClose)
+                Finally
+                    MyMain.Presentation.DropTemporaryTable(tmpTable.TableName)
+                End Try
             End If
 
             LogAction(NS_Utility.Utility.LogActionType.Inventory_CloseInventoryCompleted, "InventoryClose")
