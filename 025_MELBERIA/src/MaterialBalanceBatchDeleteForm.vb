@@ -142,8 +142,11 @@ Public Class MaterialBalanceBatchDeleteForm
             With Request
                 .ProcedureName = "Com_BatchDeleteMaterialBalance"
             End With
-            d = MyMain.Presentation.GetReport(Request)
-            MyMain.Presentation.DropTemporaryTable(work.TableName)
+            Try
+                d = MyMain.Presentation.GetReport(Request)
+            Finally
+                MyMain.Presentation.DropTemporaryTable(work.TableName)
+            End Try
         End If
 
         ' Shown even when no rows were marked.
