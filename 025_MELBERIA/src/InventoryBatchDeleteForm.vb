@@ -290,9 +290,11 @@ Public Class InventoryBatchDeleteForm
             End With
 
             dsGrid = New System.Data.DataSet
-            dsGrid = Me.MyMain.Presentation.GetReport(aReportRequest)
-
-            Me.MyMain.Presentation.DropTemporaryTable(dt.TableName)
+            Try
+                dsGrid = Me.MyMain.Presentation.GetReport(aReportRequest)
+            Finally
+                Me.MyMain.Presentation.DropTemporaryTable(dt.TableName)
+            End Try
 
 
         End If
