@@ -102,8 +102,12 @@ Public Class SAMSMaterialBalanceHistoricalForm
         ' the export query is asked for by name.
         Dim ExportRequest As New LSInterface.ReportRequest("SAMS_Get_MaterialBalanceExportData")
         ExportRequest.ProcedureName = "SAMS_Get_MaterialBalanceExportData"
-        Dim ExportData As DataSet = MyMain.Presentation.GetReport(ExportRequest)
-        MyMain.Presentation.DropTemporaryTable(Work.TableName)
+        Dim ExportData As DataSet
+        Try
+            ExportData = MyMain.Presentation.GetReport(ExportRequest)
+        Finally
+            MyMain.Presentation.DropTemporaryTable(Work.TableName)
+        End Try
         SAMSExport.WriteMaterialBalanceFile(ExportData, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
