@@ -102,8 +102,12 @@ Public Class SAMSInventoryHistoricalForm
         ' the export query is asked for by name.
         Dim ExportRequest As New LSInterface.ReportRequest("SAMS_Get_InventoryExportData")
         ExportRequest.ProcedureName = "SAMS_Get_InventoryExportData"
-        Dim ExportData As DataSet = MyMain.Presentation.GetReport(ExportRequest)
-        MyMain.Presentation.DropTemporaryTable(Work.TableName)
+        Dim ExportData As DataSet
+        Try
+            ExportData = MyMain.Presentation.GetReport(ExportRequest)
+        Finally
+            MyMain.Presentation.DropTemporaryTable(Work.TableName)
+        End Try
         SAMSExport.WriteInventoryFile(ExportData, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
