@@ -135,9 +135,12 @@ Public Class SAMSInventoryExportXMLForm
         MyMain.Presentation.SaveDataToTemp(Work, Work.TableName)
         Dim ExportList As New TalviTra.Inventory.InventoryErrorFree.Collection
         ExportList.Errors = Errors
-        ExportList.FindData("Export", Now, "", "", 0, 0, 0, 0, 0, "", Now, Now, 0, "", "", "", "", 0, 0, 0, GalnoNix.Utility.USERNAME, "N")
+        Try
+            ExportList.FindData("Export", Now, "", "", 0, 0, 0, 0, 0, "", Now, Now, 0, "", "", "", "", 0, 0, 0, GalnoNix.Utility.USERNAME, "N")
+        Finally
+            MyMain.Presentation.DropTemporaryTable(Work.TableName)
+        End Try
         Dim ExportData As DataSet = ExportList.Data
-        MyMain.Presentation.DropTemporaryTable(Work.TableName)
         SAMSExport.WriteInventoryFile(ExportData, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
