@@ -570,10 +570,13 @@ Partial Public Class CommunicationsForm
                 .ProcedureName = "Get_CommunicationDuplicates"
             End With
 
-            Dim Ds As DataSet = MyMain.Presentation.GetReport(lrq)
-
-            'remove the temp table.....
-            MyMain.Presentation.DropTemporaryTable(ProcTable.TableName)
+            Dim Ds As DataSet
+            Try
+                Ds = MyMain.Presentation.GetReport(lrq)
+            Finally
+                'remove the temp table.....
+                MyMain.Presentation.DropTemporaryTable(ProcTable.TableName)
+            End Try
 
             'check for duplicates......
 
