@@ -57,7 +57,6 @@ Public Class IAEA2015ExclusionForm
         Me.cbo_IAEAType.Items.Add("288")
         Me.cbo_IAEAType.Items.Add("2588")
         Me.reportRequest = New LSInterface.ReportRequest("get_IAEA2015ExclusionFormLoad")
-        Dim mdiMain As New mdiMain
         ' The filter lists are fetched once, when the form is built, and do not refresh while it
         ' stays open.
         Me.FilterDS = mdiMain.Presentation.GetReport(Me.reportRequest)
