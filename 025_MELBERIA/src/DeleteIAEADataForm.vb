@@ -85,8 +85,7 @@ Public Class DeleteIAEADataForm
             .InitGrid(Utility.APPLICATIONNAME)
         End With
         reportRequest = New LSInterface.ReportRequest("Get_DeleteIAEAReportData")
-        Dim objmdi As New mdiMain
-        ds = objmdi.Presentation.GetReport(reportRequest)
+        ds = mdiMain.Presentation.GetReport(reportRequest)
         ' The report returns three tables in this order: RIS codes, report names and periods. Only
         ' the first column of each is used.
         For Each row As DataRow In ds.Tables(0).Rows
