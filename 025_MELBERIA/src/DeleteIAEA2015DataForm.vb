@@ -96,7 +96,6 @@ Public Class DeleteIAEA2015DataForm
         End With
 
         reportRequest = New LSInterface.ReportRequest("Get_DeleteIAEA2015ReportData")
-        Dim mdiMain As New mdiMain
         ds = mdiMain.Presentation.GetReport(reportRequest)
 
         For Each RIS As DataRow In ds.Tables(0).Rows
