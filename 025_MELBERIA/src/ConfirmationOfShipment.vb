@@ -111,15 +111,16 @@ Public Class ConfirmationOfShipment
             If dgConfirmationOfShipment.RowCount > 0 And dgConfirmationOfShipment.CurrentRow.Selected = True Then
                 Dim isGenerated As String = Convert.ToString(dgConfirmationOfShipment.CurrentRow.Cells("Generated").Value)
 
-                ' Only an exact "Y" counts as already generated. Only Yes regenerates. After No or
-                ' Cancel, i stays 0 and the failure message is shown.
+                ' Only an exact "Y" counts as already generated. Only Yes regenerates. No and
+                ' Cancel end here without a message.
                 If isGenerated = "Y" Then
                     Dim result As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                     Select Case result
                         Case Windows.Forms.DialogResult.Yes
                             i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
                             If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
-                        Case Windows.Forms.DialogResult.No
+                        Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
+                            Exit Sub
                     End Select
                 Else
                     i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
@@ -180,7 +181,8 @@ Public Class ConfirmationOfShipment
                                 Case Windows.Forms.DialogResult.Yes
                                     i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
                                     If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
-                                Case Windows.Forms.DialogResult.No
+                                Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
+                                    Exit Sub
                             End Select
                         Else
                             i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
@@ -249,8 +251,8 @@ Public Class ConfirmationOfShipment
     End Sub
 
     Private Sub btnLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLast.Click
-        ' When there are no records, TotalPage is 0, so this sets the page index to 0.
-        CurrentPageIndex = TotalPage
+        ' When there are no records, TotalPage is 0, so page 1 is asked for instead.
+        CurrentPageIndex = Math.Max(TotalPage, 1)
         Dim db As New Annex_Data.Database()
         dgConfirmationOfShipment.DataSource = db.Report_AnnexByAnnexType(CurrentPageIndex.ToString(), PgSize.ToString, "2")
     End Sub
