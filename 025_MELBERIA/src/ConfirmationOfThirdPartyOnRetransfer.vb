@@ -125,13 +125,13 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
             ' method ends silently with no message.
             If (dgConfirmationOfThirdPartyOnRetransfer.RowCount > 0) And (dgConfirmationOfThirdPartyOnRetransfer.CurrentRow().Selected = True) Then
                 If Convert.ToString(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("Generated").Value) = "Y" Then
-                    ' No and Cancel both leave isSuccess at 0, which falls through to the failure
-                    ' message.
+                    ' No and Cancel both end here without a message.
                     Select Case (MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel))
                         Case Windows.Forms.DialogResult.Yes
                             isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
                             If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, "5")
-                        Case Windows.Forms.DialogResult.No
+                        Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
+                            Exit Sub
                     End Select
                 Else
                     isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
@@ -177,7 +177,8 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                                 Case Windows.Forms.DialogResult.Yes
                                     isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
                                     If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
-                                Case Windows.Forms.DialogResult.No
+                                Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
+                                    Exit Sub
                             End Select
                         Else
                             isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
@@ -226,8 +227,8 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
     End Sub
 
     Private Sub btnLast_Click(sender As Object, e As EventArgs) Handles btnLast.Click
-        ' With no records TotalPage is 0, so this requests page 0.
-        CurrentPageIndex = TotalPage
+        ' With no records TotalPage is 0, so page 1 is requested instead.
+        CurrentPageIndex = Math.Max(TotalPage, 1)
         Dim report As Annex_Data.Database = New Annex_Data.Database()
         dgConfirmationOfThirdPartyOnRetransfer.DataSource = report.Report_AnnexByAnnexType(CurrentPageIndex.ToString(), PgSize.ToString(), "5")
     End Sub
