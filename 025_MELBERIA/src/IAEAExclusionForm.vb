@@ -127,6 +127,7 @@ Public Class IAEAExclusionForm
     End Sub
    
     Private Sub btnExclude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If GridDS Is Nothing Then Exit Sub
         LogAction(LogActionType.Save, "")
 
         ' Only rows in the Modified state are returned here. Deleted rows and rows that are
