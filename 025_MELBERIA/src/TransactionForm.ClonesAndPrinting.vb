@@ -503,8 +503,11 @@ Partial Public Class TransactionForm
                 .Parameters.Add("SetClass", SetClass)
             End If
         End With
-        ds = MyMain.Presentation.GetReport(myRequestData)
-        MyMain.Presentation.DropTemporaryTable("Work")
+        Try
+            ds = MyMain.Presentation.GetReport(myRequestData)
+        Finally
+            MyMain.Presentation.DropTemporaryTable("Work")
+        End Try
         Dim hasRows = False
         For Each dtds As DataTable In ds.Tables
             For Each dr As DataRow In dtds.Rows
