@@ -441,7 +441,7 @@ Partial Public Class TransactionEditCheck
             If Not StrIndexOf(ShipperCategory, "D9") = -1 Then
                 If Not StrIndexOf(ActionCode, "ACPRX") = -1 Then
                     If String.IsNullOrEmpty(GeneratedData.Trim) Then
-                        If ActivityDate > "03/28/1988" Then
+                        If ActivityDate > New Date(1988, 3, 28) Then
                             LogHeaderError(trData, ProcessDetailTable, ProcessID, 269)
                         End If
                     End If
@@ -489,7 +489,7 @@ Partial Public Class TransactionEditCheck
             End If
 
             If String.Equals(ShipperCategory, "F") AndAlso Not String.Equals(ShipperRIS, "QTB") Then
-                If ActivityDate > "09/30/1978" Then
+                If ActivityDate > New Date(1978, 9, 30) Then
                     LogHeaderError(trData, ProcessDetailTable, ProcessID, 278)
                 End If
             End If
@@ -573,7 +573,7 @@ Partial Public Class TransactionEditCheck
 
             '   error code 857 agreed to remove
             If Not StrIndexOf(ActionCode, "BEDJPNTUY") = -1 AndAlso Not StrIndexOf(ReceiverCategory, "D9") = -1 AndAlso
-               ActivityDate > "03/28/1988" Then
+               ActivityDate > New Date(1988, 3, 28) Then
                 LogHeaderError(trData, ProcessDetailTable, ProcessID, 285)
             End If
 
@@ -605,7 +605,7 @@ Partial Public Class TransactionEditCheck
 
             '  error code 857 agreed to remove
             If String.Equals(ReceiverCategory, "F") Then
-                If ActivityDate > "09/30/1978" Then
+                If ActivityDate > New Date(1978, 9, 30) Then
                     LogHeaderError(trData, ProcessDetailTable, ProcessID, 292)
                 End If
             End If
@@ -848,9 +848,8 @@ Partial Public Class TransactionEditCheck
                 LogHeaderError(trData, ProcessDetailTable, ProcessID, 304)
             End If
 
-            ' DateTime.Parse reads the literal using the current culture's date order.
             If Not "ABCDE".IndexOf(ActionCode) = -1 AndAlso
-                ActivityDate >= DateTime.Parse("10/01/2003") AndAlso ShipperRIS = ReceiverRIS Then
+                ActivityDate >= New Date(2003, 10, 1) AndAlso ShipperRIS = ReceiverRIS Then
                 LogHeaderError(trData, ProcessDetailTable, ProcessID, 304)
             End If
 
