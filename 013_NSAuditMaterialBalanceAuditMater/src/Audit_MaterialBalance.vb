@@ -456,8 +456,7 @@ Namespace Isotope
 			MyBase.AddDefault()
 		End Sub
 		Public Overrides Sub AddNullEntry()
-			' The base step runs first, then a blank audit isotope is appended.
-			MyBase.AddNullEntry()
+			' A blank audit isotope is appended.
 			Add(New Obj)
 		End Sub
 		Protected Overrides Sub InitPropertyMappings()
@@ -628,8 +627,7 @@ Namespace ConciseNote
             End With
         End Sub
         Public Overrides Sub AddNullEntry()
-            ' The base step runs first, then a blank audit note is appended.
-            MyBase.AddNullEntry()
+            ' A blank audit note is appended.
             Add(New Obj)
         End Sub
         Protected Overrides Sub InitPropertyMappings()
@@ -772,8 +770,7 @@ Namespace Process
             End With
         End Sub
         Public Overrides Sub AddNullEntry()
-            ' The base step runs first, then a blank audit process is appended.
-            MyBase.AddNullEntry()
+            ' A blank audit process is appended.
             Add(New Obj)
         End Sub
         Protected Overrides Sub InitPropertyMappings()
@@ -913,8 +910,7 @@ Namespace ProcessDetail
 
 		End Sub
 		Public Overrides Sub AddNullEntry()
-			' The base step runs first, then a blank audit detail is appended.
-			MyBase.AddNullEntry()
+			' A blank audit detail is appended.
 			Add(New Obj)
 		End Sub
 		Protected Overrides Sub InitPropertyMappings()
