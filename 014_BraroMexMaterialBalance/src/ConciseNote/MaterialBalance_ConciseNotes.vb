@@ -81,7 +81,6 @@ Namespace ConciseNote
         End Sub
 
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             Add(New Obj())
         End Sub
 
