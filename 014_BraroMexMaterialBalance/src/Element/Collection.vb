@@ -58,10 +58,9 @@ Namespace Element
         End Sub
 
         ''' <summary>
-        ''' Appends an unbound element after the base null entry, keeping Item's cast valid.
+        ''' Appends an unbound element as the null entry, keeping Item's cast valid.
         ''' </summary>
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             MyBase.Add(New Obj)
         End Sub
 
