@@ -61,10 +61,9 @@ Namespace Isotope
         End Sub
 
         ''' <summary>
-        ''' Appends an unbound isotope after the base null entry.
+        ''' Appends an unbound isotope as the null entry.
         ''' </summary>
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             MyBase.Add(New Obj)
         End Sub
 
