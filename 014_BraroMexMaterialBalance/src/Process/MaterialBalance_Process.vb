@@ -85,7 +85,6 @@ Namespace Process
         End Sub
 
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             Add(New Obj())
         End Sub
 
