@@ -46,7 +46,6 @@ Namespace ProcessDetail
         End Sub
 
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             Add(New Obj())
         End Sub
 
