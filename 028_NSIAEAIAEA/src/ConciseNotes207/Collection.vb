@@ -52,7 +52,6 @@ Namespace ConciseNotes207
     End Sub
 
     Public Overrides Sub AddNullEntry()
-      MyBase.AddNullEntry()
       Add(New Obj())
     End Sub
 #End Region
