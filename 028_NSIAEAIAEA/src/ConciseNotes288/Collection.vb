@@ -51,7 +51,6 @@ Namespace ConciseNotes288
     End Sub
 
     Public Overrides Sub AddNullEntry()
-      MyBase.AddNullEntry()
       Add(New Obj())
     End Sub
 #End Region
