@@ -74,7 +74,6 @@ Public Class Collection
     '''	<remarks>
     '''	</remarks>
     Public Overrides Sub AddNullEntry()
-        MyBase.AddNullEntry()
         MyBase.Add(New Obj)
     End Sub
 
