@@ -17,7 +17,6 @@ Public Class Collection
 
 
     Public Overrides Sub AddNullEntry()
-        MyBase.AddNullEntry()
         Add(New Obj)
     End Sub
 
