@@ -63,8 +63,7 @@ Public Class Collection
 
     Public Overrides Sub AddNullEntry()
 
-        MyBase.AddNullEntry()
-        ' Appends an Obj with no backing row after the base entry.
+        ' Appends an Obj with no backing row.
         Call MyBase.Add(New Obj())
 
     End Sub
