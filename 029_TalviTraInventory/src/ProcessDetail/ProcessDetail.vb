@@ -47,7 +47,6 @@ Public Class Collection
     End Sub
 
     Public Overrides Sub AddNullEntry()
-        MyBase.AddNullEntry()
         Add(New Obj)
     End Sub
 
