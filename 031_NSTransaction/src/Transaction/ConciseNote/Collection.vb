@@ -55,7 +55,6 @@ Namespace Transaction.ConciseNote
             End With
         End Sub
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             ' A blank transaction note is appended so Item's cast holds for it.
             MyBase.Add(New NS_Transaction.Transaction.ConciseNote.Obj)
         End Sub
