@@ -38,10 +38,9 @@ Namespace Transaction.Element
             End With
         End Sub
         ''' <summary>
-        ''' A blank object of the transaction type is appended so Item can cast it too.
+        ''' A blank object of the transaction type is appended so Item can cast it.
         ''' </summary>
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             MyBase.Add(New NS_Transaction.Transaction.Element.Obj)
         End Sub
         Protected Overrides Sub InitPropertyMappings()
