@@ -44,7 +44,6 @@ Namespace Transaction.Isotope
         ''' A blank object of the transaction type is appended so Item can cast it.
         ''' </summary>
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             MyBase.Add(New NS_Transaction.Transaction.Isotope.Obj)
         End Sub
         Protected Overrides Sub InitPropertyMappings()
