@@ -38,9 +38,7 @@ Partial Public Class Collection
 
     End Sub
     Public Overrides Sub AddNullEntry()
-        MyBase.AddNullEntry()
-        ' After the base null entry, an empty object of the transaction element type is added as
-        ' well.
+        ' The null entry is an empty object of the transaction element type.
         MyBase.Add(New Obj())
     End Sub
 
