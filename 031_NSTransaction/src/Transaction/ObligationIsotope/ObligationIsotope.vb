@@ -37,9 +37,7 @@ Partial Public Class Collection
 
     End Sub
     Public Overrides Sub AddNullEntry()
-        MyBase.AddNullEntry()
-        ' After the base null entry, an empty object of the transaction isotope type is added as
-        ' well.
+        ' The null entry is an empty object of the transaction isotope type.
         MyBase.Add(New Obj())
     End Sub
 
