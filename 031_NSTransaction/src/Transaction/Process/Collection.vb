@@ -67,7 +67,6 @@ Namespace Transaction.Process
             End With
         End Sub
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             ' A blank transaction process is appended so Item's cast holds for it.
             MyBase.Add(New NS_Transaction.Transaction.Process.Obj)
         End Sub
