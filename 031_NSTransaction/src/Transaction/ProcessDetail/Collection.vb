@@ -42,7 +42,6 @@ Namespace Transaction.ProcessDetail
             Me.Item(Me.Count - 1).ProcessID = ParentProcess.ProcessID
         End Sub
         Public Overrides Sub AddNullEntry()
-            MyBase.AddNullEntry()
             ' A blank transaction detail line is appended so Item's cast holds for it.
             MyBase.Add(New NS_Transaction.Transaction.ProcessDetail.Obj)
         End Sub
