@@ -26,8 +26,7 @@ Partial Public Class Collection 'generated from TransactionErrorFree (MyBase = T
 
 
     Public Overrides Sub AddNullEntry()
-        MyBase.AddNullEntry()
-        ' After the base null entry, an empty object of the error-free type is added as well.
+        ' The null entry is an empty object of the error-free type.
         MyBase.Add(New Obj())
     End Sub
 
