@@ -12,6 +12,7 @@ Public Class BusinessRulesTests
     Private Const RIS2 As String = "ZZT2"
     Private Const RIS3 As String = "ZZT3"       ' a UK site: short name RUK...
     Private Const RIS4 As String = "ZZT4"       ' category I
+    Private Const RIS5 As String = "ZZT5"       ' category F (foreign)
     Private Shared mvarDataReady As Boolean
 
     Public Sub New()
@@ -39,7 +40,7 @@ Public Class BusinessRulesTests
     Private Shared Sub AddTestData()
         Using connection As New SqlConnection(ConnectionString)
             connection.Open()
-            For Each ris As String() In {({RIS1, RIS1, "D"}), ({RIS2, RIS2, "D"}), ({RIS3, "RUKT", "D"}), ({RIS4, RIS4, "I"})}
+            For Each ris As String() In {({RIS1, RIS1, "D"}), ({RIS2, RIS2, "D"}), ({RIS3, "RUKT", "D"}), ({RIS4, RIS4, "I"}), ({RIS5, RIS5, "F"})}
                 Using delete As New SqlCommand("DELETE FROM RIS WHERE RIS = @r", connection)
                     delete.Parameters.AddWithValue("@r", ris(0))
                     delete.ExecuteNonQuery()
@@ -180,6 +181,32 @@ Public Class BusinessRulesTests
         Dim details As DataTable = data.Tables("TransactionProcessDetail")
         Assert.Single(details.Select("ErrorID = 263"))
         Assert.Single(details.Select("ErrorID = 263 And ProcessID = 101"))
+    End Sub
+
+    ''' <summary>
+    ''' A transfer from a foreign (F) shipper validated under a day-first culture (en-GB): the
+    ''' shipper's date test reads the same dates as under en-US and logs 278.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_ForeignShipperUnderDayFirstCulture_Logs278()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS5, RIS2, "T0000001", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
+        End With
+
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            BusinessLogic.Validate(data, 1, #1/20/2020#)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+
+        Assert.Single(data.Tables("TransactionProcessDetail").Select("ErrorID = 278 And ProcessID = 101"))
     End Sub
 
     ''' <summary>
