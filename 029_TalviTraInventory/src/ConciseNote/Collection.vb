@@ -100,7 +100,6 @@ Public Class Collection
 
     Public Overrides Sub AddNullEntry()
 
-        MyBase.AddNullEntry()
         Call MyBase.Add(New Obj())
 
     End Sub
