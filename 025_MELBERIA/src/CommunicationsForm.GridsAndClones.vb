@@ -168,43 +168,36 @@ Partial Public Class CommunicationsForm
     ''' </summary>
     Public Sub resetGridDefaults()
         With grdComHeader
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComHeader")
         End With
 
         'For subtype ComMaterial
         With grdComMaterial
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComMaterial")
         End With
 
         'For subtype ComBatch
         With grdComBatch
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComBatch")
         End With
 
         ' Subtype ComLinkCom
         With grdComLinkCom
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLinkCom")
         End With
 
         ' Subtype ComLink741Header
         With grdComLink741Header
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLink741Header")
         End With
 
         ' Subtype ComLink741Material
         With grdComLink741Material
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLink741Material")
         End With
 
         ' Subtype ComLink741Obligation
         With grdComLink741Obligation
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLink741Obligation")
         End With
 
