@@ -456,8 +456,7 @@ Namespace Isotope
 			MyBase.AddDefault()
 		End Sub
 		Public Overrides Sub AddNullEntry()
-			' The base step runs first, then a blank audit isotope is appended.
-			MyBase.AddNullEntry()
+			' A blank audit isotope is appended.
 			Add(New Obj)
 		End Sub
 		Protected Overrides Sub InitPropertyMappings()
@@ -532,7 +531,7 @@ Namespace Isotope
                 If Value.Trim.Length = 0 Then
                     SetValue("GenericMaterialType", Value.Trim)
                 ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "' And IsGenericMaterialType = 'T'").Length > 0 Then
-                    SetValue("GenericMaterialType", Value.Trim)
+                    SetValue("GenericMaterialType", Value.Trim.ToUpper)
                 ElseIf MyParent.ReferenceLookup.MaterialTypes.Table.Select("MaterialType = '" & Value.Trim.Replace("'", "''") & "' And IsGenericMaterialType is Null").Length > 0 Then
                     ' The previous Select found a row with this type, so index 0 exists here. That
                     ' row's GenericMaterialType is copied.
@@ -540,7 +539,7 @@ Namespace Isotope
                 Else
                     ' Types not in the lookup, or with any other flag value, are used as their own
                     ' generic type.
-                    SetValue("GenericMaterialType", Value.Trim)
+                    SetValue("GenericMaterialType", Value.Trim.ToUpper)
                 End If
             End Set
         End Property
@@ -628,8 +627,7 @@ Namespace ConciseNote
             End With
         End Sub
         Public Overrides Sub AddNullEntry()
-            ' The base step runs first, then a blank audit note is appended.
-            MyBase.AddNullEntry()
+            ' A blank audit note is appended.
             Add(New Obj)
         End Sub
         Protected Overrides Sub InitPropertyMappings()
@@ -772,8 +770,7 @@ Namespace Process
             End With
         End Sub
         Public Overrides Sub AddNullEntry()
-            ' The base step runs first, then a blank audit process is appended.
-            MyBase.AddNullEntry()
+            ' A blank audit process is appended.
             Add(New Obj)
         End Sub
         Protected Overrides Sub InitPropertyMappings()
@@ -913,8 +910,7 @@ Namespace ProcessDetail
 
 		End Sub
 		Public Overrides Sub AddNullEntry()
-			' The base step runs first, then a blank audit detail is appended.
-			MyBase.AddNullEntry()
+			' A blank audit detail is appended.
 			Add(New Obj)
 		End Sub
 		Protected Overrides Sub InitPropertyMappings()

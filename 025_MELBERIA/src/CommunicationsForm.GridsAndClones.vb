@@ -168,43 +168,36 @@ Partial Public Class CommunicationsForm
     ''' </summary>
     Public Sub resetGridDefaults()
         With grdComHeader
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComHeader")
         End With
 
         'For subtype ComMaterial
         With grdComMaterial
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComMaterial")
         End With
 
         'For subtype ComBatch
         With grdComBatch
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComBatch")
         End With
 
         ' Subtype ComLinkCom
         With grdComLinkCom
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLinkCom")
         End With
 
         ' Subtype ComLink741Header
         With grdComLink741Header
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLink741Header")
         End With
 
         ' Subtype ComLink741Material
         With grdComLink741Material
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLink741Material")
         End With
 
         ' Subtype ComLink741Obligation
         With grdComLink741Obligation
-            .GridName = .Name
             UserPreferences.DeleteGridPreferences(APPLICATIONNAME, "Communications", "ComLink741Obligation")
         End With
 
@@ -491,7 +484,7 @@ Partial Public Class CommunicationsForm
             IndexID = IsotopeDT.Rows.Count - 1
 
             newRow = IsotopeDT.Rows(IndexID)
-            NewID = CInt(newRow.Item("IsotopeID"))
+            NewID = MaxID()
             newRow.ItemArray = oldIsotope.ItemArray
             newRow.Item("TableIndex") = IndexID
             newRow.Item("ElementID") = NewElementID
@@ -551,7 +544,9 @@ Partial Public Class CommunicationsForm
         Objs = Me.grdComHeader.CurrentItemCollection
         Dim dsCalcs As New DataSet
 
-        ' Only the first item of the current collection is used. With no items, Headerid stays 0.
+        ' Only the first item of the current collection is used. With no items there is no header
+        ' to search for, so nothing is done.
+        If Objs.MyCount = 0 Then Exit Sub
         For i As Integer = 0 To Objs.MyCount - 1
             Headerid = Objs(i).Headerid
             Exit For

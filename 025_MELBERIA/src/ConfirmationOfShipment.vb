@@ -42,7 +42,7 @@ Public Class ConfirmationOfShipment
 
     Private Sub btnLoadDetails_Click(sender As Object, e As EventArgs) Handles btnLoadDetails.Click
 
-        If dgConfirmationOfShipment.RowCount > 0 And dgConfirmationOfShipment.CurrentRow.Selected = True Then
+        If dgConfirmationOfShipment.RowCount > 0 AndAlso dgConfirmationOfShipment.CurrentRow.Selected = True Then
             Dim db As New Annex_Data.Database
             Dim annexID As Int32 = Convert.ToInt32(dgConfirmationOfShipment.CurrentRow.Cells("idx").Value)
             ' The eight tables are bound by position, so their order must match the tabs:
@@ -61,7 +61,7 @@ Public Class ConfirmationOfShipment
     End Sub
 
     Private Sub btnGenerateReport_Click(sender As Object, e As EventArgs) Handles btnGenerateReport_Annex2.Click
-        If dgConfirmationOfShipment IsNot Nothing Then
+        If dgConfirmationOfShipment.CurrentRow IsNot Nothing Then
             If Not bgWorker2.IsBusy = True Then
                 bgWorker2.RunWorkerAsync()
             Else
@@ -85,9 +85,9 @@ Public Class ConfirmationOfShipment
         If bgWorker2.CancellationPending Then
             e.Cancel = True
         Else
-            ' GenerateReport runs on the worker thread. Cancellation is checked only once, before
-            ' it starts.
-            GenerateReport(sender, e)
+            ' GenerateReport runs on the UI thread, since it reads the grid and shows dialogs.
+            ' Cancellation is checked only once, before it starts.
+            Me.Invoke(New Action(Sub() GenerateReport(sender, e)))
         End If
     End Sub
 
@@ -111,19 +111,20 @@ Public Class ConfirmationOfShipment
             If dgConfirmationOfShipment.RowCount > 0 And dgConfirmationOfShipment.CurrentRow.Selected = True Then
                 Dim isGenerated As String = Convert.ToString(dgConfirmationOfShipment.CurrentRow.Cells("Generated").Value)
 
-                ' Only an exact "Y" counts as already generated. Only Yes regenerates. After No or
-                ' Cancel, i stays 0 and the failure message is shown.
+                ' Only an exact "Y" counts as already generated. Only Yes regenerates. No and
+                ' Cancel end here without a message.
                 If isGenerated = "Y" Then
                     Dim result As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                     Select Case result
                         Case Windows.Forms.DialogResult.Yes
                             i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                            db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
-                        Case Windows.Forms.DialogResult.No
+                            If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
+                        Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
+                            Exit Sub
                     End Select
                 Else
                     i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                    db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
+                    If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, "2")
                 End If
 
                 ' generateReport returns 1 on success. Any other value is reported as a failure.
@@ -179,12 +180,13 @@ Public Class ConfirmationOfShipment
                             Select Case result
                                 Case Windows.Forms.DialogResult.Yes
                                     i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                                    db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
-                                Case Windows.Forms.DialogResult.No
+                                    If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
+                                Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
+                                    Exit Sub
                             End Select
                         Else
                             i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                            db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
+                            If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
                         End If
                     End If
 
@@ -208,6 +210,7 @@ Public Class ConfirmationOfShipment
     ''' </summary>
     Private Sub dgConfirmationOfShipment_RowStateChanged(sender As Object, e As DataGridViewRowStateChangedEventArgs) Handles dgConfirmationOfShipment.RowStateChanged
         dgMaterial.DataSource = Nothing
+        dgBatch.DataSource = Nothing
         dgObligation.DataSource = Nothing
         dgPurpose.DataSource = Nothing
         dgEndUse.DataSource = Nothing
@@ -248,8 +251,8 @@ Public Class ConfirmationOfShipment
     End Sub
 
     Private Sub btnLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLast.Click
-        ' When there are no records, TotalPage is 0, so this sets the page index to 0.
-        CurrentPageIndex = TotalPage
+        ' When there are no records, TotalPage is 0, so page 1 is asked for instead.
+        CurrentPageIndex = Math.Max(TotalPage, 1)
         Dim db As New Annex_Data.Database()
         dgConfirmationOfShipment.DataSource = db.Report_AnnexByAnnexType(CurrentPageIndex.ToString(), PgSize.ToString, "2")
     End Sub

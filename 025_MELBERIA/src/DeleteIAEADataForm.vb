@@ -85,8 +85,7 @@ Public Class DeleteIAEADataForm
             .InitGrid(Utility.APPLICATIONNAME)
         End With
         reportRequest = New LSInterface.ReportRequest("Get_DeleteIAEAReportData")
-        Dim objmdi As New mdiMain
-        ds = objmdi.Presentation.GetReport(reportRequest)
+        ds = mdiMain.Presentation.GetReport(reportRequest)
         ' The report returns three tables in this order: RIS codes, report names and periods. Only
         ' the first column of each is used.
         For Each row As DataRow In ds.Tables(0).Rows
@@ -163,7 +162,12 @@ Public Class DeleteIAEADataForm
         End If
     End Sub
     Private Sub LoadIAEAReportGrid()
-        ReportNumber = CInt(IIf(txt_ReportNumber.Text.Length = 0, "0", txt_ReportNumber.Text))
+        Try
+            ReportNumber = CInt(IIf(txt_ReportNumber.Text.Length = 0, "0", txt_ReportNumber.Text))
+        Catch ex As InvalidCastException
+            MsgBox("ERROR:" & vbCrLf & "Report Number Must Be Numeric")
+            Exit Sub
+        End Try
         ReportName = cbo_ReportName.Text
         RIS = cbo_RIS.Text
         ' Date.MinValue means no date was picked. The wide bounds 1/1/1800 and 12/31/2199 keep the
@@ -177,6 +181,11 @@ Public Class DeleteIAEADataForm
             EndDate = #12/31/2199#
         Else
             EndDate = cbo_EndDate.DateSelected()
+        End If
+        If (cbo_FromPeriod.Text.Length <> 0 AndAlso Not IsNumeric(cbo_FromPeriod.Text)) OrElse
+                (cbo_ToPeriod.Text.Length <> 0 AndAlso Not IsNumeric(cbo_ToPeriod.Text)) Then
+            MsgBox("ERROR:" & vbCrLf & "Period Must Be Numeric")
+            Exit Sub
         End If
         ' An empty period is passed as 0.
         If (cbo_FromPeriod.Text.Length) = 0 Then

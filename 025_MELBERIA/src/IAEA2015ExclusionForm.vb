@@ -57,7 +57,6 @@ Public Class IAEA2015ExclusionForm
         Me.cbo_IAEAType.Items.Add("288")
         Me.cbo_IAEAType.Items.Add("2588")
         Me.reportRequest = New LSInterface.ReportRequest("get_IAEA2015ExclusionFormLoad")
-        Dim mdiMain As New mdiMain
         ' The filter lists are fetched once, when the form is built, and do not refresh while it
         ' stays open.
         Me.FilterDS = mdiMain.Presentation.GetReport(Me.reportRequest)
@@ -144,6 +143,7 @@ Public Class IAEA2015ExclusionForm
     End Sub
     Private Sub btnExclude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim myDR As DataRow
+        If Me.GridDS Is Nothing Then Exit Sub
         LogAction(NS_Utility.Utility.LogActionType.MODIFY, "")
         ' Select returns a snapshot array, so changing row states inside the loop does not disturb
         ' the iteration.

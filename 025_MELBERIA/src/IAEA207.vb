@@ -42,11 +42,15 @@ Public Class IAEA207
             dt = oIAEA207.IAEA207(dtStart, dtEnd)
             If dt Is Nothing = False Then
                 BindGrid(dt)
-                ' The report number is taken from the first generated row and shown to the user.
-                Integer.TryParse(dt.Rows(0)("IAEAReportNumber").ToString, intReportNumber)
-                MessageBox.Show(intReportNumber.ToString)
-                ' Stats record the row count, the report number and the date range used.
-                IAEAReport.insertRepNumberStats("ALL", dt.Rows.Count, "ICR-207", intReportNumber, dtStart, dtEnd, "submitted by " & lblUser.Text, 0)
+                If dt.Rows.Count > 0 Then
+                    ' The report number is taken from the first generated row and shown to the user.
+                    Integer.TryParse(dt.Rows(0)("IAEAReportNumber").ToString, intReportNumber)
+                    MessageBox.Show(intReportNumber.ToString)
+                    ' Stats record the row count, the report number and the date range used.
+                    IAEAReport.insertRepNumberStats("ALL", dt.Rows.Count, "ICR-207", intReportNumber, dtStart, dtEnd, "submitted by " & lblUser.Text, 0)
+                Else
+                    MessageBox.Show("No data found for the selected date range.")
+                End If
             End If
             Me.Cursor = Cursors.Default
             ' Runs whether or not a report came back, emptying the forced-line queue before the
@@ -232,7 +236,7 @@ Public Class IAEA207
                     End If
                 End If
                 dt = MainChangesToDT(dgvResults)
-                If dt.Columns.Count() < 1 Then
+                If dt.Rows.Count < 1 Then
                     MessageBox.Show("No Changes Detected in Main Results")
                 Else
 
@@ -330,7 +334,7 @@ Public Class IAEA207
                     ' Matching is on the upper-cased name, and every other column turns grey and
                     ' read-only.
                     Case "T003_IAEAREPORTDATE", "T015_EARLIESTACTDATE_LATESTACTDATE",
-                         "T370_IAEASHIPPERRIS", "T372IAEARECEIVERRIS", "T430_IAEACOMPCODE",
+                         "T370_IAEASHIPPERRIS", "T372_IAEARECEIVERRIS", "T430_IAEACOMPCODE",
                          "T447_SHIPPERBATCHNAME", "ACTIVE", "T309_ENTRYSTATUS_REFLINE_REFREPORT", "T446_BATCHNUMBER",
                          "TAGELEMENT", "TAGELEMENTWEIGHT", "TAGISOTOPE", "TAGISOTOPEWEIGHT", "TAGELEMENTUNIT", "TAGISOTOPEUNIT", "T435_COMPCODE", "T436_COMPDESC", "T470_NUMBEROFITEMS"
                     Case Else
@@ -394,7 +398,7 @@ Public Class IAEA207
                 If cell.EditedFormattedValue.ToString.Length > 20 Then
                     MessageBox.Show("Max Length of " & cell.OwningColumn.Name & " is 20 ")
                 End If
-            Case "T370_IAEASHIPPERRIS", "T372IAEARECEIVERRIS", "T309_ENTRYSTATUS_REFLINE_REFREPORT"
+            Case "T370_IAEASHIPPERRIS", "T372_IAEARECEIVERRIS", "T309_ENTRYSTATUS_REFLINE_REFREPORT"
                 If cell.EditedFormattedValue.ToString.Length > 40 Then
                     MessageBox.Show("Max Length of " & cell.OwningColumn.Name & " is 40 ")
                 End If

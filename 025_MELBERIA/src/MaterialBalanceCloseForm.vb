@@ -112,10 +112,12 @@ Public Class MaterialBalanceCloseForm
                     .ProcedureName = "Com_MaterialBalanceClosing"
                 End With
 
-                ds = MyMain.Presentation.GetReport(rr)
-
-                ' Remove the table from the database
-                MyMain.Presentation.DropTemporaryTable(myTable.TableName)
+                Try
+                    ds = MyMain.Presentation.GetReport(rr)
+                Finally
+                    ' Remove the table from the database
+                    MyMain.Presentation.DropTemporaryTable(myTable.TableName)
+                End Try
             End If
 
             LogAction(NS_Utility.Utility.LogActionType.Created, "MaterialBalanceClose")
@@ -240,7 +242,7 @@ Public Class MaterialBalanceCloseForm
 
     Public Sub resetGridDefaults()
         With MaterialBalanceReportDate
-            .GridName = .Name
+            .GridName = "MaterialBalanceClose"
             DrataNix.UserPreferences.DeleteGridPreferences(NS_Utility.Utility.APPLICATIONNAME, .FormName, .GridName)
         End With
     End Sub

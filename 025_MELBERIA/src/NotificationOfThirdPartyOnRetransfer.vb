@@ -100,7 +100,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
         If bgWorker4.CancellationPending Then
             e.Cancel = True
         Else
-            GenerateReport(sender, e)
+            Me.Invoke(New MethodInvoker(Sub() GenerateReport(sender, e)))
 
         End If
     End Sub
@@ -112,8 +112,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
         End If
     End Sub
     ''' <summary>
-    ''' Reads the current row of the main grid, so the selection must not change while the worker
-    ''' runs.
+    ''' Reads the current row of the main grid. The worker runs it on the screen's thread.
     ''' </summary>
     Private Sub GenerateReport(ByVal sender As Object, e As System.EventArgs)
         Try
@@ -132,20 +131,26 @@ Public Class NotificationOfThirdPartyOnRetransfer
             Dim result As Integer = 0
             If dgNotificationOfThirdPartyOnRetransfer.RowCount > 0 And dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Selected = True Then
                 ' A row marked "Y" already has a report. Only a Yes answer overwrites it; No and
-                ' Cancel leave result at 0, which then shows the failure message.
+                ' Cancel end here without a message.
                 If Convert.ToString(dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Cells("Generated").Value) = "Y" Then
                     Dim response As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                     If response = DialogResult.Yes Then
                         result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                        ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                        If result = 1 Then
+                            ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                        End If
                     ElseIf response = DialogResult.No Then
                         'Cancel
+                        Exit Sub
                     ElseIf response = DialogResult.Cancel Then
                         'Cancel
+                        Exit Sub
                     End If
                 Else
                     result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                    ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                    If result = 1 Then
+                        ds.Report_UpdateFileUpload(idx, refNumber, "4")
+                    End If
                 End If
 
                 ' Only a return value of 1 counts as success.
@@ -185,17 +190,23 @@ Public Class NotificationOfThirdPartyOnRetransfer
                             Dim response As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                             If response = DialogResult.Yes Then
                                 result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                                ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                                If result = 1 Then
+                                    ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                                End If
 
                             ElseIf response = DialogResult.No Then
                                 'Cancel
+                                Exit Sub
                             ElseIf response = DialogResult.Cancel Then
                                 'Cancel
+                                Exit Sub
                             End If
                         Else
 
                             result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
-                            ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                            If result = 1 Then
+                                ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                            End If
                         End If
 
                         If result = 1 Then
@@ -220,6 +231,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
     ''' </summary>
     Private Sub dgNotificationOfThirdPartyOnRetransfer_RowStateChanged(sender As Object, e As DataGridViewRowStateChangedEventArgs) Handles dgNotificationOfThirdPartyOnRetransfer.RowStateChanged
         dgMaterial.DataSource = Nothing
+        dgBatch.DataSource = Nothing
         dgObligation.DataSource = Nothing
         dgPurpose.DataSource = Nothing
         dgEndUse.DataSource = Nothing
@@ -238,7 +250,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
     Private Sub btnLast_Click(sender As Object, e As EventArgs) Handles btnLast.Click
         ' Uses the page count from load time, so a record added since then may fall past the last
         ' page reached here.
-        CurrentPageIndex = TotalPage
+        CurrentPageIndex = Math.Max(TotalPage, 1)
         Dim ds As Annex_Data.Database = New Annex_Data.Database()
 
         dgNotificationOfThirdPartyOnRetransfer.DataSource = ds.Report_AnnexByAnnexType(CurrentPageIndex.ToString(), PgSize.ToString(), "4")

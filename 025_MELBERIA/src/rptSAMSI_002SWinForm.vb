@@ -31,6 +31,12 @@ Public Class rptSAMSI_002SWinForm
 			ds.Tables("Table3").Merge(dSet.Tables("TABLE3"))
 
 			Dim rptSAMSI_002S As New rptSAMS_I_002S
+			AddHandler Me.Disposed, Sub(sender As Object, e As System.EventArgs)
+										rptSAMSI_002S.Close()
+										rptSAMSI_002S.Dispose()
+										rptSAMS_I_002S1.Close()
+										rptSAMS_I_002S1.Dispose()
+									End Sub
 
 			rptSAMS_I_002S1.SetDataSource(ds)
 			rptSAMS_I_002S1.Refresh()
@@ -55,11 +61,12 @@ Public Class rptSAMSI_002SWinForm
 					mParamValue = ""
 				End If
 				ParameterFields1.Add(NewRepParam(mParamName, mParamValue))
+				rptSAMS_I_002S1.SetParameterValue(mParamName, mParamValue)
 
 				' Row 4 holds ReportFileName. Its last four characters are replaced, so "inv.xml"
-				' becomes "inv.pdf". A value shorter than four characters makes Left throw.
+				' becomes "inv.pdf". In export mode a value shorter than four characters makes Left throw.
 				If rcnt = 4 Then
-					mRptParam = Strings.Left(mParamValue, Strings.Len(mParamValue) - 4) & ".pdf"
+					If mDisplayType <> "V" Then mRptParam = Strings.Left(mParamValue, Strings.Len(mParamValue) - 4) & ".pdf"
 				End If
 			Next rcnt
 			CrystalReportViewer1.ParameterFieldInfo = ParameterFields1

@@ -3,6 +3,8 @@ Imports System.Windows.Forms
 Imports CrystalDecisions.Shared
 Public Class rptTJ002BWinForm
 
+    Private mShownReport As ReportDocument
+
     ''' <summary>
     ''' mDisplayType "V" shows the report on screen. Any other value is used as the path prefix for
     ''' the exported PDF.
@@ -28,6 +30,7 @@ Public Class rptTJ002BWinForm
 
 
             Dim mReportToolTJB As rptTJ_002B = New rptTJ_002B
+            mShownReport = mReportToolTJB
             rptTJ_002B1.SetDataSource(ds)
             rptTJ_002B1.Refresh()
             mReportToolTJB.SetDataSource(ds)
@@ -112,9 +115,9 @@ Public Class rptTJ002BWinForm
                     paramFields.Add(paramField5)
                     rptTJ_002B1.SetParameterValue(workStr, lastFileName)
                     ' The PDF name is the fifth parameter's value with its last four characters
-                    ' replaced, so "TJ002B.xml" becomes "TJ002B.pdf". A value shorter than four
+                    ' replaced, so "TJ002B.xml" becomes "TJ002B.pdf". In export mode a value shorter than four
                     ' characters makes Left throw, which ends in the Catch below.
-                    strNewDocName = Microsoft.VisualBasic.Left(lastFileName, Len(lastFileName) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then strNewDocName = Microsoft.VisualBasic.Left(lastFileName, Len(lastFileName) - 4) + ".pdf"
                 End If
 
                 If i = 5 Then
@@ -161,6 +164,17 @@ Public Class rptTJ002BWinForm
         End Try
 
 
+    End Sub
+
+    Private Sub rptTJ002BWinForm_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If mShownReport IsNot Nothing Then
+            mShownReport.Close()
+            mShownReport.Dispose()
+        End If
+        If rptTJ_002B1 IsNot Nothing Then
+            rptTJ_002B1.Close()
+            rptTJ_002B1.Dispose()
+        End If
     End Sub
 
 End Class

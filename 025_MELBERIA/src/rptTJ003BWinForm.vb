@@ -18,6 +18,10 @@ Public Class rptTJ003BWinForm
             ds.Tables("REPORTDATA").Merge(hdr.Tables("TABLE1"))
             ds.Tables("Parameters").Merge(hdr.Tables("TABLE2"))
             Dim rpt As rptTJ_003B = New rptTJ_003B
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        rpt.Close()
+                                        rpt.Dispose()
+                                    End Sub
             rptTJ_003B1.SetDataSource(ds)
             rptTJ_003B1.Refresh()
             rpt.SetDataSource(ds)
@@ -42,7 +46,7 @@ Public Class rptTJ003BWinForm
                 ' "ABC.xml" becomes "ABC.pdf".
                 If i = 4 Then
                     'Need to create the file name for the Pdf file
-                    FileName = Strings.Left(value, Len(value) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then FileName = Strings.Left(value, Len(value) - 4) & ".pdf"
                 End If
             Next i
 

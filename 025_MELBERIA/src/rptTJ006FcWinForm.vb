@@ -36,6 +36,10 @@ Public Class rptTJ006FCWinForm
 
             ' instantiate a new document
             Dim mainReportDss As New rptTJ_006F
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        mainReportDss.Close()
+                                        mainReportDss.Dispose()
+                                    End Sub
             ' now assign the DS to the report.
             rptTJ_003C1.SetDataSource(mainReportDs)
             rptTJ_003C1.Refresh()
@@ -61,9 +65,9 @@ Public Class rptTJ006FCWinForm
                 rptTJ_003C1.SetParameterValue(repParamName, repParamValue)
                 If iLoop = 4 Then
                     ' Strips the last four characters, assumed to be an extension, and adds
-                    ' ".pdf", so "summary.xml" becomes "summary.pdf"; a value shorter than four
+                    ' ".pdf", so "summary.xml" becomes "summary.pdf"; in export mode a value shorter than four
                     ' characters throws and ends in the message box.
-                    lsParam = Strings.Left(repParamValue, Len(repParamValue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then lsParam = Strings.Left(repParamValue, Len(repParamValue) - 4) + ".pdf"
                 End If
             Next
 

@@ -58,6 +58,7 @@ Public Class rptTJ006M
             ' ParameterFieldInfo set below. rptTJ_0061 gets them by SetParameterValue and is the
             ' one exported.
             Dim rptLoadedFromDB As New rptTJ_006
+            _Report = rptLoadedFromDB
 
             'Set the data source of the report to a the dataset we 
             'have constructed.
@@ -149,8 +150,8 @@ Public Class rptTJ006M
                         paramFields.Add(paramField5)
 
                         ' This drops the last four characters of row 4's value, so "ABC.xml"
-                        ' becomes "ABC.pdf". A value under four characters throws.
-                        FN = Microsoft.VisualBasic.Left(pValue, Len(pValue) - 4) & ".pdf"
+                        ' becomes "ABC.pdf". In export mode a value under four characters throws.
+                        If mDisplayType <> "V" Then FN = Microsoft.VisualBasic.Left(pValue, Len(pValue) - 4) & ".pdf"
 
                     Case 5
                         paramField6.ParameterFieldName = pName
@@ -211,6 +212,18 @@ Public Class rptTJ006M
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub rptTJ006M_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ReleaseReport()
+    End Sub
+
+    Private Sub ReleaseReport()
+        If _Report IsNot Nothing Then
+            _Report.Close()
+            _Report.Dispose()
+            _Report = Nothing
+        End If
     End Sub
 
 

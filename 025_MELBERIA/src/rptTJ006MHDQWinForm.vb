@@ -16,6 +16,10 @@ Public Class rptTJ006MHDQWinForm
             dsMain.Tables("REPORTDATA").Merge(dsTemp.Tables("TABLE1"))
             dsMain.Tables("Parameters").Merge(dsTemp.Tables("TABLE2"))
             Dim rptSummary As New rptTJ_TJ006MHDQ
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        rptSummary.Close()
+                                        rptSummary.Dispose()
+                                    End Sub
             Me.rptTJ_0061.SetDataSource(dsMain)
             Me.rptTJ_0061.Refresh()
 
@@ -39,9 +43,9 @@ Public Class rptTJ006MHDQWinForm
                 Me.rptTJ_0061.SetParameterValue(paramName, paramValue)
                 If myCount = 4 Then
                     ' The fifth parameter holds a file name whose last four characters are
-                    ' replaced, so "ABC.xml" becomes "ABC.pdf". A value shorter than four
+                    ' replaced, so "ABC.xml" becomes "ABC.pdf". In export mode a value shorter than four
                     ' characters makes Left throw.
-                    myFileName = Microsoft.VisualBasic.Left(paramValue, Len(paramValue) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then myFileName = Microsoft.VisualBasic.Left(paramValue, Len(paramValue) - 4) & ".pdf"
                 End If
             Next
             CrystalReportViewer1.ParameterFieldInfo() = reppars

@@ -51,6 +51,7 @@ Public Class rptTJ008AWinForm
             ' The viewer shows this separate document. The designer's rptTJ_008A1 takes the
             ' parameter values and does the export.
             Dim rptDocument As New rptTJ_008A
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs) ReleaseReport(rptDocument)
 
             'Remember to change the Dataset name on line 2 above
             rptTJ_008A1.SetDataSource(rptData)
@@ -76,9 +77,9 @@ Public Class rptTJ008AWinForm
                 rptTJ_008A1.SetParameterValue(mParamName, mParamValue)
 
                 If (i = 4) Then
-                    ' Swaps the last four characters for ".pdf", so "abc.xml" becomes "abc.pdf". A
+                    ' Swaps the last four characters for ".pdf", so "abc.xml" becomes "abc.pdf". In export mode a
                     ' value shorter than four characters makes Left throw.
-                    mPDF = Microsoft.VisualBasic.Left(mParamValue, Len(mParamValue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then mPDF = Microsoft.VisualBasic.Left(mParamValue, Len(mParamValue) - 4) + ".pdf"
                 End If
             Next
 
@@ -114,5 +115,10 @@ Public Class rptTJ008AWinForm
         repparam.CurrentValues.Add(newvalue)
         NewRepParam = repparam
     End Function
+
+    Private Sub ReleaseReport(ByVal doc As ReportDocument)
+        doc.Close()
+        doc.Dispose()
+    End Sub
 
 End Class

@@ -37,6 +37,7 @@ Public Class rptTJ045
             ' values, and it is the one that is exported. Report_Print receives only the data
             ' source before it is handed to the viewer.
             Dim Report_Print As New rptTJ_045
+            _Report = Report_Print
             Me.rptTJ_0451.SetDataSource(ds)
             Me.rptTJ_0451.Refresh()
 
@@ -129,10 +130,10 @@ Public Class rptTJ045
                         crParameterFields.Add(crParameterField5)
                         rptTJ_0451.SetParameterValue(pParameterName, pParameterValue)
                         ' Everything but the last four characters is kept and ".pdf" is appended,
-                        ' so "TJ045_001.xml" becomes "TJ045_001.pdf". A value shorter than four
+                        ' so "TJ045_001.xml" becomes "TJ045_001.pdf". In export mode a value shorter than four
                         ' characters gives Left a negative length, which throws and ends up in the
                         ' message box.
-                        FileName = Microsoft.VisualBasic.Left(pParameterValue, Len(pParameterValue) - 4) + ".pdf"
+                        If mDisplayType <> "V" Then FileName = Microsoft.VisualBasic.Left(pParameterValue, Len(pParameterValue) - 4) + ".pdf"
                     Case 5
                         crParameterField6.ParameterFieldName = pParameterName
                         crParameterDiscreteValue6.Value = pParameterValue
@@ -218,5 +219,13 @@ Public Class rptTJ045
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub rptTJ045_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If _Report IsNot Nothing Then
+            _Report.Close()
+            _Report.Dispose()
+            _Report = Nothing
+        End If
     End Sub
 End Class

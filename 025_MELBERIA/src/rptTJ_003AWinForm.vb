@@ -13,6 +13,10 @@ Public Class rptTJ_003AWinForm
         Dim myCounter As Integer
         ' This call is required by the Windows Form Designer.
         Me.InitializeComponent()
+        AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                    rptTJ_003A1.Close()
+                                    rptTJ_003A1.Dispose()
+                                End Sub
 
         ' Add any initialization after the InitializeComponent() call.
         Dim mdsCustomers As New rptTJ003Ads
@@ -26,6 +30,10 @@ Public Class rptTJ_003AWinForm
             mdsCustomers.Tables("Parameters").Merge(dsTemp.Tables("TABLE2"))
 
             Dim oCustomers As New rptTJ_003A
+            AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
+                                        oCustomers.Close()
+                                        oCustomers.Dispose()
+                                    End Sub
 
             rptTJ_003A1.SetDataSource(mdsCustomers)
             rptTJ_003A1.Refresh()
@@ -102,9 +110,9 @@ Public Class rptTJ_003AWinForm
                     myParameterFields.Add(myParameterField4)
                     rptTJ_003A1.SetParameterValue(mParameterName, (strValue))
                     ' Drops the last four characters and appends .pdf, so "TJ003B.xml" gives
-                    ' "TJ003B.pdf". A value shorter than four characters, including an empty one,
+                    ' "TJ003B.pdf". In export mode a value shorter than four characters, including an empty one,
                     ' makes Left throw.
-                    mFileNameOnly = Strings.Left(strValue, Len(strValue) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then mFileNameOnly = Strings.Left(strValue, Len(strValue) - 4) + ".pdf"
                 End If
                 If myCounter = 5 Then
                     myParameterField5.ParameterFieldName = mParameterName
@@ -135,6 +143,7 @@ Public Class rptTJ_003AWinForm
                 Case Else
                     rptTJ_003A1.ExportToDisk(ExportFormatType.PortableDocFormat, mDisplayType & mFileNameOnly)
                     Me.Close()
+                    Exit Sub
             End Select
             rptTJ_003A1.Refresh()
             CrystalReportViewer1.Refresh()

@@ -111,9 +111,8 @@ Public Class InventoryRules
     Private CompCode_InventoryApplicability As String = ""
     Private ProjectNotFound As Boolean = False
     ''' <summary>
-    ''' Not cleared per period, so the project found and validity results, including the validity
-    ''' evaluated for the InventoryDate current at lookup time, carry over while the project number
-    ''' repeats.
+    ''' Cleared per period in SetReportDate, because the project validity result depends on the
+    ''' InventoryDate current at lookup time.
     ''' </summary>
     Private PreviousProjectNumber As String = ""
     Private IsProjectNumber_Valid As String = ""
@@ -192,10 +191,11 @@ Public Class InventoryRules
         End If
         ' Cleared so that the first isotope and material of the new period re-query the IAEA flags
         ' and comp code values with the new RIS and date, even when the codes themselves repeat.
-        ' PreviousMaterialType, PreviousAnsiScrapCode and PreviousProjectNumber are not cleared
-        ' here.
+        ' PreviousProjectNumber is cleared as well, because project validity depends on the date.
+        ' PreviousMaterialType and PreviousAnsiScrapCode are not cleared here.
         PreviousGenericMaterialType = ""
         PreviousCompCode = ""
+        PreviousProjectNumber = ""
     End Sub
 
     Private Function GetBooleanValue(ByVal row As DataRow, ByVal fieldName As String) As Boolean
@@ -223,8 +223,8 @@ Public Class InventoryRules
         SequenceNumber = GetIntValue(row, "SequenceNumber")
 
         ' The validate button path uses the lowest ProcessID of the material and every other path
-        ' uses the highest. If the material has no process rows, ProcessID keeps the value left by
-        ' the previous material.
+        ' uses the highest. If the material has no process rows, ProcessID is 0.
+        ProcessID = 0
         If ValidatePressed Then
             DuplicateRecord = False
             For Each processRow As DataRow In invData.Tables("INVENTORYPROCESS").Select("MATERIALID = " & MaterialID, "ProcessID asc")
@@ -406,7 +406,8 @@ Public Class InventoryRules
     End Function
 
     ''' <summary>
-    ''' lMeasurementMethod is ByRef and the caller's variable is rewritten from the matching rows.
+    ''' lMeasurementMethod is ByRef and the matching rows' methods are appended to the caller's
+    ''' variable, so callers pass it empty.
     ''' The result is True when at least one attachment row matches the material type, the code
     ''' selected by lCompCodeType, the key measurement point, and an inventory date inside the
     ''' material type start and end dates.
@@ -423,9 +424,9 @@ Public Class InventoryRules
         End Select
         For Each row As DataRow In rows
             If lMeasurementMethod.Length > 0 Then
-                lMeasurementMethod = row("MeasurementMethod").ToString
-            Else
                 lMeasurementMethod = lMeasurementMethod & ", " & row("MeasurementMethod").ToString
+            Else
+                lMeasurementMethod = row("MeasurementMethod").ToString
             End If
         Next
         If rows Is Nothing OrElse rows.Length = 0 Then
@@ -448,9 +449,9 @@ Public Class InventoryRules
         End Select
         For Each row As DataRow In rows
             If lMeasurementMethod.Length > 0 Then
-                lMeasurementMethod = row("MeasurementMethod").ToString
-            Else
                 lMeasurementMethod = lMeasurementMethod & ", " & row("MeasurementMethod").ToString
+            Else
+                lMeasurementMethod = row("MeasurementMethod").ToString
             End If
         Next
         If rows Is Nothing OrElse rows.Length = 0 Then
@@ -482,6 +483,13 @@ Public Class InventoryRules
             Return False
         End If
 
+    End Function
+
+    Private Function MethodListContains(ByVal methodList As String, ByVal method As String) As Boolean
+        For Each item As String In methodList.Split(","c)
+            If String.Equals(item.Trim(), method.Trim()) Then Return True
+        Next
+        Return False
     End Function
 #End Region
 
@@ -901,8 +909,8 @@ Public Class InventoryRules
     End Function
 
     ''' <summary>
-    ''' IAEA-selected and NRC reporting units are exempt. All others must report on the last day of
-    ''' a month.
+    ''' IAEA-selected and NRC reporting units and the SAMS database are exempt. All others must
+    ''' report on the last day of a month.
     ''' </summary>
     Private Sub ValidateDate()
 
@@ -912,7 +920,7 @@ Public Class InventoryRules
             End If
             If NRCRIS Then
                 Exit Sub
-            ElseIf Month(InventoryDate) = Month(InventoryDate.AddDays(1)) Then
+            ElseIf Month(InventoryDate) = Month(InventoryDate.AddDays(1)) AndAlso Not SamsDB Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_Reporting_Unit_Invalid_Month, 0)
 
             ElseIf Day(InventoryDate) = (Date.DaysInMonth(InventoryDate.Year, InventoryDate.Month)) Then
@@ -1167,7 +1175,7 @@ Public Class InventoryRules
 
             ' Any non-blank product code on or after the cutoff is an error, so the field must be
             ' blank for later inventories.
-            If Not String.Equals(String.Empty, Trim(cuea_prod)) AndAlso Not (InventoryDate < Date.Parse("10/01/1986")) Then
+            If Not String.Equals(String.Empty, Trim(cuea_prod)) AndAlso Not (InventoryDate < New Date(1986, 10, 1)) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Ueaact_Product_Code_Invalid, SequenceNumber)
             End If
 
@@ -1195,7 +1203,7 @@ Public Class InventoryRules
 
             ' The leading space also accepts a single-space owner.
             If Not " GJ".IndexOf(OwnerCode) <> -1 Then
-                If Not InventoryDate < Date.Parse("10/01/2003") Then
+                If Not InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Other_Owner_Not_Allowed, SequenceNumber)
                 End If
             End If
@@ -1287,6 +1295,7 @@ Public Class InventoryRules
                 End If
 
                 '- Material Type/KMP must be in IAEA Facility Attachment!
+                myMeasurementMethods = ""
                 If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, myMeasurementMethods) = False Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Key_Measurement_Point_Missing_IAEA, SequenceNumber)
                 Else ' '+ Second call passed; check for 'Material Type Start/End' Date Test.
@@ -1405,13 +1414,17 @@ Public Class InventoryRules
 
             If IsIAEAAttachedRIS_Selected AndAlso "MT".IndexOf(MeasurementBasis.Trim()) <> -1 AndAlso Not (String.Equals((String.Empty), MeasurementMethod.Trim())) Then
 
-                ' MeasurementMethod is passed ByRef, so IAEA_KMP_MM rewrites the field from the
-                ' matching attachment rows before the dated call on the next line. Any check that
-                ' runs after this one sees the rewritten value.
-                If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, MeasurementMethod) = False Then
+                ' The attachment methods are collected into a local, so MeasurementMethod keeps the
+                ' reported value and is compared with the methods of the rows matching on the
+                ' inventory date.
+                Dim attachedMethods As String = ""
+                If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, attachedMethods) = False Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Measure_Method_Material_Conflict, SequenceNumber)
                 Else ' '+ Second call passed; check for 'Material Type Start/End' Date Test.
-                    If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, MeasurementMethod, InventoryDate) = False Then
+                    attachedMethods = ""
+                    If IAEA_KMP_MM(RIS, GenericMaterialType, CompCodeType, FacilityCompCode, IAEACompCode, KeyMeasurementPoint, attachedMethods, InventoryDate) = False Then
+                        LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Measure_Method_Material_Conflict, SequenceNumber)
+                    ElseIf Not MethodListContains(attachedMethods, MeasurementMethod) Then
                         LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Measure_Method_Material_Conflict, SequenceNumber)
                     End If
                 End If
@@ -1609,18 +1622,18 @@ Public Class InventoryRules
                 End If
             End If
             If "81,82,87,88".IndexOf(GenericMaterialType.PadRight(2)) <> -1 Then
-                If InventoryDate < Date.Parse("10/01/2003") Then
+                If InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, 24, SequenceNumber)
                 End If
             End If
             ' AndAlso binds tighter than OrElse. The condition reads as zero element weight with
             ' type 81, 82, 87 or 88 before the cutoff, or type 47 or 48 before the cutoff. Type 47
             ' or 48 logs error 24 whatever the weight.
-            If Not (ElementWeight <> 0) AndAlso "81,82,87,88".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < Date.Parse("10/01/2003") OrElse "47,48".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < Date.Parse("10/01/2003") Then
+            If Not (ElementWeight <> 0) AndAlso "81,82,87,88".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < New Date(2003, 10, 1) OrElse "47,48".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso InventoryDate < New Date(2003, 10, 1) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, 24, SequenceNumber)
             End If
 
-            If (ElementWeight = 0) AndAlso (("47,48,86".IndexOf(GenericMaterialType.PadRight(2)) <> -1) AndAlso InventoryDate < Date.Parse("10/01/2003")) Then
+            If (ElementWeight = 0) AndAlso (("47,48,86".IndexOf(GenericMaterialType.PadRight(2)) <> -1) AndAlso InventoryDate < New Date(2003, 10, 1)) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, 24, SequenceNumber)
             End If
 
@@ -1628,18 +1641,18 @@ Public Class InventoryRules
             If Not String.Equals(CompCode, "899") Then
                 ' Every element weight rule here applies only before the cutoff. Type 86 may have
                 ' a zero element weight.
-                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < Date.Parse("10/01/2003")) Then
+                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < New Date(2003, 10, 1)) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
                 End If
-                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso Not String.Equals(MaterialType, "86") AndAlso InventoryDate < Date.Parse("10/01/2003") Then
+                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso Not String.Equals(MaterialType, "86") AndAlso InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
 
                 End If
             Else ' IS = 899
-                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < Date.Parse("10/01/2003")) Then
+                If tableXNIN_EL_WT = 0 AndAlso ElementWeight <> 0 AndAlso (InventoryDate < New Date(2003, 10, 1)) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
                 End If
-                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso (Not String.Equals(MaterialType, "86") AndAlso InventoryDate < Date.Parse("10/01/2003")) Then
+                If tableXNIN_EL_WT <> 0 AndAlso ElementWeight = 0 AndAlso (Not String.Equals(MaterialType, "86") AndAlso InventoryDate < New Date(2003, 10, 1)) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Element_Weight_Invalid, SequenceNumber)
                 End If
 
@@ -1648,7 +1661,7 @@ Public Class InventoryRules
                 ' AndAlso binds tighter than OrElse. The decimal-place test runs for any nonzero
                 ' isotope weight, or for a zero isotope weight of a listed material type dated
                 ' before the cutoff.
-                If Not (IsotopeWeight <> 0) AndAlso ("10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(MaterialType.PadRight(2)) <> -1) AndAlso Not InventoryDate >= Date.Parse("10/01/2003") OrElse Math.Abs(IsotopeWeight) > 0 Then
+                If Not (IsotopeWeight <> 0) AndAlso ("10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(MaterialType.PadRight(2)) <> -1) AndAlso Not InventoryDate >= New Date(2003, 10, 1) OrElse Math.Abs(IsotopeWeight) > 0 Then
                     ' XNIN_EL_DP gives the allowed decimal places, and * binds tighter than Mod.
                     ' With one place, 12.3 passes because 123 Mod 1 is 0, while 12.34 fails
                     ' because 123.4 Mod 1 is 0.4. Values of 3 or more are not tested.
@@ -1678,16 +1691,16 @@ Public Class InventoryRules
             End If
 
             If "47,48".IndexOf(GenericMaterialType) <> -1 Then
-                If InventoryDate < Date.Parse("10/01/2003") Then
+                If InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, 82, SequenceNumber)
                 End If
             End If
-            If (IsotopeWeight = 0) AndAlso ("47,48".IndexOf(GenericMaterialType) <> -1) AndAlso InventoryDate < Date.Parse("10/01/2003") Then
+            If (IsotopeWeight = 0) AndAlso ("47,48".IndexOf(GenericMaterialType) <> -1) AndAlso InventoryDate < New Date(2003, 10, 1) Then
                 LogInventoryError(invData, ProcessDetailTable, ProcessID, 82, SequenceNumber)
             End If
 
             If (IsotopeWeight = 0) AndAlso ("81,82,87,88".IndexOf(GenericMaterialType) = -1) Then
-                If InventoryDate < Date.Parse("10/01/2003") Then
+                If InventoryDate < New Date(2003, 10, 1) Then
                     LogInventoryError(invData, ProcessDetailTable, ProcessID, 82, SequenceNumber)
                 End If
             End If
@@ -1695,9 +1708,9 @@ Public Class InventoryRules
             ' Before the cutoff, a non-899 row with a zero isotope weight where the table expects
             ' one logs the concise note error, except type 86. Rows on or after the cutoff fall to
             ' the Else branch but are excluded by its inner date test.
-            If Not String.Equals(CompCode.TrimEnd, "899") And InventoryDate < Date.Parse("10/01/2003") Then
+            If Not String.Equals(CompCode.TrimEnd, "899") And InventoryDate < New Date(2003, 10, 1) Then
                 If tableXNIN_ISO_WT <> 0 And IsotopeWeight = 0 Then
-                    If InventoryDate < Date.Parse("10/01/2003") And String.Equals(MaterialType, "86") Then
+                    If InventoryDate < New Date(2003, 10, 1) And String.Equals(MaterialType, "86") Then
                     Else
                         LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Concise_Note_Required_Missing, SequenceNumber)
                     End If
@@ -1705,15 +1718,15 @@ Public Class InventoryRules
             Else
                 ' Before the cutoff, 899 rows log the concise note error for any isotope weight,
                 ' except type 86.
-                If InventoryDate < Date.Parse("10/01/2003") Then  '- only for 899 reporting units 
+                If InventoryDate < New Date(2003, 10, 1) Then  '- only for 899 reporting units 
                     If IsotopeWeight <> 0 Then
-                        If InventoryDate < Date.Parse("10/01/2003") And String.Equals(MaterialType, "86") Then
+                        If InventoryDate < New Date(2003, 10, 1) And String.Equals(MaterialType, "86") Then
                         Else
                             LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Concise_Note_Required_Missing, SequenceNumber)
                         End If
                     End If
                     If IsotopeWeight = 0 Then
-                        If InventoryDate < Date.Parse("10/01/2003") And String.Equals(MaterialType, "86") Then
+                        If InventoryDate < New Date(2003, 10, 1) And String.Equals(MaterialType, "86") Then
                         Else
                             LogInventoryError(invData, ProcessDetailTable, ProcessID, ILEX.Facility_AE_Concise_Note_Required_Missing, SequenceNumber)
                         End If
@@ -1725,7 +1738,7 @@ Public Class InventoryRules
             If tableMaterialType = MaterialType Then
                 ' Same precedence as the element check: any nonzero isotope weight qualifies, and
                 ' so does a zero weight of a listed type before the cutoff.
-                If Not IsotopeWeight <> 0 AndAlso "10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso Not InventoryDate >= Date.Parse("10/01/2003") OrElse Math.Abs(IsotopeWeight) > 0 Then
+                If Not IsotopeWeight <> 0 AndAlso "10,20,40,44,45,46,47,48,50,60,70,83,86,89".IndexOf(GenericMaterialType.PadRight(2)) <> -1 AndAlso Not InventoryDate >= New Date(2003, 10, 1) OrElse Math.Abs(IsotopeWeight) > 0 Then
                     If Not (GetRISReportingUnitsValue(RIS, MaterialType, InventoryDate, "InventoryApplicability") = "T" And GetRISReportingUnitsValue(RIS, MaterialType, InventoryDate, "ApplicableToIsotopeWt") = "T") Then
                         ' XNIN_ISO_DP gives the allowed decimal places. With 2 places, 1.25 passes
                         ' and 1.255 fails because 125.5 Mod 1 is 0.5.

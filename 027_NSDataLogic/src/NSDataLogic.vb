@@ -3291,6 +3291,8 @@ Public Class NSDataLogic
   Public Overrides Sub ExecuteExternal(ByRef data As DataSet, ByVal userName As String, ByVal storedProcedureName As String)
 
     Dim theDataTable As DataTable
+    ' Read before the transaction begins: the timeout's own lookup runs outside any transaction.
+    Dim theCommandTimeout As Integer = CommandTimeout
     Dim theTransaction As SqlTransaction = DirectCast(MyConnection.BeginTransaction(IsolationLevel.RepeatableRead), SqlTransaction)
     For Each theDataTable In data.Tables
       'create temp tables
@@ -3302,8 +3304,9 @@ Public Class NSDataLogic
     CallStoredProcedure(data, userName, storedProcedureName, theTransaction)
 
     'finish retrieval from temp to application tables
-    For tableCounter As Integer = 0 To data.Tables.Count - 1
-      theDataTable = data.Tables(tableCounter)
+    Dim theDataTables As DataTable() = data.Tables.Cast(Of DataTable)().ToArray()
+    For tableCounter As Integer = 0 To theDataTables.Length - 1
+      theDataTable = theDataTables(tableCounter)
       ' DataSet.HasErrors is True if any row in any table carries a RowError, including those set
       ' by FillTemporaryTable and CallStoredProcedure.
       If Not data.HasErrors Then

@@ -111,6 +111,25 @@ Public Class InventoryJobTests
     End Sub
 
     ''' <summary>
+    ''' INVPROCESS: a run without an import file after an import keeps the import's log beside its
+    ''' file; its own log takes the run's name.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryProcessing_ARunWithoutAFileKeepsTheLogOfTheImportBefore()
+        ClearInventory("ZIP1")
+
+        Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
+        ChooseFile(screen, "inv_owner.xml")
+        Dim log As String = Path.ChangeExtension(CType(Member(screen, "dlgFileOpen"), OpenFileDialog).FileName, ".log")
+        Run(screen, "Process")
+        Dim importLog As String = System.IO.File.ReadAllText(log)
+        Run(screen, "Process")
+        Leave(screen)
+
+        Assert.Equal(importLog, System.IO.File.ReadAllText(log))
+    End Sub
+
+    ''' <summary>
     ''' INVPROCESS: after the first Inventory Processing window is closed, the edit checks of a
     ''' second one report their status to the open window only, none to the closed one (in the
     ''' program the run, on its worker, stopped there: the closed window has no handle).
@@ -128,6 +147,24 @@ Public Class InventoryJobTests
         Next
 
         Assert.StartsWith("Run Completed for Run #", closedStatus.Text)
+    End Sub
+
+    ''' <summary>
+    ''' INVPROCESS: a deletion line (process code D, sequence 0) of a material type on file is not
+    ''' stored itself; the new line beside it in the file is.
+    ''' </summary>
+    <Fact>
+    Public Sub InventoryProcessing_ADeletionLineKeepsTheOtherLinesOfTheFile()
+        ClearInventory("ZIP1")
+        AddInventory("ZIP1", New Date(2022, 12, 31))
+
+        Dim screen As InventoryProcessForm = OpenFromMenu(Of InventoryProcessForm)("Inventory/Inventory Processing")
+        ChooseFile(screen, "inv_delete.xml")
+        Run(screen, "Process")
+        Leave(screen)
+
+        Dim lines As DataTable = Query("SELECT m.SequenceNumber FROM InventoryMaterial m JOIN InventoryReportDate r ON r.InventoryPeriodID = m.InventoryPeriodID WHERE r.RIS = 'ZIP1' AND m.SequenceNumber IN (0, 2)")
+        Assert.Equal({2}, lines.Rows.Cast(Of DataRow)().Select(Function(row) CInt(row(0))).ToArray())
     End Sub
 
     ''' <summary>

@@ -10,6 +10,9 @@ Public Class BusinessRulesTests
 
     Private Const RIS1 As String = "ZZT1"
     Private Const RIS2 As String = "ZZT2"
+    Private Const RIS3 As String = "ZZT3"       ' a UK site: short name RUK...
+    Private Const RIS4 As String = "ZZT4"       ' category I
+    Private Const RIS5 As String = "ZZT5"       ' category F (foreign)
     Private Shared mvarDataReady As Boolean
 
     Public Sub New()
@@ -32,19 +35,21 @@ Public Class BusinessRulesTests
     End Property
 
     ''' <summary>
-    ''' Two RIS rows the tests rely on (written afresh once per run).
+    ''' The RIS rows the tests rely on (written afresh once per run): RIS, short name, category.
     ''' </summary>
     Private Shared Sub AddTestData()
         Using connection As New SqlConnection(ConnectionString)
             connection.Open()
-            For Each ris As String In {RIS1, RIS2}
+            For Each ris As String() In {({RIS1, RIS1, "D"}), ({RIS2, RIS2, "D"}), ({RIS3, "RUKT", "D"}), ({RIS4, RIS4, "I"}), ({RIS5, RIS5, "F"})}
                 Using delete As New SqlCommand("DELETE FROM RIS WHERE RIS = @r", connection)
-                    delete.Parameters.AddWithValue("@r", ris)
+                    delete.Parameters.AddWithValue("@r", ris(0))
                     delete.ExecuteNonQuery()
                 End Using
-                Using insert As New SqlCommand("INSERT INTO RIS (RIS, Name, ShortName, Category, RISType, StatusTransaction) VALUES (@r, @n, @r, 'D', 'F', 'A')", connection)
-                    insert.Parameters.AddWithValue("@r", ris)
-                    insert.Parameters.AddWithValue("@n", "TEST " & ris)
+                Using insert As New SqlCommand("INSERT INTO RIS (RIS, Name, ShortName, Category, RISType, StatusTransaction) VALUES (@r, @n, @s, @c, 'F', 'A')", connection)
+                    insert.Parameters.AddWithValue("@r", ris(0))
+                    insert.Parameters.AddWithValue("@n", "TEST " & ris(0))
+                    insert.Parameters.AddWithValue("@s", ris(1))
+                    insert.Parameters.AddWithValue("@c", ris(2))
                     insert.ExecuteNonQuery()
                 End Using
             Next
@@ -84,6 +89,45 @@ Public Class BusinessRulesTests
         Assert.True(bad.HasErrors)
         Assert.Contains("RIS2-value(ZZT9) was not found in the RIS Table.", bad.RowError)
         Assert.DoesNotContain("RIS1", bad.RowError)
+    End Sub
+
+    ''' <summary>
+    ''' A new RIS row saved with its RIS still empty gets the RIS length error; the category and
+    ''' IAEA rules, which read parts of the RIS, leave it alone.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_RIS_EmptyRIS_LogsTheLengthError()
+        Dim data As DataSet = EmptyTables("RIS")
+        Dim row As DataRow = data.Tables("RIS").NewRow
+        row("RIS") = ""
+        row("Name") = "TEST NEW RIS"
+        data.Tables("RIS").Rows.Add(row)
+
+        Dim valid As Boolean = BusinessLogic.Validate(data)
+
+        Assert.False(valid)
+        Assert.Contains("RIS must be at least 1 and no more than 4 characters in length.", row.RowError)
+    End Sub
+
+    ''' <summary>
+    ''' A headquarters division row with no start position gets the start position range error.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_HeadQuartersDivision_NoStartPosition_LogsTheRangeError()
+        Dim data As DataSet = EmptyTables("HeadQuartersDivision")
+        Dim row As DataRow = data.Tables("HeadQuartersDivision").NewRow
+        row("FiscalYear") = 2025
+        row("Division") = "903"
+        row("Name") = "TEST DIVISION"
+        row("KeyLength") = 2
+        row("KeyValue") = "ZC"
+        row("SortOrder") = "3"
+        data.Tables("HeadQuartersDivision").Rows.Add(row)
+
+        Dim valid As Boolean = BusinessLogic.Validate(data)
+
+        Assert.False(valid)
+        Assert.Contains("Start Position-value is not between 1 and 10", row.RowError)
     End Sub
 
     ''' <summary>
@@ -139,6 +183,167 @@ Public Class BusinessRulesTests
         Assert.Single(details.Select("ErrorID = 263 And ProcessID = 101"))
     End Sub
 
+    ''' <summary>
+    ''' A transfer from a foreign (F) shipper validated under a day-first culture (en-GB): the
+    ''' shipper's date test reads the same dates as under en-US and logs 278.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_ForeignShipperUnderDayFirstCulture_Logs278()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS5, RIS2, "T0000001", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
+        End With
+
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            BusinessLogic.Validate(data, 1, #1/20/2020#)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+
+        Assert.Single(data.Tables("TransactionProcessDetail").Select("ErrorID = 278 And ProcessID = 101"))
+    End Sub
+
+    ''' <summary>
+    ''' A material-balance period saved without an end date logs error 17 against the process of
+    ''' its material.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_MaterialBalance_NoEndDate_Logs17()
+        Dim data As DataSet = EmptyTables("MaterialBalanceReportDate", "MaterialBalanceMaterial", "MaterialBalanceElement", "MaterialBalanceIsotope",
+                                          "MaterialBalanceConciseNotes", "MaterialBalanceProcess", "MaterialBalanceProcessDetail")
+        With data
+            Dim period As DataRow = .Tables("MaterialBalanceReportDate").NewRow
+            period("MaterialBalancePeriodID") = 1
+            period("RIS") = RIS1
+            period("GeneratedData") = " "
+            period("StartDate") = #1/1/2020#
+            .Tables("MaterialBalanceReportDate").Rows.Add(period)
+            Dim material As DataRow = .Tables("MaterialBalanceMaterial").NewRow
+            material("MaterialID") = 11
+            material("MaterialBalancePeriodID") = 1
+            material("TypeCode") = "3"
+            material("MaterialBalanceCategory") = "01"
+            material("SequenceNumber") = 1
+            .Tables("MaterialBalanceMaterial").Rows.Add(material)
+            Dim element As DataRow = .Tables("MaterialBalanceElement").NewRow
+            element("MaterialID") = 11
+            element("ElementID") = 21
+            element("ElementWeight") = 10
+            .Tables("MaterialBalanceElement").Rows.Add(element)
+            Dim isotope As DataRow = .Tables("MaterialBalanceIsotope").NewRow
+            isotope("ElementID") = 21
+            isotope("IsotopeID") = 31
+            isotope("MaterialType") = "10"
+            isotope("GenericMaterialType") = "10"
+            isotope("IsotopeWeight") = 1
+            .Tables("MaterialBalanceIsotope").Rows.Add(isotope)
+            Dim process As DataRow = .Tables("MaterialBalanceProcess").NewRow
+            process("MaterialBalancePeriodID") = 1
+            process("MaterialID") = 11
+            process("ProcessID") = 101
+            process("RIS") = RIS1
+            process("RunNumber") = 1
+            process("WorkDate") = #1/20/2020#
+            process("SequenceNumber") = 1
+            .Tables("MaterialBalanceProcess").Rows.Add(process)
+        End With
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Assert.Single(data.Tables("MaterialBalanceProcessDetail").Select("ErrorID = 17 And ProcessID = 101"))
+    End Sub
+
+    ''' <summary>
+    ''' Special IAEA code check 414 (NR must be used when a category is I or R) on transfers of a
+    ''' RUK site without a special code: not logged when both categories are ordinary, logged when
+    ''' the receiver's category is I.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_RUKTransferWithoutNRCode_Logs414OnlyForAnIRCategory()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS3, RIS2, "T0000001", 2020)
+            .Tables("TransferSeries").Rows.Add(2, RIS3, RIS4, "T0000002", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddHeader(.Tables("TransactionHeader"), 2, 21, " ")
+            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
+        End With
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Dim details As DataTable = data.Tables("TransactionProcessDetail")
+        Assert.Empty(details.Select("ErrorID = 414 And ProcessID = 101"))
+        Assert.Single(details.Select("ErrorID = 414 And ProcessID = 201"))
+    End Sub
+
+    ''' <summary>
+    ''' The back reference of a correction (action M, correction 2) to correction 1 whose
+    ''' back-reference line number is blank: no line matches, so 483 is logged against its process.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidateBackReference_BlankBackReferenceLineNumber_Logs483()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS1, RIS2, "T0000001", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, "1")
+            AddHeader(.Tables("TransactionHeader"), 1, 12, "2")
+            For Each header As DataRow In .Tables("TransactionHeader").Rows
+                header("ActionCode") = "M"
+                header("GeneratedData") = ""
+            Next
+            AddProcess(.Tables("TransactionProcess"), 111, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 121, 12, "A")
+        End With
+        AddLine(data, 11, 1101, "", "")
+        AddLine(data, 12, 1201, "1", "")
+
+        BusinessLogic.ValidateBackReference(data)
+
+        Assert.Single(data.Tables("TransactionProcessDetail").Select("ErrorID = 483 And ProcessID = 121 And LineNumber = 1"))
+    End Sub
+
+    ''' <summary>
+    ''' The compatibility edits of a shipper's A and the receiver's B whose line 1 has no element
+    ''' rows: the line checks pass over the missing elements and the run goes on.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidateCompatability_PairedLineWithoutElements_CompletesTheRun()
+        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        With data
+            .Tables("TransferSeries").Rows.Add(1, RIS1, RIS2, "T0000001", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddHeader(.Tables("TransactionHeader"), 1, 12, " ")
+            .Tables("TransactionHeader").Rows(1)("ActionCode") = "B"
+            For Each header As DataRow In .Tables("TransactionHeader").Rows
+                header("NumberofLines") = 1
+            Next
+            AddProcess(.Tables("TransactionProcess"), 111, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 121, 12, "A")
+        End With
+        AddLine(data, 11, 1101, "", "")
+        AddLine(data, 12, 1201, "", "")
+        data.Tables("TransactionIsotope").Rows(1).Delete()
+        data.Tables("TransactionElement").Rows(1).Delete()
+        data.AcceptChanges()
+
+        BusinessLogic.ValidateCompatability(data, 202001, 1, #1/20/2020#, False)
+
+        Assert.Equal("B", data.Tables("TransactionHeader").Select("VersionID = 11")(0)("PairCode").ToString.Trim)
+    End Sub
+
     Private Shared Sub AddHeader(ByVal headers As DataTable, ByVal seriesID As Integer, ByVal versionID As Integer, ByVal correctionNumber As String)
         Dim row As DataRow = headers.NewRow
         row("SeriesID") = seriesID
@@ -166,6 +371,25 @@ Public Class BusinessRulesTests
         row("RunNumber") = 1
         row("WorkDate") = #1/20/2020#
         processes.Rows.Add(row)
+    End Sub
+
+    ''' <summary>
+    ''' Material line 1 of a version, with one element and one isotope.
+    ''' </summary>
+    Private Shared Sub AddLine(ByVal data As DataSet, ByVal versionID As Integer, ByVal materialID As Integer, ByVal backReferenceChangeDigit As String, ByVal backReferenceLineNumber As String)
+        Dim line As DataRow = data.Tables("TransactionMaterial").NewRow
+        line("VersionID") = versionID
+        line("MaterialID") = materialID
+        line("LineNumber") = 1
+        line("BackReferenceChangeDigit") = backReferenceChangeDigit
+        line("BackReferenceLineNumber") = backReferenceLineNumber
+        data.Tables("TransactionMaterial").Rows.Add(line)
+        data.Tables("TransactionElement").Rows.Add(materialID, materialID, 10)
+        Dim isotope As DataRow = data.Tables("TransactionIsotope").NewRow
+        isotope("ElementID") = materialID
+        isotope("IsotopeID") = materialID
+        isotope("IsotopeWeight") = 1
+        data.Tables("TransactionIsotope").Rows.Add(isotope)
     End Sub
 
 End Class

@@ -38,8 +38,7 @@ Namespace RISAuthorizedMaterialType
         End Property
 
         ''' <summary>
-        ''' Must stay in step with TranslateFilter, which repeats the same three table names. A
-        ''' value outside the enum yields an empty name.
+        ''' A value outside the enum yields an empty name.
         ''' </summary>
         Public Overrides ReadOnly Property TableName() As String
             Get
@@ -67,8 +66,8 @@ Namespace RISAuthorizedMaterialType
 
         ''' <summary>
         ''' With no parent RIS the base criteria apply. Otherwise, for RIS "ABC", the normal filter
-        ''' is RIS = 'ABC' and the audit filter is KeyFields Like '%RIS=ABC%'. Both column names are
-        ''' passed through DataFieldName.
+        ''' is RIS = 'ABC' and the audit filter is KeyFields Like '%RIS=ABC', or '%RIS=ABC;%' where a
+        ''' next key follows. Both column names are passed through DataFieldName.
         ''' </summary>
         Public Overrides ReadOnly Property ParentCriteria() As String
             Get
@@ -77,7 +76,7 @@ Namespace RISAuthorizedMaterialType
                 Else
                     With ParentRIS
                         If AUDIT_FLAG Then
-                            Return DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + "%'"
+                            Return "(" + DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + "' Or " + DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + ";%')"
                         Else
                             Return DataFieldName("RIS") + " = '" + .RIS.ToString + "'"
                         End If
@@ -137,11 +136,11 @@ Namespace RISAuthorizedMaterialType
         Public Function TranslateFilter(ByVal filterCriteria As String) As String
             Select Case mvarMaterialTypeAuthorizedFor
                 Case MaterialTypeAuthorizedFor_Enum.Inventory
-                    Return MyBase.TranslateFilter(filterCriteria, "RISMaterialTypeInventory")
+                    Return MyBase.TranslateFilter(filterCriteria, "MaterialType")
                 Case MaterialTypeAuthorizedFor_Enum.MaterialBalance
-                    Return MyBase.TranslateFilter(filterCriteria, "RISMaterialTypeMaterialBalance")
+                    Return MyBase.TranslateFilter(filterCriteria, "MaterialType")
                 Case MaterialTypeAuthorizedFor_Enum.Transaction
-                    Return MyBase.TranslateFilter(filterCriteria, "RISMaterialTypeTransaction")
+                    Return MyBase.TranslateFilter(filterCriteria, "MaterialType")
             End Select
             Return ""
         End Function
