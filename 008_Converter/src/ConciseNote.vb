@@ -9,6 +9,25 @@ Public Class ConciseNote
     Private mvarSequenceNumber As String = ""
     Private mvarConciseNoteText As String
 
+    ''' <summary>
+    ''' Takes the fields from the SEQUENCENUMBER, LINENUMBER, ENTRYREFERENCE and TEXTOFCONCISENOTE
+    ''' attributes of a CONCISENOTE element; other attributes are ignored.
+    ''' </summary>
+    Public Sub ReadAttributes(ByVal node As Xml.XmlNode)
+        For Each attribute As Xml.XmlAttribute In node.Attributes
+            Select Case attribute.Name.ToUpper
+                Case "SEQUENCENUMBER"
+                    SequenceNumber = attribute.Value
+                Case "LINENUMBER"
+                    LineNumber = attribute.Value
+                Case "ENTRYREFERENCE"
+                    EntryReference = attribute.Value
+                Case "TEXTOFCONCISENOTE"
+                    ConciseNoteText = attribute.Value
+            End Select
+        Next
+    End Sub
+
     Public Property EntryReference() As String
         Get
             EntryReference = mvarEntryReference

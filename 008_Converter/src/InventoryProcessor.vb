@@ -286,7 +286,6 @@ Public NotInheritable Class InventoryProcessor
         Dim isotopeNode As Xml.XmlNode
         Dim isotopeAttribute As Xml.XmlAttribute
 
-        Dim conciseNoteAttribute As Xml.XmlAttribute
 
         Try
 
@@ -318,20 +317,7 @@ Public NotInheritable Class InventoryProcessor
                     For Each lineItemNode In inventoryNode.ChildNodes
                         If lineItemNode.Name = "CONCISENOTE" Then
                             .ConciseNotes.Add(New ConciseNote)
-                            With CType(.ConciseNotes.Item(.ConciseNotes.Count), ConciseNote)
-                                For Each conciseNoteAttribute In lineItemNode.Attributes
-                                    Select Case conciseNoteAttribute.Name.ToUpper
-                                        Case "LINENUMBER"
-                                            .LineNumber = conciseNoteAttribute.Value
-                                        Case "ENTRYREFERENCE"
-                                            .EntryReference = conciseNoteAttribute.Value
-                                        Case "TEXTOFCONCISENOTE"
-                                            .ConciseNoteText = conciseNoteAttribute.Value
-                                        Case "SEQUENCENUMBER"
-                                            .SequenceNumber = conciseNoteAttribute.Value
-                                    End Select
-                                Next
-                            End With
+                            CType(.ConciseNotes.Item(.ConciseNotes.Count), ConciseNote).ReadAttributes(lineItemNode)
                             Continue For
                         End If
                         .Materials.Add(New InventoryMaterial)
@@ -422,24 +408,7 @@ Public NotInheritable Class InventoryProcessor
                                     Case "CONCISENOTE"
 
                                         inventoryReportDate.ConciseNotes.Add(New ConciseNote)
-                                        With CType(inventoryReportDate.ConciseNotes.Item(inventoryReportDate.ConciseNotes.Count), ConciseNote)
-
-                                            For Each conciseNoteAttribute In elementNode.Attributes
-                                                Select Case conciseNoteAttribute.Name.ToUpper
-                                                    Case "LINENUMBER"
-                                                        .LineNumber = conciseNoteAttribute.Value
-
-                                                    Case "ENTRYREFERENCE"
-                                                        .EntryReference = conciseNoteAttribute.Value
-
-                                                    Case "TEXTOFCONCISENOTE"
-                                                        .ConciseNoteText = conciseNoteAttribute.Value
-
-                                                    Case "SEQUENCENUMBER"
-                                                        .SequenceNumber = conciseNoteAttribute.Value
-                                                End Select
-                                            Next
-                                        End With
+                                        CType(inventoryReportDate.ConciseNotes.Item(inventoryReportDate.ConciseNotes.Count), ConciseNote).ReadAttributes(elementNode)
                                 End Select
                             Next
                         End With

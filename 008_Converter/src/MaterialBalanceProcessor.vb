@@ -335,20 +335,7 @@ Public NotInheritable Class MaterialBalanceProcessor
                         ' Balance-wide concise notes
                         If theDetailNode.Name = "CONCISENOTE" Then
                             .ConciseNotes.Add(New ConciseNote)
-                            With DirectCast(.ConciseNotes(.ConciseNotes.Count), ConciseNote)
-                                For Each theAttribute As Xml.XmlAttribute In theDetailNode.Attributes
-                                    Select Case theAttribute.Name.ToUpper
-                                        Case "SEQUENCENUMBER"
-                                            .SequenceNumber = theAttribute.Value
-                                        Case "LINENUMBER"
-                                            .LineNumber = theAttribute.Value
-                                        Case "ENTRYREFERENCE"
-                                            .EntryReference = theAttribute.Value
-                                        Case "TEXTOFCONCISENOTE"
-                                            .ConciseNoteText = theAttribute.Value
-                                    End Select
-                                Next
-                            End With
+                            DirectCast(.ConciseNotes(.ConciseNotes.Count), ConciseNote).ReadAttributes(theDetailNode)
                             Continue For
                         End If
                         ' Items
@@ -408,20 +395,7 @@ Public NotInheritable Class MaterialBalanceProcessor
                                         ' A note nested in a line item goes to the balance's list.
                                         ' Its SEQUENCENUMBER attribute is what ties it back to the
                                         ' item on writing.
-                                        With DirectCast(theImportHeader.ConciseNotes(theImportHeader.ConciseNotes.Count), ConciseNote)
-                                            For Each theAttribute As Xml.XmlAttribute In theDetailChildNode.Attributes
-                                                Select Case theAttribute.Name.ToUpper
-                                                    Case "SEQUENCENUMBER"
-                                                        .SequenceNumber = theAttribute.Value
-                                                    Case "LINENUMBER"
-                                                        .LineNumber = theAttribute.Value
-                                                    Case "ENTRYREFERENCE"
-                                                        .EntryReference = theAttribute.Value
-                                                    Case "TEXTOFCONCISENOTE"
-                                                        .ConciseNoteText = theAttribute.Value
-                                                End Select
-                                            Next
-                                        End With
+                                        DirectCast(theImportHeader.ConciseNotes(theImportHeader.ConciseNotes.Count), ConciseNote).ReadAttributes(theDetailChildNode)
                                 End Select
                             Next
                         End With
