@@ -215,10 +215,6 @@ Public Class rptTJ006M
     End Sub
 
     Private Sub rptTJ006M_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        ReleaseReport()
-    End Sub
-
-    Private Sub ReleaseReport()
         If _Report IsNot Nothing Then
             _Report.Close()
             _Report.Dispose()

@@ -70,9 +70,6 @@ FinishHim:
 
     End Function
     Private Sub rptTJ008BWinForm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        ReleaseViewReport()
-    End Sub
-    Private Sub ReleaseViewReport()
         If mViewRpt IsNot Nothing Then
             mViewRpt.Close()
             mViewRpt.Dispose()
