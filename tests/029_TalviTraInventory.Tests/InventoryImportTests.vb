@@ -113,4 +113,79 @@ Public Class InventoryImportTests
         Next
     End Sub
 
+    Private Function Save(ByVal doc As XmlDocument) As String
+        Dim fileName As String = Path.Combine(mWork, Guid.NewGuid().ToString("N") & ".xml")
+        doc.Save(fileName)
+        Return fileName
+    End Function
+
+    Private Shared Function ErrorIDs(ByVal material As Material.Obj) As List(Of Integer)
+        Return material.InventoryProcesses(0).InventoryProcessDetails.Cast(Of ProcessDetail.Obj)().Select(Function(detail) CInt(detail.ErrorID)).ToList()
+    End Function
+
+    ''' <summary>
+    ''' An unreadable DATE adds the date's first row to log 1001 on; the first line item takes that
+    ''' row and the next ones get rows of their own. A note with an unreadable line number before
+    ''' any line item logs 1007 on the first row, which the line item then takes.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportFromXML_KeepsEveryLineItemAfterAnUnreadableDateOrNote()
+        Dim doc As New XmlDocument
+        doc.Load(Data("inv.xml"))
+        Dim inventory As XmlElement = CType(doc.SelectSingleNode("/PHYSICALINVENTORY/INVENTORY"), XmlElement)
+        inventory.SetAttribute("DATE", "no date")
+        Dim second As XmlElement = CType(inventory.SelectSingleNode("MATERIAL").CloneNode(True), XmlElement)
+        second.SetAttribute("SEQUENCENUMBER", "4")
+        inventory.AppendChild(second)
+
+        Dim materials As Material.Collection = Import(Save(doc))(0).InventoryMaterials
+
+        Assert.Equal({3, 4}, materials.Cast(Of Material.Obj)().Select(Function(material) material.SequenceNumber.Value))
+        Assert.Contains(1001, ErrorIDs(materials(0)))
+
+        doc.Load(Data("inv.xml"))
+        inventory = CType(doc.SelectSingleNode("/PHYSICALINVENTORY/INVENTORY"), XmlElement)
+        Dim note As XmlElement = doc.CreateElement("CONCISENOTE")
+        note.SetAttribute("LINENUMBER", "X1")
+        inventory.PrependChild(note)
+
+        materials = Import(Save(doc))(0).InventoryMaterials
+
+        Assert.Equal(1, materials.Count)
+        Assert.Equal(3, materials(0).SequenceNumber.Value)
+        Assert.Contains(1007, ErrorIDs(materials(0)))
+    End Sub
+
+    ''' <summary>
+    ''' A reporting unit of kilograms (factor 0.001) for the element weight: an element with two
+    ''' isotopes has its weight converted once.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportFromXML_ConvertsTheElementWeightOnceWhateverTheIsotopes()
+        Dim doc As New XmlDocument
+        doc.Load(Data("inv.xml"))
+        CType(doc.SelectSingleNode("/PHYSICALINVENTORY/INVENTORY"), XmlElement).SetAttribute("DATE", "06/30/2030")
+        Dim element As XmlNode = doc.SelectSingleNode("/PHYSICALINVENTORY/INVENTORY/MATERIAL/ELEMENT")
+        element.AppendChild(element.FirstChild.CloneNode(True))
+
+        Using connection As New SqlClient.SqlConnection(NS_DataLogic.NSDataLogic.GetNSDataLogic().GetConnectionString())
+            connection.Open()
+            Dim command As New SqlClient.SqlCommand("INSERT INTO RISReportingUnits (RIS, MaterialType, ReportingUnit, ApplicableToElementWt, ApplicableToIsotopeWt, " &
+                    "InventoryApplicability, StartDate, EndDate) VALUES (@r, '81', '1', 'T', 'F', 'T', @s, @e)", connection)
+            command.Parameters.AddWithValue("@r", "AAAA")
+            command.Parameters.AddWithValue("@s", #6/1/2030#)
+            command.Parameters.AddWithValue("@e", #6/30/2030#)
+            command.ExecuteNonQuery()
+            Try
+                With Import(Save(doc))(0).InventoryMaterials(0).InventoryElements(0)
+                    Assert.Equal(0.12345, .ElementWeight.Value, 9)
+                    Assert.Equal(4.32, .InventoryIsotopes(0).IsotopeWeight.Value, 6)
+                End With
+            Finally
+                command.CommandText = "DELETE FROM RISReportingUnits WHERE RIS = @r AND StartDate = @s"
+                command.ExecuteNonQuery()
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -163,6 +163,8 @@ Namespace Global.TalviTra
 
         For Each inventoryNode As XmlNode In doc.SelectNodes("PHYSICALINVENTORY/INVENTORY")
           defaultMaterial = False
+          material = Nothing
+          addRow = False
           reportDateIndex = -1
           risValue = TruncateString(inventoryNode.Attributes("RIS").Value, "RIS")
           ' The cached facility attachment table is kept across consecutive INVENTORY nodes with
@@ -235,8 +237,8 @@ Namespace Global.TalviTra
                     ' one.
                     If defaultMaterial = False Then
                       .AddDefault()
-                      defaultMaterial = False
                     End If
+                    defaultMaterial = False
                     material = .Item(.Count - 1)
                     currentMaterial = currentMaterial + 1
 
@@ -258,6 +260,7 @@ Namespace Global.TalviTra
                           For Each elementAttribute As XmlAttribute In elementNode.Attributes
                             ElementXML(elementAttribute, material.InventoryElements(material.InventoryElements.Count - 1), material)
                           Next
+                          Dim rawElementWeight As Object = material.InventoryElements(material.InventoryElements.Count - 1).GetValue("ElementWeight")
                           If lXMLVersion = "" Then
                             For Each materialChildNode As XmlNode In elementNode.ChildNodes
                               ' Cleared per MATERIAL child so codes from a previous child do not
@@ -287,6 +290,7 @@ Namespace Global.TalviTra
                                         IsotopeXML(attribute, material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes(material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes.Count - 1), material)
                                       Next
                                       'convert elements and isotopes
+                                      material.InventoryElements(material.InventoryElements.Count - 1).SetValue("ElementWeight", rawElementWeight)
                                       ConvertUnits(risValue, reportDate, material, material.InventoryElements(material.InventoryElements.Count - 1), material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes(material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes.Count - 1))
                                     ElseIf isotopeNode.Name = "CONCISENOTE" Then
                                       With material.InventoryConciseNotes
@@ -308,6 +312,7 @@ Namespace Global.TalviTra
                                 IsotopeXML(attribute, material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes(material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes.Count - 1), material)
                               Next
                               'convert elements and isotopes
+                              material.InventoryElements(material.InventoryElements.Count - 1).SetValue("ElementWeight", rawElementWeight)
                               ConvertUnits(risValue, reportDate, material, material.InventoryElements(material.InventoryElements.Count - 1), material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes(material.InventoryElements(material.InventoryElements.Count - 1).InventoryIsotopes.Count - 1))
                             Next
                             ' In the newer layout, codes are resolved once after all children of
@@ -348,7 +353,17 @@ Namespace Global.TalviTra
                     addSuccessful = True
                   Catch ex As Exception
                     'Invalid sequence number
-                    material.LogError(1007, 0)
+                    If material IsNot Nothing Then
+                      material.LogError(1007, 0)
+                    Else
+                      With inventoryReportDates.Item(reportDateIndex).InventoryMaterials
+                        If .Count = 0 Then
+                          .AddDefault()
+                          addRow = True
+                        End If
+                        .Item(0).LogError(1007, 0)
+                      End With
+                    End If
                     addSuccessful = False
                   End Try
 
