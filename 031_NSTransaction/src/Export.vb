@@ -274,6 +274,7 @@ Public Class Export
                                 element = childNode
                                 Dim Elements() As DataRow = Data.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & trans("MaterialID").ToString)
                                 For Each elementRow In Elements
+                                    element = childNode
                                     element.SetAttribute("ELEMENTWEIGHT", elementRow("ElementWeight").ToString)
                                     element.SetAttribute("ELEMENTLOE", elementRow("ElementLOE").ToString)
                                     element.SetAttribute("UNIT", "")
@@ -542,6 +543,7 @@ Public Class Export
                             element = childNode
                             Dim Elements() As DataRow = Data.Tables("TRANSACTIONELEMENT").Select("MaterialID = " & trans("MaterialID").ToString)
                             For Each elementRow In Elements
+                                element = childNode
                                 element.SetAttribute("ELEMENTWEIGHT", elementRow("ElementWeight").ToString)
                                 element.SetAttribute("ELEMENTLOE", elementRow("ElementLOE").ToString)
                                 element.SetAttribute("UNIT", "")

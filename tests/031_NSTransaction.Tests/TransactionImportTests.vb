@@ -111,4 +111,24 @@ Public Class TransactionImportTests
         AssertShipment(Import(fileName))
     End Sub
 
+    ''' <summary>
+    ''' A material with a second element: the element's attributes go on the ELEMENT node, never on
+    ''' the first element's ISOTOPE.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportToXML_WritesASecondElementOnItsElementNode()
+        Dim series As TransferSeries.Collection = Import(Data("trans.xml"))
+        With series(0).TransactionHeaders(0).TransactionMaterials(0).TransactionElements
+            .AddDefault()
+            .Item(.Count - 1).ElementWeight = 7
+        End With
+        Dim fileName As String = Path.Combine(mWork, "elements.xml")
+        Assert.True(New Export().ExportToXML(fileName, series))
+
+        Dim doc As New XmlDocument
+        doc.Load(fileName)
+        Assert.Equal(0, doc.SelectNodes("//ISOTOPE[@ELEMENTWEIGHT]").Count)
+        Assert.Equal(1, doc.SelectNodes("/TRANSACTIONS/SHIPMENT/MATERIAL/ELEMENT[@ELEMENTWEIGHT='7']").Count)
+    End Sub
+
 End Class
