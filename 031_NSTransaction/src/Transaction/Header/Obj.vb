@@ -641,10 +641,9 @@ Namespace Transaction.Header
           mvarObligationMaterials = New ObligationMaterial.Collection
           With mvarObligationMaterials
             .Errors = MyParent.Errors
+            .ProcessData = MyParent.ProcessData
             .ParentObject = Me
             .AssignDataSet(MyParent.Data)
-            ' This collection gets no ProcessData assignment of its own before ImportedData is
-            ' read.
             If Not .ProcessData.ImportedData Then
               .Filter()
             End If
