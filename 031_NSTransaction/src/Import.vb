@@ -350,6 +350,7 @@ Public Class Import
                                     Next
 
                                     If lXMLVersion = "" Then
+                                        Dim rawElementWeight As Double = Transferseries(Seriesidx).TransactionHeaders(Headeridx).TransactionMaterials(Materialidx).TransactionElements(Elementidx).ElementWeight
                                         For Each CNode In SNode.ChildNodes
                                             xmlCompCode = ""
                                             xmlIAEACompCode = ""
@@ -374,6 +375,7 @@ Public Class Import
                                                     IsotopeXML(xmlAttr, Transferseries(Seriesidx).TransactionHeaders(Headeridx).TransactionMaterials(Materialidx).TransactionElements(Elementidx).TransactionIsotopes(Isotopeidx), Transferseries(Seriesidx).TransactionHeaders(Headeridx).TransactionMaterials(Materialidx), Transferseries(Seriesidx).TransactionHeaders(Headeridx))
                                                 Next
                                                 'Convert Unit from MT and CI to G if the Unit of Measure is any present gramms
+                                                Transferseries(Seriesidx).TransactionHeaders(Headeridx).TransactionMaterials(Materialidx).TransactionElements(Elementidx).ElementWeight = rawElementWeight
                                                 ConvertUnits(Transferseries(Seriesidx), Transferseries(Seriesidx).TransactionHeaders(Headeridx), Transferseries(Seriesidx).TransactionHeaders(Headeridx).TransactionMaterials(Materialidx), Transferseries(Seriesidx).TransactionHeaders(Headeridx).TransactionMaterials(Materialidx).TransactionElements(Elementidx), Transferseries(Seriesidx).TransactionHeaders(Headeridx).TransactionMaterials(Materialidx).TransactionElements(Elementidx).TransactionIsotopes(Isotopeidx))
                                             Next
                                         Next
@@ -1335,9 +1337,9 @@ Public Class Import
         lElementWeight = p_Element.ElementWeight
         lIsotopeWeight = p_Isotope.IsotopeWeight
 
-        ' The stored weights are scaled and written back, so each call multiplies them again. The
-        ' result depends on how many times this runs for the same element. For example, 0.5 with a
-        ' factor of 1000 becomes 500 after one call and 500000 after two.
+        ' The stored weights are scaled and written back, so each call multiplies them again. For
+        ' example, 0.5 with a factor of 1000 becomes 500 after one call and 500000 after two; the
+        ' older layout, which calls this once per isotope, puts the read element weight back first.
         lElementWeight = lElementWeight * LookUp.ConvertTransElementReportingUnits(Ris, lMaterailType, lTransactionDate)
         p_Element.ElementWeight = lElementWeight
 
