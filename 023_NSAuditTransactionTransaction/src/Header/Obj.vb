@@ -495,10 +495,9 @@ Namespace Header
       Get
         If mvarObligationMaterials Is Nothing Then
           mvarObligationMaterials = New Transaction.ObligationMaterial.Collection
-          ' No ProcessData is assigned here, so the ImportedData check below reads whatever the
-          ' new collection already holds.
           With mvarObligationMaterials
             .Errors = MyParent.Errors
+            .ProcessData = MyParent.ProcessData
             .ParentObject = Me
             .AssignDataSet(MyParent.Data)
             If Not .ProcessData.ImportedData Then .Filter()
