@@ -75,6 +75,15 @@ Public Class BusinessRulesTests
         Return data
     End Function
 
+    ''' <summary>
+    ''' Empty copies of the tables a transaction validation reads and writes.
+    ''' </summary>
+    Private Shared Function TransactionTables() As DataSet
+        Return EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
+                           "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
+                           "TransactionObligationIsotope", "TransactionConciseNotes")
+    End Function
+
     <Fact>
     Public Sub Validate_RISPairs_RejectsAnUnknownRISAndPassesKnownOnes()
         Dim data As DataSet = EmptyTables("RISPairs")
@@ -164,9 +173,7 @@ Public Class BusinessRulesTests
     ''' </summary>
     <Fact>
     Public Sub Validate_Transaction_UnknownShipperRIS_Logs263()
-        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
-                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
-                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        Dim data As DataSet = TransactionTables()
         With data
             .Tables("TransferSeries").Rows.Add(1, "ZZT9", RIS2, "T0000001", 2020)
             .Tables("TransferSeries").Rows.Add(2, RIS1, RIS2, "T0000002", 2020)
@@ -189,9 +196,7 @@ Public Class BusinessRulesTests
     ''' </summary>
     <Fact>
     Public Sub Validate_Transaction_ForeignShipperUnderDayFirstCulture_Logs278()
-        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
-                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
-                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        Dim data As DataSet = TransactionTables()
         With data
             .Tables("TransferSeries").Rows.Add(1, RIS5, RIS2, "T0000001", 2020)
             AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
@@ -266,9 +271,7 @@ Public Class BusinessRulesTests
     ''' </summary>
     <Fact>
     Public Sub Validate_Transaction_RUKTransferWithoutNRCode_Logs414OnlyForAnIRCategory()
-        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
-                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
-                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        Dim data As DataSet = TransactionTables()
         With data
             .Tables("TransferSeries").Rows.Add(1, RIS3, RIS2, "T0000001", 2020)
             .Tables("TransferSeries").Rows.Add(2, RIS3, RIS4, "T0000002", 2020)
@@ -291,9 +294,7 @@ Public Class BusinessRulesTests
     ''' </summary>
     <Fact>
     Public Sub ValidateBackReference_BlankBackReferenceLineNumber_Logs483()
-        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
-                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
-                                          "TransactionObligationIsotope")
+        Dim data As DataSet = TransactionTables()
         With data
             .Tables("TransferSeries").Rows.Add(1, RIS1, RIS2, "T0000001", 2020)
             AddHeader(.Tables("TransactionHeader"), 1, 11, "1")
@@ -319,9 +320,7 @@ Public Class BusinessRulesTests
     ''' </summary>
     <Fact>
     Public Sub ValidateCompatability_PairedLineWithoutElements_CompletesTheRun()
-        Dim data As DataSet = EmptyTables("TransferSeries", "TransactionHeader", "TransactionMaterial", "TransactionElement", "TransactionIsotope",
-                                          "TransactionProcess", "TransactionProcessDetail", "TransactionObligationMaterial", "TransactionObligationElement",
-                                          "TransactionObligationIsotope", "TransactionConciseNotes")
+        Dim data As DataSet = TransactionTables()
         With data
             .Tables("TransferSeries").Rows.Add(1, RIS1, RIS2, "T0000001", 2020)
             AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
