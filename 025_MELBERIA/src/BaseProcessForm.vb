@@ -840,13 +840,13 @@ Public Class BaseProcessForm
         Dim Message As String
         Message = ""
         If Not diffSpan.Hours.ToString.Trim = "0" Then
-            Message = diffSpan.Hours.ToString.Trim & CType(IIf(CType(diffSpan.Hours.ToString.Trim, Integer) = 1, " hour ", " hours"), String) & " "
+            Message = diffSpan.Hours.ToString.Trim & CType(IIf(diffSpan.Hours = 1, " hour ", " hours"), String) & " "
         End If
         If Not diffSpan.Minutes.ToString.Trim = "0" Then
-            Message = Message & diffSpan.Minutes.ToString.Trim & CType(IIf(CType(diffSpan.Minutes.ToString.Trim, Integer) = 1, " minute ", " minutes "), String) & " "
+            Message = Message & diffSpan.Minutes.ToString.Trim & CType(IIf(diffSpan.Minutes = 1, " minute ", " minutes "), String) & " "
         End If
         If Not diffSpan.Seconds.ToString.Trim = "0" Then
-            Message = Message & diffSpan.Seconds.ToString.Trim & CType(IIf(CType(diffSpan.Seconds.ToString.Trim, Integer) = 1, " second", " seconds"), String)
+            Message = Message & diffSpan.Seconds.ToString.Trim & CType(IIf(diffSpan.Seconds = 1, " second", " seconds"), String)
         End If
         Return Message
     End Function

@@ -201,7 +201,7 @@ Partial Public Class BatchReportForm
                 ' A blank run number becomes 0. Any other text has already passed IsNumeric, and
                 ' CInt rounds fractions, so "2.6" is sent as 3.
                 .RunNumber = CInt(IIf(txtRunNumber.Text.Trim = "", 0, txtRunNumber.Text.Trim))
-                .SaveBlankReport = Convert.ToBoolean(IIf(chkboxSaveBlankReport.Checked = True, True, False))
+                .SaveBlankReport = chkboxSaveBlankReport.Checked
                 .BatchNumber = txtBatchNumber.Text.Trim
                 .ProduceReports()
             End With

@@ -238,7 +238,7 @@ Public Class Collection
                 With mvarReportLogs
                     ' Both dates are tomorrow, computed when the collection is first read. The
                     ' collection is not refreshed afterwards.
-                    .FindData("ReportLog", "", "", "", "", "", "", "", "", CDate(Today.AddDays(+1)), CDate(Today.AddDays(+1)), "", "")
+                    .FindData("ReportLog", "", "", "", "", "", "", "", "", Today.AddDays(+1), Today.AddDays(+1), "", "")
                     .Refresh()
                 End With
             End If
