@@ -21,7 +21,7 @@ Public Class ConfirmationOfShipment
         dgConfirmationOfShipment.DataSource = db.Report_AnnexByAnnexType(CurrentPageIndex.ToString(), PgSize.ToString, "2")
         lblProcessed.Text = db.Report_DailySummaryProcess()
         dgConfirmationOfShipment.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        lblReportPath.Text = "Current Report Path: " + Convert.ToString(Annex_Data.Common.getDocumentUploadPath())
+        lblReportPath.Text = "Current Report Path: " + Annex_Data.Common.getDocumentUploadPath()
         ' TotalPage is worked out only here, so Next and Last page over the record count as it was
         ' when the form loaded.
         TotalRecordCount = db.GetDataRowCount("Annex2")
@@ -170,7 +170,7 @@ Public Class ConfirmationOfShipment
                     Dim annexReport As New AnnexReport
                     ' The report name is the annex type and country code joined by an underscore,
                     ' the same form as "2_" plus the code for the main grid.
-                    Dim reportName As String = cAnnexType.ToString() + "_" + countryCode
+                    Dim reportName As String = cAnnexType + "_" + countryCode
 
                     If dgCorrespondingAnnexes.RowCount > 0 And dgCorrespondingAnnexes.CurrentRow.Selected = True Then
                         Dim isGenerated As String = Convert.ToString(dgCorrespondingAnnexes.CurrentRow.Cells("Generated").Value)
@@ -180,13 +180,13 @@ Public Class ConfirmationOfShipment
                             Select Case result
                                 Case Windows.Forms.DialogResult.Yes
                                     i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                                    If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
+                                    If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType)
                                 Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
                                     Exit Sub
                             End Select
                         Else
                             i = annexReport.generateReport(referenceNumber, revNumber, reportName, annexID.ToString())
-                            If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType.ToString())
+                            If i = 1 Then db.Report_UpdateFileUpload(annexID, referenceNumber, cAnnexType)
                         End If
                     End If
 

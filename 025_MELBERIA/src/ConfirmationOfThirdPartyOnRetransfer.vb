@@ -168,7 +168,7 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
                 ' reference number, not a fixed "5".
                 If (annexType <> String.Empty) Then
                     Dim annexReport As New AnnexReport()
-                    Dim reportName As String = annexType.ToString & "_" & countryCode
+                    Dim reportName As String = annexType & "_" & countryCode
 
                     If (dgCorrespondingAnnexes.RowCount > 0) And (dgCorrespondingAnnexes.CurrentRow().Selected = True) Then
                         If Convert.ToString(dgCorrespondingAnnexes.CurrentRow.Cells("Generated").Value) = "Y" Then
@@ -176,13 +176,13 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
 
                                 Case Windows.Forms.DialogResult.Yes
                                     isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
-                                    If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
+                                    If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, annexType)
                                 Case Windows.Forms.DialogResult.No, Windows.Forms.DialogResult.Cancel
                                     Exit Sub
                             End Select
                         Else
                             isSuccess = annexReport.generateReport(referencenumber, revision, reportName, keyValue.ToString())
-                            If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, annexType.ToString)
+                            If isSuccess = 1 Then report.Report_UpdateFileUpload(keyValue, referencenumber, annexType)
                         End If
                         If (isSuccess = 1) Then
                             MsgBox("Report generated successfully; See report in: " & documentOutputPath)

@@ -139,7 +139,7 @@ Public Class IAEA207
 
             'add header   
             For count As Integer = 0 To dgvResults.Columns.Count - 1
-                header = header.ToString & Convert.ToString(dgvResults.Columns(count).HeaderText) & vbTab
+                header = header & dgvResults.Columns(count).HeaderText & vbTab
             Next
             ' This is tab-separated text under an .xls name, so a tab or line break inside a value
             ' shifts the columns.
@@ -362,8 +362,8 @@ Public Class IAEA207
             Dim dateValue As String = dgvResults.Rows(0).Cells("T015_EarliestActDate_LatestActDate").Value.ToString
             Dim arrDates() As String = dateValue.Split("/"c)
 
-            Date.TryParseExact(arrDates(0).ToString, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dateStart)
-            Date.TryParseExact(arrDates(1).ToString, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dateEnd)
+            Date.TryParseExact(arrDates(0), "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dateStart)
+            Date.TryParseExact(arrDates(1), "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dateEnd)
 
             ' Only the first row's report number is marked, so the grid must hold a single report.
             Integer.TryParse(dgvResults.Rows(0).Cells("IAEAReportNumber").Value.ToString, intReportNumber)

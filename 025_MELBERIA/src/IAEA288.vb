@@ -128,7 +128,7 @@ Partial Public Class IAEA288
             Dim FILE_NAME As String = "MELBERIASearchResults" & Date.Now.ToString("MM-dd-yyyy_HHmmss") & ".xls"
             Dim REPORT_PATH As String = NS_Utility.Utility.GetGlobalParameter(mdiMain.Presentation, "BatchReportPath")
             For i = 0 To dgvResults.Columns.Count - 1
-                strHeaderLine += Convert.ToString(dgvResults.Columns(i).HeaderText) & vbTab
+                strHeaderLine += dgvResults.Columns(i).HeaderText & vbTab
             Next
             strResults += strHeaderLine & vbCrLf
             For i = 0 To dgvResults.RowCount - 1

@@ -84,7 +84,7 @@ Public Class InTransit
 
             ' The file is tab-separated text with an .xls name, not a binary workbook.
             For j As Integer = 0 To dgv.Columns.Count - 1
-                sHeaders = sHeaders.ToString() & Convert.ToString(dgv.Columns(j).HeaderText) & vbTab
+                sHeaders = sHeaders & dgv.Columns(j).HeaderText & vbTab
             Next
             stOutput += sHeaders & vbCrLf
             Dim stLine As String
@@ -92,7 +92,7 @@ Public Class InTransit
             For i As Integer = 0 To dgv.RowCount - 1
                 stLine = ""
                 For j As Integer = 0 To dgv.Rows(i).Cells.Count - 1
-                    stLine = stLine.ToString() & Convert.ToString(dgv.Rows(i).Cells(j).Value) & vbTab
+                    stLine = stLine & Convert.ToString(dgv.Rows(i).Cells(j).Value) & vbTab
                 Next
                 stOutput += stLine & vbCrLf
             Next

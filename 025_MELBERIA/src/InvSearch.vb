@@ -157,7 +157,7 @@ Public Class InvSearch
 
             ''''Add Column headers to string
             For x = 0 To dgvMainLookUp.Columns.Count - 1
-                strHeader = strHeader.ToString + Convert.ToString(dgvMainLookUp.Columns(x).HeaderText) + vbTab
+                strHeader = strHeader + dgvMainLookUp.Columns(x).HeaderText + vbTab
             Next
             ' Each line ends with a trailing tab before CR LF.
             strExcel = strExcel & strHeader & vbCr & vbLf
@@ -168,7 +168,7 @@ Public Class InvSearch
                 ' Cells are taken in column index order, not display order, so columns the user
                 ' dragged around export in their bound order.
                 For i As Integer = 0 To dgvMainLookUp.Rows(j).Cells.Count - 1
-                    body = body.ToString + Convert.ToString(dgvMainLookUp.Rows(j).Cells(i).Value) + vbTab
+                    body = body + Convert.ToString(dgvMainLookUp.Rows(j).Cells(i).Value) + vbTab
                 Next
                 strExcel = strExcel & body & vbCr & vbLf
             Next
