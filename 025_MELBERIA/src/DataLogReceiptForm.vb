@@ -40,7 +40,7 @@ Public Class DataLogReceiptForm
                 .Parameters.Add("KeyField", lsKey)
                 .Parameters.Add("Value", lsValue, ParameterDirection.Output, 100)
             End With
-            CType(mdiMain.Presentation, LSPresentation.Base).GetReport(lrRequest)
+            mdiMain.Presentation.GetReport(lrRequest)
             lsValue = Convert.ToString(lrRequest.Parameters("Value").Value)
 
             lsPath = CType(Grid.SelectedItems.GridItem(0), RalraLor.ProcessRun.Obj).XMLImportFile

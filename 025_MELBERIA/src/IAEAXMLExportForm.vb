@@ -50,7 +50,7 @@ Public Class IAEAXMLExportForm
         Me.New()
         ' The caller must pass a ReportNumber2015.Collection; any other collection type makes this
         ' cast throw.
-        Me.Collection = CType(CObj(Collection), NS_IAEA.IAEA.ReportNumber2015.Collection)
+        Me.Collection = CType(Collection, NS_IAEA.IAEA.ReportNumber2015.Collection)
         Me.Errors = Errors
         'Initialize the grid
         InitGrid()
@@ -172,11 +172,11 @@ Public Class IAEAXMLExportForm
                 MsgBox("ERROR:" + vbCrLf + "You Must Select A Report To Export")
             Case 1 'One item selected
                 Dim tDateGenerated As Date
-                tRIS = CType(CObj(grdIAEAXMLExport.SelectedItems.GridItem(0)), NS_IAEA.IAEA.ReportNumber2015.Obj).RIS
-                tReportName = CType(CObj(grdIAEAXMLExport.SelectedItems.GridItem(0)), NS_IAEA.IAEA.ReportNumber2015.Obj).ReportName
-                tReportNumber = CType(CObj(grdIAEAXMLExport.SelectedItems.GridItem(0)), NS_IAEA.IAEA.ReportNumber2015.Obj).ReportNumber
-                IAEAReportNumberID = CType(CObj(grdIAEAXMLExport.SelectedItems.GridItem(0)), NS_IAEA.IAEA.ReportNumber2015.Obj).IAEAReportNumberID
-                tDateGenerated = CType(CObj(grdIAEAXMLExport.SelectedItems.GridItem(0)), NS_IAEA.IAEA.ReportNumber2015.Obj).DateGenerated
+                tRIS = CType(grdIAEAXMLExport.SelectedItems.GridItem(0), NS_IAEA.IAEA.ReportNumber2015.Obj).RIS
+                tReportName = CType(grdIAEAXMLExport.SelectedItems.GridItem(0), NS_IAEA.IAEA.ReportNumber2015.Obj).ReportName
+                tReportNumber = CType(grdIAEAXMLExport.SelectedItems.GridItem(0), NS_IAEA.IAEA.ReportNumber2015.Obj).ReportNumber
+                IAEAReportNumberID = CType(grdIAEAXMLExport.SelectedItems.GridItem(0), NS_IAEA.IAEA.ReportNumber2015.Obj).IAEAReportNumberID
+                tDateGenerated = CType(grdIAEAXMLExport.SelectedItems.GridItem(0), NS_IAEA.IAEA.ReportNumber2015.Obj).DateGenerated
 
                 ' Names are matched exactly and case-sensitively. Any other name makes the click
                 ' do nothing.
@@ -286,8 +286,8 @@ Public Class IAEAXMLExportForm
         Dim request As New LSInterface.ReportRequest("Get_GlobalParameter")
         With request
             .ProcedureName = "Get_GlobalParameter"
-            .Parameters.Add("KeyField", CObj(KeyField))
-            .Parameters.Add("Value", CObj(DefaultPath), ParameterDirection.Output, 100)
+            .Parameters.Add("KeyField", KeyField)
+            .Parameters.Add("Value", DefaultPath, ParameterDirection.Output, 100)
         End With
         Presentation.GetReport(request)
 

@@ -173,7 +173,7 @@ Public Class InventoryBatchDeleteForm
         End With
 
         With Me.InventoryReportDate
-            .MyCollection = CType(Me.Collection, LSInterface.IGridCollection)
+            .MyCollection = Me.Collection
             .ForcedType = (New InventoryDelete.Obj()).GetType()
 
             .Errors = Me.Errors
@@ -190,7 +190,7 @@ Public Class InventoryBatchDeleteForm
         With cboRIS
             ' The null entry lets the user load without choosing an RIS.
             .AddNullEntry = True
-            .InitializeCombo(NS_Utility.Utility.APPLICATIONNAME, CType(oAuthorityCollection, LSInterface.IComboCollection), "RIS")
+            .InitializeCombo(NS_Utility.Utility.APPLICATIONNAME, oAuthorityCollection, "RIS")
         End With
 
 
