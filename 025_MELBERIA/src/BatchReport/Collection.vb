@@ -66,11 +66,9 @@ Public Class Collection
             SearchDestination = mvarSearchDestination
         End Get
         Set(ByVal Value As String)
-            Dim destination As String
             ' Value must not be Nothing because Trim is called on it. Destination is stored
             ' trimmed and upper-cased.
-            destination = Value.Trim.ToUpper
-            mvarSearchDestination = destination
+            mvarSearchDestination = Value.Trim.ToUpper
         End Set
     End Property
 
@@ -79,11 +77,9 @@ Public Class Collection
             SearchBeginReportID = mvarSearchBeginReportID
         End Get
         Set(ByVal Value As String)
-            Dim beginReportID As String
             ' The bound is stored trimmed and upper-cased before it is used in the ReportID range
             ' filter.
-            beginReportID = Value.Trim.ToUpper
-            mvarSearchBeginReportID = beginReportID
+            mvarSearchBeginReportID = Value.Trim.ToUpper
         End Set
     End Property
 
@@ -92,9 +88,7 @@ Public Class Collection
             SearchEndReportID = mvarSearchEndReportID
         End Get
         Set(ByVal Value As String)
-            Dim endReportID As String
-            endReportID = Value.Trim.ToUpper
-            mvarSearchEndReportID = endReportID
+            mvarSearchEndReportID = Value.Trim.ToUpper
         End Set
     End Property
 
@@ -191,25 +185,21 @@ Public Class Collection
     '' returns Report Destination Code from Report Destination Description that is selected in the interface
     Public ReadOnly Property ReportDestinationCode() As String
         Get
-            Dim destinationObj As StaticData.Obj
             PopulateAdditionalRecordsets("StaticData")
             mvarReportDestination.Filter("Description:" + mvarSearchDestination)
             ' Only the first row of the filtered destinations is used. The description is expected
             ' to identify a single code.
-            destinationObj = mvarReportDestination(0)
-            ReportDestinationCode = destinationObj.IDCode
+            ReportDestinationCode = mvarReportDestination(0).IDCode
         End Get
     End Property
 
     '' returns Report Destination Description from Report Destination Code
     Public ReadOnly Property ReportDestinationDescription() As String
         Get
-            Dim description As String
             PopulateAdditionalRecordsets("StaticData")
             DestinationCode = ReportDestinationCode
             mvarReportDestination.Filter("IDCode:" + DestinationCode)
-            description = mvarReportDestination(0).Description
-            ReportDestinationDescription = description
+            ReportDestinationDescription = mvarReportDestination(0).Description
         End Get
     End Property
 
