@@ -648,9 +648,7 @@ Partial Public Class CommunicationsForm
 
         'Move the selected transit mass balance materials to the ComLink741 Form
         'This will be a manual process
-            Dim LinkObjs As New ComTransitMatchObl.Collection
-
-            LinkObjs = grdComTransitMatchObl.SelectedItems
+            Dim LinkObjs As ComTransitMatchObl.Collection = grdComTransitMatchObl.SelectedItems
 
             For i As Integer = 0 To LinkObjs.MyCount - 1
                 Ship = LinkObjs(i).ShipperRIS

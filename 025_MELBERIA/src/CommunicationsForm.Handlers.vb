@@ -316,7 +316,7 @@ Partial Public Class CommunicationsForm
 
         Dim CollCount As Integer = 0
 
-        Dim myCollection As New ComLink741Header.Collection
+        Dim myCollection As ComLink741Header.Collection
 
         'Go to the grid itself to get the list of selected rows. The collection passed in might be from
         'another grid, or it might contain a blank grid row as the result of the grid add row process.

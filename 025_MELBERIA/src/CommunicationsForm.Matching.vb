@@ -232,7 +232,6 @@ Partial Public Class CommunicationsForm
         Dim lIndex As Integer
         Dim lIndex1 As Integer
         Dim MyCollection As NS_Communications.Communications.ComTransitMatchMass.Collection
-        MyCollection = New NS_Communications.Communications.ComTransitMatchMass.Collection
 
         MyCollection = grdComTransitMatchMass.SelectedItems
         For i As Integer = 0 To MyCollection.MyCount - 1

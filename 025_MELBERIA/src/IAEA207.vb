@@ -37,9 +37,7 @@ Public Class IAEA207
 
             Me.Cursor = Cursors.WaitCursor
             Dim intReportNumber As Integer
-            Dim dt As New DataTable
-
-            dt = oIAEA207.IAEA207(dtStart, dtEnd)
+            Dim dt As DataTable = oIAEA207.IAEA207(dtStart, dtEnd)
             If dt Is Nothing = False Then
                 BindGrid(dt)
                 If dt.Rows.Count > 0 Then
