@@ -418,7 +418,7 @@ Public Class BaseProcessForm
                 Exit Sub
             End If
             Dim msgResult As System.Windows.Forms.DialogResult = DialogResult.Cancel
-            Dim noIssues As Boolean = False
+            Dim editsHaveRun As Boolean = False
             transId = Presentation.MyBusinessService.MyDataService.BeginTransaction()
 
             cancelImport = False
@@ -456,8 +456,8 @@ Public Class BaseProcessForm
             If cancelImport = False Then
                 Try
                     UpdateStatusLabel("Running Edit Checks")
-                    RunEditChecks(noIssues)
-                    AdditionalEditChecks(noIssues)
+                    RunEditChecks(editsHaveRun)
+                    AdditionalEditChecks(editsHaveRun)
                 Catch exp As CyviLio.Obj
                     exp.AddRouting(Assembly.GetExecutingAssembly.GetName.Name, MethodBase.GetCurrentMethod.DeclaringType.Name, MethodBase.GetCurrentMethod.Name)
                     Throw exp
