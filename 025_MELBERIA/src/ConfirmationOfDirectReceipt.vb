@@ -70,10 +70,10 @@ Public Class ConfirmationOfDirectReceipt
         Dim sCountry As String = Convert.ToString(dgConfirmationOfDirectReceipt.CurrentRow.Cells("MELBERIA_Country_Code").Value)
 
         Dim newReport As AnnexReport = New AnnexReport()
-        ' Reports go under "3_" plus the country code, e.g. "3_US" for code US, named by the
-        ' reference number.
-        Dim reportDirectory As String = "3_" & sCountry
-        Dim ReportName As String = Convert.ToString(dgConfirmationOfDirectReceipt.CurrentRow.Cells("ReferenceNumber").Value)
+        ' The report name is "3_" plus the country code, e.g. "3_US" for code US; the file is named
+        ' by the reference number.
+        Dim reportName As String = "3_" & sCountry
+        Dim referenceNumber As String = Convert.ToString(dgConfirmationOfDirectReceipt.CurrentRow.Cells("ReferenceNumber").Value)
 
         If dgConfirmationOfDirectReceipt.RowCount > 0 And dgConfirmationOfDirectReceipt.CurrentRow.Selected = True Then
 
@@ -82,16 +82,16 @@ Public Class ConfirmationOfDirectReceipt
             If Convert.ToString(dgConfirmationOfDirectReceipt.CurrentRow.Cells("Generated").Value) = "Y" Then
                 Select Case MessageBox.Show("This report has been generated, would you like to regenerate", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                     Case DialogResult.Yes
-                        newReport.generateReport(ReportName, sRevision, reportDirectory, sIdx.ToString)
+                        newReport.generateReport(referenceNumber, sRevision, reportName, sIdx.ToString)
                         ' The upload is recorded only after generateReport returns; if it throws,
                         ' no record is written.
-                        database.Report_UpdateFileUpload(sIdx, ReportName, "3")
+                        database.Report_UpdateFileUpload(sIdx, referenceNumber, "3")
                     Case DialogResult.No
 
                 End Select
             Else
-                newReport.generateReport(ReportName, sRevision, reportDirectory, sIdx.ToString)
-                database.Report_UpdateFileUpload(sIdx, ReportName, "3")
+                newReport.generateReport(referenceNumber, sRevision, reportName, sIdx.ToString)
+                database.Report_UpdateFileUpload(sIdx, referenceNumber, "3")
 
             End If
 

@@ -78,7 +78,7 @@ Public Class ConfirmationOfIndirectReceipt
         Dim annexRevision As Integer
         Dim stateCode As String
         Dim annexCode As String
-        Dim licenseNumber As String
+        Dim referenceNumber As String
 
         If dgConfirmationOfIndrectReceipt.CurrentRow Is Nothing Then Return
         annexID = Convert.ToInt32(dgConfirmationOfIndrectReceipt.CurrentRow.Cells.Item("idx").Value)
@@ -87,7 +87,7 @@ Public Class ConfirmationOfIndirectReceipt
         Dim Annexcls As New AnnexReport
         ' For a country code of "GB", the report name is "3A_GB".
         Dim ReportName As String = "3A_" & stateCode
-        licenseNumber = Convert.ToString(dgConfirmationOfIndrectReceipt.CurrentRow.Cells.Item("ReferenceNumber").Value)
+        referenceNumber = Convert.ToString(dgConfirmationOfIndrectReceipt.CurrentRow.Cells.Item("ReferenceNumber").Value)
         If dgConfirmationOfIndrectReceipt.RowCount > 0 And dgConfirmationOfIndrectReceipt.CurrentRow.Selected Then
 
             If Convert.ToString(dgConfirmationOfIndrectReceipt.CurrentRow.Cells.Item("Generated").Value) = "Y" Then
@@ -97,14 +97,14 @@ Public Class ConfirmationOfIndirectReceipt
                     Case DialogResult.Yes
                         ' The report is generated before the upload is recorded, so the record is
                         ' never written ahead of the file.
-                        Annexcls.generateReport(licenseNumber, annexRevision, ReportName, annexID.ToString())
-                        db.Report_UpdateFileUpload(annexID, licenseNumber, "3A")
+                        Annexcls.generateReport(referenceNumber, annexRevision, ReportName, annexID.ToString())
+                        db.Report_UpdateFileUpload(annexID, referenceNumber, "3A")
                     Case DialogResult.No
 
                 End Select
             Else
-                Annexcls.generateReport(licenseNumber, annexRevision, ReportName, annexID.ToString())
-                db.Report_UpdateFileUpload(annexID, licenseNumber, "3A")
+                Annexcls.generateReport(referenceNumber, annexRevision, ReportName, annexID.ToString())
+                db.Report_UpdateFileUpload(annexID, referenceNumber, "3A")
             End If
         End If
 
