@@ -81,14 +81,14 @@ Public Class IAEA288DataForm
         Me.Cursor = Cursors.Default
         Dim ReceiverRISCollection As New RIS.Collection
         Dim ShipperRISCollection As New RIS.Collection
-        Dim GrupRISCollection As New RIS.Collection
+        Dim ReportingRISCollection As New RIS.Collection
         With ShipperRISCollection
             .Refresh()
         End With
         With ReceiverRISCollection
             .Refresh()
         End With
-        With GrupRISCollection
+        With ReportingRISCollection
             .Refresh()
         End With
         With Me.cboShipperRIS
@@ -103,7 +103,7 @@ Public Class IAEA288DataForm
 
         With Me.cboReportingRIS
             .AddNullEntry = True
-            .InitializeCombo(APPLICATIONNAME, GrupRISCollection, "RIS,Name")
+            .InitializeCombo(APPLICATIONNAME, ReportingRISCollection, "RIS,Name")
         End With
 
     End Sub
