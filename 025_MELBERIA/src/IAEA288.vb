@@ -82,31 +82,31 @@ Partial Public Class IAEA288
     ''' </summary>
     Private Sub ADD_Column(ByVal dgv As DataGridView, Optional ByVal submitted As Boolean = False)
         If submitted Then
-            Dim btnColumn As New DataGridViewButtonColumn()
-            With btnColumn
+            Dim colDelete As New DataGridViewButtonColumn()
+            With colDelete
                 .Width = 80
                 .Name = "Delete"
                 .Text = "Delete"
                 .UseColumnTextForButtonValue = True
             End With
-            dgv.Columns.Insert(0, btnColumn)
-            Dim btnColumn3 As New DataGridViewButtonColumn()
-            With btnColumn3
+            dgv.Columns.Insert(0, colDelete)
+            Dim colCorrect As New DataGridViewButtonColumn()
+            With colCorrect
                 .Width = 80
                 .Name = "Correct"
                 .Text = "Correct"
                 .UseColumnTextForButtonValue = True
             End With
-            dgv.Columns.Insert(0, btnColumn3)
+            dgv.Columns.Insert(0, colCorrect)
 
-            Dim btnColumn2 As New DataGridViewButtonColumn()
-            With btnColumn2
+            Dim colCopy As New DataGridViewButtonColumn()
+            With colCopy
                 .Width = 80
                 .Name = "Copy"
                 .Text = "Copy/New"
                 .UseColumnTextForButtonValue = True
             End With
-            dgv.Columns.Insert(0, btnColumn2)
+            dgv.Columns.Insert(0, colCopy)
         Else
             Dim CheckColumn As New DataGridViewCheckBoxColumn()
             With CheckColumn
