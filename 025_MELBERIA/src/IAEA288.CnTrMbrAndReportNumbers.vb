@@ -4,7 +4,7 @@ Partial Public Class IAEA288
     Private Sub btnToTxtCN_Click(sender As Object, e As EventArgs) Handles btnToTxtCN.Click
         Try
             Dim strbuffer As String = ""
-            Dim startPos As String = ""
+            Dim item As String = ""
             Dim strFile As String = "CN-288" & DateTime.Now.ToString("MM-dd-yyyy_HHmmss") & ".txt"
             Dim strpath As String = NS_Utility.Utility.GetGlobalParameter(mdiMain.Presentation, "BatchReportPath")
             For i As Integer = 0 To dgvCN.RowCount - 1
@@ -15,15 +15,15 @@ Partial Public Class IAEA288
                 ' "#" and ending in "#", for example "001:12#002:1#003:...#391:X#". The tags are
                 ' also the grid's column names, so a missing column throws and the whole export is
                 ' abandoned.
-                startPos = "001:" & Convert.ToString(dgvCN.Rows(i).Cells("001").Value)
-                startPos = startPos & "#002:" & Convert.ToString(dgvCN.Rows(i).Cells("002").Value)
-                startPos = startPos & "#003:" & Convert.ToString(dgvCN.Rows(i).Cells("003").Value)
-                startPos = startPos & "#099:" & Convert.ToString(dgvCN.Rows(i).Cells("099").Value)
-                startPos = startPos & "#207:" & Convert.ToString(dgvCN.Rows(i).Cells("207").Value)
-                startPos = startPos & "#307:" & Convert.ToString(dgvCN.Rows(i).Cells("307").Value)
-                startPos = startPos & "#391:" & Convert.ToString(dgvCN.Rows(i).Cells("391").Value) & "#"
+                item = "001:" & Convert.ToString(dgvCN.Rows(i).Cells("001").Value)
+                item = item & "#002:" & Convert.ToString(dgvCN.Rows(i).Cells("002").Value)
+                item = item & "#003:" & Convert.ToString(dgvCN.Rows(i).Cells("003").Value)
+                item = item & "#099:" & Convert.ToString(dgvCN.Rows(i).Cells("099").Value)
+                item = item & "#207:" & Convert.ToString(dgvCN.Rows(i).Cells("207").Value)
+                item = item & "#307:" & Convert.ToString(dgvCN.Rows(i).Cells("307").Value)
+                item = item & "#391:" & Convert.ToString(dgvCN.Rows(i).Cells("391").Value) & "#"
 
-                strbuffer = strbuffer & startPos & vbCrLf
+                strbuffer = strbuffer & item & vbCrLf
 
             Next
             ' The text is written in Windows code page 1254. Characters that code page cannot hold
@@ -270,23 +270,23 @@ Partial Public Class IAEA288
     Private Sub btnToExtTR_Click(sender As Object, e As EventArgs) Handles btnToExtTR.Click
         Try
             Dim strbuffer As String = ""
-            Dim startPos As String = ""
+            Dim item As String = ""
             Dim strFile As String = "TR-288" & DateTime.Now.ToString("MM-dd-yyyy_HHmmss") & ".txt"
             Dim strpath As String = NS_Utility.Utility.GetGlobalParameter(mdiMain.Presentation, "BatchReportPath")
             For i As Integer = 0 To dgvTR.RowCount - 1
 
                 Dim strRow As String = ""
 
-                startPos = "001:" & Convert.ToString(dgvTR.Rows(i).Cells("001").Value)
-                startPos = startPos & "#002:" & Convert.ToString(dgvTR.Rows(i).Cells("002").Value)
-                startPos = startPos & "#003:" & Convert.ToString(dgvTR.Rows(i).Cells("003").Value)
-                startPos = startPos & "#010:" & Convert.ToString(dgvTR.Rows(i).Cells("010").Value)
-                startPos = startPos & "#099:" & Convert.ToString(dgvTR.Rows(i).Cells("099").Value)
-                startPos = startPos & "#207:" & Convert.ToString(dgvTR.Rows(i).Cells("207").Value)
-                startPos = startPos & "#307:" & Convert.ToString(dgvTR.Rows(i).Cells("307").Value)
-                startPos = startPos & "#391:" & Convert.ToString(dgvTR.Rows(i).Cells("391").Value) & "#"
+                item = "001:" & Convert.ToString(dgvTR.Rows(i).Cells("001").Value)
+                item = item & "#002:" & Convert.ToString(dgvTR.Rows(i).Cells("002").Value)
+                item = item & "#003:" & Convert.ToString(dgvTR.Rows(i).Cells("003").Value)
+                item = item & "#010:" & Convert.ToString(dgvTR.Rows(i).Cells("010").Value)
+                item = item & "#099:" & Convert.ToString(dgvTR.Rows(i).Cells("099").Value)
+                item = item & "#207:" & Convert.ToString(dgvTR.Rows(i).Cells("207").Value)
+                item = item & "#307:" & Convert.ToString(dgvTR.Rows(i).Cells("307").Value)
+                item = item & "#391:" & Convert.ToString(dgvTR.Rows(i).Cells("391").Value) & "#"
 
-                strbuffer = strbuffer & startPos & vbCrLf
+                strbuffer = strbuffer & item & vbCrLf
 
             Next
             Dim MyEncoder As System.Text.Encoding = System.Text.Encoding.GetEncoding(1254)
@@ -348,7 +348,7 @@ Partial Public Class IAEA288
 
 
             Dim strbuffer As String = ""
-            Dim startPos As String = ""
+            Dim item As String = ""
 
             Dim TagElementWeight As Decimal = 0
             Dim strFile As String = "MELBERIA288MBRTaggedData" & DateTime.Now.ToString("MM-dd-yyyy_HHmmss") & ".txt"
@@ -358,16 +358,16 @@ Partial Public Class IAEA288
 
                 Dim strRow As String = ""
 
-                startPos = "001:" & Convert.ToString(dgvMBR.Rows(i).Cells("T001_IAEAReportNumber").Value)
-                startPos = startPos & "#002:" & Convert.ToString(dgvMBR.Rows(i).Cells("T002_IAEALineNumber_TotalEntries").Value)
-                startPos = startPos & "#003:" & Convert.ToString(dgvMBR.Rows(i).Cells("T003_IAEAReportDate").Value)
-                startPos = startPos & "#006:" & Convert.ToString(dgvMBR.Rows(i).Cells("T006_IAEAEncoder").Value)
-                startPos = startPos & "#010:" & Convert.ToString(dgvMBR.Rows(i).Cells("T010_IAEAReportType").Value)
-                startPos = startPos & "#015:" & Convert.ToString(dgvMBR.Rows(i).Cells("T015_EarliestActDate_LatestActDate").Value)
-                startPos = startPos & "#207:" & Convert.ToString(dgvMBR.Rows(i).Cells("T207_FacilityCode").Value)
-                startPos = startPos & "#307:" & Convert.ToString(dgvMBR.Rows(i).Cells("T307_RIS").Value)
-                startPos = startPos & "#309:" & Convert.ToString(dgvMBR.Rows(i).Cells("T309_EntryStatus_RefLine_refreport").Value)
-                startPos = startPos & "#411:" & Convert.ToString(dgvMBR.Rows(i).Cells("T411_UseCode").Value)
+                item = "001:" & Convert.ToString(dgvMBR.Rows(i).Cells("T001_IAEAReportNumber").Value)
+                item = item & "#002:" & Convert.ToString(dgvMBR.Rows(i).Cells("T002_IAEALineNumber_TotalEntries").Value)
+                item = item & "#003:" & Convert.ToString(dgvMBR.Rows(i).Cells("T003_IAEAReportDate").Value)
+                item = item & "#006:" & Convert.ToString(dgvMBR.Rows(i).Cells("T006_IAEAEncoder").Value)
+                item = item & "#010:" & Convert.ToString(dgvMBR.Rows(i).Cells("T010_IAEAReportType").Value)
+                item = item & "#015:" & Convert.ToString(dgvMBR.Rows(i).Cells("T015_EarliestActDate_LatestActDate").Value)
+                item = item & "#207:" & Convert.ToString(dgvMBR.Rows(i).Cells("T207_FacilityCode").Value)
+                item = item & "#307:" & Convert.ToString(dgvMBR.Rows(i).Cells("T307_RIS").Value)
+                item = item & "#309:" & Convert.ToString(dgvMBR.Rows(i).Cells("T309_EntryStatus_RefLine_refreport").Value)
+                item = item & "#411:" & Convert.ToString(dgvMBR.Rows(i).Cells("T411_UseCode").Value)
 
 
                 ' Decimal.TryParse sets the target to 0 when parsing fails, so a blank or
@@ -378,19 +378,19 @@ Partial Public Class IAEA288
                 ' 1234.567 is written as "1234.57" followed by the unit. The tag comes from the
                 ' TagElement cell rather than a fixed number, and its colon is followed by a
                 ' space, unlike the fixed tags above.
-                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagElement").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagElementUnit").Value)
+                item = item & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagElement").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagElementUnit").Value)
 
                 Decimal.TryParse(Convert.ToString(dgvMBR.Rows(i).Cells("TagToElementWeight").Value), TagElementWeight)
-                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagToElement").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagToElementUnit").Value)
+                item = item & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagToElement").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagToElementUnit").Value)
                 Decimal.TryParse(Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotopeWeight").Value), TagElementWeight)
-                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotope").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotopeunit").Value)
+                item = item & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotope").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagIsotopeunit").Value)
 
                 Decimal.TryParse(Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotopeWeight").Value), TagElementWeight)
-                startPos = startPos & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotope").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotopeunit").Value)
+                item = item & "#" & Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotope").Value) & ": " & FormatNumber(TagElementWeight, 2).Replace(",", "") & Convert.ToString(dgvMBR.Rows(i).Cells("TagToIsotopeunit").Value)
 
                 ' The four weight fields carry no trailing "#", so the record terminator is added
                 ' here instead.
-                strbuffer = strbuffer & startPos & "#" & vbCrLf
+                strbuffer = strbuffer & item & "#" & vbCrLf
 
 
             Next
