@@ -11,7 +11,7 @@ Partial Public Class IAEA288
 
     Private Sub btnCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCSV.Click
         Try
-            Dim sS As String = "", sF As String = ""
+            Dim buffer As String = "", sF As String = ""
             Dim sReturn As String = ""
             Dim sNum As Decimal = Nothing
 
@@ -92,21 +92,21 @@ Partial Public Class IAEA288
                         End If
                     End If
                     ' Every exported line ends with a closing "#" before the line break.
-                    sS &= sReturn & "#" & vbNewLine
+                    buffer &= sReturn & "#" & vbNewLine
                 End If
 
 
             Next
             ' Code page 1254 is used here, not UTF-8. Characters it cannot map are written as a
             ' replacement character instead of raising an error.
-            Dim UTF8 As Encoding = Encoding.GetEncoding(1254)
-            Dim utf8Bytes() As Byte = UTF8.GetBytes(sS)
+            Dim enc As Encoding = Encoding.GetEncoding(1254)
+            Dim bytes() As Byte = enc.GetBytes(buffer)
 
             ' FileMode.Create replaces an existing file of the same name.
             Dim fstream = New FileStream(NuclearDir & sFileName, FileMode.Create)
             Dim bw As New BinaryWriter(fstream)
 
-            bw.Write(utf8Bytes, 0, utf8Bytes.Length)
+            bw.Write(bytes, 0, bytes.Length)
             bw.Flush()
             bw.Close()
             fstream.Close()
