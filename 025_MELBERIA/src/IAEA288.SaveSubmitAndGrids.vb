@@ -375,7 +375,7 @@ Partial Public Class IAEA288
     Private Function copyrow(ByVal row As DataGridViewRow, ByVal tag309 As String) As DataTable
 
         copyrow = New DataTable
-        Dim noNo As Integer
+        Dim repNo As Integer
         Dim lineNo As Integer
         Dim drNew As DataRow
         Dim changesSource As BindingSource
@@ -396,12 +396,12 @@ Partial Public Class IAEA288
 
 
         'get rep no & lineno from row & pass into 'get grid change
-        Integer.TryParse(row.Cells("IAEAREPORTNUMBER").Value.ToString, noNo)
+        Integer.TryParse(row.Cells("IAEAREPORTNUMBER").Value.ToString, repNo)
         Integer.TryParse(row.Cells("IAEALINENUMBER").Value.ToString, lineNo)
 
         ' A copy gets a new line number; delete and correct keep the referenced line.
         If tag309 = "A/U;" Then
-            lineNo = GetLineNo(noNo)
+            lineNo = GetLineNo(repNo)
         End If
         'add a row & set changed info
         drNew = copyrow.NewRow
@@ -409,9 +409,9 @@ Partial Public Class IAEA288
         For i = 0 To copyrow.Columns.Count - 1
             Select Case copyrow.Columns(i).ColumnName.ToUpper
                 Case "T309_ENTRYSTATUS_REFLINE_REFREPORT"
-                    drNew(i) = tag309 & noNo.ToString & "/" & lineNo.ToString
+                    drNew(i) = tag309 & repNo.ToString & "/" & lineNo.ToString
                 Case "T309_REFREPORT"
-                    drNew(i) = noNo.ToString
+                    drNew(i) = repNo.ToString
                 Case "T309_REFLINE"
                     drNew(i) = lineNo.ToString
                 Case "FORCEONREPORT"
