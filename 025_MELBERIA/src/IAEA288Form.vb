@@ -276,7 +276,7 @@ Public Class IAEA288Form
     ''' Narrowed by the end report number, so the end-side combos filter each other the same way the
     ''' begin-side ones do.
     ''' </summary>
-    Private Sub cboEndProcessProcess_Open() Handles cboEndProcessPeriod.Open
+    Private Sub cboEndProcessPeriod_Open() Handles cboEndProcessPeriod.Open
 
         Dim ReportNumberCollection As New IAEA.ReportNumber.Collection
 
