@@ -102,12 +102,11 @@ Public Class IAEAProcessForm
             HelpProvider1.SetHelpNavigator(Me, HelpNavigator.KeywordIndex)
             HelpProvider1.SetHelpKeyword(Me, "IAEA Generate INFCIRC/207 Data")
         Else
-            ' This local shadows the RIS field, which stays unchanged.
-            Dim RIS As New RIS.Collection
-            RIS.Refresh()
+            Dim RISCollection As New RIS.Collection
+            RISCollection.Refresh()
             With cboRIS
                 .AddNullEntry = True
-                .InitializeCombo(Utility.APPLICATIONNAME, RIS, "RIS")
+                .InitializeCombo(Utility.APPLICATIONNAME, RISCollection, "RIS")
             End With
 
             HelpProvider1.SetHelpNavigator(Me, HelpNavigator.KeywordIndex)
