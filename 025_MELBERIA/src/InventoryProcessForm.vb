@@ -206,7 +206,7 @@ Public Class InventoryProcessForm
                 ' Sequence 0 with a material type clears that type's isotopes. It also clears the
                 ' owning element, the material, its process and note rows.
                 If tmpGenericMaterialType <> "" Then
-                    Dim NoIsotopesExist As Boolean = False
+                    Dim IsotopesFound As Boolean = False
                     For Each rowMain As DataRow In MyCollection.Data.Tables("InventoryReportDate").Select("InventoryPeriodID = " & ImportInventoryPeriodID.ToString)
                         For Each rowMaterial As DataRow In MyCollection.Data.Tables("InventoryMaterial").Select("InventoryPeriodID = " & ImportInventoryPeriodID.ToString & " and MaterialID = " & ImportMaterialID.ToString)
                             For Each rowElement As DataRow In MyCollection.Data.Tables("InventoryElement").Select("MaterialID = " & ImportMaterialID.ToString)
@@ -215,13 +215,13 @@ Public Class InventoryProcessForm
                                     ' This flag is never reset. Once any matching isotope is
                                     ' found, every later element of this material is also
                                     ' cleared.
-                                    NoIsotopesExist = True
+                                    IsotopesFound = True
                                 Next
-                                If NoIsotopesExist = True Then
+                                If IsotopesFound = True Then
                                     rowElement.AcceptChanges()
                                 End If
                             Next
-                            If NoIsotopesExist = True Then
+                            If IsotopesFound = True Then
                                 rowMaterial.AcceptChanges()
 
                                 For Each rowProcess As DataRow In MyCollection.Data.Tables("InventoryProcess").Select("MaterialID = " & ImportMaterialID.ToString)
