@@ -574,7 +574,7 @@ Partial Public Class CommunicationsForm
             Dim TableIndex As Integer = System.Convert.ToInt32(Collection.Data.Tables("ComHeader").Select("HeaderId = " & Headerid.ToString)(0)("TableIndex"))
             Dim oldFilter As String = Collection.Data.Tables("ComHeader").DefaultView.RowFilter
             Dim newObj As ComTransitMatchObl.Obj
-            Dim GotIt As Integer
+            Dim addedIdx As Integer
             Dim BreakTheTieAgain As Integer
 
             ' The filter is cleared before indexing by TableIndex, which is read from the table
@@ -591,10 +591,10 @@ Partial Public Class CommunicationsForm
                 Objcoll = Collection(TableIndex).ComTransitMatchObls
                 ' AddDefault appends, so the new object is always the last one.
                 Objcoll.AddDefault()
-                GotIt = Objcoll.Count - 1
+                addedIdx = Objcoll.Count - 1
 
                 ''then use the added object to store the new data 
-                With Objcoll(GotIt)
+                With Objcoll(addedIdx)
                     .ShipperRIS = drData("ShipperRIS").ToString
                     .ReceiverRIS = drData("ReceiverRIS").ToString
                     .TransferNumber = drData("TransferNumber").ToString
