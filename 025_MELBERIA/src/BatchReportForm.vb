@@ -164,7 +164,7 @@ Partial Public Class BatchReportForm
                 End If
             End If
             ' Length is measured after trimming, so surrounding spaces do not count. The trimmed
-            ' value is what is sent at 683.
+            ' value is what is sent.
             If txtBatchNumber.Text.Trim.Length > 5 Then
                 MessageBox.Show("Batch number can have no more than 5 characters", "Invalid Value", MessageBoxButtons.OK)
                 txtBatchNumber.Focus()
@@ -211,7 +211,7 @@ Partial Public Class BatchReportForm
             btnExit.Enabled = True
             btnRunReports.Enabled = True
 
-            ' BatchReports.Errors is the same collection assigned from Errors at 670. It is
+            ' BatchReports.Errors is the same collection assigned from Errors above. It is
             ' cleared after the dialog so the next run starts with no errors.
             If BatchReports.Errors.Count > 0 Then 'Show errors
                 Dim ErrorFrm As New TelmeNo.ErrorForm
