@@ -337,12 +337,11 @@ Public Class TransactionBackReferenceEdit
         ' correction number. Both the current split flag and generated 'G' headers are always
         ' searched, but only the split-flag search runs the duplicate check.
         Try
-            'Changes for SRXAEG00011761
             Dim foundBackRef As Boolean = False
             Dim Splitvalue As String = ""
             Dim LinenumberMatValue As DataRow = Nothing
             Dim Linenumbervalue As Integer
-            ' Changes for SRXAEG00011761 , to convert shipper correction as section E spilt record.
+            ' Changes to convert shipper correction as section E spilt record.
 
             If BackReferenceLineNumber.Trim = "" Then
                 Linenumbervalue = 0
@@ -367,7 +366,6 @@ Public Class TransactionBackReferenceEdit
 
             If BackReferenceChangeDigit = "0" Then
                 For Each hrow As DataRow In trData.Tables("TRANSACTIONHEADER").Select("SeriesID = " & SeriesID.ToString & " And GeneratedData = '" & Splitvalue & "' And CorrectionNumber =  '' And ActionCode = 'A'", "SeriesID, VersionID")
-                    'Changes for SRXAEG00011761
                     For Each LinenumberMat As DataRow In trData.Tables("TRANSACTIONMATERIAL").Select("VersionID = " & hrow.Item("VersionID").ToString & " And LineNumber = " & CStr(Linenumbervalue), "VersionID, LineNumber")
 
                         BackReferenceCheck(hrow, LinenumberMat)
@@ -377,7 +375,6 @@ Public Class TransactionBackReferenceEdit
 
                     Next LinenumberMat
                 Next hrow
-                ' Changes for SRXAEG00011761 ends here.
                 For Each hrow As DataRow In trData.Tables("TRANSACTIONHEADER").Select("SeriesID = " & SeriesID.ToString & " And GeneratedData = 'G' And CorrectionNumber =  '' And ActionCode = 'A'", "SeriesID, VersionID")
                     For Each linenumberMat As DataRow In trData.Tables("TRANSACTIONMATERIAL").Select("VersionID = " & hrow.Item("VersionID").ToString & " And LineNumber = " & CStr(Linenumbervalue), "VersionID, LineNumber")
                         BackReferenceCheck(hrow, linenumberMat)
@@ -454,7 +451,6 @@ Public Class TransactionBackReferenceEdit
         ' Validates an action code D record whose back-reference digit differs from its own,
         ' stopping at the first header group that yields a matching line.
         Try
-            'Changes for SRXAEG00008526
 
             Dim FoundBackRef As Boolean = False
             Dim elementBackRef As Boolean = False
@@ -589,7 +585,6 @@ Public Class TransactionBackReferenceEdit
                 End If
             End If
 
-            'End of Change SRXAEG00008526
         Catch ex As CyviLio.Obj
             ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name)
             Throw ex
@@ -675,11 +670,10 @@ Public Class TransactionBackReferenceEdit
     '<SUB NAME="DuplicateReferenceCheck" INPUT="" OUTPUT="trData" MODULE="Backreference" DATE="98/04/06" VERSION="1.0">
     '<FUNCTIONAL_DETAILS>This project is based on the IMWS requirement.  The detailed design is included in the IMWS.
     ' Purpose: Inorder to catch duplicate errors and generate error for duplicate backreferences.
-    ' Modification: SRXAEG00021168
     '</FUNCTIONAL_DETAILS>
     Private Sub DuplicateReferenceCheck()
         Try
-            ' Below condition is to ignore the case when backreferencechangedigit is zero and backreferencelinenumber is default as 00 is the case of backreference folder which should be checked for duplicate defined.(SRXAEG00021168)
+            ' Below condition is to ignore the case when backreferencechangedigit is zero and backreferencelinenumber is default as 00 is the case of backreference folder which should be checked for duplicate defined.
             If (BackReferenceChangeDigit = "0" And BackReferenceLineNumber = "00") Then
 
             Else
@@ -922,7 +916,6 @@ Public Class TransactionBackReferenceEdit
     '            record.</DESCRIPTION>
     '        <SOURCE>Transaction Evaluator  X</SOURCE>
     '    </DATA_ELEMENT>
-    'Changes for SRXAEG00010696
 
 
     Private Function DuplicateBackReference() As Integer
