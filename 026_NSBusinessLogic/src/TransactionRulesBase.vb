@@ -272,7 +272,7 @@ Public Class TransactionRulesBase
     Protected PairedIsotopeWeight As Decimal
     Protected PairedMaterialType As String
     Protected PairedOblMaterialType As String
-    Protected PairedOblIsotopeWeight As Decimal  '(v2.1.3.4)
+    Protected PairedOblIsotopeWeight As Decimal
 
 #End Region
 
@@ -945,7 +945,7 @@ Public Class TransactionRulesBase
     ''' and return False. A non-qualifying NRCCode clears the arrays and returns False. It reads
     ''' NRCCode, BatchNumber and ActionCode of the current line.
     ''' </summary>
-    Protected ReadOnly Property EEBlendCheck() As Boolean    '- v4.0.0.3
+    Protected ReadOnly Property EEBlendCheck() As Boolean
         Get
             If StrIndexOf(NRCCode, "22,71") <> -1 Then
                 If String.Equals(BatchNumber.PadRight(5, " "c).Substring(0, 5), "EECCN") AndAlso String.Equals(ActionCode, "M") Then
@@ -1187,11 +1187,11 @@ Public Class TransactionRulesBase
     End Property
 
 
-    Protected ReadOnly Property FacilityAttachment_RIS_MT_CC_KMP_Date_NoScrapCodes(ByVal lRIS As String, ByVal lGeneriecMaterialType As String, ByVal lCompCode As String, ByVal lKMP As String, ByVal lActivityDate As Date, ByVal lCompCodeType As String) As Boolean 'V1.8.0.3
+    Protected ReadOnly Property FacilityAttachment_RIS_MT_CC_KMP_Date_NoScrapCodes(ByVal lRIS As String, ByVal lGeneriecMaterialType As String, ByVal lCompCode As String, ByVal lKMP As String, ByVal lActivityDate As Date, ByVal lCompCodeType As String) As Boolean
         Get
             Dim Row As DataRow
             Dim TempTable As New DataTable
-            TempTable = FacilityAttachment_RIS_MT_KMP_Date_DataTbl(lRIS, lCompCodeType, lGeneriecMaterialType, lKMP, lActivityDate) 'V1.8.0.3
+            TempTable = FacilityAttachment_RIS_MT_KMP_Date_DataTbl(lRIS, lCompCodeType, lGeneriecMaterialType, lKMP, lActivityDate)
 
             If TempTable Is Nothing Then Return False
             ' This filters the converted copy, so CompCode is compared after any letter code
@@ -1209,7 +1209,7 @@ Public Class TransactionRulesBase
     End Property
 
 
-    Protected ReadOnly Property FacilityAttachment_RIS_MT_KMP_Date_DataTbl(ByVal lRIS As String, ByVal lCompCodeType As String, ByVal lGeneriecMaterialType As String, ByVal lKMP As String, ByVal lActivityDate As Date) As DataTable    'V1.8.0.3
+    Protected ReadOnly Property FacilityAttachment_RIS_MT_KMP_Date_DataTbl(ByVal lRIS As String, ByVal lCompCodeType As String, ByVal lGeneriecMaterialType As String, ByVal lKMP As String, ByVal lActivityDate As Date) As DataTable
         Get
             Dim Row As DataRow
 
@@ -1330,9 +1330,9 @@ Public Class TransactionRulesBase
                 Return "P"
             Case "P"
                 Return "Q"
-            Case "M", "I", "R"       'Added support for the 'M" Adjustment Action Code V1.6.0.4  (V1.6.0.5)  'v2.3.2.0
+            Case "M", "I", "R"       'Added support for the 'M" Adjustment Action Code
                 Return "$"
-            Case "X"         'V1.8.0.1
+            Case "X"
                 Return "Y"
             Case Else
                 Return ActionCode
@@ -1576,25 +1576,25 @@ Public Class TransactionRulesBase
         Try
             'Begin Table Code
             For Each OldIsotopeRow In Me.trData.Tables("TRANSACTIONISOTOPE").Select("ElementID = " & OldElementID.ToString, "ElementID, IsotopeID")
-                Dim TS As DataRow    'V1.4.0.4
-                Dim SeriesID As Integer = GetStringValue(oldHeaderRow, "SeriesID")     'V1.4.0.4
-                Dim actioncode As String = GetStringValue(oldHeaderRow, "ActionCode")  'V1.4.0.4
-                Dim ReceiverRIS As String = ""              'V1.4.0.4
-                Dim ReceiverRIS_Type As String = ""         'V1.4.0.4
-                Dim actiondate As Date = GetStringValue(oldHeaderRow, "Activitydate")     'V1.4.0.4
-                Dim MaterialType As String = ""             'V1.4.0.4
-                Dim mvarTRApplicable As Boolean             'V1.4.0.4
-                Dim mvarAppToIsotopeWT As Boolean           'V1.4.0.4
+                Dim TS As DataRow
+                Dim SeriesID As Integer = GetStringValue(oldHeaderRow, "SeriesID")
+                Dim actioncode As String = GetStringValue(oldHeaderRow, "ActionCode")
+                Dim ReceiverRIS As String = ""
+                Dim ReceiverRIS_Type As String = ""
+                Dim actiondate As Date = GetStringValue(oldHeaderRow, "Activitydate")
+                Dim MaterialType As String = ""
+                Dim mvarTRApplicable As Boolean
+                Dim mvarAppToIsotopeWT As Boolean
                 Dim localTable As DataTable = Me.trData.Tables("TRANSACTIONISOTOPE")
 
-                For Each TS In Me.trData.Tables("TRANSFERSERIES").Select("SeriesID = " & SeriesID.ToString, "SeriesID")     'V1.4.0.4
+                For Each TS In Me.trData.Tables("TRANSFERSERIES").Select("SeriesID = " & SeriesID.ToString, "SeriesID")
                     If actioncode = "A" Or actioncode = "C" Then
                         ReceiverRIS = GetStringValue(TS, "ShipperRIS")
                     Else
                         ReceiverRIS = GetStringValue(TS, "ReceiverRIS")
                     End If
                 Next
-                mvarTRApplicable = False       'V1.4.0.4
+                mvarTRApplicable = False
                 localTable.Rows.Add()
                 counter = localTable.Rows.Count - 1
 
@@ -1613,10 +1613,10 @@ Public Class TransactionRulesBase
                 If BlankIAEAFields = True Then
                     NewIsotopeRow.Item("IsotopeLOE") = 0
                 End If
-                MaterialType = CStr(NewIsotopeRow.Item("MaterialType"))    'V1.4.0.4
+                MaterialType = CStr(NewIsotopeRow.Item("MaterialType"))
                 If GetRISReportingUnitsValue(ReceiverRIS, MaterialType, actiondate, "TransactionApplicability") = "T" And GetRISReportingUnitsValue(ReceiverRIS, MaterialType, actiondate, "ApplicableToIsotopeWt") = "T" Then
-                    If MaterialType = "10" Or MaterialType = "D" Then       'V1.4.0.4
-                        NewIsotopeRow.Item("IsotopeWeight") = Convert.ToDecimal(NewIsotopeRow.Item("IsotopeWeight"))       'V1.4.0.4
+                    If MaterialType = "10" Or MaterialType = "D" Then
+                        NewIsotopeRow.Item("IsotopeWeight") = Convert.ToDecimal(NewIsotopeRow.Item("IsotopeWeight"))
                     End If
 
                 End If
@@ -1656,7 +1656,7 @@ Public Class TransactionRulesBase
                 NewObligationMaterialRow.Item("ObligationID") = MaxID
                 ' Obligation elements are found by the old ObligationID and attached to the
                 ' new one.
-                CloneObligationElement(oldHeaderRow, Convert.ToInt32(NewObligationMaterialRow.Item("ObligationID")), GetIntValue(oldObligationMaterialRow, "ObligationID"), Negate) 'V1.2.2.6
+                CloneObligationElement(oldHeaderRow, Convert.ToInt32(NewObligationMaterialRow.Item("ObligationID")), GetIntValue(oldObligationMaterialRow, "ObligationID"), Negate)
                 NewObligationMaterialRow = Nothing
                 localTable = Nothing
             Next oldObligationMaterialRow
@@ -1672,7 +1672,7 @@ Public Class TransactionRulesBase
     End Sub
 
 
-    Public Sub CloneObligationElement(ByVal oldHeaderRow As DataRow, ByVal NewObligationID As Integer, ByVal OldObligationID As Integer, ByVal Negate As Boolean)    'V1.2.2.6
+    Public Sub CloneObligationElement(ByVal oldHeaderRow As DataRow, ByVal NewObligationID As Integer, ByVal OldObligationID As Integer, ByVal Negate As Boolean)
         Dim NewObligationElementRow As DataRow
         Dim oldObligationElementRow As DataRow
         Dim counter As Integer
@@ -1708,7 +1708,7 @@ Public Class TransactionRulesBase
         End Try
     End Sub
 
-    Public Sub CloneObligationIsotope(ByVal oldHeaderRow As DataRow, ByVal NewElementID As Integer, ByVal OldElementID As Integer, ByVal Negate As Boolean)  'V1.2.2.6
+    Public Sub CloneObligationIsotope(ByVal oldHeaderRow As DataRow, ByVal NewElementID As Integer, ByVal OldElementID As Integer, ByVal Negate As Boolean)
         Dim NewObligationIsotopeRow As DataRow
         Dim oldObligationIsotopeRow As DataRow
         Dim counter As Integer
@@ -1878,7 +1878,7 @@ Public Class TransactionRulesBase
                         ' is appended to Projects.
                         If lNumberofLines <> 0 Then
                             'Using the use code and material type as well as the weights, assign the appropriate Generic UseCode to the LineItem record.
-                            Dim lMUseCode As String = GetGenericUseCode(UseCode, MaterialType, GetNumericValue(Row, "ElementWeight"), GetNumericValue(irow, "IsotopeWeight"), GetNumericValue(irow, "IsotopeWeightPercent"))  'V1.8.0.3 
+                            Dim lMUseCode As String = GetGenericUseCode(UseCode, MaterialType, GetNumericValue(Row, "ElementWeight"), GetNumericValue(irow, "IsotopeWeight"), GetNumericValue(irow, "IsotopeWeightPercent"))
 
                             If String.IsNullOrEmpty(ReportUseCode.Trim) = False Then
                                 ' This is a string comparison, so "71" > "40" is true but
@@ -1888,15 +1888,15 @@ Public Class TransactionRulesBase
                                 ' project XXXXXLEASE and code 71 adds ABT1.
                                 If ReportUseCode > "40" Then
                                     If OwnerCode.Length Then
-                                        ProjectOwnerCode.Append(OwnerCode & "1") 'v4.2.2.3 (W6)
+                                        ProjectOwnerCode.Append(OwnerCode & "1")
                                         Projects.Append(OwnerCode)
-                                        Projects.Append(IIf(Project.Length > 4 AndAlso Project.PadRight(10).Substring(5, 5) = "LEASE", "T1", "F1"))   'v4.2.2.3 (W6)
+                                        Projects.Append(IIf(Project.Length > 4 AndAlso Project.PadRight(10).Substring(5, 5) = "LEASE", "T1", "F1"))
                                     End If
                                 Else
                                     If OwnerCode.Length Then
-                                        ProjectOwnerCode.Append(OwnerCode & "2") 'v4.2.2.3 (W6)
+                                        ProjectOwnerCode.Append(OwnerCode & "2")
                                         Projects.Append(OwnerCode)
-                                        Projects.Append(IIf(Project.Length > 4 AndAlso Project.PadRight(10).Substring(5, 5) = "LEASE", "T2", "F2"))  'v4.2.2.3 (W6)
+                                        Projects.Append(IIf(Project.Length > 4 AndAlso Project.PadRight(10).Substring(5, 5) = "LEASE", "T2", "F2"))
                                     End If
                                 End If
                             Else
@@ -1904,9 +1904,9 @@ Public Class TransactionRulesBase
                                 ' skipped. In the branches above, any non-empty owner code
                                 ' counts.
                                 If String.IsNullOrEmpty(OwnerCode.Trim) = False Then
-                                    ProjectOwnerCode.Append(OwnerCode & "0") 'v4.2.2.3 (W6)
+                                    ProjectOwnerCode.Append(OwnerCode & "0")
                                     Projects.Append(OwnerCode)
-                                    Projects.Append(IIf(Project.Length > 4 AndAlso Project.PadRight(10).Substring(5, 5) = "LEASE", "T0", "F0"))  'v4.2.2.3 (W6)
+                                    Projects.Append(IIf(Project.Length > 4 AndAlso Project.PadRight(10).Substring(5, 5) = "LEASE", "T0", "F0"))
                                 End If
                             End If
                         End If
@@ -1938,7 +1938,7 @@ Public Class TransactionRulesBase
     End Function
 
     Public Function GetGenericUseCode(ByVal lUseCode As String, ByVal lMaterialType As String, ByVal lElementWeight As Decimal, _
-                            ByVal lIsotopeWeight As Decimal, ByVal lIsotopeWeightPercent As Decimal) As String    'V1.8.0.3
+                            ByVal lIsotopeWeight As Decimal, ByVal lIsotopeWeightPercent As Decimal) As String
 
         ' return returns generic NRC use code.
         Dim ReportUseCode As String
