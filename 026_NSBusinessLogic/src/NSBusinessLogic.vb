@@ -1989,10 +1989,8 @@ Public Class NSBusinessLogic
                 Case "StatusTransaction"
                     Return GetStringValue(rows(0), "StatusTransaction")
                 Case "XFinancialOrginazation"
-                    'Added for COEI R17 Financial Organization
                     Return GetStringValue(rows(0), "XFinancialOrginazation")
                 Case "XFieldBurialSite"
-                    'Added for COEI R17
                     Return GetStringValue(rows(0), "XFieldBurialSite")
                 Case "ShortName"
                     Return GetStringValue(rows(0), "ShortName")
@@ -2205,18 +2203,14 @@ Public Class NSBusinessLogic
                 Case "TransactionRestrictCode"
                     Return GetStringValue(rows(0), "TransactionRestrictCode")
                 Case "XCCODE_APP"
-                    'Added for COEI R17
                     Return GetStringValue(rows(0), "XCCODE_APP")
                 Case "XCWEAPONS"
-                    'Added for COEI R17
                     Return GetStringValue(rows(0), "XCWEAPONS")
                 Case "XCIN_LN_TYP"
-                    'Added for COEI R17
                     Return GetStringValue(rows(0), "XCIN_LN_TYP")
                 Case "InventoryRestrictCode"
                     Return GetStringValue(rows(0), "InventoryRestrictCode")
                 Case "XCTOT_FWD_L"
-                    'Added for COEI R17
                     Return GetStringValue(rows(0), "XCTOT_FWD_L")
                 Case "AdditionalDescription"
                     Return GetStringValue(rows(0), "AdditionalDescription")
