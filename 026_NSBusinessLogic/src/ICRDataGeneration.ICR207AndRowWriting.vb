@@ -140,7 +140,6 @@ Partial Public Class ICRDataGeneration
         ' The sort is on a string, descending, so every row is looked at and the highest value
         ' is compared as a number.
         Dim MaterialRows() As DataRow = trData.Tables(IAEAMaterial).Select("SeriesID = " & SeriesID.ToString & " And IAEAActionCode = 'Z'", "IAEACorrectionNumber desc")
-        Dim lCorrectionNumber As String
         Dim lHighest As Integer = 0
         Dim i As Integer = 0
         While i < MaterialRows.Length
@@ -151,14 +150,12 @@ Partial Public Class ICRDataGeneration
             ' gives "4" and "9" with "10" gives "11". Any other value is kept as it is. With no
             ' Z rows the result is "1".
             If OldCorrectionNumber <> "" AndAlso Not Integer.TryParse(OldCorrectionNumber, lOld) Then
-                lCorrectionNumber = OldCorrectionNumber
-                Return lCorrectionNumber
+                Return OldCorrectionNumber
             End If
             If lOld > lHighest Then lHighest = lOld
             i = i + 1
         End While
-        lCorrectionNumber = (lHighest + 1).ToString
-        Return lCorrectionNumber
+        Return (lHighest + 1).ToString
     End Function
 
     Public Sub GenerateICR207Data(ByRef lDataset As DataSet, ByVal lRIS As String, ByVal StartDate As Date, ByVal EndDate As Date, ByVal lIAEAReportNumber As Integer)
