@@ -922,7 +922,6 @@ Public Class TransactionBackReferenceEdit
         ' Counts material lines in the series' non-generated versions with the current action code
         ' that carry the same back-reference line and digit. The values are compared as text, so
         ' "5" and "05" count separately.
-        Dim Count As Integer = 0
         Dim detString As New StringBuilder(1330)
         Try
             ' Each VersionID is quoted for the IN list: versions 201 and 205 give '201','205'.
@@ -933,9 +932,7 @@ Public Class TransactionBackReferenceEdit
                     detString.Append(",'" & HeaderRowBR.Item("VersionID").ToString & "'")
                 End If
             Next HeaderRowBR
-            Count = trData.Tables("TRANSACTIONMATERIAL").Select("VersionID in (" & detString.ToString & ") and BackReferenceLineNumber ='" & BackReferenceLineNumber & "' and BackReferenceChangeDigit ='" & BackReferenceChangeDigit & "'", "VersionID, LineNumber").Length
-
-            Return Count
+            Return trData.Tables("TRANSACTIONMATERIAL").Select("VersionID in (" & detString.ToString & ") and BackReferenceLineNumber ='" & BackReferenceLineNumber & "' and BackReferenceChangeDigit ='" & BackReferenceChangeDigit & "'", "VersionID, LineNumber").Length
         Catch ex As CyviLio.Obj
             ex.AddRouting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name)
             Throw ex
