@@ -228,10 +228,7 @@ Partial Public Class TransactionEditCheck
             Dim blnError As Boolean
 
             '<OwnerCodeCheck />
-            Dim strStaticDataExp As String = "OWNER CODES"
-            Dim strOwnerCodeSearch As String = OwnerCode
-            Dim strStaticDataOut As String = ""
-            If ValueDoesNotExistsInStaticData(strStaticDataExp, strOwnerCodeSearch, strStaticDataOut) Then
+            If ValueDoesNotExistsInStaticData("OWNER CODES", OwnerCode, "") Then
                 LogDetailError(trData, ProcessDetailTable, ProcessID, 113, LineNumber, MaterialID)
             End If
             '</OwnerCodeCheck>

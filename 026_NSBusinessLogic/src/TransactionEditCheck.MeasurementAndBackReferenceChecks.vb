@@ -324,9 +324,7 @@ Partial Public Class TransactionEditCheck
             ' Also User selects only Action Code "C" from Full Screen.
             If ((NRCShipper OrElse (ForShipper AndAlso Not ForReceiver) OrElse IAEASelectedShipper) AndAlso StrIndexOf(ActionCode, "CMIP") <> (-1)) OrElse ((NRCReceiver OrElse (ForReceiver AndAlso Not ForShipper) OrElse IAEASelectedReceiver) AndAlso String.Equals(ActionCode, "D")) Then
                 If Not String.IsNullOrEmpty(BackReferenceLineNumber.Trim()) Then
-                    Dim ValueField As String = BackReferenceLineNumber
-                    Dim ValueExclude As String = ""
-                    If Not (StringIsBetween(ValueField, ValueExclude, "0", "99")) Then
+                    If Not (StringIsBetween(BackReferenceLineNumber, "", "0", "99")) Then
                         LogDetailError(trData, ProcessDetailTable, ProcessID, 181, LineNumber, MaterialID)
                     End If
                 Else
