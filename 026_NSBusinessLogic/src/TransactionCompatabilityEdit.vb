@@ -311,12 +311,11 @@ Public Class TransactionCompatabilityEdit
         ' since both branches return. The result is 1 when that entry's ShortDescription is not
         ' "COMPATIBILITY" and 0 otherwise. No such row also gives 0, and historical records always
         ' give 0.
-        Dim strVersionID As String = VersionID.ToString
         'data errors occur on historical records and can't be deleted.  Errors that occur on incomplete records can be deleted and allow other
         'types of validations to occur
         If IsRecordHistorical Then Return 0
 
-        For Each ProRow In trData.Tables("TRANSACTIONPROCESS").Select("VersionID = " & strVersionID, "ProcessID DESC")
+        For Each ProRow In trData.Tables("TRANSACTIONPROCESS").Select("VersionID = " & VersionID.ToString, "ProcessID DESC")
             For Each ProdetRow In trData.Tables("TRANSACTIONPROCESSDETAIL").Select("ProcessID = " & ProRow("ProcessID").ToString & " And ExcludeError = 'F'", "ProcessID")
 
                 For Each ErrRows In trData.Tables("TransactionErrorCode").Select("ErrorID = " & ProdetRow.Item("ErrorID").ToString)
