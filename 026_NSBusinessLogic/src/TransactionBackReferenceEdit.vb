@@ -252,14 +252,14 @@ Public Class TransactionBackReferenceEdit
                 End If
 
                 If elementBackref = False Then
-                    If trData.Tables("TransactionMaterial").Select("VersionID = " & backreferenceversionId.ToString & " and linenumber = " & BackReferenceLineNumber.ToString).Length = 0 Then
+                    If trData.Tables("TransactionMaterial").Select("VersionID = " & backreferenceversionId.ToString & " and linenumber = " & BackReferenceLineNumber).Length = 0 Then
                         LogBackReferenceDetailError(trData, "TRANSACTIONPROCESSDETAIL", ProcessID, 478, LineNumber, MaterialID)
                     Else
-                        foundBackReferenceChangeDigit = CStr(trData.Tables("TransactionMaterial").Select("VersionID = " & backreferenceversionId.ToString & " and LineNumber = " & BackReferenceLineNumber.ToString)(0)("BackReferenceChangeDigit"))
+                        foundBackReferenceChangeDigit = CStr(trData.Tables("TransactionMaterial").Select("VersionID = " & backreferenceversionId.ToString & " and LineNumber = " & BackReferenceLineNumber)(0)("BackReferenceChangeDigit"))
                         Try
                             ' A referenced row whose own back-reference line is not an integer
                             ' gives -1, which keeps the 480 test false.
-                            foundBackReferenceLineNumber = CInt(trData.Tables("TransactionMaterial").Select("VersionID = " & backreferenceversionId.ToString & " and LineNumber = " & BackReferenceLineNumber.ToString)(0)("BackReferenceLineNumber"))
+                            foundBackReferenceLineNumber = CInt(trData.Tables("TransactionMaterial").Select("VersionID = " & backreferenceversionId.ToString & " and LineNumber = " & BackReferenceLineNumber)(0)("BackReferenceLineNumber"))
                         Catch ex As Exception
                             foundBackReferenceLineNumber = -1
                         End Try
