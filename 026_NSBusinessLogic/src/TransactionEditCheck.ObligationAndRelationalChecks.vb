@@ -18,10 +18,10 @@ Partial Public Class TransactionEditCheck
             ' Without a decimal point the index is the last character, so the substring below is
             ' empty and zero decimals are counted, e.g. "125".
             Dim DecimalPointIdx As Integer = If(IsoWt.IndexOf(".") = -1, IsoWt.Length - 1, IsoWt.IndexOf("."))
-            ' Despite its name, this holds the number of decimals present in the weight, which is
-            ' compared with the number allowed.
-            Dim AllowedDecimals As Integer = IsoWt.Substring(DecimalPointIdx + 1).Length
-            If AllowedDecimals > DecimalPlacesAllowed Then
+            ' This holds the number of decimals present in the weight, which is compared with the
+            ' number allowed.
+            Dim DecimalsInWeight As Integer = IsoWt.Substring(DecimalPointIdx + 1).Length
+            If DecimalsInWeight > DecimalPlacesAllowed Then
                 LogObligationDetailError(trData, ProcessDetailTable, ProcessID, 613, OblLineNumber, ObligationID)
             End If
             ' IndexOf of an empty string returns 0, so an empty ActionCode also passes this test.
