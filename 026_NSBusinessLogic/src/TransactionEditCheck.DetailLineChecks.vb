@@ -100,9 +100,8 @@ Partial Public Class TransactionEditCheck
             If NotValidShipperRIS OrElse NotValidReceiverRIS Then Return
             If String.IsNullOrEmpty(TransferAuthority.Trim) OrElse samsdb Then Return
 
-            ' ValueDoesNotExistsInINMT returns True when a matching row exists.
-            If ValueDoesNotExistsInINMT("VALID", TransferAuthority, MaterialType, ActivityDate) AndAlso
-               Not ValueDoesNotExistsInINMT("MATERIALS", TransferAuthority, MaterialType, ActivityDate) Then
+            If ValueExistsInINMT("VALID", TransferAuthority, MaterialType, ActivityDate) AndAlso
+               Not ValueExistsInINMT("MATERIALS", TransferAuthority, MaterialType, ActivityDate) Then
                 LogDetailError(trData, ProcessDetailTable, ProcessID, 397, LineNumber, MaterialID)
             End If
         Catch ex As Exception

@@ -2215,9 +2215,9 @@ Public Class TransactionRulesBase
 
     End Function
 
-    Protected Function ValueDoesNotExistsInINMT(ByVal Type As String, ByVal TransferAuthority As String, ByVal MaterialType As String, ByVal ActivityDate As Date) As Boolean
+    Protected Function ValueExistsInINMT(ByVal Type As String, ByVal TransferAuthority As String, ByVal MaterialType As String, ByVal ActivityDate As Date) As Boolean
         Dim lRow As DataRow
-        ' Despite the name, this returns True when a matching row exists. VALID checks the
+        ' Returns True when a matching row exists. VALID checks the
         ' authority's date window, with inclusive bounds; any other Type checks the
         ' authority's material list with no date.
         If Type = "VALID" Then
