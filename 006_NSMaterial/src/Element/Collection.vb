@@ -27,10 +27,9 @@ Public Class Collection
       If ParentMaterial IsNot Nothing AndAlso ParentMaterial.MyParent IsNot Nothing Then
         Return ParentMaterial.MyParent.ReferenceLookup
       Else
-        Dim tmpItem As New RalraLor.ReferenceLookup With {
+        Return New RalraLor.ReferenceLookup With {
           .Errors = Errors
         }
-        Return tmpItem
       End If
     End Get
   End Property

@@ -33,10 +33,9 @@ Public Class Collection
       If ParentElement IsNot Nothing AndAlso ParentElement.MyParent IsNot Nothing Then
         Return ParentElement.MyParent.ReferenceLookup
       Else
-        Dim tmpItem As New RalraLor.ReferenceLookup With {
+        Return New RalraLor.ReferenceLookup With {
           .Errors = Errors
         }
-        Return tmpItem
       End If
     End Get
   End Property

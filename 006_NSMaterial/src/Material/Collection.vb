@@ -25,10 +25,9 @@ Public MustInherit Class Collection
   Public Overridable ReadOnly Property ReferenceLookup() As RalraLor.ReferenceLookup
     Get
       ' Builds a new lookup on every read unless a derived class shares its parent's.
-      Dim tmpItem As New RalraLor.ReferenceLookup With {
+      Return New RalraLor.ReferenceLookup With {
         .Errors = Errors
       }
-      Return tmpItem
     End Get
   End Property
 

@@ -38,10 +38,9 @@ Public MustInherit Class Collection
     Get
       ' Builds a new lookup on every read. Child element collections reach it through their
       ' parent, so they get a new one too unless a derived class overrides this.
-      Dim tmpItem As New RalraLor.ReferenceLookup With {
+      Return New RalraLor.ReferenceLookup With {
         .Errors = Errors
       }
-      Return tmpItem
     End Get
   End Property
 #End Region
