@@ -116,8 +116,7 @@ Public Class Obj
         Get
             ' ParentID holds the AuditID of the owning material's audit entry, which is what
             ' ParentCriteria matches.
-            ParentID = Convert.ToInt32(GetValue("ParentID"))
-            Return ParentID
+            Return Convert.ToInt32(GetValue("ParentID"))
         End Get
     End Property
 End Class

@@ -103,8 +103,7 @@ Public Class Obj
     End Property
     Public ReadOnly Property ParentID() As Integer
         Get
-            ParentID = Convert.ToInt32(GetValue("ParentID"))
-            Return ParentID
+            Return Convert.ToInt32(GetValue("ParentID"))
         End Get
     End Property
     ''' <summary>

@@ -103,8 +103,7 @@ End Property
   End Property 
 public Readonly Property ParentID() As Integer
   Get
-		ParentID = Convert.ToInt32(GetValue("ParentID"))
-		Return ParentID
+		Return Convert.ToInt32(GetValue("ParentID"))
 	End Get
 End Property
     Public Overrides Readonly Property Editable() As Boolean
