@@ -145,7 +145,7 @@ Public Class StoredProcedures
     Private Shared Sub SaveRow(ByVal Row As DataRow, ByVal dt_toSave As DataTable)
         ' The number is the trimmed NotificationNumber followed by the counter padded to three
         ' digits. For example, "N12" and 7 give "N12007". A counter above 999 adds a fourth digit.
-        dt_toSave.Rows.Add(GovernmentNotification, Country, NotificationNumber.ToString.Trim & NotificationCounter.ToString.PadLeft(3, "0"c).Trim, _
+        dt_toSave.Rows.Add(GovernmentNotification, Country, NotificationNumber.Trim & NotificationCounter.ToString.PadLeft(3, "0"c).Trim, _
                     LicenseNumber, USReference, ESAReference, _
                     ActivityDate, BatchNumber.ToString, MaterialCategory.ToString, Mass.ToString, ChemicalForm.ToString, ThirdPartyObligations.ToString, _
                     Strdate, ShipperRIS, ReceiverRIS, TransferNumber, CorrectionNumber, ActionCode, GeneratedData, ProcessPeriod)

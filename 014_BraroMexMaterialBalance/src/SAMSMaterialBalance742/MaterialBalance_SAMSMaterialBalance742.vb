@@ -274,15 +274,15 @@ Namespace SAMSMaterialBalance742
             If bFound = True Then
                 Dim iPos As Integer = 0
                 strAddress = aFoundRows(0)("AddrLine4").ToString
-                iPos = strAddress.ToString.LastIndexOf(",")
+                iPos = strAddress.LastIndexOf(",")
                 If iPos > 0 Then
                 Else
                     strAddress = aFoundRows(0)("AddrLine3").ToString
-                    iPos = strAddress.ToString.LastIndexOf(",")
+                    iPos = strAddress.LastIndexOf(",")
                     If iPos > 0 Then
                     Else
                         strAddress = aFoundRows(0)("AddrLine2").ToString
-                        iPos = strAddress.ToString.LastIndexOf(",")
+                        iPos = strAddress.LastIndexOf(",")
                         If iPos > 0 Then
                         End If
                     End If
