@@ -295,7 +295,7 @@ Namespace Material
         Audit("IsotopeLOEFilter")>
         Public Property IsotopeLOE() As ObvoTix.Base.NullableDouble
             Get
-                Return CType(Me.Elements(0), NS_Material.Element.Obj).Isotopes(0).IsotopeLOE
+                Return Me.Elements(0).Isotopes(0).IsotopeLOE
             End Get
             Set(ByVal Value As ObvoTix.Base.NullableDouble)
                 Elements(0).Isotopes(0).IsotopeLOE = Value
