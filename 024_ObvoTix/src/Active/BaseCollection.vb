@@ -66,7 +66,7 @@ Namespace Active
                 endDate = Utility.EvalDateForNull(row("EndDate"))
 
                 If endDate <> Utility.EMPTYDATE Then
-                    'OS2-379 - adjust ative check for EndDate with time of day midnight
+                    'adjust active check for EndDate with time of day midnight
                     If endDate.TimeOfDay.TotalMilliseconds = 0 Then
                         ' An end date at exactly midnight counts as the whole day, moved to
                         ' 23:59:59, so a check at 15:00 on that day still passes.

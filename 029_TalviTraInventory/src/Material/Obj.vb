@@ -174,7 +174,7 @@ Public Class Obj
 
         Dim i As Integer
         Dim Position As Integer
-        Dim currentProcesses As Process.Collection = Me.InventoryProcesses 'E3292
+        Dim currentProcesses As Process.Collection = Me.InventoryProcesses
 
         If currentProcesses.Count = 0 Then
             currentProcesses.AddDefault()

@@ -133,7 +133,7 @@ Public Class Collection
     ''' message is shorter than four characters or those characters are not digits.
     ''' </summary>
     Private Function GetErrorID(ByVal errMsg As String) As Integer
-        '2019-4-25: the errorid is found as char 1,2,3 
+        'the errorid is found as char 1,2,3 
         Return Convert.ToInt32(errMsg.Substring(1, 3))
     End Function
 
@@ -176,7 +176,6 @@ Public Class Collection
 
     End Function
 
-    '2014-4-4 changes for inventory release
     Public Function FindData(ByVal TableName As String, ByVal DateLastUpdated As Date, ByVal ServerName As String, ByVal DatabaseName As String, ByVal InventoryPeriodID As Integer, ByVal ProcessID As Integer, ByVal MaterialID As Integer, ByVal ElementID As Integer, _
         ByVal IsotopeID As Integer, ByVal Ris As String, ByVal StartDate As Date, ByVal EndDate As Date, ByVal RunNumber As Integer, ByVal GeneratedData As String, ByVal ExcludeClosedInventoryData As String, ByVal MaterialType As String, _
         ByVal GenericMaterialType As String, ByVal SequenceNumberFrom As Integer, ByVal SequenceNumberTo As Integer, ByVal ProcessPeriod As Integer, ByVal UserName As String, ByVal ReturnNoRows As String) As Boolean
