@@ -146,8 +146,8 @@ Public Class Import
         Try
             ltblMaterialType = lLookup.MaterialTypes.Table
             'Flags set when the start or end date of the import is invalid
-            Dim lIsImportStartValid As Boolean = False
-            Dim lIsImportEndValid As Boolean = False
+            Dim lIsImportStartInvalid As Boolean = False
+            Dim lIsImportEndInvalid As Boolean = False
             Dim lIsPseudoMaterialCreated As Boolean = False
             xmlMaterialType = ""
             MaterialTyperow = Nothing
@@ -173,8 +173,8 @@ Public Class Import
                 lRIS = lXMLMaterialBalance.Attributes("RIS").Value
                 lMaterialCount = 0
                 'Reset the invalid date flags
-                lIsImportStartValid = False
-                lIsImportEndValid = False
+                lIsImportStartInvalid = False
+                lIsImportEndInvalid = False
                 lIsPseudoMaterialCreated = False
 
                 Try
@@ -184,7 +184,7 @@ Public Class Import
                     ' Missing or unparseable dates fall back to Now. FindReportDate matches dates
                     ' exactly, so such a block gets its own new period rather than joining an
                     ' earlier one.
-                    lIsImportStartValid = True
+                    lIsImportStartInvalid = True
                     lStartDate = Now()
                 End Try
 
@@ -192,11 +192,11 @@ Public Class Import
                     lActivityDate = lXMLMaterialBalance.Attributes("ENDDATE").Value
                     lEndDate = Date.Parse(lActivityDate)
                 Catch ex As Exception
-                    lIsImportEndValid = True
+                    lIsImportEndInvalid = True
                     lEndDate = Now()
                 End Try
 
-                If lIsImportStartValid Or lIsImportEndValid Then
+                If lIsImportStartInvalid Or lIsImportEndInvalid Then
                     lReportDateIndex = FindReportDate(MaterialBalanceReportDates, lRIS, lStartDate, lEndDate)
                     With MaterialBalanceReportDates(lReportDateIndex).MaterialBalanceMaterials
                         ' The date errors are logged on the first material. One is created when
@@ -204,10 +204,10 @@ Public Class Import
                         If .Count = 0 Then
                             .AddDefault()
                         End If
-                        If lIsImportStartValid Then
+                        If lIsImportStartInvalid Then
                             .Item(0).LogError(14, 0) 'Invalid start dt.. pseudo import
                         End If
-                        If lIsImportEndValid Then
+                        If lIsImportEndInvalid Then
                             .Item(0).LogError(17, 0)  'Invalid end dt.. pseudo import
                         End If
                     End With
