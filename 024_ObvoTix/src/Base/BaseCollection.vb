@@ -1272,11 +1272,11 @@ Partial Public MustInherit Class BaseCollection
             If result Then
 
                 For Each dt As DataTable In changes.Tables
-                    For Each deletee As DataRow In dt.Rows
+                    For Each savedRow As DataRow In dt.Rows
                         ' Only Table is updated here. Rows of other tables in Data stay pending
                         ' even after a successful save.
                         For Each row As DataRow In Table.Rows
-                            If RowTableIndex(deletee) = RowTableIndex(row) Then
+                            If RowTableIndex(savedRow) = RowTableIndex(row) Then
                                 row.AcceptChanges()
                                 Exit For
                             End If
