@@ -287,9 +287,9 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
     End Function
 
     Protected Sub CheckForDuplicates(ByVal table As DataTable, ByVal keyFields As String)
-        Dim hashSetType As Integer = table.Rows.Count * 2
-        Dim checked As New Hashtable(hashSetType)
-        Dim alreadyFound As New Hashtable(hashSetType)
+        Dim hashCapacity As Integer = table.Rows.Count * 2
+        Dim checked As New Hashtable(hashCapacity)
+        Dim alreadyFound As New Hashtable(hashCapacity)
         Dim key As String
 
         Dim originalKey As String
