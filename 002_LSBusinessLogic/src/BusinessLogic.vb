@@ -99,7 +99,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
 
     Public Function GetData(ByVal tableName As String, ByVal preFilter As String, ByVal preSort As String) As DataSet Implements LSInterface.IBusinessLogic.GetData
         Dim SelectedRows() As DataRow
-        Dim RowCount As Integer
+        Dim tableCount As Integer
         Dim DataReturn As New DataSet
         Dim tempTable As DataTable, returnedTable As DataTable
 
@@ -109,7 +109,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
             Call SetExtendedProperties(tempTable)
             With tempTable
                 returnedTable = .Clone
-                If RowCount = 0 Then
+                If tableCount = 0 Then
                     SelectedRows = .Select(preFilter, preSort)
                 Else
                     SelectedRows = .Select()
@@ -123,7 +123,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
             End With
             returnedTable.AcceptChanges()
             DataReturn.Tables.Add(returnedTable)
-            RowCount += 1
+            tableCount += 1
         Next
 
         Return DataReturn
