@@ -43,7 +43,7 @@ Public NotInheritable Class InventoryProcessor
 
         Try
             Dim inventoryNode As Xml.XmlNode = mvarDoc.CreateNode(Xml.XmlNodeType.Element, "INVENTORY", "")
-            Dim lineIItem As Xml.XmlNode
+            Dim lineItemNode As Xml.XmlNode
             Dim materialNode As Xml.XmlNode
             Dim isotopeNode As Xml.XmlNode
             Dim conciseNode As Xml.XmlNode
@@ -62,9 +62,9 @@ Public NotInheritable Class InventoryProcessor
 
                 For Each material As Converter.InventoryMaterial In .Materials
                     'Write the LineItem portion
-                    lineIItem = mvarDoc.CreateNode(Xml.XmlNodeType.Element, "LINEITEM", "")
-                    inventoryNode.AppendChild(lineIItem)
-                    xmlElement = CType(lineIItem, Xml.XmlElement)
+                    lineItemNode = mvarDoc.CreateNode(Xml.XmlNodeType.Element, "LINEITEM", "")
+                    inventoryNode.AppendChild(lineItemNode)
+                    xmlElement = CType(lineItemNode, Xml.XmlElement)
                     ' Counts every material from 1 (three materials give 1, 2, 3), but the count
                     ' is written only when GenerateSequence is set.
                     sequenceNumber += 1
@@ -97,7 +97,7 @@ Public NotInheritable Class InventoryProcessor
                         ' Version 1 nests LINEITEM > ELEMENT > MATERIAL, with ISOTOPE and notes
                         ' inside MATERIAL. Version 2 puts ELEMENT inside MATERIAL instead.
                         xmlNode.AppendChild(materialNode)
-                        lineIItem.AppendChild(xmlNode)
+                        lineItemNode.AppendChild(xmlNode)
                         xmlElement = CType(xmlNode, Xml.XmlElement)
                         xmlElement.SetAttribute("ELEMENTWEIGHT", .ElementWeight)
 
