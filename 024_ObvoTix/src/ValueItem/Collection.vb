@@ -66,7 +66,7 @@ Namespace ValueItem
         End Function
 
         Public Function TranslateFilter(ByVal filterCriteria As String) As String
-            Dim ds As DataTable
+            Dim dt As DataTable
             Dim filter As New StringBuilder
             Dim singleFilter As String = ""
 
@@ -82,8 +82,8 @@ Namespace ValueItem
                 'Create DataTable and define filter criteria:
                 If Me.Count > 0 Then
 
-                    ds = New DataTable
-                    With ds
+                    dt = New DataTable
+                    With dt
                         .Columns.Add("Key", Type.GetType("System.String"))
                         .Columns.Add("Value", Type.GetType("System.String"))
 
