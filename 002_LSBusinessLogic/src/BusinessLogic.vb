@@ -1153,7 +1153,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
                     Call WriteError(row, errMsg)
                 End If
 
-                If (Not dtmStart = #12:00:00 AM#) AndAlso (Not dtmEnd = #12:00:00 AM#) Then
+                If (Not dtmStart = EMPTYDATE) AndAlso (Not dtmEnd = EMPTYDATE) Then
                     If dtmStart > dtmEnd Then
                         errMsg = "Account Period Begin Date must be before the Account Period End Date."
                         Call WriteError(row, errMsg)
@@ -1219,7 +1219,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
             Call WriteError(row, errMsg)
         End If
 
-        If (Not dtmStart = #12:00:00 AM#) AndAlso (Not dtmEnd = #12:00:00 AM#) Then
+        If (Not dtmStart = EMPTYDATE) AndAlso (Not dtmEnd = EMPTYDATE) Then
             If dtmStart > dtmEnd Then
                 errMsg = "Start Date must be before the End Date."
                 Call WriteError(row, errMsg)
