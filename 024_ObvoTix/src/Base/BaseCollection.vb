@@ -1564,20 +1564,20 @@ Partial Public MustInherit Class BaseCollection
                     With .ToString
                         ' A date compared for equality matches the whole day. "= D" becomes ">=
                         ' #D# And field < #D+1 day#".
-                        Dim temp1 As Date = Date.Parse(VBArray(i).Trim)
-                        Dim temp2 As Date = DateAdd(DateInterval.Day, 1, temp1)
+                        Dim filterDate As Date = Date.Parse(VBArray(i).Trim)
+                        Dim dayAfter As Date = DateAdd(DateInterval.Day, 1, filterDate)
 
                         ' A negated date matches outside the day: "< #D# Or field >= #D+1 day#".
                         ' The operator already in the builder is removed first.
                         If .TrimEnd.EndsWith("<>") Then
 
                             filterString.Remove(.LastIndexOf("<>"), 2)
-                            filterString.Append("< " & "#" & temp1.ToString(Globalization.CultureInfo.InvariantCulture) & "#" & _
-                                " Or " & DataFieldName(fieldName) & " >= " & "#" & temp2.ToString(Globalization.CultureInfo.InvariantCulture) & "#,")
+                            filterString.Append("< " & "#" & filterDate.ToString(Globalization.CultureInfo.InvariantCulture) & "#" & _
+                                " Or " & DataFieldName(fieldName) & " >= " & "#" & dayAfter.ToString(Globalization.CultureInfo.InvariantCulture) & "#,")
                         Else
                             If .TrimEnd.EndsWith("=") Then filterString.Remove(.LastIndexOf("="), 1)
-                            filterString.Append(">= " & "#" & temp1.ToString(Globalization.CultureInfo.InvariantCulture) & "#" &
-                                " And " & DataFieldName(fieldName) & " < " & "#" & temp2.ToString(Globalization.CultureInfo.InvariantCulture) & "#,")
+                            filterString.Append(">= " & "#" & filterDate.ToString(Globalization.CultureInfo.InvariantCulture) & "#" &
+                                " And " & DataFieldName(fieldName) & " < " & "#" & dayAfter.ToString(Globalization.CultureInfo.InvariantCulture) & "#,")
                         End If
 
                     End With
