@@ -231,8 +231,8 @@ Namespace ReportDate
 
         Public Sub SetProcessRis()
             ' For an empty collection this is -1, and the loop does not run.
-            Dim materialCount As Integer = MaterialBalanceMaterials.Count - 1
-            For index As Integer = 0 To materialCount
+            Dim lastIndex As Integer = MaterialBalanceMaterials.Count - 1
+            For index As Integer = 0 To lastIndex
                 MaterialBalanceMaterials(index).SetProcessRis()
             Next
         End Sub
