@@ -99,7 +99,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
 
     Public Function GetData(ByVal tableName As String, ByVal preFilter As String, ByVal preSort As String) As DataSet Implements LSInterface.IBusinessLogic.GetData
         Dim SelectedRows() As DataRow
-        Dim RowCount As Integer
+        Dim tableCount As Integer
         Dim DataReturn As New DataSet
         Dim tempTable As DataTable, returnedTable As DataTable
 
@@ -109,7 +109,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
             Call SetExtendedProperties(tempTable)
             With tempTable
                 returnedTable = .Clone
-                If RowCount = 0 Then
+                If tableCount = 0 Then
                     SelectedRows = .Select(preFilter, preSort)
                 Else
                     SelectedRows = .Select()
@@ -123,7 +123,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
             End With
             returnedTable.AcceptChanges()
             DataReturn.Tables.Add(returnedTable)
-            RowCount += 1
+            tableCount += 1
         Next
 
         Return DataReturn
@@ -287,9 +287,9 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
     End Function
 
     Protected Sub CheckForDuplicates(ByVal table As DataTable, ByVal keyFields As String)
-        Dim hashSetType As Integer = table.Rows.Count * 2
-        Dim checked As New Hashtable(hashSetType)
-        Dim alreadyFound As New Hashtable(hashSetType)
+        Dim hashCapacity As Integer = table.Rows.Count * 2
+        Dim checked As New Hashtable(hashCapacity)
+        Dim alreadyFound As New Hashtable(hashCapacity)
         Dim key As String
 
         Dim originalKey As String
@@ -1153,7 +1153,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
                     Call WriteError(row, errMsg)
                 End If
 
-                If (Not dtmStart = #12:00:00 AM#) AndAlso (Not dtmEnd = #12:00:00 AM#) Then
+                If (Not dtmStart = EMPTYDATE) AndAlso (Not dtmEnd = EMPTYDATE) Then
                     If dtmStart > dtmEnd Then
                         errMsg = "Account Period Begin Date must be before the Account Period End Date."
                         Call WriteError(row, errMsg)
@@ -1219,7 +1219,7 @@ Public Class BusinessLogic : Inherits MarshalByRefObject : Implements LSInterfac
             Call WriteError(row, errMsg)
         End If
 
-        If (Not dtmStart = #12:00:00 AM#) AndAlso (Not dtmEnd = #12:00:00 AM#) Then
+        If (Not dtmStart = EMPTYDATE) AndAlso (Not dtmEnd = EMPTYDATE) Then
             If dtmStart > dtmEnd Then
                 errMsg = "Start Date must be before the End Date."
                 Call WriteError(row, errMsg)
