@@ -755,7 +755,6 @@ Public Class Import
                                 p_Header.ProcessPeriod = lProcessPeriod
                             End If
 
-                            '(Change Request - 48)
                             'The process period will be same for all the Receipts and shipment until the active process comes
                             ' so removed the code of setting the current process period
 
