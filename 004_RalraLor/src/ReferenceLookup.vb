@@ -821,7 +821,7 @@ NextRow:
                     Dim lGenericMaterialType As String
                     ' When several items match, the last one supplies the generic type. An empty
                     ' generic type, or no match at all, returns the input unchanged.
-                    lGenericMaterialType = CType(.Item(.Count - 1), MaterialType.Obj).GenericMaterialType
+                    lGenericMaterialType = .Item(.Count - 1).GenericMaterialType
                     .Filter()
 
                     If lGenericMaterialType.Length > 0 Then
@@ -1013,7 +1013,7 @@ NextRow:
                 RowIndex = ReportIDs.Find("ReportID:" & ReportId)
 
                 Dim lReportID As ReportID.Obj
-                lReportID = CType(ReportIDs(RowIndex), ReportID.Obj)
+                lReportID = ReportIDs(RowIndex)
                 mvarReportParameters.Filter("ReportKeyID:" & lReportID.ReportKeyID)
             End If
 

@@ -73,7 +73,7 @@ Public NotInheritable Class Obj
       End Property
       Public Property AuthorizedDate() As Date
             Get
-                  Return CType(Utility.EvalDateForNull(GetValue("AuthorizedDate")), Date)
+                  Return Utility.EvalDateForNull(GetValue("AuthorizedDate"))
             End Get
             Set(ByVal Value As Date)
                   SetValue("AuthorizedDate", Utility.TranslateToNull(Value))
@@ -81,7 +81,7 @@ Public NotInheritable Class Obj
       End Property
       Public Property ExpirationDate() As Date
             Get
-                  Return CType(Utility.EvalDateForNull(GetValue("ExpirationDate")), Date)
+                  Return Utility.EvalDateForNull(GetValue("ExpirationDate"))
             End Get
             Set(ByVal Value As Date)
                   SetValue("ExpirationDate", Utility.TranslateToNull(Value))
@@ -141,12 +141,12 @@ Public NotInheritable Class Obj
       ''' </summary>
       Public ReadOnly Property PowerCeilingList() As StaticData.Collection
             Get
-                  PowerCeilingList = CType(Me.MyParent.ReferenceLookup.StaticDataList("CON POWER CEILING"), StaticData.Collection)
+                  PowerCeilingList = Me.MyParent.ReferenceLookup.StaticDataList("CON POWER CEILING")
             End Get
       End Property
       Public ReadOnly Property StatusList() As StaticData.Collection
             Get
-                  StatusList = CType(Me.MyParent.ReferenceLookup.StaticDataList("CON STATUS"), StaticData.Collection)
+                  StatusList = Me.MyParent.ReferenceLookup.StaticDataList("CON STATUS")
             End Get
       End Property
 #End Region

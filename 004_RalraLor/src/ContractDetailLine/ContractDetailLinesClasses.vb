@@ -323,12 +323,12 @@ Namespace ContractDetailLine
       ''' </summary>
       Public ReadOnly Property PurposeCodeList() As StaticData.Collection
             Get
-                  PurposeCodeList = CType(Me.MyParent.ReferenceLookup.StaticDataList("PURPOSE CODE"), StaticData.Collection)
+                  PurposeCodeList = Me.MyParent.ReferenceLookup.StaticDataList("PURPOSE CODE")
             End Get
       End Property
       Public ReadOnly Property UnitMeasureList() As StaticData.Collection
             Get
-                  UnitMeasureList = CType(Me.MyParent.ReferenceLookup.StaticDataList("CON UNIT MEAS"), StaticData.Collection)
+                  UnitMeasureList = Me.MyParent.ReferenceLookup.StaticDataList("CON UNIT MEAS")
             End Get
       End Property
 #End Region

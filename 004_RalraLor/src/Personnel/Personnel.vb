@@ -43,7 +43,7 @@ Namespace Personnel
         ''' </summary>
         Public Overrides Sub AddDefault()
             MyBase.AddDefault()
-            With CType(Me.Item(Me.Count - 1), Obj)
+            With Me.Item(Me.Count - 1)
                 .PersonnelID = MaxID
             End With
         End Sub
@@ -59,7 +59,7 @@ Namespace Personnel
         Public Overrides Sub Clone(ByRef colObject As RalraLor.TeltaLia.Obj)
             MyBase.Clone(colObject)
             Dim sourceObj As Obj = CType(colObject, Obj)
-            With CType(Me.Item(Me.Count - 1), Obj)
+            With Me.Item(Me.Count - 1)
                 .UserID = sourceObj.UserID
                 .Initials = sourceObj.Initials
                 .FullName = sourceObj.FullName

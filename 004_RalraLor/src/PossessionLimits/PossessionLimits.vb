@@ -44,7 +44,7 @@ Namespace PossessionLimits
         ''' </summary>
         Public Overrides Sub AddDefault()
             MyBase.AddDefault()
-            With CType(Me.Item(Me.Count - 1), Obj)
+            With Me.Item(Me.Count - 1)
                 .RIS = ""
             End With
         End Sub

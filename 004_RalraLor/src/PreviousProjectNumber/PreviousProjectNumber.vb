@@ -88,7 +88,7 @@ Namespace PreviousProjectNumber
         ''' </summary>
         Public Overrides Sub AddDefault()
             MyBase.AddDefault()
-            With CType(Me.Item(Me.Count - 1), Obj)
+            With Me.Item(Me.Count - 1)
                 .PreviousProjectNumberID = MaxID
                 .ProjectNumberID = ParentProjectNumber.ProjectNumberID
                 .Project = ParentProjectNumber.Project
@@ -112,7 +112,7 @@ Namespace PreviousProjectNumber
         Public Overrides Sub Clone(ByRef colObject As RalraLor.TeltaLia.Obj)
             MyBase.Clone(colObject)
             Dim sourceObj As Obj = CType(colObject, Obj)
-            With CType(Me.Item(Me.Count - 1), Obj)
+            With Me.Item(Me.Count - 1)
                 .OrderBy = sourceObj.OrderBy
                 .PreviousProject = sourceObj.PreviousProject
             End With

@@ -42,7 +42,7 @@ Namespace ProcessRun
         ''' </summary>
         Public Overrides Sub AddDefault()
             MyBase.AddDefault()
-            With CType(Me.Item(Me.Count - 1), Obj)
+            With Me.Item(Me.Count - 1)
                 .ProcessRunID = MaxID
             End With
         End Sub
@@ -59,7 +59,7 @@ Namespace ProcessRun
         Public Overrides Sub Clone(ByRef colObject As RalraLor.TeltaLia.Obj)
             MyBase.Clone(colObject)
             Dim sourceObj As Obj = CType(colObject, Obj)
-            With CType(Me.Item(Me.Count - 1), Obj)
+            With Me.Item(Me.Count - 1)
                 .RunNumber = sourceObj.RunNumber
                 .RunType = sourceObj.RunType
                 .WorkDate = sourceObj.WorkDate

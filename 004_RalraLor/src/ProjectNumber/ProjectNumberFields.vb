@@ -143,7 +143,7 @@ Namespace ProjectNumber
                 Return Convert.ToString(GetValue("ProgrammaticRis"))
             End Get
             Set(ByVal value As String)
-                SetValue("ProgrammaticRis", CStr(value.Trim().ToUpper()))
+                SetValue("ProgrammaticRis", value.Trim().ToUpper())
             End Set
         End Property
 
@@ -155,10 +155,10 @@ Namespace ProjectNumber
                 Dim aRow As DataRow
                 For Each aRow In MyParent.Data.Tables("PreviousProjectNumber").Rows
                     If Convert.ToInt32(aRow("ProjectNumberID")) = ProjectNumberID Then
-                        aRow("Project") = CStr(value.Trim().ToUpper())
+                        aRow("Project") = value.Trim().ToUpper()
                     End If
                 Next
-                SetValue("Project", CStr(value.Trim().ToUpper()))
+                SetValue("Project", value.Trim().ToUpper())
             End Set
         End Property
 
@@ -167,7 +167,7 @@ Namespace ProjectNumber
                 Return Convert.ToString(GetValue("Title"))
             End Get
             Set(ByVal value As String)
-                SetValue("Title", CStr(value.Trim().ToUpper()))
+                SetValue("Title", value.Trim().ToUpper())
             End Set
         End Property
 
@@ -203,7 +203,7 @@ Namespace ProjectNumber
                 Return Convert.ToString(GetValue("XCSTATUS"))
             End Get
             Set(ByVal value As String)
-                SetValue("XCSTATUS", CStr(value.Trim().ToUpper()))
+                SetValue("XCSTATUS", value.Trim().ToUpper())
             End Set
         End Property
 
@@ -239,7 +239,7 @@ Namespace ProjectNumber
                 Return Convert.ToString(GetValue("AllotmentCode"))
             End Get
             Set(ByVal value As String)
-                SetValue("AllotmentCode", CStr(value.Trim().ToUpper()))
+                SetValue("AllotmentCode", value.Trim().ToUpper())
             End Set
         End Property
 
