@@ -2722,7 +2722,7 @@ Public Class NSDataLogic
               For j As Integer = 0 To PrimaryKeys.Length - 1
                 If Not PrimaryKeys(j) Is Nothing Then
                   pkcount += 1
-                  Dim theColumn As New DataColumn("Original" & (PrimaryKeys(j).ToString))
+                  Dim theColumn As New DataColumn("Original" & PrimaryKeys(j))
                   .Columns.Add(theColumn)
                 End If
               Next
@@ -2741,14 +2741,14 @@ Public Class NSDataLogic
                   ' through the cycle twice.
                   If theDataRow.RowState = DataRowState.Deleted Then
                     theDataRow.RejectChanges()
-                    theDataRow("Original" & (PrimaryKeys(j).ToString)) = theDataRow((PrimaryKeys(j).ToString), DataRowVersion.Original)
+                    theDataRow("Original" & PrimaryKeys(j)) = theDataRow(PrimaryKeys(j), DataRowVersion.Original)
                     theDataRow.AcceptChanges()
                     theDataRow.Delete()
                   Else
                     ' For a modified row, the Original column receives the key as it was loaded.
                     ' An update that changed a key column can therefore still be matched to its
                     ' stored row through b.Original<key>.
-                    theDataRow("Original" & (PrimaryKeys(j).ToString)) = theDataRow((PrimaryKeys(j).ToString), DataRowVersion.Original)
+                    theDataRow("Original" & PrimaryKeys(j)) = theDataRow(PrimaryKeys(j), DataRowVersion.Original)
                   End If
                 End If
               Next
@@ -2786,7 +2786,7 @@ Public Class NSDataLogic
                 ' The join text pairs each stored key with its Original copy. Keys SeriesID and
                 ' FiscalYear give " a.SeriesID = b.OriginalSeriesID And a.FiscalYear =
                 ' b.OriginalFiscalYear". This string is passed to Com_AllTables as PrimaryKey.
-                originalColumnNames.Append(" a." & PrimaryKeys(m).ToString & " = b.Original" & PrimaryKeys(m).ToString)
+                originalColumnNames.Append(" a." & PrimaryKeys(m) & " = b.Original" & PrimaryKeys(m))
               End If
             Next
           End With
@@ -3038,7 +3038,7 @@ Public Class NSDataLogic
             ' The Original columns must be gone before the final bulk copy below. A leftover
             ' column would shift the ordinal mapping into the real table.
             If Not PrimaryKeys(k) Is Nothing Then
-              theDataTable.Columns.Remove("Original" & PrimaryKeys(k).ToString)
+              theDataTable.Columns.Remove("Original" & PrimaryKeys(k))
             End If
           Next
           newTables = GetReport(rptRequest, theTransaction)
@@ -3144,7 +3144,7 @@ Public Class NSDataLogic
     If Not PrimaryKeys Is Nothing Then
       For i As Integer = 0 To PrimaryKeys.Length - 1
         If Not PrimaryKeys(i) Is Nothing Then
-          If PrimaryKeys(i).ToString = ColumnName Then
+          If PrimaryKeys(i) = ColumnName Then
             Return False
           End If
         End If

@@ -1322,14 +1322,14 @@ Public Class Import
 
         'Fetching the Ris number for calculating the appropriate conversion factor from Tranferseries Object.
         If p_Header.ActionCode.ToString = "A" Or p_Header.ActionCode.ToString = "C" Then
-            Ris = p_TransferSeries.ShipperRIS.ToString()
+            Ris = p_TransferSeries.ShipperRIS
         Else
-            Ris = p_TransferSeries.ReceiverRIS.ToString()
+            Ris = p_TransferSeries.ReceiverRIS
         End If
 
         lTransactionDate = p_Header.ActivityDate
         'Getting the Material Type of the Isotope in Isotope Obj
-        lMaterailType = p_Isotope.MaterialType.ToString()
+        lMaterailType = p_Isotope.MaterialType
 
         'Getting the Element Weight from the Element Obj and Isotope Weight from the Isotope Obj (MT/CI)
         'Fetching ElementWeight and IsotopeWeight.                    

@@ -78,7 +78,7 @@ Namespace RISAuthorizedMaterialType
                         If AUDIT_FLAG Then
                             Return "(" + DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + "' Or " + DataFieldName("KeyFields") + " Like " + "'%" + DataFieldName("RIS") + "=" + .RIS + ";%')"
                         Else
-                            Return DataFieldName("RIS") + " = '" + .RIS.ToString + "'"
+                            Return DataFieldName("RIS") + " = '" + .RIS + "'"
                         End If
                     End With
                 End If
