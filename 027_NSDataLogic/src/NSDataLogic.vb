@@ -2566,7 +2566,7 @@ Public Class NSDataLogic
     End If
     Dim CMDTimeout As Integer
     If cmd Is Nothing Or cmd.CommandTimeout = Nothing Then
-      CMDTimeout = 180
+      CMDTimeout = GalnoNix.Utility.DEFAULTCOMMANDTIMEOUT
     Else
       CMDTimeout = CInt(cmd.ExecuteScalar)
     End If
@@ -2684,7 +2684,7 @@ Public Class NSDataLogic
                 Dim listExtenFields As String() = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
                 For Each extendedfield As String In listExtenFields
                   ' HasErrors columns are kept here and removed just before the final bulk copy.
-                  If theDataTable.Columns.Contains(extendedfield) And Not extendedfield.Contains("HasErrors") Then
+                  If theDataTable.Columns.Contains(extendedfield) And Not extendedfield.Contains(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors) Then
                     theDataTable.Columns.Remove(extendedfield)
                   End If
                 Next
@@ -2692,7 +2692,7 @@ Public Class NSDataLogic
             End If
           Else 'Assign them if have a value 
             ' DataSignature is metadata and is not treated as a key name.
-            If extendedProp.Key.ToString <> "DataSignature" Then
+            If extendedProp.Key.ToString <> GalnoNix.Utility.DATASIGNATURE Then
               If PrimaryKeys Is Nothing Then
                 Array.Resize(PrimaryKeys, 1)
               Else
@@ -2811,7 +2811,7 @@ Public Class NSDataLogic
             ' columns added above. Key columns and any column containing "HasErrors" are left out
             ' of the SET list. With key SeriesID and columns SeriesID, FiscalYear, Notes, the
             ' result is " Set a.FiscalYear = b.FiscalYear , a.Notes = b.Notes".
-            If IsNotPrimaryKey(theDataTable, theDataTable.Columns(i).ColumnName, PrimaryKeys) And Not theDataTable.Columns(i).ColumnName.Contains("HasErrors") Then
+            If IsNotPrimaryKey(theDataTable, theDataTable.Columns(i).ColumnName, PrimaryKeys) And Not theDataTable.Columns(i).ColumnName.Contains(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors) Then
               If setClauseString.Length = 0 Then
                 setClauseString.Append(" Set")
               Else
@@ -3050,8 +3050,8 @@ Public Class NSDataLogic
           ' table in this loop. The earlier writes to temporary tables in the first pass use the
           ' default timeout.
           theBulkCopy.DestinationTableName = theDataTable.TableName
-          If theDataTable.Columns.Contains("HasErrors") Then
-            theDataTable.Columns.Remove("HasErrors")
+          If theDataTable.Columns.Contains(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors) Then
+            theDataTable.Columns.Remove(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors)
           End If
           ' This write goes straight into the real table, and SqlBulkCopy maps columns by ordinal.
           ' After the removals above (TableIndex, IsSeriesEditable, the Original columns and
