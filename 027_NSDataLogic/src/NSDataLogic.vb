@@ -3509,11 +3509,9 @@ Public Class NSDataLogic
   ''' </summary>
   Public Overrides Function SaveData(ByVal data As System.Data.DataSet, ByVal userName As String) As Boolean
 
-    Dim result As Boolean = True
-
     SaveDataSet(data)
 
-    Return result
+    Return True
 
   End Function
 

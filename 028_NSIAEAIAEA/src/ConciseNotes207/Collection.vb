@@ -19,9 +19,8 @@ Namespace ConciseNotes207
 #If Not LSDUI Then
       Get
         If ParentHeader Is Nothing Then Return MyBase.ParentCriteria
-        Dim mobj As NS_IAEA.IAEA.Header207.Obj = ParentHeader
         Return "" & DataFieldName("VersionID") & " = " & _
-                  IIf(ParentObject.GetValue("VersionID") Is DBNull.Value, 0, mobj.VersionID).ToString
+                  IIf(ParentObject.GetValue("VersionID") Is DBNull.Value, 0, ParentHeader.VersionID).ToString
       End Get
 #End If
     End Property

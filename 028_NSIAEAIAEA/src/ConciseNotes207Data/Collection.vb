@@ -21,11 +21,10 @@ Public Class Collection
             If Me.ParentHeader Is Nothing Then
                 Return MyBase.ParentCriteria
             End If
-            Dim aHdr As IAEA.IAEA207Data.Obj = ParentHeader
             ' Builds e.g. "VersionID = 42", taking the column name from DataFieldName. A DBNull
             ' VersionID on the parent yields "= 0".
             Return Me.DataFieldName("VersionID") & " = " & _
-                IIf(ParentObject.GetValue("VersionID") Is DBNull.Value, 0, aHdr.VersionID).ToString
+                IIf(ParentObject.GetValue("VersionID") Is DBNull.Value, 0, ParentHeader.VersionID).ToString
         End Get
     End Property
     '''	<summary>

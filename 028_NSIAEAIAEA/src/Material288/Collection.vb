@@ -20,8 +20,7 @@ Namespace Material288
 #If Not LSDUI Then
       Get
         If ParentHeader Is Nothing Then Return MyBase.ParentCriteria
-        Dim mobj As Header288.Obj = ParentHeader
-        Return "" & DataFieldName("IAEAVersionID") & " = " & mobj.IAEAVersionID
+        Return "" & DataFieldName("IAEAVersionID") & " = " & ParentHeader.IAEAVersionID
       End Get
 #End If
     End Property
