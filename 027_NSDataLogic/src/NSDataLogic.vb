@@ -31,7 +31,7 @@ Public Class NSDataLogic
   ''' Caches the LogUserAction setting as read from GlobalParameters. "T" in any case enables
   ''' logging. Nothing means the setting has not been read yet.
   ''' </summary>
-  Private p_LogeUserActions As String = Nothing
+  Private p_LogUserActions As String = Nothing
 
   Private mvarProvider As String = Nothing
   Private mvarServerType As DataServerTypes = Nothing
@@ -2577,7 +2577,7 @@ Public Class NSDataLogic
 
 
   ''' <summary>
-  ''' The setting is read once and then served from p_LogeUserActions until ReloadLogUserAction
+  ''' The setting is read once and then served from p_LogUserActions until ReloadLogUserAction
   ''' runs. An empty or missing value is stored as "F", which disables logging.
   ''' </summary>
   Protected Function GetLogUserActions() As Boolean
@@ -2585,17 +2585,17 @@ Public Class NSDataLogic
     Dim ComCMD As SqlCommand
     Dim SelectCMD As String
 
-    If p_LogeUserActions = Nothing Then
+    If p_LogUserActions = Nothing Then
 
       SelectCMD = "Select Value From GlobalParameters Where KeyField = 'LogUserAction'"
       ComCMD = New SqlCommand(SelectCMD, MyConnection)
-      p_LogeUserActions = CStr(ComCMD.ExecuteScalar)
+      p_LogUserActions = CStr(ComCMD.ExecuteScalar)
 
-      If p_LogeUserActions = Nothing Then p_LogeUserActions = "F"
+      If p_LogUserActions = Nothing Then p_LogUserActions = "F"
 
     End If
 
-    Select Case p_LogeUserActions.ToUpper
+    Select Case p_LogUserActions.ToUpper
       Case "T"
         Return True
       Case Else
@@ -2613,9 +2613,9 @@ Public Class NSDataLogic
 
     SelectCMD = "Select Value From GlobalParameters Where KeyField = 'LogUserAction'"
     ComCMD = New SqlCommand(SelectCMD, MyConnection)
-    p_LogeUserActions = CStr(ComCMD.ExecuteScalar)
+    p_LogUserActions = CStr(ComCMD.ExecuteScalar)
 
-    If p_LogeUserActions = Nothing Then p_LogeUserActions = "F"
+    If p_LogUserActions = Nothing Then p_LogUserActions = "F"
   End Sub
 
 

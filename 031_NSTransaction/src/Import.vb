@@ -1316,7 +1316,7 @@ Public Class Import
     Private Sub ConvertUnits(ByRef p_TransferSeries As Transaction.TransferSeries.Obj, ByRef p_Header As Transaction.Header.Obj, ByRef p_Material As Transaction.Material.Obj, _
                              ByRef p_Element As Transaction.Element.Obj, ByRef p_Isotope As Transaction.Isotope.Obj)
         Dim lTransactionDate As Date
-        Dim lMaterailType As String
+        Dim lMaterialType As String
         Dim lElementWeight, lIsotopeWeight As Double
         Dim Ris As String
 
@@ -1329,7 +1329,7 @@ Public Class Import
 
         lTransactionDate = p_Header.ActivityDate
         'Getting the Material Type of the Isotope in Isotope Obj
-        lMaterailType = p_Isotope.MaterialType
+        lMaterialType = p_Isotope.MaterialType
 
         'Getting the Element Weight from the Element Obj and Isotope Weight from the Isotope Obj (MT/CI)
         'Fetching ElementWeight and IsotopeWeight.                    
@@ -1339,10 +1339,10 @@ Public Class Import
         ' The stored weights are scaled and written back, so each call multiplies them again. For
         ' example, 0.5 with a factor of 1000 becomes 500 after one call and 500000 after two; the
         ' older layout, which calls this once per isotope, puts the read element weight back first.
-        lElementWeight = lElementWeight * LookUp.ConvertTransElementReportingUnits(Ris, lMaterailType, lTransactionDate)
+        lElementWeight = lElementWeight * LookUp.ConvertTransElementReportingUnits(Ris, lMaterialType, lTransactionDate)
         p_Element.ElementWeight = lElementWeight
 
-        lIsotopeWeight = lIsotopeWeight * LookUp.ConvertTransIsotopeReportingUnits(Ris, lMaterailType, lTransactionDate)
+        lIsotopeWeight = lIsotopeWeight * LookUp.ConvertTransIsotopeReportingUnits(Ris, lMaterialType, lTransactionDate)
         p_Isotope.IsotopeWeight = lIsotopeWeight
 
     End Sub

@@ -63,33 +63,33 @@ Public NotInheritable Class Collection
 
 
     Public Overrides Sub Clone(ByRef colObject As RalraLor.TeltaLia.Obj)
-        Dim cloneCatagory As Obj
+        Dim sourceObj As Obj
 
         ' The base clone appends the copy before its fields are filled, which is why the copy is
         ' the last item. colObject must be a Cost.Obj, or the CType below throws
         ' InvalidCastException.
         MyBase.Clone(colObject)
-        cloneCatagory = CType(colObject, Obj)
+        sourceObj = CType(colObject, Obj)
 
         ' Values pass through the setters again, so text is re-trimmed and upper-cased and dates
         ' go back through TranslateToNull. A field added to Obj is not copied unless a line is
         ' added here.
         With Item(Me.Count - 1)
-            .CompCode = cloneCatagory.CompCode
-            .GenericMaterialType = cloneCatagory.GenericMaterialType
-            .MaterialType = cloneCatagory.MaterialType
-            .ScrapCode = cloneCatagory.ScrapCode
-            .RIS = cloneCatagory.RIS
-            .Cost1_Flag = cloneCatagory.Cost1_Flag
-            .Cost2_Flag = cloneCatagory.Cost2_Flag
-            .Normal_Flag = cloneCatagory.Normal_Flag
-            .MaterialType_Flag = cloneCatagory.MaterialType_Flag
-            .Scrap_Flag = cloneCatagory.Scrap_Flag
-            .RIS_Flag = cloneCatagory.RIS_Flag
-            .Cost = cloneCatagory.Cost
-            .Total = cloneCatagory.Total
-            .StartDate = cloneCatagory.StartDate
-            .EndDate = cloneCatagory.EndDate
+            .CompCode = sourceObj.CompCode
+            .GenericMaterialType = sourceObj.GenericMaterialType
+            .MaterialType = sourceObj.MaterialType
+            .ScrapCode = sourceObj.ScrapCode
+            .RIS = sourceObj.RIS
+            .Cost1_Flag = sourceObj.Cost1_Flag
+            .Cost2_Flag = sourceObj.Cost2_Flag
+            .Normal_Flag = sourceObj.Normal_Flag
+            .MaterialType_Flag = sourceObj.MaterialType_Flag
+            .Scrap_Flag = sourceObj.Scrap_Flag
+            .RIS_Flag = sourceObj.RIS_Flag
+            .Cost = sourceObj.Cost
+            .Total = sourceObj.Total
+            .StartDate = sourceObj.StartDate
+            .EndDate = sourceObj.EndDate
 
         End With
     End Sub

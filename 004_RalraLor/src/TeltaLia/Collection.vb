@@ -87,8 +87,8 @@ Public MustInherit Class Collection
             If getNewData Then
                 ' StartDate and EndDate bound the history. If they are never set, both hold Date's
                 ' default value.
-                Dim mySelctCriteria As New AuditedDataSelectionCriteria(TableName, Me.StartDate, Me.EndDate)
-                AssignDataSet(MyBusinessService.FindAuditedData(mySelctCriteria))
+                Dim mySelectCriteria As New AuditedDataSelectionCriteria(TableName, Me.StartDate, Me.EndDate)
+                AssignDataSet(MyBusinessService.FindAuditedData(mySelectCriteria))
             End If
             ' Populate runs even when no new data was fetched, rebuilding objects from the current
             ' data set.

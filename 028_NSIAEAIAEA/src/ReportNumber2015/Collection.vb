@@ -81,7 +81,7 @@ Public Class Collection
 
         ' Only table, column and reporting RIS narrow this search. Every other criterion goes in
         ' empty: 0, "" and a Nothing Date, which is 1 January 0001.
-        Dim aInAEADataSelectionCriteria As NS_Interface.IAEADataSelectionCriteria
+        Dim aIAEADataSelectionCriteria As NS_Interface.IAEADataSelectionCriteria
 
         ' Never assigned, so both are passed as 0.
         Dim aReportNumber, aProcessPeriod As Integer
@@ -93,11 +93,11 @@ Public Class Collection
 
         ' Uses the same ten-argument constructor as FindDistinctData, with arguments in the same
         ' order.
-        aInAEADataSelectionCriteria = New NS_Interface.IAEADataSelectionCriteria(TableName, ColumnName, _
+        aIAEADataSelectionCriteria = New NS_Interface.IAEADataSelectionCriteria(TableName, ColumnName, _
         aReportNumber, aProcessPeriod, aReportType, ReportingRIS, aBeginDate, aEndDate, aFromPeriod, _
         aToPeriod)
 
-        Me.AssignDataSet(MyBusinessService.FindIAEAData(aInAEADataSelectionCriteria))
+        Me.AssignDataSet(MyBusinessService.FindIAEAData(aIAEADataSelectionCriteria))
 
         ' Always True, whether or not any row matched.
         Return True
@@ -112,12 +112,12 @@ Public Class Collection
     ByVal ReportNumber As Integer, ByVal ProcessPeriod As Integer, ByVal ReportType As String, Optional ByVal ReportingRIS As String = "", Optional ByVal BeginActionDate As Date = Nothing, Optional ByVal EndActionDate As Date = Nothing, _
     Optional ByVal FromPeriod As Integer = 0, Optional ByVal ToPeriod As Integer = 0) As Boolean
 
-        Dim aInAEADataSelectionCriteria As NS_Interface.IAEADataSelectionCriteria
+        Dim aIAEADataSelectionCriteria As NS_Interface.IAEADataSelectionCriteria
 
-        aInAEADataSelectionCriteria = New NS_Interface.IAEADataSelectionCriteria(TableName, ColumnName, _
+        aIAEADataSelectionCriteria = New NS_Interface.IAEADataSelectionCriteria(TableName, ColumnName, _
          ReportNumber, ProcessPeriod, ReportType, ReportingRIS, BeginActionDate, EndActionDate, FromPeriod, ToPeriod)
 
-        Me.AssignDataSet(MyBusinessService.FindIAEAData(aInAEADataSelectionCriteria))
+        Me.AssignDataSet(MyBusinessService.FindIAEAData(aIAEADataSelectionCriteria))
 
         Return True
 

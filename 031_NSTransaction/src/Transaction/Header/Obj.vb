@@ -1521,10 +1521,10 @@ Namespace Transaction.Header
       End If
 
       'Build Blank Record Information
-      Dim blankTranferNode As System.Xml.XmlNode = BuildBlankTransferNode(xmlDoc)
-      rootNode.AppendChild(blankTranferNode)
+      Dim blankTransferNode As System.Xml.XmlNode = BuildBlankTransferNode(xmlDoc)
+      rootNode.AppendChild(blankTransferNode)
 
-      blankTranferNode.AppendChild(BuildBlankSummaryRowsNode(xmlDoc))
+      blankTransferNode.AppendChild(BuildBlankSummaryRowsNode(xmlDoc))
 
       xmlDoc.AppendChild(rootNode)
       Return xmlDoc
