@@ -3538,8 +3538,8 @@ Public Class NSDataLogic
     Xac_Name = Xac_Name.Substring(0, 31)
 
     'Create Transaction
-    Dim rptRequest As New SqlCommand
-    With rptRequest
+    Dim theCommand As New SqlCommand
+    With theCommand
       ' The name is built only from hex digits and "A", so concatenating it into the statement
       ' cannot change the command.
       .CommandText = "Begin Transaction " & Xac_Name
@@ -3558,8 +3558,8 @@ Public Class NSDataLogic
   ''' </summary>
   Public Sub CommitTransaction(ByVal Xac_Name As String) Implements INSDataLogic.CommitTransaction
 
-    Dim rptRequest As New SqlCommand
-    With rptRequest
+    Dim theCommand As New SqlCommand
+    With theCommand
       .CommandText = "Commit Transaction " & Xac_Name
       .Connection = DirectCast(MyConnection, SqlConnection)
       .ExecuteNonQuery()
@@ -3574,8 +3574,8 @@ Public Class NSDataLogic
   ''' </summary>
   Public Sub RollbackTransaction(ByVal Xac_Name As String) Implements INSDataLogic.RollbackTransaction
 
-    Dim rptRequest As New SqlCommand
-    With rptRequest
+    Dim theCommand As New SqlCommand
+    With theCommand
       .CommandText = "If @@TRANCOUNT > 0 Rollback Transaction " & Xac_Name
       .Connection = DirectCast(MyConnection, SqlConnection)
       .ExecuteNonQuery()

@@ -72,7 +72,7 @@ Public Class Export
             Dim ObligationElement As DataRow
             Dim ObligationIsotopeDetail As DataRow
             Dim elementRow As DataRow
-            Dim ProcessCode As String
+            Dim compCodeType As String
             ' Starts at today, so a first header without an ActivityDate is looked up with today's
             ' date.
             Dim ActionDate As Date = Today
@@ -102,9 +102,9 @@ Public Class Export
                             Dim actionCode As String = Header("ACTIONCODE").ToString.Trim
 
                             If actionCode = "A" OrElse actionCode = "C" OrElse actionCode = "M" Then
-                                ProcessCode = ReferenceLookup.IAEACompCodeType(TransferSerie("ShipperRIS").ToString, ActionDate)
+                                compCodeType = ReferenceLookup.IAEACompCodeType(TransferSerie("ShipperRIS").ToString, ActionDate)
                             Else
-                                ProcessCode = ReferenceLookup.IAEACompCodeType(TransferSerie("ReceiverRIS").ToString, ActionDate)
+                                compCodeType = ReferenceLookup.IAEACompCodeType(TransferSerie("ReceiverRIS").ToString, ActionDate)
                             End If
                             'create Transfer Series node
                             Transfer = mvarDoc.CreateNode(System.Xml.XmlNodeType.Element, "SHIPMENT", "")
@@ -114,7 +114,7 @@ Public Class Export
                             element.SetAttribute("RECEIVERRIS", TransferSerie("ReceiverRIS").ToString)
                             element.SetAttribute("TRANSFERNUMBER", TransferSerie("TransferNumber").ToString)
                             element.SetAttribute("CORRECTION", Header("CorrectionNumber").ToString)
-                            ' PROCESSCODE is copied from the series row. The looked-up ProcessCode
+                            ' PROCESSCODE is copied from the series row. The looked-up compCodeType
                             ' above only chooses which comp code column fills COEILINENUMBER.
                             element.SetAttribute("PROCESSCODE", TransferSerie("ProcessCode").ToString)
                             element.SetAttribute("ACTIONCODE", Header("ActionCode").ToString)
@@ -225,11 +225,11 @@ Public Class Export
 
                                 element = CoeiNode
                                 element.SetAttribute("PROJECT", trans("PROJECT").ToString)
-                                ' ProcessCode comes from the RIS lookup above and picks the column
+                                ' compCodeType comes from the RIS lookup above and picks the column
                                 ' that fills COEILINENUMBER. An empty code uses CompCode, "I" uses
                                 ' IAEACompCode and "F" uses FacilityCompCode. Any other code
                                 ' leaves COEILINENUMBER off this MATERIAL element.
-                                Select Case ProcessCode
+                                Select Case compCodeType
                                     Case ""
                                         element.SetAttribute("COEILINENUMBER", trans("CompCode").ToString)
                                     Case "I"
@@ -353,7 +353,7 @@ Public Class Export
             Dim ObligationIsotopeDetail As DataRow
             Dim Process As DataRow
             Dim elementRow As DataRow
-            Dim ProcessCode As String
+            Dim compCodeType As String
             Dim ActionDate As Date = Today
 
             For c As Integer = 0 To Collection.Count - 1
@@ -375,9 +375,9 @@ Public Class Export
                         Dim actionCode As String = Header("ACTIONCODE").ToString.Trim
 
                         If actionCode = "A" OrElse actionCode = "C" OrElse actionCode = "M" Then
-                            ProcessCode = ReferenceLookup.IAEACompCodeType(TransferSerie("ShipperRIS").ToString, ActionDate)
+                            compCodeType = ReferenceLookup.IAEACompCodeType(TransferSerie("ShipperRIS").ToString, ActionDate)
                         Else
-                            ProcessCode = ReferenceLookup.IAEACompCodeType(TransferSerie("ReceiverRIS").ToString, ActionDate)
+                            compCodeType = ReferenceLookup.IAEACompCodeType(TransferSerie("ReceiverRIS").ToString, ActionDate)
                         End If
                         'create Transfer Series node
                         Transfer = mvarDoc.CreateNode(System.Xml.XmlNodeType.Element, "SHIPMENT", "")
@@ -495,11 +495,11 @@ Public Class Export
 
                             element = CoeiNode
                             element.SetAttribute("PROJECT", trans("PROJECT").ToString)
-                            ' ProcessCode comes from the RIS lookup, not from the PROCESSCODE
+                            ' compCodeType comes from the RIS lookup, not from the PROCESSCODE
                             ' written from TRANSACTIONPROCESS. An empty code uses CompCode, "I"
                             ' uses IAEACompCode and "F" uses FacilityCompCode. Any other code
                             ' leaves COEILINENUMBER off.
-                            Select Case ProcessCode
+                            Select Case compCodeType
                                 Case ""
                                     element.SetAttribute("COEILINENUMBER", trans("CompCode").ToString)
                                 Case "I"

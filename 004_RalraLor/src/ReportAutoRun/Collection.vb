@@ -89,7 +89,7 @@ Public NotInheritable Class Collection
 
     Dim newObj As Obj
     Dim iObj As Obj
-    Dim rObj As Integer
+    Dim paramIndex As Integer
 
     MyBase.Clone(colObject)
 
@@ -116,10 +116,10 @@ Public NotInheritable Class Collection
     ' newObj's ReportAutoRunID, and Clone then copies Value and ReportIDParametersID. A run with
     ' no parameters skips the loop. Reading newObj.ReportAutoRunParameters builds and loads that
     ' collection on first use.
-    For rObj = 0 To iObj.ReportAutoRunParameters.Count - 1
+    For paramIndex = 0 To iObj.ReportAutoRunParameters.Count - 1
       newObj.ReportAutoRunParameters.AddDefault()
-      newObj.ReportAutoRunParameters.Clone(iObj.ReportAutoRunParameters(rObj))
-    Next rObj
+      newObj.ReportAutoRunParameters.Clone(iObj.ReportAutoRunParameters(paramIndex))
+    Next paramIndex
 
     newObj = Nothing
 

@@ -84,12 +84,12 @@ Public Class Collection
 
             ' With no header chain, a new lookup is built on every call and reports into this
             ' collection's Errors. A caller that needs one instance must keep the reference.
-            Dim lDataSet As New RalraLor.ReferenceLookup()
-            With lDataSet
+            Dim lReferenceLookup As New RalraLor.ReferenceLookup()
+            With lReferenceLookup
                 .Errors = Errors
             End With
 
-            Return lDataSet
+            Return lReferenceLookup
         End Get
     End Property
 

@@ -84,12 +84,12 @@ Namespace ComTransitMatchObl
 
                 ' Without a header chain, every call creates a separate lookup whose errors go to
                 ' this collection's Errors. Keep the returned reference if one instance is needed.
-                Dim lDataSet As New RalraLor.ReferenceLookup()
-                With lDataSet
+                Dim lReferenceLookup As New RalraLor.ReferenceLookup()
+                With lReferenceLookup
                     .Errors = Errors
                 End With
 
-                Return lDataSet
+                Return lReferenceLookup
             End Get
         End Property
 
