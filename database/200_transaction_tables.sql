@@ -9,7 +9,7 @@
 -- a procedure inserts without an ID. Audit_<table> holds the audit screens' rows: AuditID, the
 -- table's columns, ChangedByUserID, SystemDate, ModType and ParentID (023 Obj classes).
 
--- Transaction/TransferSeries/ComboItem.vb
+-- Transaction/TransferSeries/TransferSeries.vb
 CREATE TABLE [TransferSeries] (
   [SeriesID] int NOT NULL AUTO_INCREMENT,
   [ShipperRIS] varchar(10),
