@@ -31,7 +31,7 @@ Public Class NSDataLogic
   ''' Caches the LogUserAction setting as read from GlobalParameters. "T" in any case enables
   ''' logging. Nothing means the setting has not been read yet.
   ''' </summary>
-  Private p_LogeUserActions As String = Nothing
+  Private p_LogUserActions As String = Nothing
 
   Private mvarProvider As String = Nothing
   Private mvarServerType As DataServerTypes = Nothing
@@ -2566,7 +2566,7 @@ Public Class NSDataLogic
     End If
     Dim CMDTimeout As Integer
     If cmd Is Nothing Or cmd.CommandTimeout = Nothing Then
-      CMDTimeout = 180
+      CMDTimeout = GalnoNix.Utility.DEFAULTCOMMANDTIMEOUT
     Else
       CMDTimeout = CInt(cmd.ExecuteScalar)
     End If
@@ -2577,7 +2577,7 @@ Public Class NSDataLogic
 
 
   ''' <summary>
-  ''' The setting is read once and then served from p_LogeUserActions until ReloadLogUserAction
+  ''' The setting is read once and then served from p_LogUserActions until ReloadLogUserAction
   ''' runs. An empty or missing value is stored as "F", which disables logging.
   ''' </summary>
   Protected Function GetLogUserActions() As Boolean
@@ -2585,17 +2585,17 @@ Public Class NSDataLogic
     Dim ComCMD As SqlCommand
     Dim SelectCMD As String
 
-    If p_LogeUserActions = Nothing Then
+    If p_LogUserActions = Nothing Then
 
       SelectCMD = "Select Value From GlobalParameters Where KeyField = 'LogUserAction'"
       ComCMD = New SqlCommand(SelectCMD, MyConnection)
-      p_LogeUserActions = CStr(ComCMD.ExecuteScalar)
+      p_LogUserActions = CStr(ComCMD.ExecuteScalar)
 
-      If p_LogeUserActions = Nothing Then p_LogeUserActions = "F"
+      If p_LogUserActions = Nothing Then p_LogUserActions = "F"
 
     End If
 
-    Select Case p_LogeUserActions.ToUpper
+    Select Case p_LogUserActions.ToUpper
       Case "T"
         Return True
       Case Else
@@ -2613,9 +2613,9 @@ Public Class NSDataLogic
 
     SelectCMD = "Select Value From GlobalParameters Where KeyField = 'LogUserAction'"
     ComCMD = New SqlCommand(SelectCMD, MyConnection)
-    p_LogeUserActions = CStr(ComCMD.ExecuteScalar)
+    p_LogUserActions = CStr(ComCMD.ExecuteScalar)
 
-    If p_LogeUserActions = Nothing Then p_LogeUserActions = "F"
+    If p_LogUserActions = Nothing Then p_LogUserActions = "F"
   End Sub
 
 
@@ -2684,7 +2684,7 @@ Public Class NSDataLogic
                 Dim listExtenFields As String() = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
                 For Each extendedfield As String In listExtenFields
                   ' HasErrors columns are kept here and removed just before the final bulk copy.
-                  If theDataTable.Columns.Contains(extendedfield) And Not extendedfield.Contains("HasErrors") Then
+                  If theDataTable.Columns.Contains(extendedfield) And Not extendedfield.Contains(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors) Then
                     theDataTable.Columns.Remove(extendedfield)
                   End If
                 Next
@@ -2692,7 +2692,7 @@ Public Class NSDataLogic
             End If
           Else 'Assign them if have a value 
             ' DataSignature is metadata and is not treated as a key name.
-            If extendedProp.Key.ToString <> "DataSignature" Then
+            If extendedProp.Key.ToString <> GalnoNix.Utility.DATASIGNATURE Then
               If PrimaryKeys Is Nothing Then
                 Array.Resize(PrimaryKeys, 1)
               Else
@@ -2722,7 +2722,7 @@ Public Class NSDataLogic
               For j As Integer = 0 To PrimaryKeys.Length - 1
                 If Not PrimaryKeys(j) Is Nothing Then
                   pkcount += 1
-                  Dim theColumn As New DataColumn("Original" & (PrimaryKeys(j).ToString))
+                  Dim theColumn As New DataColumn("Original" & PrimaryKeys(j))
                   .Columns.Add(theColumn)
                 End If
               Next
@@ -2741,14 +2741,14 @@ Public Class NSDataLogic
                   ' through the cycle twice.
                   If theDataRow.RowState = DataRowState.Deleted Then
                     theDataRow.RejectChanges()
-                    theDataRow("Original" & (PrimaryKeys(j).ToString)) = theDataRow((PrimaryKeys(j).ToString), DataRowVersion.Original)
+                    theDataRow("Original" & PrimaryKeys(j)) = theDataRow(PrimaryKeys(j), DataRowVersion.Original)
                     theDataRow.AcceptChanges()
                     theDataRow.Delete()
                   Else
                     ' For a modified row, the Original column receives the key as it was loaded.
                     ' An update that changed a key column can therefore still be matched to its
                     ' stored row through b.Original<key>.
-                    theDataRow("Original" & (PrimaryKeys(j).ToString)) = theDataRow((PrimaryKeys(j).ToString), DataRowVersion.Original)
+                    theDataRow("Original" & PrimaryKeys(j)) = theDataRow(PrimaryKeys(j), DataRowVersion.Original)
                   End If
                 End If
               Next
@@ -2786,7 +2786,7 @@ Public Class NSDataLogic
                 ' The join text pairs each stored key with its Original copy. Keys SeriesID and
                 ' FiscalYear give " a.SeriesID = b.OriginalSeriesID And a.FiscalYear =
                 ' b.OriginalFiscalYear". This string is passed to Com_AllTables as PrimaryKey.
-                originalColumnNames.Append(" a." & PrimaryKeys(m).ToString & " = b.Original" & PrimaryKeys(m).ToString)
+                originalColumnNames.Append(" a." & PrimaryKeys(m) & " = b.Original" & PrimaryKeys(m))
               End If
             Next
           End With
@@ -2811,7 +2811,7 @@ Public Class NSDataLogic
             ' columns added above. Key columns and any column containing "HasErrors" are left out
             ' of the SET list. With key SeriesID and columns SeriesID, FiscalYear, Notes, the
             ' result is " Set a.FiscalYear = b.FiscalYear , a.Notes = b.Notes".
-            If IsNotPrimaryKey(theDataTable, theDataTable.Columns(i).ColumnName, PrimaryKeys) And Not theDataTable.Columns(i).ColumnName.Contains("HasErrors") Then
+            If IsNotPrimaryKey(theDataTable, theDataTable.Columns(i).ColumnName, PrimaryKeys) And Not theDataTable.Columns(i).ColumnName.Contains(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors) Then
               If setClauseString.Length = 0 Then
                 setClauseString.Append(" Set")
               Else
@@ -3038,7 +3038,7 @@ Public Class NSDataLogic
             ' The Original columns must be gone before the final bulk copy below. A leftover
             ' column would shift the ordinal mapping into the real table.
             If Not PrimaryKeys(k) Is Nothing Then
-              theDataTable.Columns.Remove("Original" & PrimaryKeys(k).ToString)
+              theDataTable.Columns.Remove("Original" & PrimaryKeys(k))
             End If
           Next
           newTables = GetReport(rptRequest, theTransaction)
@@ -3050,8 +3050,8 @@ Public Class NSDataLogic
           ' table in this loop. The earlier writes to temporary tables in the first pass use the
           ' default timeout.
           theBulkCopy.DestinationTableName = theDataTable.TableName
-          If theDataTable.Columns.Contains("HasErrors") Then
-            theDataTable.Columns.Remove("HasErrors")
+          If theDataTable.Columns.Contains(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors) Then
+            theDataTable.Columns.Remove(NS_Utility.Utility.ExtendedProperty_Struct.ExtendedField_HasErrors)
           End If
           ' This write goes straight into the real table, and SqlBulkCopy maps columns by ordinal.
           ' After the removals above (TableIndex, IsSeriesEditable, the Original columns and
@@ -3144,7 +3144,7 @@ Public Class NSDataLogic
     If Not PrimaryKeys Is Nothing Then
       For i As Integer = 0 To PrimaryKeys.Length - 1
         If Not PrimaryKeys(i) Is Nothing Then
-          If PrimaryKeys(i).ToString = ColumnName Then
+          If PrimaryKeys(i) = ColumnName Then
             Return False
           End If
         End If
@@ -3509,11 +3509,9 @@ Public Class NSDataLogic
   ''' </summary>
   Public Overrides Function SaveData(ByVal data As System.Data.DataSet, ByVal userName As String) As Boolean
 
-    Dim result As Boolean = True
-
     SaveDataSet(data)
 
-    Return result
+    Return True
 
   End Function
 
@@ -3540,8 +3538,8 @@ Public Class NSDataLogic
     Xac_Name = Xac_Name.Substring(0, 31)
 
     'Create Transaction
-    Dim rptRequest As New SqlCommand
-    With rptRequest
+    Dim theCommand As New SqlCommand
+    With theCommand
       ' The name is built only from hex digits and "A", so concatenating it into the statement
       ' cannot change the command.
       .CommandText = "Begin Transaction " & Xac_Name
@@ -3560,8 +3558,8 @@ Public Class NSDataLogic
   ''' </summary>
   Public Sub CommitTransaction(ByVal Xac_Name As String) Implements INSDataLogic.CommitTransaction
 
-    Dim rptRequest As New SqlCommand
-    With rptRequest
+    Dim theCommand As New SqlCommand
+    With theCommand
       .CommandText = "Commit Transaction " & Xac_Name
       .Connection = DirectCast(MyConnection, SqlConnection)
       .ExecuteNonQuery()
@@ -3576,8 +3574,8 @@ Public Class NSDataLogic
   ''' </summary>
   Public Sub RollbackTransaction(ByVal Xac_Name As String) Implements INSDataLogic.RollbackTransaction
 
-    Dim rptRequest As New SqlCommand
-    With rptRequest
+    Dim theCommand As New SqlCommand
+    With theCommand
       .CommandText = "If @@TRANCOUNT > 0 Rollback Transaction " & Xac_Name
       .Connection = DirectCast(MyConnection, SqlConnection)
       .ExecuteNonQuery()
