@@ -68,7 +68,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
                 return false;
             }
             return true;
@@ -149,7 +149,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return null;
         }
@@ -168,7 +168,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return 0;
         }
@@ -190,7 +190,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return dAdapt.Tables.Count > 0 ? dAdapt.Tables[0] : null;
         }

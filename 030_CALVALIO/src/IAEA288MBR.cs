@@ -47,7 +47,7 @@ namespace CALVALIO
                 {
                     // On failure the returned DataSet is empty, or holds only the tables filled
                     // before the error.
-                    MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                    MessageBox.Show("ERROR Occurred: " + ex.Message);
                 }
 
             return dt;
@@ -83,7 +83,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return dt;
@@ -119,7 +119,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
                 return false;
             }
             return true;
@@ -153,7 +153,7 @@ namespace CALVALIO
             }
             catch(Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             
@@ -195,7 +195,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return MBRNo;
@@ -232,7 +232,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return MBRNo;
@@ -264,7 +264,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return submittedDt;
@@ -297,7 +297,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return rowsdeleted;
         }

@@ -59,7 +59,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return dateStored;
         }
@@ -103,7 +103,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return dateStored;
         }
@@ -139,7 +139,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return count;
         }
@@ -178,7 +178,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return count;
         }
@@ -215,7 +215,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return count;
         }
@@ -256,7 +256,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
 
             }
             if (dt.Rows.Count > 0)
@@ -362,7 +362,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred Saving To Database: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred Saving To Database: " + ex.Message);
                 return false;
             }
         }
@@ -424,7 +424,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
                 return false;
             }
             return true;
@@ -465,7 +465,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             dtview = dAdapt.Tables[0];
 
@@ -513,7 +513,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             dtview = dAdapt.Tables[0];
 
@@ -546,7 +546,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -587,7 +587,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return reportNumber;
         }
@@ -625,7 +625,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return reportNumber;
         }
@@ -655,7 +655,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -691,7 +691,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -725,7 +725,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -759,7 +759,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return isSubmitted;
         }
@@ -795,7 +795,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return rCount;
         }
@@ -834,7 +834,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             dtview = dAdapt.Tables[0];
 
@@ -872,7 +872,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 

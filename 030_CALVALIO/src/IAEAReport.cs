@@ -71,7 +71,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return dt;
@@ -108,7 +108,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             } 
         }
 
@@ -146,7 +146,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             } 
         }
         public static DataTable GetReportNumbers(string RIS)
@@ -179,7 +179,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return dt;

@@ -40,7 +40,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return dt;

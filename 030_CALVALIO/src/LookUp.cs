@@ -195,7 +195,7 @@ public DataTable TransSearch(string recRIS=null, string shipRIS=null,  string Af
  }
  return dts.Tables[0];
  } catch (Exception ex) {
- MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+ MessageBox.Show("ERROR Occurred: " + ex.Message);
  return null;
  }
 }
@@ -227,7 +227,7 @@ try{
     }
     }
    catch(Exception ex) {
-  MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+  MessageBox.Show("ERROR Occurred: " + ex.Message);
 }
  return dts.Tables[0];
 }
@@ -261,7 +261,7 @@ try{
     }
  }
    catch(Exception ex) {
-  MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+  MessageBox.Show("ERROR Occurred: " + ex.Message);
 }
 
  return dts.Tables[0];
@@ -292,7 +292,7 @@ try{
     }
     }
    catch(Exception ex) {
-  MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+  MessageBox.Show("ERROR Occurred: " + ex.Message);
 }
 
  return dts;
@@ -323,7 +323,7 @@ try{
     }
     }
    catch(Exception ex) {
-  MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+  MessageBox.Show("ERROR Occurred: " + ex.Message);
 }
 
  return dts.Tables[0];
@@ -369,7 +369,7 @@ public DataTable OblSearch (string recRIS=null, string shipRIS=null,  string Afr
  }
  return dts.Tables[0];
  } catch (Exception ex) {
- MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+ MessageBox.Show("ERROR Occurred: " + ex.Message);
  return null;
  }
 }
@@ -393,7 +393,7 @@ public DataTable GetInvDetails(int InventoryPeriodID){
     mydA.Fill(dts);
    }
    } catch(Exception ex) {
-  MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+  MessageBox.Show("ERROR Occurred: " + ex.Message);
   }
   return dts.Tables[0];
 }
@@ -424,7 +424,7 @@ DataSet dts=new DataSet();
     }
    }
  } catch(Exception ex) {
-    MessageBox.Show("ERROR Occurred: " + ex.Message.ToString ());
+    MessageBox.Show("ERROR Occurred: " + ex.Message);
    }
  return dts.Tables[0];
 }
