@@ -96,11 +96,8 @@ namespace CALVALIO
         public static bool Merge288MBR(DataTable dt)
         {
             clsConn conn = new clsConn();
-            string connStr = ""; 
-           
-            connStr = conn.getSQLConn();    
             
-            SqlConnection accessConn = new SqlConnection(connStr);
+            SqlConnection accessConn = new SqlConnection(conn.getSQLConn());
             try
             {
                 using (accessConn)

@@ -271,9 +271,7 @@ namespace CALVALIO
                 // number is used. If it does not parse, reportNumber is 0.
                 int.TryParse(dt.Rows[0]["IAEAReportNumber"].ToString(),out reportNumber);
 
-                dt = Get288Report(reportNumber, RIS);
-                                                
-                return dt;
+                return Get288Report(reportNumber, RIS);
             }
             else
                 return null;
@@ -336,9 +334,7 @@ namespace CALVALIO
                 // The bulk copy runs on the SqlClient connection from getSQLConn(). SqlBulkCopy
                 // needs a SqlConnection; the OleDb connection above cannot be used.
                 clsConn con = new clsConn();
-                string Conn = "";
-                Conn = con.getSQLConn();
-                SqlConnection destination = new SqlConnection(Conn);
+                SqlConnection destination = new SqlConnection(con.getSQLConn());
                 SqlBulkCopy bc = new SqlBulkCopy(destination);
                 bc.DestinationTableName = dbName;
 
@@ -375,9 +371,7 @@ namespace CALVALIO
         public static bool Merge288Report(DataTable dt, string dbName)
         {
             clsConn con = new clsConn();
-            string Conn = "";
-            Conn = con.getSQLConn();
-            SqlConnection cn = new SqlConnection(Conn);
+            SqlConnection cn = new SqlConnection(con.getSQLConn());
             try
             {
 
@@ -438,7 +432,6 @@ namespace CALVALIO
         {
             clsConn con = new clsConn();
             DataSet dAdapt = new DataSet();
-            DataTable dtview;
             try
             {
                 OleDbConnection MyConnection;
@@ -467,9 +460,7 @@ namespace CALVALIO
             {
                 System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
-            dtview = dAdapt.Tables[0];
-
-            return dtview;
+            return dAdapt.Tables[0];
         }
 
         /// <summary>
@@ -480,7 +471,6 @@ namespace CALVALIO
         {
             clsConn con = new clsConn();
             DataSet dAdapt = new DataSet();
-            DataTable dtview;
             try
             {
                 OleDbConnection MyConnection;
@@ -515,9 +505,7 @@ namespace CALVALIO
             {
                 System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
-            dtview = dAdapt.Tables[0];
-
-            return dtview;
+            return dAdapt.Tables[0];
         }
 
         public void RemoveForced(string RIS)
@@ -808,7 +796,6 @@ namespace CALVALIO
         {
             clsConn con = new clsConn();
             DataSet dAdapt = new DataSet();
-            DataTable dtview;
             try
             {
                 OleDbConnection MyConnection;
@@ -836,9 +823,7 @@ namespace CALVALIO
             {
                 System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
-            dtview = dAdapt.Tables[0];
-
-            return dtview;
+            return dAdapt.Tables[0];
         }
 
         /// <summary>

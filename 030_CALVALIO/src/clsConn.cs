@@ -49,16 +49,13 @@ namespace CALVALIO
 
 // Function to convert OLEDB connection string to SQL connection string
 public string getSQLConn() { 
-	string sqlconn; 
 	string dataSourceVar= getConn();
 	// Server is the text after "Data Source=" up to the next ";", including any named instance
 	// part.
 	String sever=dataSourceVar.Substring( dataSourceVar.IndexOf("Data Source=")+("Data Source=").Length).Split(";".ToCharArray()).First();
 	String dbName=dataSourceVar.Substring( dataSourceVar.IndexOf("Initial Catalog=")+("Initial Catalog=").Length).Split(";".ToCharArray()).First();
 		
-	sqlconn="Server="+sever+";Database ="+dbName+";Trusted_Connection=True;";
-		
-	return sqlconn;
+	return "Server="+sever+";Database ="+dbName+";Trusted_Connection=True;";
 	}
 }
 
