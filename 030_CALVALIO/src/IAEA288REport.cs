@@ -340,15 +340,15 @@ namespace CALVALIO
 
                 for (int i = 0; i < dt.Columns.Count; i++)
                 {
-                    string sColumnName = dt.Columns[i].ToString();
+                    string columnName = dt.Columns[i].ToString();
                     // The mapping is by name, not by position, so dt may order its columns
                     // differently from the table. Destination columns with no mapping get their
                     // database default or NULL.
-                    if (ds.Tables[0].Columns.Contains(sColumnName))
+                    if (ds.Tables[0].Columns.Contains(columnName))
                     {
-                        int colindex = ds.Tables[0].Columns.IndexOf(sColumnName);
-                        string scolumnName = ds.Tables[0].Columns[colindex].ToString();
-                        bc.ColumnMappings.Add(scolumnName, scolumnName);
+                        int colindex = ds.Tables[0].Columns.IndexOf(columnName);
+                        string destinationColumnName = ds.Tables[0].Columns[colindex].ToString();
+                        bc.ColumnMappings.Add(destinationColumnName, destinationColumnName);
                     }
                 }
                 destination.Open();

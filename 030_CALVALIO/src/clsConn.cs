@@ -52,10 +52,10 @@ public string getSQLConn() {
 	string dataSourceVar= getConn();
 	// Server is the text after "Data Source=" up to the next ";", including any named instance
 	// part.
-	String sever=dataSourceVar.Substring( dataSourceVar.IndexOf("Data Source=")+("Data Source=").Length).Split(";".ToCharArray()).First();
+	String server=dataSourceVar.Substring( dataSourceVar.IndexOf("Data Source=")+("Data Source=").Length).Split(";".ToCharArray()).First();
 	String dbName=dataSourceVar.Substring( dataSourceVar.IndexOf("Initial Catalog=")+("Initial Catalog=").Length).Split(";".ToCharArray()).First();
 		
-	return "Server="+sever+";Database ="+dbName+";Trusted_Connection=True;";
+	return "Server="+server+";Database ="+dbName+";Trusted_Connection=True;";
 	}
 }
 
