@@ -32,7 +32,6 @@ namespace MaterialBalanceSetBasedProcesses
             SqlCommand cmd;
             SqlDataAdapter da;
             DataSet ds;
-            Int32 n;
             MaterialBalanceBusinessLogic bl = new MaterialBalanceBusinessLogic();
 
 
@@ -65,8 +64,7 @@ namespace MaterialBalanceSetBasedProcesses
             catch (Exception ex)
             {
                 pipe.Send(ex.Message);
-                n = -1;
-                return n;
+                return -1;
             }
             finally
             {
@@ -95,8 +93,7 @@ namespace MaterialBalanceSetBasedProcesses
                     }
                     catch (Exception)
                     {
-                        n = -2;
-                        return n;
+                        return -2;
                     }
                 }
             }
@@ -111,8 +108,7 @@ namespace MaterialBalanceSetBasedProcesses
                 }
                 catch (Exception)
                 {
-                    n = -3;
-                    return n;
+                    return -3;
                 }
             }
             
