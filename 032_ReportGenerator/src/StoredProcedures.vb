@@ -224,16 +224,13 @@ Public Class StoredProcedures
                 ADCChecked = dr("ADCChecked").ToString()
                 If ADCChecked = "T" Then
                     If Not dr("ADCName") Is Nothing Then
-                        ADCChecked = dr("ADCName").ToString()
-                        xmlRow("ADCName") = ADCChecked
+                        xmlRow("ADCName") = dr("ADCName").ToString()
                     End If
                     If Not dr("ADCJobTitle") Is Nothing Then
-                        ADCChecked = dr("ADCJobTitle").ToString()
-                        xmlRow("ADCJobTitle") = ADCChecked
+                        xmlRow("ADCJobTitle") = dr("ADCJobTitle").ToString()
                     End If
                     If Not dr("ADCDate") Is Nothing Then
-                        ADCChecked = dr("ADCDate").ToString()
-                        xmlRow("ADCDate") = ADCChecked
+                        xmlRow("ADCDate") = dr("ADCDate").ToString()
                     End If
                 End If
             Next
@@ -832,7 +829,6 @@ Public Class StoredProcedures
         Dim ds As DataSet
         Dim pipe As SqlPipe = SqlContext.Pipe
         Dim ReportCount As Integer
-        Dim reportFileDateNumberAttach As String
         ds = New DataSet()
         commandToExecute = "exec Com_ReportCount " & ReportID
 
@@ -870,8 +866,7 @@ Public Class StoredProcedures
         reportFileNameArray(3) = "-"
         reportFileNameArray(4) = ReportCount.ToString.PadLeft(4, "0"c)
 
-        reportFileDateNumberAttach = String.Concat(reportFileNameArray)
-        Return reportFileDateNumberAttach
+        Return String.Concat(reportFileNameArray)
 
     End Function
 
@@ -930,11 +925,9 @@ Public Class StoredProcedures
     Private Shared Function DetermineSubFolderLocation(ByVal todaysDate As Date) As String
 
         'adding a "0" if the date months or days are less than 10
-        Dim outputSubFolder As String = todaysDate.Year.ToString().Trim & _
+        Return todaysDate.Year.ToString().Trim & _
                         CStr(IIf(todaysDate.Month.ToString().Length < 2, "0" & todaysDate.Month.ToString(), todaysDate.Month.ToString())) & _
                         CStr(IIf(todaysDate.Day.ToString().Length < 2, "0" & todaysDate.Day.ToString(), todaysDate.Day.ToString()))
-
-        Return outputSubFolder
     End Function
 
 #End Region
