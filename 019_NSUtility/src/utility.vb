@@ -410,8 +410,7 @@ Public Class Utility
                     If pDefaultValue.Trim <> "{  /  /    }" And pDefaultValue.Trim <> "*" And pDefaultValue.Trim <> "" Then
                         ' The Date, not the text, is passed on, so it is sent in one format
                         ' whatever the culture.
-                        Dim pDate As Date = Convert.ToDateTime(pDefaultValue.Trim)
-                        pParamVal = pDate
+                        pParamVal = Convert.ToDateTime(pDefaultValue.Trim)
                     Else
                         pParamVal = CDate("01/01/1900")
                     End If
