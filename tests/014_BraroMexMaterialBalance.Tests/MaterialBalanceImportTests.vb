@@ -98,8 +98,8 @@ Public Class MaterialBalanceImportTests
     Public Sub ImportFromXML_ReadsARootWithoutVersion()
         Dim doc As New XmlDocument
         doc.Load(Data("mb.xml"))
-        CType(doc.DocumentElement, XmlElement).RemoveAttribute("VERSION")
-        CType(doc.DocumentElement, XmlElement).SetAttribute("SOURCE", "CONVERTER")
+        doc.DocumentElement.RemoveAttribute("VERSION")
+        doc.DocumentElement.SetAttribute("SOURCE", "CONVERTER")
 
         Assert.Equal(1, Import(Saved(doc))(0).MaterialBalanceMaterials.Count)
     End Sub

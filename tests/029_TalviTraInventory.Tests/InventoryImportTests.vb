@@ -120,7 +120,7 @@ Public Class InventoryImportTests
     End Function
 
     Private Shared Function ErrorIDs(ByVal material As Material.Obj) As List(Of Integer)
-        Return material.InventoryProcesses(0).InventoryProcessDetails.Cast(Of ProcessDetail.Obj)().Select(Function(detail) CInt(detail.ErrorID)).ToList()
+        Return material.InventoryProcesses(0).InventoryProcessDetails.Cast(Of ProcessDetail.Obj)().Select(Function(detail) detail.ErrorID).ToList()
     End Function
 
     ''' <summary>
