@@ -47,7 +47,7 @@ namespace CALVALIO
                 {
                     // On failure the returned DataSet is empty, or holds only the tables filled
                     // before the error.
-                    MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                    MessageBox.Show("ERROR Occurred: " + ex.Message);
                 }
 
             return dt;
@@ -83,7 +83,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return dt;
@@ -96,11 +96,8 @@ namespace CALVALIO
         public static bool Merge288MBR(DataTable dt)
         {
             clsConn conn = new clsConn();
-            string connStr = ""; 
-           
-            connStr = conn.getSQLConn();    
             
-            SqlConnection accessConn = new SqlConnection(connStr);
+            SqlConnection accessConn = new SqlConnection(conn.getSQLConn());
             try
             {
                 using (accessConn)
@@ -119,7 +116,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
                 return false;
             }
             return true;
@@ -153,7 +150,7 @@ namespace CALVALIO
             }
             catch(Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             
@@ -195,7 +192,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return MBRNo;
@@ -232,7 +229,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return MBRNo;
@@ -264,7 +261,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
 
             return submittedDt;
@@ -297,7 +294,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return rowsdeleted;
         }

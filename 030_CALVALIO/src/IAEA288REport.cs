@@ -59,7 +59,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return dateStored;
         }
@@ -103,7 +103,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return dateStored;
         }
@@ -139,7 +139,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return count;
         }
@@ -178,7 +178,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return count;
         }
@@ -215,7 +215,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return count;
         }
@@ -256,7 +256,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
 
             }
             if (dt.Rows.Count > 0)
@@ -271,9 +271,7 @@ namespace CALVALIO
                 // number is used. If it does not parse, reportNumber is 0.
                 int.TryParse(dt.Rows[0]["IAEAReportNumber"].ToString(),out reportNumber);
 
-                dt = Get288Report(reportNumber, RIS);
-                                                
-                return dt;
+                return Get288Report(reportNumber, RIS);
             }
             else
                 return null;
@@ -336,23 +334,21 @@ namespace CALVALIO
                 // The bulk copy runs on the SqlClient connection from getSQLConn(). SqlBulkCopy
                 // needs a SqlConnection; the OleDb connection above cannot be used.
                 clsConn con = new clsConn();
-                string Conn = "";
-                Conn = con.getSQLConn();
-                SqlConnection destination = new SqlConnection(Conn);
+                SqlConnection destination = new SqlConnection(con.getSQLConn());
                 SqlBulkCopy bc = new SqlBulkCopy(destination);
                 bc.DestinationTableName = dbName;
 
                 for (int i = 0; i < dt.Columns.Count; i++)
                 {
-                    string sColumnName = dt.Columns[i].ToString();
+                    string columnName = dt.Columns[i].ToString();
                     // The mapping is by name, not by position, so dt may order its columns
                     // differently from the table. Destination columns with no mapping get their
                     // database default or NULL.
-                    if (ds.Tables[0].Columns.Contains(sColumnName))
+                    if (ds.Tables[0].Columns.Contains(columnName))
                     {
-                        int colindex = ds.Tables[0].Columns.IndexOf(sColumnName);
-                        string scolumnName = ds.Tables[0].Columns[colindex].ToString();
-                        bc.ColumnMappings.Add(scolumnName, scolumnName);
+                        int colindex = ds.Tables[0].Columns.IndexOf(columnName);
+                        string destinationColumnName = ds.Tables[0].Columns[colindex].ToString();
+                        bc.ColumnMappings.Add(destinationColumnName, destinationColumnName);
                     }
                 }
                 destination.Open();
@@ -362,7 +358,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred Saving To Database: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred Saving To Database: " + ex.Message);
                 return false;
             }
         }
@@ -375,9 +371,7 @@ namespace CALVALIO
         public static bool Merge288Report(DataTable dt, string dbName)
         {
             clsConn con = new clsConn();
-            string Conn = "";
-            Conn = con.getSQLConn();
-            SqlConnection cn = new SqlConnection(Conn);
+            SqlConnection cn = new SqlConnection(con.getSQLConn());
             try
             {
 
@@ -424,7 +418,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
                 return false;
             }
             return true;
@@ -438,7 +432,6 @@ namespace CALVALIO
         {
             clsConn con = new clsConn();
             DataSet dAdapt = new DataSet();
-            DataTable dtview;
             try
             {
                 OleDbConnection MyConnection;
@@ -465,11 +458,9 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
-            dtview = dAdapt.Tables[0];
-
-            return dtview;
+            return dAdapt.Tables[0];
         }
 
         /// <summary>
@@ -480,7 +471,6 @@ namespace CALVALIO
         {
             clsConn con = new clsConn();
             DataSet dAdapt = new DataSet();
-            DataTable dtview;
             try
             {
                 OleDbConnection MyConnection;
@@ -513,11 +503,9 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
-            dtview = dAdapt.Tables[0];
-
-            return dtview;
+            return dAdapt.Tables[0];
         }
 
         public void RemoveForced(string RIS)
@@ -546,7 +534,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -587,7 +575,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return reportNumber;
         }
@@ -625,7 +613,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return reportNumber;
         }
@@ -655,7 +643,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -691,7 +679,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -725,7 +713,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
@@ -759,7 +747,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return isSubmitted;
         }
@@ -795,7 +783,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
             return rCount;
         }
@@ -808,7 +796,6 @@ namespace CALVALIO
         {
             clsConn con = new clsConn();
             DataSet dAdapt = new DataSet();
-            DataTable dtview;
             try
             {
                 OleDbConnection MyConnection;
@@ -834,11 +821,9 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
-            dtview = dAdapt.Tables[0];
-
-            return dtview;
+            return dAdapt.Tables[0];
         }
 
         /// <summary>
@@ -872,7 +857,7 @@ namespace CALVALIO
             }
             catch (Exception ex)
             {
-                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message.ToString());
+                System.Windows.Forms.MessageBox.Show("ERROR Occurred: " + ex.Message);
             }
         }
 
