@@ -2,7 +2,7 @@
 -- Columns come from the RalraLor collections (004_RalraLor/src/*: each Collection's TableName and
 -- InitPropertyMappings, each Obj's GetValue/SetValue names and property types), from 019 utility
 -- (Boolean columns hold 'T'/'F' through ConvertBooleanToString), from 018/027 data logic
--- (DBTableLastUpdated, ID columns) and from shared/map/database.md section 4.7.
+-- (DBTableLastUpdated, ID columns).
 -- ID columns that NSDataLogic.DetermineIdentityColumn numbers on the client (Max+n) keep the
 -- client's value; AUTO_INCREMENT only fills in IDs for rows inserted without one.
 -- A column an Obj getter reads as a number or String without a DBNull check defaults to 0 or ''
@@ -821,7 +821,7 @@ CREATE TABLE [DataDictionary] (
   PRIMARY KEY ([LibName], [DataFieldName])
 );
 
--- grid layout rows (shared/map/database.md 4.7)
+-- grid layout rows (007 LSGrid GridSet/Collection.vb)
 CREATE TABLE [GridSet] (
   [Application] varchar(50),
   [FormName] varchar(128),
