@@ -172,7 +172,7 @@ Public Class MaterialBalanceSearch
             For loopCounter = 0 To dgvMainLookUp.Columns.Count - 1
                 ' The output is tab-separated text saved as .xls. Every line, the header included,
                 ' ends with a tab before the newline.
-                detailString = detailString.ToString + Convert.ToString(dgvMainLookUp.Columns(loopCounter).HeaderText) + Chr(9)
+                detailString = detailString + dgvMainLookUp.Columns(loopCounter).HeaderText + Chr(9)
             Next
             theString = theString + detailString + vbNewLine
 
@@ -182,7 +182,7 @@ Public Class MaterialBalanceSearch
                 detailString = ""
                 'Loops through and fills columns contents into the detailsting with tabs right then newlines at the end of the columns
                 For loopCounter2 As Integer = 0 To dgvMainLookUp.Rows(loopCounter).Cells.Count - 1
-                    detailString = detailString.ToString + Convert.ToString(dgvMainLookUp.Rows(loopCounter).Cells(loopCounter2).Value) + Chr(9)
+                    detailString = detailString + Convert.ToString(dgvMainLookUp.Rows(loopCounter).Cells(loopCounter2).Value) + Chr(9)
                 Next
 
                 theString = theString + detailString + vbNewLine

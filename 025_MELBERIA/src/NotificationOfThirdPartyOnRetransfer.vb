@@ -184,14 +184,14 @@ Public Class NotificationOfThirdPartyOnRetransfer
                 ' An empty annex type means nothing is generated and no message is shown.
                 If Not annexType = String.Empty Then
                     Dim rp As AnnexReport = New AnnexReport()
-                    Dim ReportName = annexType.ToString() & "_" & Ctry
+                    Dim ReportName = annexType & "_" & Ctry
                     If dgCorrespondingdAnnexes.RowCount > 0 And dgCorrespondingdAnnexes.CurrentRow.Selected = True Then
                         If Convert.ToString(dgCorrespondingdAnnexes.CurrentRow.Cells("Generated").Value) = "Y" Then
                             Dim response As DialogResult = MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                             If response = DialogResult.Yes Then
                                 result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
                                 If result = 1 Then
-                                    ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                                    ds.Report_UpdateFileUpload(idx, refNumber, annexType)
                                 End If
 
                             ElseIf response = DialogResult.No Then
@@ -205,7 +205,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
 
                             result = rp.generateReport(refNumber, revision, ReportName, idx.ToString())
                             If result = 1 Then
-                                ds.Report_UpdateFileUpload(idx, refNumber, annexType.ToString())
+                                ds.Report_UpdateFileUpload(idx, refNumber, annexType)
                             End If
                         End If
 

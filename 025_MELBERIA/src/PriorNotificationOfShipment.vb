@@ -157,20 +157,20 @@ Public Class PriorNotificationOfShipment
                 Dim rc As Integer = 0
                 If annexTypeID <> String.Empty Then
                     Dim rObject As New AnnexReport
-                    Dim dAnnexLayout As String = annexTypeID.ToString() + "_" + cCode
+                    Dim dAnnexLayout As String = annexTypeID + "_" + cCode
                     If Me.dgCorrespondingAnnexes.RowCount > 0 And Me.dgCorrespondingAnnexes.CurrentRow.Selected Then
                         ' The annex grid marks existing reports in a column named "Generated", as the main grid does.
                         If System.Convert.ToString((Me.dgCorrespondingAnnexes.CurrentRow.Cells("Generated").Value)) = "Y" Then
                             Select Case MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                                 Case System.Windows.Forms.DialogResult.Yes
                                     rc = rObject.generateReport(refNum, revision, dAnnexLayout, idx.ToString)
-                                    If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, annexTypeID.ToString)
+                                    If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, annexTypeID)
                                 Case System.Windows.Forms.DialogResult.No, System.Windows.Forms.DialogResult.Cancel
                                     Exit Sub
                             End Select
                         Else
                             rc = rObject.generateReport(refNum, revision, dAnnexLayout, idx.ToString)
-                            If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, annexTypeID.ToString)
+                            If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, annexTypeID)
                         End If
 
                         If rc = 1 Then

@@ -551,7 +551,7 @@ Public Class TransSearch
             ' The header uses HeaderText, separated by tabs. Each line keeps a trailing tab before
             ' the CRLF.
             For i As Integer = 0 To dgvMainLookUp.Columns.Count - 1
-                stLine = stLine.ToString & Convert.ToString(dgvMainLookUp.Columns(i).HeaderText) & vbTab
+                stLine = stLine & dgvMainLookUp.Columns(i).HeaderText & vbTab
             Next
             stOutput = stOutput & stLine & vbCrLf
 
@@ -562,7 +562,7 @@ Public Class TransSearch
                 For y As Integer = 0 To dgvMainLookUp.Rows(x).Cells.Count() - 1
                     ' Values are written as they are. A tab or line break inside a cell shifts the
                     ' columns of that line.
-                    stLine2 = stLine2.ToString & Convert.ToString(dgvMainLookUp.Rows(x).Cells(y).Value) & vbTab
+                    stLine2 = stLine2 & Convert.ToString(dgvMainLookUp.Rows(x).Cells(y).Value) & vbTab
                 Next
                 stOutput = stOutput & stLine2 & vbCrLf
             Next
@@ -606,7 +606,7 @@ Public Class TransSearch
                     Try
                         ' An empty cell throws on ToString and the exception is swallowed. That
                         ' field stays DBNull, and WriteXml leaves out the element for it.
-                        newRow(myDataTable.Columns(iCol).ColumnName.ToString()) = DGV.Rows(iRow).Cells(iCol).Value.ToString()
+                        newRow(myDataTable.Columns(iCol).ColumnName) = DGV.Rows(iRow).Cells(iCol).Value.ToString()
                     Catch ex As Exception
                     End Try
 

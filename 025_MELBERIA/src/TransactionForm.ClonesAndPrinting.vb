@@ -454,7 +454,7 @@ Partial Public Class TransactionForm
     Public Function BuildXmlClassification(ByVal xmlReader As System.Xml.XmlNodeReader, ByVal pHeaders As NS_Transaction.Transaction.Header.Collection, ByVal SetClass As String) As System.Xml.XmlNodeReader
         Dim xmlUTL As New System.Data.SqlTypes.SqlXml(xmlReader)
         Dim xmlReturn As New System.Xml.XmlDocument
-        Dim Report As String = xmlUTL.Value.ToString
+        Dim Report As String = xmlUTL.Value
         Dim sb = New System.Text.StringBuilder(1330)
         Dim ds As DataSet
 
