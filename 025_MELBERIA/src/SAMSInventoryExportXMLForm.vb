@@ -140,8 +140,7 @@ Public Class SAMSInventoryExportXMLForm
         Finally
             MyMain.Presentation.DropTemporaryTable(Work.TableName)
         End Try
-        Dim ExportData As DataSet = ExportList.Data
-        SAMSExport.WriteInventoryFile(ExportData, FileName)
+        SAMSExport.WriteInventoryFile(ExportList.Data, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
         Return True

@@ -140,8 +140,7 @@ Public Class SAMSMaterialBalanceExportXMLForm
         Finally
             MyMain.Presentation.DropTemporaryTable(Work.TableName)
         End Try
-        Dim ExportData As DataSet = ExportList.Data
-        SAMSExport.WriteMaterialBalanceFile(ExportData, FileName)
+        SAMSExport.WriteMaterialBalanceFile(ExportList.Data, FileName)
         Me.Cursor = Cursors.Default
         MessageBox.Show("Export to " & FileName & " Successful")
         Return True

@@ -541,9 +541,7 @@ Partial Public Class TransactionForm
         Report = Report.Replace("</ROOT>", sb.ToString)
 
         xmlReturn.LoadXml(Report)
-        Dim xmlReader2 As New System.Xml.XmlNodeReader(xmlReturn)
-
-        Return xmlReader2
+        Return New System.Xml.XmlNodeReader(xmlReturn)
     End Function
 
     ''' <summary>
@@ -624,7 +622,6 @@ Partial Public Class TransactionForm
         Else
             Dim WriteFileName As String
             Dim ReadFileName As String
-            Dim strPath As String
             Dim strBuffer() As String
 
             ' createa copy so that we don't ruin the source file
@@ -634,12 +631,11 @@ Partial Public Class TransactionForm
             WriteFileName = Microsoft.VisualBasic.Left(ReadFileName, Len(ReadFileName) - 4) & "-clean.xml"
             FileCopy(ReadFileName, WriteFileName)
 
-            strPath = WriteFileName
-            strBuffer = System.IO.File.ReadAllLines(strPath)
+            strBuffer = System.IO.File.ReadAllLines(WriteFileName)
 
 
             ' The writer overwrites the copy with the lines kept in memory.
-            Using file As New System.IO.StreamWriter(strPath)
+            Using file As New System.IO.StreamWriter(WriteFileName)
                 For Each strLine As String In strBuffer
                     ' Any line containing "utf-8" is skipped, not only the XML declaration.
                     If strLine.Contains("utf-8") Then

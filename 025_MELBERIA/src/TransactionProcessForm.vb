@@ -524,9 +524,7 @@ Public Class TransactionProcessForm
         UpdateStatusText("" & vbCrLf & "Starting BackReference Checks... " _
             & Now.ToLongTimeString())
 
-        Dim currentProcessingPeriod As Integer = CurrentProcessPeriod
-
-        Dim ThruPeriod As Integer = currentProcessingPeriod
+        Dim ThruPeriod As Integer = CurrentProcessPeriod
 
         Try
             SetupMyCollectionForTransactionEdits()
@@ -647,9 +645,7 @@ Public Class TransactionProcessForm
         UpdateStatusText(vbCrLf & "Starting Process Edit Checks... " _
         & Now.ToLongTimeString())
 
-        Dim currentProcessingPeriod As Integer = CurrentProcessPeriod
-
-        Dim ThruPeriod As Integer = currentProcessingPeriod
+        Dim ThruPeriod As Integer = CurrentProcessPeriod
 
         Try
             SetupMyCollectionForTransactionEdits()

@@ -483,7 +483,6 @@ Public Class mdiMain
         Dim pServer As String = ""
         Dim pDatabase As String
         Dim sMELBERIAVersion As String
-        Dim mdiTitle As String
         sMELBERIAVersion = " v" & Application.ProductVersion
         If pDBVersion = "" Then
             pDBVersion = sMELBERIAVersion
@@ -553,8 +552,7 @@ Public Class mdiMain
         HelpProvider1.SetHelpKeyword(Me, "MDI Main")
 
 
-        mdiTitle = Me.Text & sMELBERIAVersion & " - Connected To Server: " & pServer & "     Database: " & pDatabase & "   DB " & pDBVersion
-        Me.Text = mdiTitle
+        Me.Text = Me.Text & sMELBERIAVersion & " - Connected To Server: " & pServer & "     Database: " & pDatabase & "   DB " & pDBVersion
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)

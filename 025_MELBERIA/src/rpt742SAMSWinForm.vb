@@ -13,7 +13,6 @@ Public Class rpt742SAMSWinForm
         'Pass in the data after it has been formatted.
         'Also pass in the report file name here that contains the report.
         ' This call is required by the Windows Form Designer.
-        Dim mXMLFileName As String = mFileName
         InitializeComponent()
 
         Dim ds As New rpt742SAMSds()
@@ -23,7 +22,7 @@ Public Class rpt742SAMSWinForm
         Try
             ' ReadXml infers tables from the nested elements and adds parent key columns such as
             ' MATERIALBALANCE_Id. The joins below rely on these keys.
-            dSet.ReadXml(mXMLFileName)
+            dSet.ReadXml(mFileName)
             GetMainReport(ds, dSet, mFileName)
 
             Dim rptSAMS742 As New rpt742_SAMS
