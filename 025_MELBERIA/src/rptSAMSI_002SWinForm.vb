@@ -99,7 +99,7 @@ Public Class rptSAMSI_002SWinForm
 	Private Function NewRepParam(ByVal pname As String, ByVal pvalue As String) _
 As CrystalDecisions.Shared.ParameterField
 		'******************************************************************************************
-		'§3.0. Creating a New Parameter Field
+		'Creating a New Parameter Field
 
 		Dim newParameterField1 As New CrystalDecisions.Shared.ParameterField()
 		Dim paramAddField1 As New CrystalDecisions.Shared.ParameterDiscreteValue()
