@@ -175,7 +175,7 @@ Public Class MaterialBalanceBatchDeleteForm
         CloseForm(e, MaterialBalanceReportDate)
     End Sub
 
-    Private Sub MaterialBalanceCloseForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MaterialBalanceBatchDeleteForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblInventoryReportDateRecords.Visible = False
 
         MinimumSize = New System.Drawing.Size(722, 453)

@@ -6,7 +6,7 @@ Imports NS_Utility.Utility
 Public Class MaterialBalanceSearch
     Private adg As New Zuby.ADGV.AdvancedDataGridView
 
-    Private Sub LookUpForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub MaterialBalanceSearch_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         dgvMainLookUp.AutoGenerateColumns = True
         cbOwnerCode.DataSource = LookUp.GetOwnerCode
         cbOwnerCode.ValueMember = "Ownercode"
@@ -216,7 +216,7 @@ Public Class MaterialBalanceSearch
         MessageBox.Show("The ending material balance report will sum up last material balance reported and all transactions greater then the material balance end date, by material type  ")
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btnDetails.Click
+    Private Sub btnDetails_Click(sender As System.Object, e As System.EventArgs) Handles btnDetails.Click
         Try
             Dim ownercode As String
             Dim materialType As String

@@ -21,7 +21,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
     ''' </summary>
     Dim reportOutput As String = Annex_Data.Common.getDocumentUploadPath()
 
-    Private Sub ConfirmationOfInDirectReceipt_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub NotificationOfThirdPartyOnRetransfer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ds As Annex_Data.Database = New Annex_Data.Database()
         Dim bs As BindingSource = New BindingSource()
         ' Pages are 1-based, and the annex type is passed as the text "4".

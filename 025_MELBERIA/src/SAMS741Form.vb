@@ -166,7 +166,7 @@ Public Class SAMS741Form
         Me.LoadClick()
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+    Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Me.PrintClick()
     End Sub
 

@@ -174,10 +174,7 @@ Public Class SAMS742Form : Inherits NS_TemplateForm
         Call RefreshClick()
     End Sub
 
-    ''' <summary>
-    ''' This handles btnPrint, so it prints despite its name.
-    ''' </summary>
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Call PrintClick()
     End Sub
 

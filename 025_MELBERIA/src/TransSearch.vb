@@ -3,7 +3,7 @@ Imports System.Globalization
 Public Class TransSearch
     Private adg As New Zuby.ADGV.AdvancedDataGridView
 
-    Private Sub LookUpForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub TransSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dgvMainLookUp.AutoGenerateColumns = True
 
         cbOperTypeS.DataSource = CALVALIO.LookUp.GetOperTypes

@@ -240,7 +240,7 @@ Public Class TransactionAuditForm
     End Sub
 
 
-    Private Sub TransactionForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub TransactionAuditForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         With TabControl1
             ' The tab area takes 35% of the form height. Example: 740 -> 259 pixels, 800 -> 280.
             ' The process grid goes 10 pixels below it and the detail grid 10 pixels below that.
@@ -298,7 +298,7 @@ Public Class TransactionAuditForm
     ''' <summary>
     ''' Clicking or tabbing in selects the whole number, so typing replaces it.
     ''' </summary>
-    Private Sub txtTransferNumber_Select(sender As Object, e As EventArgs) Handles txtTransferNumber.Click
+    Private Sub txtTransferNumber_Click(sender As Object, e As EventArgs) Handles txtTransferNumber.Click
 
         Me.txtTransferNumber.SelectAll()
     End Sub

@@ -145,7 +145,7 @@ Public Class TransactionDataGeneration
         End Get
     End Property
 
-    Private Sub Label4_Click(sender As Object, e As EventArgs) Handles lblFormType.Click
+    Private Sub lblFormType_Click(sender As Object, e As EventArgs) Handles lblFormType.Click
 
     End Sub
 

@@ -3,7 +3,7 @@ Public Class frmP112NMIA
 
     Private adg As New Zuby.ADGV.AdvancedDataGridView
 
-    Private Sub LookUpForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmP112NMIA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Columns are generated from whatever table each search returns, so the grid layout
         ' changes with the query.
         Me.dgvMainLookUp.AutoGenerateColumns = True
@@ -163,7 +163,7 @@ Public Class frmP112NMIA
     ''' <summary>
     ''' Only the box is disabled. Its text is still passed with the search.
     ''' </summary>
-    Private Sub chkHistorical_CheckedChanged(sender As Object, e As EventArgs) Handles chkOpenOnly.CheckedChanged
+    Private Sub chkOpenOnly_CheckedChanged(sender As Object, e As EventArgs) Handles chkOpenOnly.CheckedChanged
         If chkOpenOnly.Checked = True Then
             txtInvClosedDt.Enabled = False
         Else

@@ -363,7 +363,7 @@ Public Class mdiMain
             Case "MBDELETE"
                 mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuMaterialBalanceDelete_Click)
             Case "MBDELETEDUPOPEN"
-                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.MenuItem3_Click)
+                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuDeleteDupOpenMB_Click)
             Case "MBEDIT"
                 mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuMaterialBalanceEdit_Click)
             Case "MBEXPORT"
@@ -1552,7 +1552,7 @@ Public Class mdiMain
         End With ' l_MBForm
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuDeleteDupOpenMB_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim NSCommand As New SqlClient.SqlCommand("exec Com_MaterialBalanceDeleteDups")
         Dim sMsg As String
 
