@@ -70,7 +70,7 @@ Public Class MaterialBalanceCloseForm
 
 #End Region
 
-    Private Sub RunInventoryClose()
+    Private Sub RunMaterialBalanceClose()
         ' Nothing is closed or reported unless the Close action is logged first.
         If LogAction(NS_Utility.Utility.LogActionType.Close, "MaterialBalanceClose") Then
             Dim myTable As New DataTable
@@ -128,7 +128,7 @@ Public Class MaterialBalanceCloseForm
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Cursor = Cursors.WaitCursor
         Dim startTime As DateTime = Now()
-        RunInventoryClose()
+        RunMaterialBalanceClose()
 
         Dim myRIS As String = ""
         ' The combo text can be Nothing, so an empty string is sent as the RIS instead.
