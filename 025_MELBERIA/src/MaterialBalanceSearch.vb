@@ -66,7 +66,7 @@ Public Class MaterialBalanceSearch
     Private Sub adgSearchToolBar_Search(sender As System.Object, e As Zuby.ADGV.AdvancedDataGridViewSearchToolBarSearchEventArgs)
         Dim startColumn As Integer = 0
         Dim startRow As Integer = 0
-        Dim util As Boolean = True
+        Dim isWrapped As Boolean = True
         If Not e.FromBegin Then
             Dim endOfGridReached As Boolean = (dgvMainLookUp.CurrentCell.ColumnIndex + 1) >= dgvMainLookUp.ColumnCount
             ' Searching resumes one cell past the current one. For example, with 5 columns and the
@@ -90,9 +90,9 @@ Public Class MaterialBalanceSearch
             e.WholeWord,
             e.CaseSensitive)
 
-        ' util is always True, so a miss from the start point always retries from row 0, column 0.
+        ' isWrapped is always True, so a miss from the start point always retries from row 0, column 0.
         ' This makes the search wrap around the grid.
-        If output Is Nothing AndAlso util Then
+        If output Is Nothing AndAlso isWrapped Then
             output = dgvMainLookUp.FindCell(
             e.ValueToSearch,
             If(e.ColumnToSearch IsNot Nothing, e.ColumnToSearch.Name, Nothing),

@@ -46,9 +46,9 @@ Public Class TransSearch
     End Sub
 
     Public Sub PopulateGrid(dataSource As String)
-        Dim tbl As New CALVALIO.LookUp
+        Dim clsLookup As New CALVALIO.LookUp
         Dim bs As New BindingSource
-        bs.DataSource = tbl.GetAllCodes(dataSource)
+        bs.DataSource = clsLookup.GetAllCodes(dataSource)
         dgvMainLookUp.DataSource = bs
         dgvMainLookUp.SelectionMode = DataGridViewSelectionMode.FullRowSelect
     End Sub
@@ -84,12 +84,12 @@ Public Class TransSearch
                             genData As String,
                             searchType As String
                             )
-        Dim tbl As New CALVALIO.LookUp
+        Dim clsLookup As New CALVALIO.LookUp
         Dim bs As New BindingSource
         Dim dt As DataTable
 
         If searchType = "trans" Then
-            dt = tbl.TransSearch(recRIS,
+            dt = clsLookup.TransSearch(recRIS,
                                  shipRIS,
                                  AstartDt,
                                  AendDt,
@@ -111,7 +111,7 @@ Public Class TransSearch
                                  hist,
                                  genData)
         Else
-            dt = tbl.OblSearch(recRIS,
+            dt = clsLookup.OblSearch(recRIS,
                                  shipRIS,
                                  AstartDt,
                                  AendDt,

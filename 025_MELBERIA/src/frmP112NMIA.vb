@@ -39,7 +39,7 @@ Public Class frmP112NMIA
         If bindingSource.Count > 0 Then Me.btnExport.Enabled = True
     End Sub
     Private Sub adgSearchToolBar_Search(ByVal sender As Object, ByVal e As Zuby.ADGV.AdvancedDataGridViewSearchToolBarSearchEventArgs)
-        Dim r As Boolean = True
+        Dim isWrapped As Boolean = True
         Dim hcIndex As Integer = 0
         Dim hrIndex As Integer = 0
 
@@ -63,7 +63,7 @@ Public Class frmP112NMIA
 
         ' If nothing is found from the start cell onward, the search runs again from the top-left
         ' cell so it wraps around.
-        If (c Is Nothing) AndAlso r Then
+        If (c Is Nothing) AndAlso isWrapped Then
             c = dgvMainLookUp.FindCell(e.ValueToSearch, If(e.ColumnToSearch IsNot Nothing, e.ColumnToSearch.Name, Nothing), 0, 0, e.WholeWord, e.CaseSensitive)
         End If
 
