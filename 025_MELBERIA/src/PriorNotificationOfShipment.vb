@@ -92,15 +92,15 @@ Public Class PriorNotificationOfShipment
         Dim db As New Annex_Data.Database()
         Dim idx As Integer = System.Convert.ToInt32(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("idx").Value)
         Dim revision As Integer = System.Convert.ToInt32(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("Revision").Value)
-        Dim cNumber As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("MELBERIA_Country_Code").Value)
+        Dim cCode As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("MELBERIA_Country_Code").Value)
         Dim ar As New AnnexReport()
         ' Layout names join the annex type and the country code, for example "1A_" plus "XY" gives
         ' "1A_XY".
-        Dim dLayoutName As String = "1A_" + cNumber
-        Dim dReferenceNumberActual As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("ReferenceNumber").Value)
+        Dim dLayoutName As String = "1A_" + cCode
+        Dim refNum As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("ReferenceNumber").Value)
         ' For example, reference "R1" at revision 2 gives the output path plus "R1_Rev_2.pdf".
         ' This string is used only in the success message.
-        Dim dReferenceNumber As String = reportOutput + dReferenceNumberActual + "_Rev_" & revision & ".pdf"
+        Dim filePath As String = reportOutput + refNum + "_Rev_" & revision & ".pdf"
         Dim rc As Integer = 0
         Try
 
@@ -111,14 +111,14 @@ Public Class PriorNotificationOfShipment
                 If System.Convert.ToString((Me.dgPriorNotificationOfShipment.CurrentRow.Cells("Generated").Value)) = "Y" Then
                     Select Case MessageBox.Show("This report has been generated, this action will overwrite existing report.", "Generate Report Message", MessageBoxButtons.YesNoCancel)
                         Case System.Windows.Forms.DialogResult.Yes
-                            rc = ar.generateReport(dReferenceNumberActual, revision, dLayoutName, idx.ToString)
-                            If rc = 1 Then db.Report_UpdateFileUpload(idx, dReferenceNumberActual, "1A")
+                            rc = ar.generateReport(refNum, revision, dLayoutName, idx.ToString)
+                            If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, "1A")
                         Case System.Windows.Forms.DialogResult.No, System.Windows.Forms.DialogResult.Cancel
                             Exit Sub
                     End Select
                 Else
-                    rc = ar.generateReport(dReferenceNumberActual, revision, dLayoutName, idx.ToString)
-                    If rc = 1 Then db.Report_UpdateFileUpload(idx, dReferenceNumberActual, "1A")
+                    rc = ar.generateReport(refNum, revision, dLayoutName, idx.ToString)
+                    If rc = 1 Then db.Report_UpdateFileUpload(idx, refNum, "1A")
 
                 End If
 
@@ -126,7 +126,7 @@ Public Class PriorNotificationOfShipment
                 ' A return code of 1 from generateReport is treated as success; any other value is
                 ' reported as a failure.
                 If rc = 1 Then
-                    MsgBox("Report generated successfully; See report at location: " + dReferenceNumber)
+                    MsgBox("Report generated successfully; See report at location: " + filePath)
                 Else
                     MsgBox("Unable to generated report successfully.")
                 End If
@@ -153,7 +153,7 @@ Public Class PriorNotificationOfShipment
                 ' generated and no message is shown.
                 Dim annexTypeID As String = Annex_Data.Common.getAnnexType(refNum)
 
-                Dim dRefNumber As String = reportOutput + refNum + "_Rev_" & revision & ".pdf"
+                Dim filePath As String = reportOutput + refNum + "_Rev_" & revision & ".pdf"
                 Dim rc As Integer = 0
                 If annexTypeID <> String.Empty Then
                     Dim rObject As New AnnexReport
@@ -174,7 +174,7 @@ Public Class PriorNotificationOfShipment
                         End If
 
                         If rc = 1 Then
-                            MsgBox("Report generated successfully; See report at location: " + dRefNumber)
+                            MsgBox("Report generated successfully; See report at location: " + filePath)
                         Else
                             MsgBox("Unable to generated report successfully.")
                         End If
@@ -261,11 +261,11 @@ Public Class PriorNotificationOfShipment
                 Dim refNum As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("ReferenceNumber").Value)
                 Dim cCode As String = System.Convert.ToString(Me.dgPriorNotificationOfShipment.CurrentRow.Cells("MELBERIA_Country_Code").Value)
                 ' This path is used only for the message; it is not passed to Generate_Annex1AXML.
-                Dim dReferenceNumber As String = reportOutput + refNum + "_Rev_" & revision & ".xml"
+                Dim filePath As String = reportOutput + refNum + "_Rev_" & revision & ".xml"
                 ' A return code of 1 is treated as success.
                 rc = db.Generate_Annex1AXML(idx, cCode, refNum, revision)
                 If rc = 1 Then
-                    MsgBox("xml document generated successfully; See document at location: " + dReferenceNumber)
+                    MsgBox("xml document generated successfully; See document at location: " + filePath)
                 Else
                     MsgBox("Unable to generated report successfully.")
                 End If
