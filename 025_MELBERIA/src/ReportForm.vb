@@ -282,18 +282,18 @@ Public Class ReportForm
 
       ' The returned string is classified by its prefix. "ERROR: " is an error, "No Data" is
       ' logged as a success, and anything else is treated as the output path.
-      Dim id As String = GenerateReport(My.Forms.mdiMain.Presentation, rptRequest.Parameters, ReportIDs(0).ProcedureName, 0, "*", SaveFile, DestinationValue)
-      If id.StartsWith("ERROR: ") Then
+      Dim result As String = GenerateReport(My.Forms.mdiMain.Presentation, rptRequest.Parameters, ReportIDs(0).ProcedureName, 0, "*", SaveFile, DestinationValue)
+      If result.StartsWith("ERROR: ") Then
         LogAction(LogActionType.ReportGenerateError, Me.Text, "")
-        MsgBox(id)
-      ElseIf id.StartsWith("No Data") Then
+        MsgBox(result)
+      ElseIf result.StartsWith("No Data") Then
         LogAction(LogActionType.ReportGenerateSuccessful, Me.Text, "")
-        MsgBox(id)
+        MsgBox(result)
       Else
         LogAction(LogActionType.ReportGenerateSuccessful, Me.Text, "")
         ' The returned path must contain the destination text. Everything from its last occurrence
         ' is appended to ReportFolder to form the local file name.
-        Dim filenm As String = FileDialog.InitialDirectory & id.Substring(id.LastIndexOf(DestinationValue))
+        Dim filenm As String = FileDialog.InitialDirectory & result.Substring(result.LastIndexOf(DestinationValue))
         If OutputIsDataFile() Then
           System.Diagnostics.Process.Start(filenm)
         ElseIf ReportIDs(0).StyleSheetName.Trim <> "" Then

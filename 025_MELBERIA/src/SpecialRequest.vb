@@ -87,14 +87,14 @@ Public Class SpecialRequest
         Me.Cursor = Cursors.WaitCursor
         Dim bReportProduced As Boolean = False
         Try
-            Dim ParameterArray As Integer = 5
+            Dim ParameterIndex As Integer = 5
             Dim iOffset As Integer = 0
             Dim DataType, DefaultValue, ParameterName As String
             Dim Required As Boolean
 
             ' Slots 0-4 are fixed (ID, level, RIS, frequency, file name) and each child-grid row
             ' takes slot i + 5 in grid order; with 3 rows the array runs 0..7.
-            Dim Parameters(ChildGrid.MyCollection.Count - 1 + ParameterArray) As Object
+            Dim Parameters(ChildGrid.MyCollection.Count - 1 + ParameterIndex) As Object
 
             Parameters(0) = ReportIDs(0).ReportID.Trim
             Parameters(1) = cmbLevel.Text
@@ -111,11 +111,11 @@ Public Class SpecialRequest
 
                 ' A nonzero result stops generation; the Finally block still resets the cursor but
                 ' does not show the A-107 message.
-                If Utility.GetReportParameterValue(DataType, DefaultValue, ParameterName, Required, Parameters(ParameterArray), False) <> 0 Then
+                If Utility.GetReportParameterValue(DataType, DefaultValue, ParameterName, Required, Parameters(ParameterIndex), False) <> 0 Then
                     Exit Sub
                 End If
 
-                ParameterArray += 1
+                ParameterIndex += 1
                 iOffset += 1
             Next
 
@@ -221,10 +221,10 @@ Public Class SpecialRequest
         Dim Temp As New DataSet
         Dim Data As New ReportRequest(ReportIDs(0).ProcedureName)
         Dim Params As New Parameter.Collection
-        Dim ofd As SaveFileDialog = New SaveFileDialog()
+        Dim saveDialog As SaveFileDialog = New SaveFileDialog()
         Dim dtStart As Date = Now()
 
-        With ofd
+        With saveDialog
             If OutputIsDataFile() Then
                 .DefaultExt = "txt"
                 .Filter = "TXT files (*.TXT)|*.txt|All files (*.*)|*.*"
@@ -236,7 +236,7 @@ Public Class SpecialRequest
             .FilterIndex = 1
             Me.Cursor = Cursors.WaitCursor
             ' Depends on DefaultExt chosen above, so it must stay after that branch.
-            Parameters(4) = "NewReport." & ofd.DefaultExt
+            Parameters(4) = "NewReport." & saveDialog.DefaultExt
 
             For i As Integer = 0 To Parameters.Length - 1
                 Params.Add(i.ToString(), Parameters(i))
@@ -256,9 +256,8 @@ Public Class SpecialRequest
             End With
 
             Dim ReportDestination As String = cboDestination.Text
-            ' strFilename carries "Y" or "N" from chkSaveBlankReport, not a file name.
-            Dim strFilename As String = IIf(chkSaveBlankReport.Checked, "Y", "N").ToString()
-            Dim strResult As String = Utility.GenerateReport(My.Forms.mdiMain.Presentation, Data.Parameters, ReportIDs(0).ProcedureName, 0, "*", strFilename, ReportDestination)
+            Dim strSaveBlankReport As String = IIf(chkSaveBlankReport.Checked, "Y", "N").ToString()
+            Dim strResult As String = Utility.GenerateReport(My.Forms.mdiMain.Presentation, Data.Parameters, ReportIDs(0).ProcedureName, 0, "*", strSaveBlankReport, ReportDestination)
 
             ' An "ERROR: " result only shows the message; so does a "No Data" result, which names
             ' no file to open.
@@ -273,7 +272,7 @@ Public Class SpecialRequest
                 ' folder "C:\Reports\" and "...\PRINT\NewReport.xml" give
                 ' "C:\Reports\PRINT\NewReport.xml"; the result must contain that text or Substring
                 ' throws.
-                Dim strFullPathFilename As String = ofd.InitialDirectory & strResult.Substring(strResult.LastIndexOf(ReportDestination))
+                Dim strFullPathFilename As String = saveDialog.InitialDirectory & strResult.Substring(strResult.LastIndexOf(ReportDestination))
                 If Not OutputIsDataFile() Then
                     ' XML output is opened in the browser only when the report has a stylesheet.
                     If ReportIDs(0).StyleSheetName.Trim <> "" Then
