@@ -83,9 +83,9 @@ Public Class SAMS741Form
     ''' It checks only the action code, so the pairing loop in PrintClick still applies the series
     ''' and version tests.
     ''' </summary>
-    Private Function OtherSideExists(ByVal pTransferSeries As Transaction.SAMSTransaction741.Collection, ByVal pOtherActionCode As String) As Boolean
+    Private Function OtherSideExists(ByVal pHeaders As Transaction.SAMSTransaction741.Collection, ByVal pOtherActionCode As String) As Boolean
 
-        With pTransferSeries
+        With pHeaders
             Dim I As Integer
             For I = 0 To .Count - 1
                 If CType(.Item(I), Transaction.Header.Obj).ActionCode = pOtherActionCode Then Return True

@@ -277,14 +277,14 @@ Public Class SAMS742CForm
             Call .InitGrid(APPLICATIONNAME)
         End With
 
-        Dim ReportDateColl As New RalraLor.RIS.Collection
+        Dim risList As New RalraLor.RIS.Collection
 
-        ReportDateColl.Refresh()
+        risList.Refresh()
 
         With cboRIS
             ' This overrides the designer setting, so an empty RIS choice is offered.
             .AddNullEntry = True
-            Call .InitializeCombo(APPLICATIONNAME, ReportDateColl, "RIS")
+            Call .InitializeCombo(APPLICATIONNAME, risList, "RIS")
         End With
 
         Me.Cursor = Cursors.Default
