@@ -1119,9 +1119,9 @@ Public Class mdiMain
             Dim SAMSTransaction As New SAMSTransactionExportXMLForm
             SAMSTransaction.resetGridDefaults(True)
             SAMSTransaction.Close()
-            Dim Transaction742S As New SAMSTransactionHistoricalForm
-            Transaction742S.resetGridDefaults(True)
-            Transaction742S.Close()
+            Dim SAMSTransactionHistorical As New SAMSTransactionHistoricalForm
+            SAMSTransactionHistorical.resetGridDefaults(True)
+            SAMSTransactionHistorical.Close()
 
             Dim simulated As New SAMS741Form
             simulated.resetGridDefaults(True)
@@ -1139,9 +1139,9 @@ Public Class mdiMain
             Dim SAMSInventory As New SAMSInventoryExportXMLForm
             SAMSInventory.resetGridDefaults(True)
             SAMSInventory.Close()
-            Dim Inventory742C As New SAMSInventoryHistoricalForm
-            Inventory742C.resetGridDefaults(True)
-            Inventory742C.Close()
+            Dim SAMSInventoryHistorical As New SAMSInventoryHistoricalForm
+            SAMSInventoryHistorical.resetGridDefaults(True)
+            SAMSInventoryHistorical.Close()
 
             Dim simulated As New SAMS742CForm
             simulated.resetGridDefaults(True)
@@ -1163,9 +1163,9 @@ Public Class mdiMain
             Dim SAMSMaterialBalance As New SAMSMaterialBalanceExportXMLForm
             SAMSMaterialBalance.resetGridDefaults(True)
             SAMSMaterialBalance.Close()
-            Dim MaterialBalance742 As New SAMSMaterialBalanceHistoricalForm
-            MaterialBalance742.resetGridDefaults(True)
-            MaterialBalance742.Close()
+            Dim SAMSMaterialBalanceHistorical As New SAMSMaterialBalanceHistoricalForm
+            SAMSMaterialBalanceHistorical.resetGridDefaults(True)
+            SAMSMaterialBalanceHistorical.Close()
 
             Dim simulated742 As New SAMS742Form
             simulated742.resetGridDefaults(True)
@@ -1263,9 +1263,9 @@ Public Class mdiMain
     Private Sub mnuExportMELBERIA_Click(sender As Object, e As EventArgs)
         Dim Answer As DialogResult = MessageBox.Show("Do you wish to Export MELBERIA data?", "Export MELBERIA Data", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Answer = Windows.Forms.DialogResult.Yes Then
-            Dim ImportRequest As New LSInterface.ReportRequest("utlExportAllData")
-            ImportRequest.ProcedureName = "utlExportAllData"
-            Presentation.GetReport(ImportRequest)
+            Dim ExportRequest As New LSInterface.ReportRequest("utlExportAllData")
+            ExportRequest.ProcedureName = "utlExportAllData"
+            Presentation.GetReport(ExportRequest)
             MessageBox.Show("Export Completed", "Utility", MessageBoxButtons.OK)
         End If
     End Sub
@@ -1316,8 +1316,8 @@ Public Class mdiMain
 
     Private Sub mnuAudit_Transactions_Click(sender As Object, e As EventArgs)
         ' start Transactions Audit
-        Dim ReportDateList As New NS_Audit_Transaction.Transaction.TransferSeries.Collection
-        Dim audit As New TransactionAuditForm(ReportDateList, telmeNos)
+        Dim TransferSeriesList As New NS_Audit_Transaction.Transaction.TransferSeries.Collection
+        Dim audit As New TransactionAuditForm(TransferSeriesList, telmeNos)
         With audit
             .grdTransferSeries.FormName = "Audit_TransferSeries"
             .grdTransferSeries.GridName = "Audit_TransferSeries"
