@@ -296,10 +296,10 @@ Public Class ReportLogForm
                             ' characters (".xml") are dropped and "-clean.xml" is appended, so
                             ' "A.xml" becomes "A-clean.xml". StreamWriter overwrites any earlier
                             ' copy.
-                            Dim direc As String = Microsoft.VisualBasic.Left(FullPath, Len(FullPath) - 4) & "-clean.xml"
+                            Dim cleanFileName As String = Microsoft.VisualBasic.Left(FullPath, Len(FullPath) - 4) & "-clean.xml"
 
                             Dim bTableStarted As Boolean = False
-                            Using sw As New StreamWriter(direc)
+                            Using sw As New StreamWriter(cleanFileName)
                                 For Each oneLine As String In lines
                                     ' The filter works line by line. It drops the stylesheet
                                     ' instruction and the inline schema lines, so it relies on
@@ -349,10 +349,10 @@ Public Class ReportLogForm
                         'Read in each line of the source file.
                         Dim lines() As String = IO.File.ReadAllLines(FullPath)
 
-                        Dim direc As String = Microsoft.VisualBasic.Left(FullPath, Len(FullPath) - 4) & "-clean.xml"
+                        Dim cleanFileName As String = Microsoft.VisualBasic.Left(FullPath, Len(FullPath) - 4) & "-clean.xml"
 
                         Dim bTableStarted As Boolean = False
-                        Using sw As New StreamWriter(direc)
+                        Using sw As New StreamWriter(cleanFileName)
                             For Each oneLine As String In lines
                                 If Not oneLine.Contains("<?xml-stylesheet") And Not oneLine.Contains("<xs:") And Not oneLine.Contains("</xs:") Then
                                     If oneLine.Contains("<Table>") Then bTableStarted = True

@@ -462,14 +462,14 @@ Partial Public Class TransactionForm
         dt.Columns.Add("ClassifyByRIS", Type.GetType("System.String"))
         dt.Columns.Add("Project", Type.GetType("System.String"))
 
-        Dim RowsCount As Integer = pHeaders.Count - 1
-        For z = 0 To RowsCount
+        Dim lastHeaderIndex As Integer = pHeaders.Count - 1
+        For z = 0 To lastHeaderIndex
 
-            Dim NumberOfItems As Integer = pHeaders.Item(z).TransactionMaterials.Count - 1
+            Dim lastMaterialIndex As Integer = pHeaders.Item(z).TransactionMaterials.Count - 1
             ' Writes two Work rows per material, one for the shipper RIS and one for the receiver
             ' RIS, each with the material's project. For example, 2 headers with 3 materials each
             ' give 12 rows.
-            For i = 0 To NumberOfItems
+            For i = 0 To lastMaterialIndex
                 With pHeaders.Item(z)
                     dt.Rows.Add(CType(pHeaders.ParentObject, NS_Transaction.Transaction.TransferSeries.Obj).ShipperRIS, CType(.TransactionMaterials.Item(i), NS_Material.Material.Obj).Project)
                     dt.Rows.Add(CType(pHeaders.ParentObject, NS_Transaction.Transaction.TransferSeries.Obj).ReceiverRIS, CType(.TransactionMaterials.Item(i), NS_Material.Material.Obj).Project)

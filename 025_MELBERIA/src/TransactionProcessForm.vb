@@ -520,7 +520,7 @@ Public Class TransactionProcessForm
     Private Sub RunBackReference()
 
         Dim startDate As Date = CDate(lblWorkdate.Text)
-        Dim thetime As Date = Now()
+        Dim startTime As Date = Now()
         UpdateStatusText("" & vbCrLf & "Starting BackReference Checks... " _
             & Now.ToLongTimeString())
 
@@ -555,7 +555,7 @@ Public Class TransactionProcessForm
 
                 Dim timeAfterChecksCompleted As Date = Now()
                 UpdateStatusText("BackReference Checks Total Processing Time... " _
-                            & GetTimeDifference(thetime, timeAfterChecksCompleted))
+                            & GetTimeDifference(startTime, timeAfterChecksCompleted))
             End With
         Catch ex As Exception
             MsgBox("Transaction RunBackReference Error: " & ex.Message)
@@ -564,7 +564,7 @@ Public Class TransactionProcessForm
 
     Private Sub RunCompatability(ByVal processPeriod As Integer)
 
-        Dim thetime As Date = Now()
+        Dim startTime As Date = Now()
         Dim startDate As Date = CDate(lblWorkdate.Text)
 
         UpdateStatusText(vbCrLf & "Starting Compatability Checks for period " & processPeriod.ToString & " ... " _
@@ -598,7 +598,7 @@ Public Class TransactionProcessForm
 
                 Dim timeAfterChecksCompleted As Date = Now()
                 UpdateStatusText("Compatability Checks Total Processing Time... " _
-                            & GetTimeDifference(thetime, timeAfterChecksCompleted))
+                            & GetTimeDifference(startTime, timeAfterChecksCompleted))
             End With
         Catch ex As Exception
             Throw
