@@ -28,7 +28,7 @@ Public Class rptM742AWinForm
             mDefaultReportSource.SetDataSource(mDataSet)
             Me.CrystalReportViewer1.ReportSource = mDefaultReportSource
             Dim myParameterFields As CrystalDecisions.Shared.ParameterFields = New ParameterFields
-            Dim mFileNameNoExt As String = ""
+            Dim mPdfFileName As String = ""
             ' The Parameters table must hold at least nine rows. A shorter list raises an
             ' exception that the Catch shows as a message.
             For i = 0 To 8
@@ -45,7 +45,7 @@ Public Class rptM742AWinForm
                 If i = 4 Then
                     ' Row 4 holds a file name whose last four characters are replaced, so
                     ' "M742A.xml" becomes "M742A.pdf". In export mode a value under four characters throws.
-                    If mDisplayType <> "V" Then mFileNameNoExt = Strings.Left(mParameterFieldValue, Len(mParameterFieldValue) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then mPdfFileName = Strings.Left(mParameterFieldValue, Len(mParameterFieldValue) - 4) & ".pdf"
                 End If
             Next i
             ' The viewer's report gets its parameter values only from this collection, because
@@ -59,7 +59,7 @@ Public Class rptM742AWinForm
                 Case Else
                     ' Any display type other than "V" is used as a path prefix, for example
                     ' "C:\Out\" + "M742A.pdf".
-                    Me.rptM_742A.ExportToDisk(CrystalDecisions.[Shared].ExportFormatType.PortableDocFormat, mDisplayType + mFileNameNoExt)
+                    Me.rptM_742A.ExportToDisk(CrystalDecisions.[Shared].ExportFormatType.PortableDocFormat, mDisplayType + mPdfFileName)
                     Me.Close()
             End Select
 

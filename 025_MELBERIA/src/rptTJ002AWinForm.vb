@@ -45,13 +45,13 @@ Public Class rptTJ002AWinForm
             Dim pscrParameterValue5 As New ParameterDiscreteValue
             Dim pscrParameterValue6 As New ParameterDiscreteValue
             Dim ps_OutputPath As String = ""
-            Dim ps_OutputFileName As String
+            Dim ps_ParameterName As String
             Dim szValue As String = "0"
             ' Expects at least seven Parameters rows in this order; row position, not name,
             ' decides which field is filled and which row supplies the output path. Fewer rows
             ' make Rows(i) throw.
             For i = 0 To 6
-                ps_OutputFileName = Trim(CStr(mdsMain.Tables("Parameters").Rows(i).Item("ParameterName")))
+                ps_ParameterName = Trim(CStr(mdsMain.Tables("Parameters").Rows(i).Item("ParameterName")))
                 ' A null ParameterValue is passed as an empty string, not the initial "0".
                 If Not IsDBNull(mdsMain.Tables("Parameters").Rows(i).Item("ParameterValue")) Then
                     szValue = Trim(CStr(mdsMain.Tables("Parameters").Rows(i).Item("ParameterValue")))
@@ -59,39 +59,39 @@ Public Class rptTJ002AWinForm
                     szValue = ""
                 End If
                 If i = 0 Then
-                    pscrParameter0.ParameterFieldName = ps_OutputFileName
+                    pscrParameter0.ParameterFieldName = ps_ParameterName
                     pscrParameterValue0.Value = szValue
                     pscrParameter0.CurrentValues.Add(pscrParameterValue0)
                     pscrParameters.Add(pscrParameter0)
-                    Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
+                    Me.rptTJ_002A1.SetParameterValue(ps_ParameterName, szValue)
                 End If
                 If i = 1 Then
-                    pscrParameter1.ParameterFieldName = ps_OutputFileName
+                    pscrParameter1.ParameterFieldName = ps_ParameterName
                     pscrParameterValue1.Value = szValue
                     pscrParameter1.CurrentValues.Add(pscrParameterValue1)
                     pscrParameters.Add(pscrParameter1)
-                    Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
+                    Me.rptTJ_002A1.SetParameterValue(ps_ParameterName, szValue)
                 End If
                 If i = 2 Then
-                    pscrParameter2.ParameterFieldName = ps_OutputFileName
+                    pscrParameter2.ParameterFieldName = ps_ParameterName
                     pscrParameterValue2.Value = szValue
                     pscrParameter2.CurrentValues.Add(pscrParameterValue2)
                     pscrParameters.Add(pscrParameter2)
-                    Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
+                    Me.rptTJ_002A1.SetParameterValue(ps_ParameterName, szValue)
                 End If
                 If i = 3 Then
-                    pscrParameter3.ParameterFieldName = ps_OutputFileName
+                    pscrParameter3.ParameterFieldName = ps_ParameterName
                     pscrParameterValue3.Value = szValue
                     pscrParameter3.CurrentValues.Add(pscrParameterValue3)
                     pscrParameters.Add(pscrParameter3)
-                    Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
+                    Me.rptTJ_002A1.SetParameterValue(ps_ParameterName, szValue)
                 End If
                 If i = 4 Then
-                    pscrParameter4.ParameterFieldName = ps_OutputFileName
+                    pscrParameter4.ParameterFieldName = ps_ParameterName
                     pscrParameterValue4.Value = szValue
                     pscrParameter4.CurrentValues.Add(pscrParameterValue4)
                     pscrParameters.Add(pscrParameter4)
-                    Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
+                    Me.rptTJ_002A1.SetParameterValue(ps_ParameterName, szValue)
                     ' Drops the last four characters of parameter 4's value and appends ".pdf", so
                     ' "report.xml" becomes "report.pdf". The path is built only when exporting; there
                     ' a value shorter than four characters, including the empty string used for a
@@ -101,18 +101,18 @@ Public Class rptTJ002AWinForm
                     End If
                 End If
                 If i = 5 Then
-                    pscrParameter5.ParameterFieldName = ps_OutputFileName
+                    pscrParameter5.ParameterFieldName = ps_ParameterName
                     pscrParameterValue5.Value = szValue
                     pscrParameter5.CurrentValues.Add(pscrParameterValue5)
                     pscrParameters.Add(pscrParameter5)
-                    Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
+                    Me.rptTJ_002A1.SetParameterValue(ps_ParameterName, szValue)
                 End If
                 If i = 6 Then
-                    pscrParameter6.ParameterFieldName = ps_OutputFileName
+                    pscrParameter6.ParameterFieldName = ps_ParameterName
                     pscrParameterValue6.Value = szValue
                     pscrParameter6.CurrentValues.Add(pscrParameterValue6)
                     pscrParameters.Add(pscrParameter6)
-                    Me.rptTJ_002A1.SetParameterValue(ps_OutputFileName, szValue)
+                    Me.rptTJ_002A1.SetParameterValue(ps_ParameterName, szValue)
                 End If
             Next
             Me.CrystalReportViewer1.ParameterFieldInfo = pscrParameters

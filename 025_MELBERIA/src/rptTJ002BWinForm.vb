@@ -60,80 +60,80 @@ Public Class rptTJ002BWinForm
             Dim mDiscreteValue7 As New ParameterDiscreteValue
 
             Dim strNewDocName As String = ""
-            Dim workStr As String
-            Dim lastFileName As String = "0"
+            Dim paramName As String
+            Dim paramValue As String = "0"
 
 
             ' Needs at least seven Parameters rows, and row order decides which value names the
             ' PDF. Fewer rows throw and end in the message box.
             For i = 0 To 6
-                workStr = Trim(ds.Tables("Parameters").Rows(i).Item("ParameterName"))
+                paramName = Trim(ds.Tables("Parameters").Rows(i).Item("ParameterName"))
                 If (Not IsDBNull(ds.Tables("Parameters").Rows(i).Item("ParameterValue"))) Then
                     ' A null value becomes an empty string, so every parameter still receives a
                     ' value.
-                    lastFileName = Trim(ds.Tables("Parameters").Rows(i).Item("ParameterValue"))
+                    paramValue = Trim(ds.Tables("Parameters").Rows(i).Item("ParameterValue"))
                 Else
-                    lastFileName = ""
+                    paramValue = ""
                 End If
 
                 If i = 0 Then
-                    paramField.ParameterFieldName = workStr
-                    mDiscreteValue.Value = lastFileName
+                    paramField.ParameterFieldName = paramName
+                    mDiscreteValue.Value = paramValue
                     paramField.CurrentValues.Add(mDiscreteValue)
                     paramFields.Add(paramField)
-                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    rptTJ_002B1.SetParameterValue(paramName, paramValue)
                 End If
 
                 If i = 1 Then
-                    paramField2.ParameterFieldName = workStr
-                    mDiscreteValue2.Value = lastFileName
+                    paramField2.ParameterFieldName = paramName
+                    mDiscreteValue2.Value = paramValue
                     paramField2.CurrentValues.Add(mDiscreteValue2)
                     paramFields.Add(paramField2)
-                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    rptTJ_002B1.SetParameterValue(paramName, paramValue)
                 End If
 
                 If i = 2 Then
-                    paramField3.ParameterFieldName = workStr
-                    mDiscreteValue3.Value = lastFileName
+                    paramField3.ParameterFieldName = paramName
+                    mDiscreteValue3.Value = paramValue
                     paramField3.CurrentValues.Add(mDiscreteValue3)
                     paramFields.Add(paramField3)
-                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    rptTJ_002B1.SetParameterValue(paramName, paramValue)
                 End If
 
                 If i = 3 Then
-                    paramField4.ParameterFieldName = workStr
-                    mDiscreteValue4.Value = lastFileName
+                    paramField4.ParameterFieldName = paramName
+                    mDiscreteValue4.Value = paramValue
                     paramField4.CurrentValues.Add(mDiscreteValue4)
                     paramFields.Add(paramField4)
-                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    rptTJ_002B1.SetParameterValue(paramName, paramValue)
                 End If
 
                 If i = 4 Then
-                    paramField5.ParameterFieldName = workStr
-                    mDiscreteValue5.Value = lastFileName
+                    paramField5.ParameterFieldName = paramName
+                    mDiscreteValue5.Value = paramValue
                     paramField5.CurrentValues.Add(mDiscreteValue5)
                     paramFields.Add(paramField5)
-                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    rptTJ_002B1.SetParameterValue(paramName, paramValue)
                     ' The PDF name is the fifth parameter's value with its last four characters
                     ' replaced, so "TJ002B.xml" becomes "TJ002B.pdf". In export mode a value shorter than four
                     ' characters makes Left throw, which ends in the Catch below.
-                    If mDisplayType <> "V" Then strNewDocName = Microsoft.VisualBasic.Left(lastFileName, Len(lastFileName) - 4) + ".pdf"
+                    If mDisplayType <> "V" Then strNewDocName = Microsoft.VisualBasic.Left(paramValue, Len(paramValue) - 4) + ".pdf"
                 End If
 
                 If i = 5 Then
-                    paramField6.ParameterFieldName = workStr
-                    mDiscreteValue6.Value = lastFileName
+                    paramField6.ParameterFieldName = paramName
+                    mDiscreteValue6.Value = paramValue
                     paramField6.CurrentValues.Add(mDiscreteValue6)
                     paramFields.Add(paramField6)
-                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    rptTJ_002B1.SetParameterValue(paramName, paramValue)
                 End If
 
                 If i = 6 Then
-                    paramField7.ParameterFieldName = workStr
-                    mDiscreteValue7.Value = lastFileName
+                    paramField7.ParameterFieldName = paramName
+                    mDiscreteValue7.Value = paramValue
                     paramField7.CurrentValues.Add(mDiscreteValue7)
                     paramFields.Add(paramField7)
-                    rptTJ_002B1.SetParameterValue(workStr, lastFileName)
+                    rptTJ_002B1.SetParameterValue(paramName, paramValue)
                 End If
 
             Next

@@ -16,7 +16,7 @@ Public Class rptTJ003JWinForm
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Dim myColumnCount As Integer
+        Dim myRowIndex As Integer
         Dim myDataSet As DataSet
         Dim myXMLDataSet As DataSet
 
@@ -67,54 +67,54 @@ Public Class rptTJ003JWinForm
             Dim myDiscreteValue6 As New CrystalDecisions.Shared.ParameterDiscreteValue
 
             Dim myCrReportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
-            Dim mFilterString As String = ""
+            Dim mPdfFileName As String = ""
             Dim myParameterName As String
             Dim myParameterValue As String
             myParameterValue = "0"
 
             ' The Parameters table must have at least six rows, and row i feeds parameter i+1.
             ' Fewer rows throw and end in the message box, and extra rows are ignored.
-            For myColumnCount = 0 To 5 Step 1
+            For myRowIndex = 0 To 5 Step 1
 
                 'Get the Parameter Value into variable from the Parameters Table
-                myParameterName = Trim(myDataSet.Tables("Parameters").Rows(myColumnCount)("ParameterName"))
+                myParameterName = Trim(myDataSet.Tables("Parameters").Rows(myRowIndex)("ParameterName"))
                 ' A null value becomes an empty string, so the report never receives DBNull.
-                If Not IsDBNull(myDataSet.Tables("Parameters").Rows(myColumnCount)("ParameterValue")) Then
-                    myParameterValue = Trim(myDataSet.Tables("Parameters").Rows(myColumnCount)("ParameterValue"))
+                If Not IsDBNull(myDataSet.Tables("Parameters").Rows(myRowIndex)("ParameterValue")) Then
+                    myParameterValue = Trim(myDataSet.Tables("Parameters").Rows(myRowIndex)("ParameterValue"))
                 Else
                     myParameterValue = ""
                 End If
 
                 'All parameter fields in the report should be programatically set to the desired value.
-                If myColumnCount = 0 Then
+                If myRowIndex = 0 Then
                     myParam1.ParameterFieldName = myParameterName
                     myDiscreteValue1.Value = myParameterValue
                     myParam1.CurrentValues.Add(myDiscreteValue1)
                     myDefinedParameters.Add(myParam1)
                     rptTJ_003J1.SetParameterValue(myParameterName, myParameterValue)
                 End If
-                If myColumnCount = 1 Then
+                If myRowIndex = 1 Then
                     myParam2.ParameterFieldName = myParameterName
                     myDiscreteValue2.Value = myParameterValue
                     myParam2.CurrentValues.Add(myDiscreteValue2)
                     myDefinedParameters.Add(myParam2)
                     rptTJ_003J1.SetParameterValue(myParameterName, myParameterValue)
                 End If
-                If myColumnCount = 2 Then
+                If myRowIndex = 2 Then
                     myParam3.ParameterFieldName = myParameterName
                     myDiscreteValue3.Value = myParameterValue
                     myParam3.CurrentValues.Add(myDiscreteValue3)
                     myDefinedParameters.Add(myParam3)
                     rptTJ_003J1.SetParameterValue(myParameterName, myParameterValue)
                 End If
-                If myColumnCount = 3 Then
+                If myRowIndex = 3 Then
                     myParam4.ParameterFieldName = myParameterName
                     myDiscreteValue4.Value = myParameterValue
                     myParam4.CurrentValues.Add(myDiscreteValue4)
                     myDefinedParameters.Add(myParam4)
                     rptTJ_003J1.SetParameterValue(myParameterName, myParameterValue)
                 End If
-                If myColumnCount = 4 Then
+                If myRowIndex = 4 Then
                     myParam5.ParameterFieldName = myParameterName
                     myDiscreteValue5.Value = myParameterValue
                     myParam5.CurrentValues.Add(myDiscreteValue5)
@@ -123,9 +123,9 @@ Public Class rptTJ003JWinForm
                     ' Row 4 holds a file name, and its last four characters are swapped for
                     ' ".pdf", so "TJ003J_1234.xml" becomes "TJ003J_1234.pdf". In export mode a value
                     ' shorter than four characters makes Left throw.
-                    If mDisplayType <> "V" Then mFilterString = Microsoft.VisualBasic.Left(myParameterValue, Len(myParameterValue) - 4) & ".pdf"
+                    If mDisplayType <> "V" Then mPdfFileName = Microsoft.VisualBasic.Left(myParameterValue, Len(myParameterValue) - 4) & ".pdf"
                 End If
-                If myColumnCount = 5 Then
+                If myRowIndex = 5 Then
                     myParam6.ParameterFieldName = myParameterName
                     myDiscreteValue6.Value = myParameterValue
                     myParam6.CurrentValues.Add(myDiscreteValue6)
@@ -139,7 +139,7 @@ Public Class rptTJ003JWinForm
             ' No separator is added, so mDisplayType must end with one, for example "C:\Out\" &
             ' "TJ003J_1234.pdf".
             If mDisplayType <> "V" Then
-                rptTJ_003J1.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, mDisplayType & mFilterString)
+                rptTJ_003J1.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, mDisplayType & mPdfFileName)
                 Me.Close()
             Else
                 rptTJ_003J1.Refresh()

@@ -35,19 +35,19 @@ Public Class rptTJ006FCWinForm
             sbGetDates(mainReportDs)
 
             ' instantiate a new document
-            Dim mainReportDss As New rptTJ_006F
+            Dim mainReportDoc As New rptTJ_006F
             AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
-                                        mainReportDss.Close()
-                                        mainReportDss.Dispose()
+                                        mainReportDoc.Close()
+                                        mainReportDoc.Dispose()
                                     End Sub
             ' now assign the DS to the report.
             rptTJ_003C1.SetDataSource(mainReportDs)
             rptTJ_003C1.Refresh()
-            mainReportDss.SetDataSource(mainReportDs)
+            mainReportDoc.SetDataSource(mainReportDs)
 
             ' and assign the report to the report viewer
 
-            CrystalReportViewer1.ReportSource = mainReportDss
+            CrystalReportViewer1.ReportSource = mainReportDoc
 
             ' Assign the parameters from the dataset
 
@@ -120,17 +120,17 @@ Public Class rptTJ006FCWinForm
     Private Sub sbGetDates(ByVal ds As DataSet)
         Try
             For Each row As DataRow In ds.Tables("MAINREPORT").Rows
-                Dim pShipDate As String = row.Item("WorkDate").ToString
+                Dim workDate As String = row.Item("WorkDate").ToString
 
-                If String.IsNullOrEmpty(pShipDate) Then
+                If String.IsNullOrEmpty(workDate) Then
                 Else
                     ' With Option Strict Off the strings are converted to dates using the current
                     ' culture; an unparsable date throws and stops the scan, keeping the range
                     ' found so far.
-                    If DateTime.Compare(pShipDate, mStartDate) _
-                        < 0 Then mStartDate = pShipDate
-                    If DateTime.Compare(pShipDate, mEndDate) _
-                        > 0 Then mEndDate = pShipDate
+                    If DateTime.Compare(workDate, mStartDate) _
+                        < 0 Then mStartDate = workDate
+                    If DateTime.Compare(workDate, mEndDate) _
+                        > 0 Then mEndDate = workDate
                 End If
 
             Next

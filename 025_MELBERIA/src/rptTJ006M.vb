@@ -57,19 +57,19 @@ Public Class rptTJ006M
             ' This second instance is what the viewer shows, and its parameters come only from the
             ' ParameterFieldInfo set below. rptTJ_0061 gets them by SetParameterValue and is the
             ' one exported.
-            Dim rptLoadedFromDB As New rptTJ_006
-            _Report = rptLoadedFromDB
+            Dim rptDocument As New rptTJ_006
+            _Report = rptDocument
 
             'Set the data source of the report to a the dataset we 
             'have constructed.
             rptTJ_0061.SetDataSource(ds1)
 
             rptTJ_0061.Refresh()
-            rptLoadedFromDB.SetDataSource(ds1)
+            rptDocument.SetDataSource(ds1)
 
             'Bind the report to the CrystalReportViewer.
 
-            TJ_006M.ReportSource = rptLoadedFromDB
+            TJ_006M.ReportSource = rptDocument
 
             Dim paramFields As New ParameterFields
             Dim paramField1 As New ParameterField

@@ -50,12 +50,12 @@ Public Class rptTJ008BWinForm
                 Case "V"
                     rptTJ_008B1.Refresh()
                     Me.CrystalReportViewer1.Refresh()
-                    GoTo FinishHim
+                    GoTo SkipExport
             End Select
             rptTJ_008B1.ExportToDisk(ExportFormatType.PortableDocFormat, mDisplayType & pSuffix)
             Me.Close()
 
-FinishHim:
+SkipExport:
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -19,26 +19,26 @@ Public Class rptTJ_003AWinForm
                                 End Sub
 
         ' Add any initialization after the InitializeComponent() call.
-        Dim mdsCustomers As New rptTJ003Ads
+        Dim mdsReport As New rptTJ003Ads
         Dim dsTemp As New DataSet
         Try
             ' The file must hold tables named TABLE, TABLE1 and TABLE2. If one is missing, Merge
             ' receives Nothing and the catch below reports the error.
             dsTemp.ReadXml(mFileName)
-            mdsCustomers.Tables("MAINREPORT").Merge(dsTemp.Tables("TABLE"))
-            mdsCustomers.Tables("REPORTDATA").Merge(dsTemp.Tables("TABLE1"))
-            mdsCustomers.Tables("Parameters").Merge(dsTemp.Tables("TABLE2"))
+            mdsReport.Tables("MAINREPORT").Merge(dsTemp.Tables("TABLE"))
+            mdsReport.Tables("REPORTDATA").Merge(dsTemp.Tables("TABLE1"))
+            mdsReport.Tables("Parameters").Merge(dsTemp.Tables("TABLE2"))
 
-            Dim oCustomers As New rptTJ_003A
+            Dim oReport As New rptTJ_003A
             AddHandler Me.Disposed, Sub(sender As Object, e As EventArgs)
-                                        oCustomers.Close()
-                                        oCustomers.Dispose()
+                                        oReport.Close()
+                                        oReport.Dispose()
                                     End Sub
 
-            rptTJ_003A1.SetDataSource(mdsCustomers)
+            rptTJ_003A1.SetDataSource(mdsReport)
             rptTJ_003A1.Refresh()
-            oCustomers.SetDataSource(mdsCustomers)
-            CrystalReportViewer1.ReportSource = oCustomers
+            oReport.SetDataSource(mdsReport)
+            CrystalReportViewer1.ReportSource = oReport
 
             Dim myParameterFields As New ParameterFields
             Dim myParameterField0 As New ParameterField
@@ -63,12 +63,12 @@ Public Class rptTJ_003AWinForm
             ' Parameters are taken by row position, not by name, so the Parameters table must have
             ' at least seven rows in report order. Fewer rows end in the catch below.
             For myCounter = 0 To 6
-                mParameterName = Trim(CStr(mdsCustomers.Tables("Parameters").Rows(myCounter).Item("ParameterName")))
+                mParameterName = Trim(CStr(mdsReport.Tables("Parameters").Rows(myCounter).Item("ParameterName")))
 
                 ' A null value becomes an empty string rather than keeping the previous row's
                 ' value.
-                If IsDBNull(mdsCustomers.Tables("Parameters").Rows(myCounter).Item("ParameterValue")) = False Then
-                    strValue = Trim(CStr(mdsCustomers.Tables("Parameters").Rows(myCounter).Item("ParameterValue")))
+                If IsDBNull(mdsReport.Tables("Parameters").Rows(myCounter).Item("ParameterValue")) = False Then
+                    strValue = Trim(CStr(mdsReport.Tables("Parameters").Rows(myCounter).Item("ParameterValue")))
                 Else
                     strValue = ""
                 End If
