@@ -538,7 +538,7 @@ Public Class mdiMain
             HelpProvider1.HelpNamespace = System.Configuration.ConfigurationManager.AppSettings("SAMSHelpContextLocation")
             APPLICATIONNAME = "SAMS"
             Me.Text = "Safeguards Management Software (SAMS)"
-            Dim ModuleErrors As String = GetGlobalParameter(Presentation, "CommandTimeOut")
+            Dim CommandTimeOut As String = GetGlobalParameter(Presentation, "CommandTimeOut")
         Else
             ' The load-status check runs only outside SAMS mode. Close does not stop this method,
             ' so the help and title lines below still run before the window closes.
