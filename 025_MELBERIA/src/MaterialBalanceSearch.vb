@@ -116,7 +116,7 @@ Public Class MaterialBalanceSearch
 
     End Sub
 
-    Private Sub btnSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSumSearch.Click
+    Private Sub btnSumSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSumSearch.Click
 
         Try
             Dim ownercode As String
