@@ -6,7 +6,7 @@ Imports NS_Utility.Utility
 Public Class MaterialBalanceSearch
     Private adg As New Zuby.ADGV.AdvancedDataGridView
 
-    Private Sub LookUpForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub MaterialBalanceSearch_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         dgvMainLookUp.AutoGenerateColumns = True
         cbOwnerCode.DataSource = LookUp.GetOwnerCode
         cbOwnerCode.ValueMember = "Ownercode"
@@ -66,7 +66,7 @@ Public Class MaterialBalanceSearch
     Private Sub adgSearchToolBar_Search(sender As System.Object, e As Zuby.ADGV.AdvancedDataGridViewSearchToolBarSearchEventArgs)
         Dim startColumn As Integer = 0
         Dim startRow As Integer = 0
-        Dim util As Boolean = True
+        Dim isWrapped As Boolean = True
         If Not e.FromBegin Then
             Dim endOfGridReached As Boolean = (dgvMainLookUp.CurrentCell.ColumnIndex + 1) >= dgvMainLookUp.ColumnCount
             ' Searching resumes one cell past the current one. For example, with 5 columns and the
@@ -90,9 +90,9 @@ Public Class MaterialBalanceSearch
             e.WholeWord,
             e.CaseSensitive)
 
-        ' util is always True, so a miss from the start point always retries from row 0, column 0.
+        ' isWrapped is always True, so a miss from the start point always retries from row 0, column 0.
         ' This makes the search wrap around the grid.
-        If output Is Nothing AndAlso util Then
+        If output Is Nothing AndAlso isWrapped Then
             output = dgvMainLookUp.FindCell(
             e.ValueToSearch,
             If(e.ColumnToSearch IsNot Nothing, e.ColumnToSearch.Name, Nothing),
@@ -116,7 +116,7 @@ Public Class MaterialBalanceSearch
 
     End Sub
 
-    Private Sub btnSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSumSearch.Click
+    Private Sub btnSumSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSumSearch.Click
 
         Try
             Dim ownercode As String
@@ -172,7 +172,7 @@ Public Class MaterialBalanceSearch
             For loopCounter = 0 To dgvMainLookUp.Columns.Count - 1
                 ' The output is tab-separated text saved as .xls. Every line, the header included,
                 ' ends with a tab before the newline.
-                detailString = detailString.ToString + Convert.ToString(dgvMainLookUp.Columns(loopCounter).HeaderText) + Chr(9)
+                detailString = detailString + dgvMainLookUp.Columns(loopCounter).HeaderText + Chr(9)
             Next
             theString = theString + detailString + vbNewLine
 
@@ -182,7 +182,7 @@ Public Class MaterialBalanceSearch
                 detailString = ""
                 'Loops through and fills columns contents into the detailsting with tabs right then newlines at the end of the columns
                 For loopCounter2 As Integer = 0 To dgvMainLookUp.Rows(loopCounter).Cells.Count - 1
-                    detailString = detailString.ToString + Convert.ToString(dgvMainLookUp.Rows(loopCounter).Cells(loopCounter2).Value) + Chr(9)
+                    detailString = detailString + Convert.ToString(dgvMainLookUp.Rows(loopCounter).Cells(loopCounter2).Value) + Chr(9)
                 Next
 
                 theString = theString + detailString + vbNewLine
@@ -216,7 +216,7 @@ Public Class MaterialBalanceSearch
         MessageBox.Show("The ending material balance report will sum up last material balance reported and all transactions greater then the material balance end date, by material type  ")
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btnDetails.Click
+    Private Sub btnDetails_Click(sender As System.Object, e As System.EventArgs) Handles btnDetails.Click
         Try
             Dim ownercode As String
             Dim materialType As String

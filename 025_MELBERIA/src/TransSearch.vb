@@ -3,7 +3,7 @@ Imports System.Globalization
 Public Class TransSearch
     Private adg As New Zuby.ADGV.AdvancedDataGridView
 
-    Private Sub LookUpForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub TransSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dgvMainLookUp.AutoGenerateColumns = True
 
         cbOperTypeS.DataSource = CALVALIO.LookUp.GetOperTypes
@@ -46,9 +46,9 @@ Public Class TransSearch
     End Sub
 
     Public Sub PopulateGrid(dataSource As String)
-        Dim tbl As New CALVALIO.LookUp
+        Dim clsLookup As New CALVALIO.LookUp
         Dim bs As New BindingSource
-        bs.DataSource = tbl.GetAllCodes(dataSource)
+        bs.DataSource = clsLookup.GetAllCodes(dataSource)
         dgvMainLookUp.DataSource = bs
         dgvMainLookUp.SelectionMode = DataGridViewSelectionMode.FullRowSelect
     End Sub
@@ -84,12 +84,12 @@ Public Class TransSearch
                             genData As String,
                             searchType As String
                             )
-        Dim tbl As New CALVALIO.LookUp
+        Dim clsLookup As New CALVALIO.LookUp
         Dim bs As New BindingSource
         Dim dt As DataTable
 
         If searchType = "trans" Then
-            dt = tbl.TransSearch(recRIS,
+            dt = clsLookup.TransSearch(recRIS,
                                  shipRIS,
                                  AstartDt,
                                  AendDt,
@@ -111,7 +111,7 @@ Public Class TransSearch
                                  hist,
                                  genData)
         Else
-            dt = tbl.OblSearch(recRIS,
+            dt = clsLookup.OblSearch(recRIS,
                                  shipRIS,
                                  AstartDt,
                                  AendDt,
@@ -551,7 +551,7 @@ Public Class TransSearch
             ' The header uses HeaderText, separated by tabs. Each line keeps a trailing tab before
             ' the CRLF.
             For i As Integer = 0 To dgvMainLookUp.Columns.Count - 1
-                stLine = stLine.ToString & Convert.ToString(dgvMainLookUp.Columns(i).HeaderText) & vbTab
+                stLine = stLine & dgvMainLookUp.Columns(i).HeaderText & vbTab
             Next
             stOutput = stOutput & stLine & vbCrLf
 
@@ -562,7 +562,7 @@ Public Class TransSearch
                 For y As Integer = 0 To dgvMainLookUp.Rows(x).Cells.Count() - 1
                     ' Values are written as they are. A tab or line break inside a cell shifts the
                     ' columns of that line.
-                    stLine2 = stLine2.ToString & Convert.ToString(dgvMainLookUp.Rows(x).Cells(y).Value) & vbTab
+                    stLine2 = stLine2 & Convert.ToString(dgvMainLookUp.Rows(x).Cells(y).Value) & vbTab
                 Next
                 stOutput = stOutput & stLine2 & vbCrLf
             Next
@@ -606,7 +606,7 @@ Public Class TransSearch
                     Try
                         ' An empty cell throws on ToString and the exception is swallowed. That
                         ' field stays DBNull, and WriteXml leaves out the element for it.
-                        newRow(myDataTable.Columns(iCol).ColumnName.ToString()) = DGV.Rows(iRow).Cells(iCol).Value.ToString()
+                        newRow(myDataTable.Columns(iCol).ColumnName) = DGV.Rows(iRow).Cells(iCol).Value.ToString()
                     Catch ex As Exception
                     End Try
 

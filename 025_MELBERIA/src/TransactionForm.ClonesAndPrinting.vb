@@ -454,7 +454,7 @@ Partial Public Class TransactionForm
     Public Function BuildXmlClassification(ByVal xmlReader As System.Xml.XmlNodeReader, ByVal pHeaders As NS_Transaction.Transaction.Header.Collection, ByVal SetClass As String) As System.Xml.XmlNodeReader
         Dim xmlUTL As New System.Data.SqlTypes.SqlXml(xmlReader)
         Dim xmlReturn As New System.Xml.XmlDocument
-        Dim Report As String = xmlUTL.Value.ToString
+        Dim Report As String = xmlUTL.Value
         Dim sb = New System.Text.StringBuilder(1330)
         Dim ds As DataSet
 
@@ -462,14 +462,14 @@ Partial Public Class TransactionForm
         dt.Columns.Add("ClassifyByRIS", Type.GetType("System.String"))
         dt.Columns.Add("Project", Type.GetType("System.String"))
 
-        Dim RowsCount As Integer = pHeaders.Count - 1
-        For z = 0 To RowsCount
+        Dim lastHeaderIndex As Integer = pHeaders.Count - 1
+        For z = 0 To lastHeaderIndex
 
-            Dim NumberOfItems As Integer = pHeaders.Item(z).TransactionMaterials.Count - 1
+            Dim lastMaterialIndex As Integer = pHeaders.Item(z).TransactionMaterials.Count - 1
             ' Writes two Work rows per material, one for the shipper RIS and one for the receiver
             ' RIS, each with the material's project. For example, 2 headers with 3 materials each
             ' give 12 rows.
-            For i = 0 To NumberOfItems
+            For i = 0 To lastMaterialIndex
                 With pHeaders.Item(z)
                     dt.Rows.Add(CType(pHeaders.ParentObject, NS_Transaction.Transaction.TransferSeries.Obj).ShipperRIS, CType(.TransactionMaterials.Item(i), NS_Material.Material.Obj).Project)
                     dt.Rows.Add(CType(pHeaders.ParentObject, NS_Transaction.Transaction.TransferSeries.Obj).ReceiverRIS, CType(.TransactionMaterials.Item(i), NS_Material.Material.Obj).Project)
@@ -541,9 +541,7 @@ Partial Public Class TransactionForm
         Report = Report.Replace("</ROOT>", sb.ToString)
 
         xmlReturn.LoadXml(Report)
-        Dim xmlReader2 As New System.Xml.XmlNodeReader(xmlReturn)
-
-        Return xmlReader2
+        Return New System.Xml.XmlNodeReader(xmlReturn)
     End Function
 
     ''' <summary>
@@ -624,7 +622,6 @@ Partial Public Class TransactionForm
         Else
             Dim WriteFileName As String
             Dim ReadFileName As String
-            Dim strPath As String
             Dim strBuffer() As String
 
             ' createa copy so that we don't ruin the source file
@@ -634,12 +631,11 @@ Partial Public Class TransactionForm
             WriteFileName = Microsoft.VisualBasic.Left(ReadFileName, Len(ReadFileName) - 4) & "-clean.xml"
             FileCopy(ReadFileName, WriteFileName)
 
-            strPath = WriteFileName
-            strBuffer = System.IO.File.ReadAllLines(strPath)
+            strBuffer = System.IO.File.ReadAllLines(WriteFileName)
 
 
             ' The writer overwrites the copy with the lines kept in memory.
-            Using file As New System.IO.StreamWriter(strPath)
+            Using file As New System.IO.StreamWriter(WriteFileName)
                 For Each strLine As String In strBuffer
                     ' Any line containing "utf-8" is skipped, not only the XML declaration.
                     If strLine.Contains("utf-8") Then

@@ -3,7 +3,7 @@ Public Class frmP112NMIA
 
     Private adg As New Zuby.ADGV.AdvancedDataGridView
 
-    Private Sub LookUpForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmP112NMIA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Columns are generated from whatever table each search returns, so the grid layout
         ' changes with the query.
         Me.dgvMainLookUp.AutoGenerateColumns = True
@@ -39,7 +39,7 @@ Public Class frmP112NMIA
         If bindingSource.Count > 0 Then Me.btnExport.Enabled = True
     End Sub
     Private Sub adgSearchToolBar_Search(ByVal sender As Object, ByVal e As Zuby.ADGV.AdvancedDataGridViewSearchToolBarSearchEventArgs)
-        Dim r As Boolean = True
+        Dim isWrapped As Boolean = True
         Dim hcIndex As Integer = 0
         Dim hrIndex As Integer = 0
 
@@ -63,7 +63,7 @@ Public Class frmP112NMIA
 
         ' If nothing is found from the start cell onward, the search runs again from the top-left
         ' cell so it wraps around.
-        If (c Is Nothing) AndAlso r Then
+        If (c Is Nothing) AndAlso isWrapped Then
             c = dgvMainLookUp.FindCell(e.ValueToSearch, If(e.ColumnToSearch IsNot Nothing, e.ColumnToSearch.Name, Nothing), 0, 0, e.WholeWord, e.CaseSensitive)
         End If
 
@@ -163,7 +163,7 @@ Public Class frmP112NMIA
     ''' <summary>
     ''' Only the box is disabled. Its text is still passed with the search.
     ''' </summary>
-    Private Sub chkHistorical_CheckedChanged(sender As Object, e As EventArgs) Handles chkOpenOnly.CheckedChanged
+    Private Sub chkOpenOnly_CheckedChanged(sender As Object, e As EventArgs) Handles chkOpenOnly.CheckedChanged
         If chkOpenOnly.Checked = True Then
             txtInvClosedDt.Enabled = False
         Else

@@ -363,7 +363,7 @@ Public Class mdiMain
             Case "MBDELETE"
                 mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuMaterialBalanceDelete_Click)
             Case "MBDELETEDUPOPEN"
-                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.MenuItem3_Click)
+                mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuDeleteDupOpenMB_Click)
             Case "MBEDIT"
                 mvarMenuItem(MenuItem) = New MenuItem(MenuItemName, AddressOf Me.mnuMaterialBalanceEdit_Click)
             Case "MBEXPORT"
@@ -483,7 +483,6 @@ Public Class mdiMain
         Dim pServer As String = ""
         Dim pDatabase As String
         Dim sMELBERIAVersion As String
-        Dim mdiTitle As String
         sMELBERIAVersion = " v" & Application.ProductVersion
         If pDBVersion = "" Then
             pDBVersion = sMELBERIAVersion
@@ -539,7 +538,7 @@ Public Class mdiMain
             HelpProvider1.HelpNamespace = System.Configuration.ConfigurationManager.AppSettings("SAMSHelpContextLocation")
             APPLICATIONNAME = "SAMS"
             Me.Text = "Safeguards Management Software (SAMS)"
-            Dim ModuleErrors As String = GetGlobalParameter(Presentation, "CommandTimeOut")
+            Dim CommandTimeOut As String = GetGlobalParameter(Presentation, "CommandTimeOut")
         Else
             ' The load-status check runs only outside SAMS mode. Close does not stop this method,
             ' so the help and title lines below still run before the window closes.
@@ -553,8 +552,7 @@ Public Class mdiMain
         HelpProvider1.SetHelpKeyword(Me, "MDI Main")
 
 
-        mdiTitle = Me.Text & sMELBERIAVersion & " - Connected To Server: " & pServer & "     Database: " & pDatabase & "   DB " & pDBVersion
-        Me.Text = mdiTitle
+        Me.Text = Me.Text & sMELBERIAVersion & " - Connected To Server: " & pServer & "     Database: " & pDatabase & "   DB " & pDBVersion
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -1121,9 +1119,9 @@ Public Class mdiMain
             Dim SAMSTransaction As New SAMSTransactionExportXMLForm
             SAMSTransaction.resetGridDefaults(True)
             SAMSTransaction.Close()
-            Dim Transaction742S As New SAMSTransactionHistoricalForm
-            Transaction742S.resetGridDefaults(True)
-            Transaction742S.Close()
+            Dim SAMSTransactionHistorical As New SAMSTransactionHistoricalForm
+            SAMSTransactionHistorical.resetGridDefaults(True)
+            SAMSTransactionHistorical.Close()
 
             Dim simulated As New SAMS741Form
             simulated.resetGridDefaults(True)
@@ -1141,9 +1139,9 @@ Public Class mdiMain
             Dim SAMSInventory As New SAMSInventoryExportXMLForm
             SAMSInventory.resetGridDefaults(True)
             SAMSInventory.Close()
-            Dim Inventory742C As New SAMSInventoryHistoricalForm
-            Inventory742C.resetGridDefaults(True)
-            Inventory742C.Close()
+            Dim SAMSInventoryHistorical As New SAMSInventoryHistoricalForm
+            SAMSInventoryHistorical.resetGridDefaults(True)
+            SAMSInventoryHistorical.Close()
 
             Dim simulated As New SAMS742CForm
             simulated.resetGridDefaults(True)
@@ -1165,9 +1163,9 @@ Public Class mdiMain
             Dim SAMSMaterialBalance As New SAMSMaterialBalanceExportXMLForm
             SAMSMaterialBalance.resetGridDefaults(True)
             SAMSMaterialBalance.Close()
-            Dim MaterialBalance742 As New SAMSMaterialBalanceHistoricalForm
-            MaterialBalance742.resetGridDefaults(True)
-            MaterialBalance742.Close()
+            Dim SAMSMaterialBalanceHistorical As New SAMSMaterialBalanceHistoricalForm
+            SAMSMaterialBalanceHistorical.resetGridDefaults(True)
+            SAMSMaterialBalanceHistorical.Close()
 
             Dim simulated742 As New SAMS742Form
             simulated742.resetGridDefaults(True)
@@ -1265,9 +1263,9 @@ Public Class mdiMain
     Private Sub mnuExportMELBERIA_Click(sender As Object, e As EventArgs)
         Dim Answer As DialogResult = MessageBox.Show("Do you wish to Export MELBERIA data?", "Export MELBERIA Data", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If Answer = Windows.Forms.DialogResult.Yes Then
-            Dim ImportRequest As New LSInterface.ReportRequest("utlExportAllData")
-            ImportRequest.ProcedureName = "utlExportAllData"
-            Presentation.GetReport(ImportRequest)
+            Dim ExportRequest As New LSInterface.ReportRequest("utlExportAllData")
+            ExportRequest.ProcedureName = "utlExportAllData"
+            Presentation.GetReport(ExportRequest)
             MessageBox.Show("Export Completed", "Utility", MessageBoxButtons.OK)
         End If
     End Sub
@@ -1318,8 +1316,8 @@ Public Class mdiMain
 
     Private Sub mnuAudit_Transactions_Click(sender As Object, e As EventArgs)
         ' start Transactions Audit
-        Dim ReportDateList As New NS_Audit_Transaction.Transaction.TransferSeries.Collection
-        Dim audit As New TransactionAuditForm(ReportDateList, telmeNos)
+        Dim TransferSeriesList As New NS_Audit_Transaction.Transaction.TransferSeries.Collection
+        Dim audit As New TransactionAuditForm(TransferSeriesList, telmeNos)
         With audit
             .grdTransferSeries.FormName = "Audit_TransferSeries"
             .grdTransferSeries.GridName = "Audit_TransferSeries"
@@ -1554,7 +1552,7 @@ Public Class mdiMain
         End With ' l_MBForm
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuDeleteDupOpenMB_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim NSCommand As New SqlClient.SqlCommand("exec Com_MaterialBalanceDeleteDups")
         Dim sMsg As String
 
