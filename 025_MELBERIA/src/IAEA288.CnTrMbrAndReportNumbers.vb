@@ -132,7 +132,7 @@ Partial Public Class IAEA288
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
+    Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
         Dim rep As New CALVALIO.IAEA288REport
         Dim rno As Integer
         ' The "Report Number" placeholder does not parse, so rno is 0 whenever no number has been

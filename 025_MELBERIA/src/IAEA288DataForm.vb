@@ -149,7 +149,7 @@ Public Class IAEA288DataForm
         Me.Close()
     End Sub
 
-    Private Sub IAEA288Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub IAEA288DataForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Skipped in the designer, where preferences are not loaded.
         If Not Me.DesignMode Then LoadForm()
         Me.HelpProvider1.SetHelpNavigator(Me, HelpNavigator.KeywordIndex)

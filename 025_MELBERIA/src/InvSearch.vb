@@ -7,7 +7,7 @@ Imports NS_Utility
 Public Class InvSearch
     Dim adg As New AdvancedDataGridView()
 
-    Private Sub LookUpForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub InvSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dgvMainLookUp.AutoGenerateColumns = True
 
         'Owner Code

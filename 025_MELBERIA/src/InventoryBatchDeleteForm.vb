@@ -120,7 +120,7 @@ Public Class InventoryBatchDeleteForm
 
     End Sub
 
-    Private Sub InventoryCloseForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub InventoryBatchDeleteForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         lblInventoryReportDateRecords.Visible = False
