@@ -15,7 +15,7 @@ Partial Public Class ICRDataGeneration
         Next
         Dim trRow As DataRow = Nothing
         ' trRow still holds the last matching row after this loop. It is passed to
-        ' StoreDetailValues again at 130, so it must not be reassigned between here and there. If
+        ' StoreDetailValues again after Was_Create0 below, so it must not be reassigned between here and there. If
         ' nothing matches, it is Nothing.
         For Each trRow In trData.Tables("TransactionMaterial").Select("VersionID = " & VersionID.ToString & " And LineNumber = " & LineNumber.ToString)
             StoreDetailValues(trRow)
@@ -33,7 +33,7 @@ Partial Public Class ICRDataGeneration
         Dim WasCreated0 As Boolean = False
         Dim tmpActionCode As String = ""
         tmpActionCode = sActionCode
-        ' Keeps the incoming action code when no new line is made, so the else branch at 220 still
+        ' Keeps the incoming action code when no new line is made, so the Else branch at the end still
         ' sees a value.
         sIAEAActionCode = sActionCode 'Default the Action code in case a new line is not created.
 
@@ -111,7 +111,7 @@ Partial Public Class ICRDataGeneration
                     End If
                 End If
                 ' Overrides any status set while handling the referenced row with the status
-                ' worked out at 103.
+                ' DetermineEntryStatusofLine worked out above.
                 sEntryStatus = tmpEntryStatus
 
 
@@ -163,7 +163,7 @@ Partial Public Class ICRDataGeneration
                         End If
                     End If
                 End If
-                ' Restores the action code that 182 may have replaced with the referenced row's
+                ' Restores the action code that the W offset above may have replaced with the referenced row's
                 ' code.
                 sActionCode = ActionCode
             End If
@@ -359,7 +359,7 @@ Partial Public Class ICRDataGeneration
         End If
         InsertDetailRow(-1)
         ' Rows.Count - 1 is the index of the table's last row. It is handed to CreateZ_0ShouldBe
-        ' at 382.
+        ' below.
         NewDetailID = trData.Tables(IAEAMaterial).Rows.Count - 1
 
         ' Accepts the back-reference line either as stored or zero padded. For "1 7" the filter is
