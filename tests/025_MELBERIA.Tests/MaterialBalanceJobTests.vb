@@ -178,7 +178,7 @@ Public Class MaterialBalanceJobTests
 
         Dim screen As MaterialBalanceSearch = OpenFromMenu(Of MaterialBalanceSearch)("Material Balance/Material Balance Search")
         CType(Member(screen, "txtRIS"), TextBox).Text = "ZMS1"
-        Run(screen, "btnSearch_Click", Member(screen, "btnSumSearch"), EventArgs.Empty)
+        Run(screen, "btnSumSearch_Click", Member(screen, "btnSumSearch"), EventArgs.Empty)
         Dim found As DataTable = CType(CType(CType(Member(screen, "dgvMainLookUp"), DataGridView).DataSource, BindingSource).DataSource, DataTable)
         Leave(screen)
 

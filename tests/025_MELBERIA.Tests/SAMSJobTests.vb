@@ -199,7 +199,7 @@ Public Class SAMSJobTests
                        Dim marked = Enumerable.Range(0, types.Count).Select(Function(i) types.Item(i)).First(Function(m) m.GMaterialType = "81")
                        marked.Print = True
                        marked.City = "SPRINGFIELD"
-                       Run(screen, "btnSave_Click", Member(screen, "btnPrint"), EventArgs.Empty)
+                       Run(screen, "btnPrint_Click", Member(screen, "btnPrint"), EventArgs.Empty)
                        screen.Close()
                    End Sub)
 
@@ -389,7 +389,7 @@ Public Class SAMSJobTests
                        Assert.Equal(1, periods.Count)
                        Assert.Equal("20", periods.Item(0).SAMS742Materials(0).GMaterialType)
                        periods.Item(0).SAMS742Materials(0).Print = True
-                       Run(screen, "btnSave_Click", Member(screen, "btnPrint"), EventArgs.Empty)
+                       Run(screen, "btnPrint_Click", Member(screen, "btnPrint"), EventArgs.Empty)
                        screen.Close()
                    End Sub)
 
@@ -425,7 +425,7 @@ Public Class SAMSJobTests
                        Assert.Equal(2, periods.Count)
                        periods.Item(0).SAMS742Materials(0).Print = True
                        periods.Item(1).SAMS742Materials(0).Print = True
-                       Run(screen, "btnSave_Click", Member(screen, "btnPrint"), EventArgs.Empty)
+                       Run(screen, "btnPrint_Click", Member(screen, "btnPrint"), EventArgs.Empty)
                        screen.Close()
                    End Sub)
 
@@ -452,7 +452,7 @@ Public Class SAMSJobTests
                        Dim rows = CType(Member(Member(screen, "TransferSeriesGrid"), "dgvGrid"), DataGridView)
                        rows.CurrentCell = rows.Rows(row).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
                        series.Item(row).SAMSHeaders.Item(0).Print = True
-                       Run(screen, "btnSave_Click", Member(screen, "btnPrint"), EventArgs.Empty)
+                       Run(screen, "btnPrint_Click", Member(screen, "btnPrint"), EventArgs.Empty)
                        screen.Close()
                    End Sub)
 
