@@ -84,6 +84,24 @@ Public Class BusinessRulesTests
                            "TransactionObligationIsotope", "TransactionConciseNotes")
     End Function
 
+    ''' <summary>
+    ''' TransactionTables with two original (action A) transfers: series 1 (version 11, process
+    ''' 101) from shipper1 to receiver1 and series 2 (version 21, process 201) from shipper2 to
+    ''' receiver2.
+    ''' </summary>
+    Private Shared Function TwoTransfers(ByVal shipper1 As String, ByVal receiver1 As String, ByVal shipper2 As String, ByVal receiver2 As String) As DataSet
+        Dim data As DataSet = TransactionTables()
+        With data
+            .Tables("TransferSeries").Rows.Add(1, shipper1, receiver1, "T0000001", 2020)
+            .Tables("TransferSeries").Rows.Add(2, shipper2, receiver2, "T0000002", 2020)
+            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
+            AddHeader(.Tables("TransactionHeader"), 2, 21, " ")
+            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
+            AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
+        End With
+        Return data
+    End Function
+
     <Fact>
     Public Sub Validate_RISPairs_RejectsAnUnknownRISAndPassesKnownOnes()
         Dim data As DataSet = EmptyTables("RISPairs")
@@ -173,15 +191,7 @@ Public Class BusinessRulesTests
     ''' </summary>
     <Fact>
     Public Sub Validate_Transaction_UnknownShipperRIS_Logs263()
-        Dim data As DataSet = TransactionTables()
-        With data
-            .Tables("TransferSeries").Rows.Add(1, "ZZT9", RIS2, "T0000001", 2020)
-            .Tables("TransferSeries").Rows.Add(2, RIS1, RIS2, "T0000002", 2020)
-            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
-            AddHeader(.Tables("TransactionHeader"), 2, 21, " ")
-            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
-            AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
-        End With
+        Dim data As DataSet = TwoTransfers("ZZT9", RIS2, RIS1, RIS2)
 
         BusinessLogic.Validate(data, 1, #1/20/2020#)
 
@@ -271,15 +281,7 @@ Public Class BusinessRulesTests
     ''' </summary>
     <Fact>
     Public Sub Validate_Transaction_RUKTransferWithoutNRCode_Logs414OnlyForAnIRCategory()
-        Dim data As DataSet = TransactionTables()
-        With data
-            .Tables("TransferSeries").Rows.Add(1, RIS3, RIS2, "T0000001", 2020)
-            .Tables("TransferSeries").Rows.Add(2, RIS3, RIS4, "T0000002", 2020)
-            AddHeader(.Tables("TransactionHeader"), 1, 11, " ")
-            AddHeader(.Tables("TransactionHeader"), 2, 21, " ")
-            AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
-            AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
-        End With
+        Dim data As DataSet = TwoTransfers(RIS3, RIS2, RIS3, RIS4)
 
         BusinessLogic.Validate(data, 1, #1/20/2020#)
 
