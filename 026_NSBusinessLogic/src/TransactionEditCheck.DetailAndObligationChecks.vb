@@ -151,7 +151,7 @@ Partial Public Class TransactionEditCheck
                 ' correction number, and PadRight(1) keeps Asc from failing on an empty string. A
                 ' blank correction, "A" and "1" all look for the original header, whose correction
                 ' number is empty.
-                If trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " And CorrectionNumber = '" & CStr(IIf(String.IsNullOrEmpty(CorrectionNumber.Trim()) OrElse CorrectionNumber = "A" OrElse CorrectionNumber = "1", "", CStr(Asc(CorrectionNumber.PadRight(1)) - 1))) & "'").Length > 0 Then
+                If trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " And CorrectionNumber = '" & CStr(IIf(String.IsNullOrEmpty(CorrectionNumber.Trim()) OrElse CorrectionNumber = "A" OrElse CorrectionNumber = "1", "", CStr(Chr(Asc(CorrectionNumber.PadRight(1)) - 1)))) & "'").Length > 0 Then
                     ' Only the first character of CorrectionNumber is tested here.
                     If Char.IsDigit(CorrectionNumber) Then
                         If (CInt(CorrectionNumber) - 1) <> 0 Then
@@ -171,7 +171,7 @@ Partial Public Class TransactionEditCheck
                     ElseIf Char.IsLetter(CorrectionNumber) Then
                         If Not (Asc(CorrectionNumber) - 1) = 40 Then
                             'For letters A to Y
-                            Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(CorrectionNumber = "A", "", CStr(Asc(CorrectionNumber) - 1))) & "'")
+                            Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(CorrectionNumber = "A", "", CStr(Chr(Asc(CorrectionNumber) - 1)))) & "'")
                             For Each HDR As DataRow In correctedHDRs
                                 If trData.Tables("TransactionProcess").Select("VersionID = " & HDR("VersionID").ToString & " And ProcessCode = 'A'").Length > 0 Then
                                     HDRCorrectsProcessA = True
@@ -205,7 +205,7 @@ Partial Public Class TransactionEditCheck
                     ElseIf Char.IsLetter(CorrectionNumber) Then 'Letters A to Y
                         If Not (Asc(CorrectionNumber) - 1) = 40 Then
                             'LSCR corrections to prior series require the prior series be set with a transaction process code 'A'.
-                            Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(CorrectionNumber = "A", "", CStr(Asc(CorrectionNumber) - 1))) & "'")
+                            Dim correctedHDRs() As DataRow = trData.Tables("TransactionHeader").Select("SeriesID = " & SeriesID.ToString & " and ActionCode = '" & ActionCode & "' And CorrectionNumber = '" & CStr(IIf(CorrectionNumber = "A", "", CStr(Chr(Asc(CorrectionNumber) - 1)))) & "'")
                             For Each HDR As DataRow In correctedHDRs
                                 If trData.Tables("TransactionProcess").Select("VersionID = " & HDR("VersionID").ToString & " And ProcessCode = 'A'").Length > 0 Then
                                     HDRCorrectsProcessA = True
