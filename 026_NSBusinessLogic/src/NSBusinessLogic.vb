@@ -1740,12 +1740,12 @@ Public Class NSBusinessLogic
     End Function
 
 	Protected Function StringDoesNotStartWith(ByVal data As String, ByVal character As String, ByRef errmsg As String) As Boolean
-		If Not data.StartsWith(character) Then
+		If data.StartsWith(character) Then
 			errmsg = "-value cannot begin with " & character
-			Return True
+			Return False
 		End If
 
-		Return False
+		Return True
 	End Function
 
     ''' <summary>
