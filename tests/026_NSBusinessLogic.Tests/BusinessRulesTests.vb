@@ -291,6 +291,34 @@ Public Class BusinessRulesTests
     End Sub
 
     ''' <summary>
+    ''' For-account check 345 (period before 200310, TI code B, owner code S): logged when the
+    ''' for account is blank, not when it names a known F-category RIS and the to account is blank.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_TICodeBOwnerSBefore200310_Logs345OnlyForABlankForAccount()
+        Dim data As DataSet = TwoTransfers(RIS1, RIS2, RIS1, RIS2)
+        For Each header As DataRow In data.Tables("TransactionHeader").Rows
+            header("ProcessPeriod") = 200301
+            header("TICode") = "B"
+        Next
+        data.Tables("TransactionHeader").Rows(0)("ForAccount") = RIS5
+        data.Tables("TransactionHeader").Rows(0)("ToAccount") = ""
+        data.Tables("TransactionHeader").Rows(1)("ForAccount") = ""
+        data.Tables("TransactionHeader").Rows(1)("ToAccount") = RIS5
+        AddLine(data, 11, 1101, "", "")
+        AddLine(data, 21, 2101, "", "")
+        For Each line As DataRow In data.Tables("TransactionMaterial").Rows
+            line("OwnerCode") = "S"
+        Next
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Dim details As DataTable = data.Tables("TransactionProcessDetail")
+        Assert.Empty(details.Select("ErrorID = 345 And ProcessID = 101"))
+        Assert.NotEmpty(details.Select("ErrorID = 345 And ProcessID = 201"))
+    End Sub
+
+    ''' <summary>
     ''' The back reference of a correction (action M, correction 2) to correction 1 whose
     ''' back-reference line number is blank: no line matches, so 483 is logged against its process.
     ''' </summary>
