@@ -2014,6 +2014,12 @@ Public Class NSDataLogic
     theCommand.CommandTimeout = CommandTimeout
     Dim currentMaxID As Integer = CInt(theCommand.ExecuteScalar())
 
+    ' Rows without an ID are numbered above the IDs that the negative temporary IDs are given below.
+    Dim lowestTempID As Integer = 0
+    For Each theRow As DataRow In newRows
+      If Not IsDBNull(theRow(columnName)) AndAlso CInt(theRow(columnName)) < lowestTempID Then lowestTempID = CInt(theRow(columnName))
+    Next
+
     'The currentID should be negative in order to avoid conflicts with actual ids.
     If currentMaxID < 0 Then
       ' This is reached only when every stored ID is negative. Numbering then starts at 1, and
@@ -2030,7 +2036,7 @@ Public Class NSDataLogic
         currentMaxID += 1
         theRow.Item(columnName) = currentMaxID
       Else
-        'Other wise deduct the currentID so no conflicts can rise.
+        'Other wise number it above the stored IDs so no conflicts can rise.
         ' Four cases to handle:
         '   1) We retrieved a new Identity column from the client
         '   2) We are adding a row saved from a previous call to SaveDataSet that has not been reloaded
@@ -2040,7 +2046,7 @@ Public Class NSDataLogic
         '       We don't want the old ID since it has already been deleted, so it needs to be modified in the same way
         '       it was modified prior to storing it in the deleted list.
         If theRow(columnName).GetType.Name.ToUpper = "DBNULL" Then
-          theRow.Item(columnName) = currentMaxID - currentTempID
+          theRow.Item(columnName) = currentMaxID - lowestTempID + currentTempID
           currentTempID = currentTempID + 1
         Else
           If CInt(theRow(columnName)) < 0 Then

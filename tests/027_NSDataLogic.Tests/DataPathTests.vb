@@ -129,9 +129,35 @@ Public Class DataPathTests
         DataLogic.SaveDataSet(data)
     End Sub
 
+    ''' <summary>
+    ''' An added row whose ID column is empty is numbered above the IDs already stored.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataSet_FromAProcessForm_NumbersAnAddedRowWithoutIDAboveTheStoredRows()
+        Const name As String = "NSDataLogicTests"
+        Dim data As DataSet = LoadTable("ReportID", "ReportKeyID")
+        ' The parameters table comes along, as the parent's new IDs are handed on to it.
+        data.Tables.Add(DataLogic.GetTable("ReportIDParameters", String.Empty))
+        Dim maxID As Integer = CInt(data.Tables(0).Compute("Max(ReportKeyID)", Nothing))
+        Dim row As DataRow = data.Tables(0).NewRow()
+        row("ReportID") = name
+        data.Tables(0).Rows.Add(row)
+        DataLogic.SaveDataSet(data)
+
+        data = LoadTable("ReportID", "ReportKeyID")
+        Dim saved As DataRow = data.Tables(0).Select("ReportID = '" & name & "'").Single()
+        Assert.Equal(maxID + 1, CInt(saved("ReportKeyID")))
+        saved.Delete()
+        DataLogic.SaveDataSet(data)
+    End Sub
+
     Private Function LoadStaticData() As DataSet
-        Dim table As DataTable = DataLogic.GetTable("StaticData", String.Empty)
-        table.ExtendedProperties(0) = "StaticDataID"
+        Return LoadTable("StaticData", "StaticDataID")
+    End Function
+
+    Private Function LoadTable(ByVal tableName As String, ByVal keyName As String) As DataSet
+        Dim table As DataTable = DataLogic.GetTable(tableName, String.Empty)
+        table.ExtendedProperties(0) = keyName
         Dim data As New DataSet
         data.Tables.Add(table)
         Return data
