@@ -3469,11 +3469,15 @@ Public Class NSDataLogic
       Try
         With theDataAdapter
           .InsertCommand = theCommandBuilder.GetInsertCommand
-          ' Failing rows do not stop the update. A SqlException thrown anyway is placed on the
-          ' first source row, and success and errorcode 2 then follow that table's HasErrors.
+          ' Failing rows do not stop the update. Their errors are copied onto the matching source
+          ' rows, a SqlException thrown anyway is placed on the first source row, and success and
+          ' errorcode 2 then follow that table's HasErrors.
           .ContinueUpdateOnError = True
           .Update(theTempTable)
         End With
+        For Each theErrorRow As DataRow In theTempTable.GetErrors()
+          table.Rows(theTempTable.Rows.IndexOf(theErrorRow)).RowError = theErrorRow.RowError
+        Next
 
       Catch ex As SqlException
         table.Rows(0).RowError = ex.Message

@@ -151,6 +151,27 @@ Public Class DataPathTests
         DataLogic.SaveDataSet(data)
     End Sub
 
+    ''' <summary>
+    ''' A row the temporary table refuses (an unset date, before SQL Server's DATETIME range) makes
+    ''' the save report no success and keeps its error on that row.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataTableToTemp_ARowFailsToInsert_ReportsNoSuccess()
+        Dim table As New DataTable("NSDataLogicDates")
+        table.Columns.Add("Name", GetType(String))
+        table.Columns.Add("WorkDate", GetType(DateTime))
+        table.Rows.Add("set", New DateTime(2024, 1, 2))
+        table.Rows.Add("unset", DateTime.MinValue)
+        Dim success As Boolean
+        Dim errorcode As Integer
+
+        DataLogic.SaveDataTableToTemp(table, "user", table.TableName, success, errorcode)
+
+        Assert.False(success)
+        Assert.Equal(2, errorcode)
+        Assert.True(table.Rows(1).HasErrors)
+    End Sub
+
     Private Function LoadStaticData() As DataSet
         Return LoadTable("StaticData", "StaticDataID")
     End Function
