@@ -129,9 +129,56 @@ Public Class DataPathTests
         DataLogic.SaveDataSet(data)
     End Sub
 
+    ''' <summary>
+    ''' An added row whose ID column is empty is numbered above the IDs already stored.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataSet_FromAProcessForm_NumbersAnAddedRowWithoutIDAboveTheStoredRows()
+        Const name As String = "NSDataLogicTests"
+        Dim data As DataSet = LoadTable("ReportID", "ReportKeyID")
+        ' The parameters table comes along, as the parent's new IDs are handed on to it.
+        data.Tables.Add(DataLogic.GetTable("ReportIDParameters", String.Empty))
+        Dim maxID As Integer = CInt(data.Tables(0).Compute("Max(ReportKeyID)", Nothing))
+        Dim row As DataRow = data.Tables(0).NewRow()
+        row("ReportID") = name
+        data.Tables(0).Rows.Add(row)
+        DataLogic.SaveDataSet(data)
+
+        data = LoadTable("ReportID", "ReportKeyID")
+        Dim saved As DataRow = data.Tables(0).Select("ReportID = '" & name & "'").Single()
+        Assert.Equal(maxID + 1, CInt(saved("ReportKeyID")))
+        saved.Delete()
+        DataLogic.SaveDataSet(data)
+    End Sub
+
+    ''' <summary>
+    ''' A row the temporary table refuses (an unset date, before SQL Server's DATETIME range) makes
+    ''' the save report no success and keeps its error on that row.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataTableToTemp_ARowFailsToInsert_ReportsNoSuccess()
+        Dim table As New DataTable("NSDataLogicDates")
+        table.Columns.Add("Name", GetType(String))
+        table.Columns.Add("WorkDate", GetType(DateTime))
+        table.Rows.Add("set", New DateTime(2024, 1, 2))
+        table.Rows.Add("unset", DateTime.MinValue)
+        Dim success As Boolean
+        Dim errorcode As Integer
+
+        DataLogic.SaveDataTableToTemp(table, "user", table.TableName, success, errorcode)
+
+        Assert.False(success)
+        Assert.Equal(2, errorcode)
+        Assert.True(table.Rows(1).HasErrors)
+    End Sub
+
     Private Function LoadStaticData() As DataSet
-        Dim table As DataTable = DataLogic.GetTable("StaticData", String.Empty)
-        table.ExtendedProperties(0) = "StaticDataID"
+        Return LoadTable("StaticData", "StaticDataID")
+    End Function
+
+    Private Function LoadTable(ByVal tableName As String, ByVal keyName As String) As DataSet
+        Dim table As DataTable = DataLogic.GetTable(tableName, String.Empty)
+        table.ExtendedProperties(0) = keyName
         Dim data As New DataSet
         data.Tables.Add(table)
         Return data
