@@ -220,7 +220,7 @@ Public Class StoredProcedures
         If BatchNumber.Length = 0 Then
             BatchNumber.Append(GovtBatchNumber)
         Else
-            If Not BatchNumber.ToString.Contains(GovtBatchNumber) Then
+            If Not Listed(BatchNumber, GovtBatchNumber) Then
                 BatchNumber.Append(", " & GovtBatchNumber)
             End If
         End If
@@ -228,10 +228,10 @@ Public Class StoredProcedures
         If MaterialCategory.Length = 0 Then
             MaterialCategory.Append(MatCat)
         Else
-            ' Values are joined with ", " and skipped when already contained in the list. An empty
-            ' value is kept only while the list is empty, since every string contains the empty
-            ' string.
-            If Not MaterialCategory.ToString.Contains(MatCat) Then
+            ' Values are joined with ", " and skipped when already one of the listed values (a
+            ' value that is only part of a listed one, such as "B1" beside "B12", is added). An
+            ' empty value is kept only while the list is empty.
+            If Not Listed(MaterialCategory, MatCat) Then
                 MaterialCategory.Append(", " & MatCat)
             End If
         End If
@@ -239,7 +239,7 @@ Public Class StoredProcedures
         If Mass.Length = 0 Then
             Mass.Append(Mas)
         Else
-            If Not Mass.ToString.Contains(Mas) Then
+            If Not Listed(Mass, Mas) Then
                 Mass.Append(", " & Mas)
             End If
         End If
@@ -247,7 +247,7 @@ Public Class StoredProcedures
         If ChemicalForm.Length = 0 Then
             ChemicalForm.Append(ChemForm)
         Else
-            If Not ChemicalForm.ToString.Contains(ChemForm) Then
+            If Not Listed(ChemicalForm, ChemForm) Then
                 ChemicalForm.Append(", " & ChemForm)
             End If
         End If
@@ -255,12 +255,19 @@ Public Class StoredProcedures
         If ThirdPartyObligations.Length = 0 Then
             ThirdPartyObligations.Append(Third)
         Else
-            If Not ThirdPartyObligations.ToString.Contains(Third) Then
+            If Not Listed(ThirdPartyObligations, Third) Then
                 ThirdPartyObligations.Append(", " & Third)
             End If
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' True when the value is empty or is already one of the list's ", "-separated values.
+    ''' </summary>
+    Private Shared Function Listed(ByVal list As StringBuilder, ByVal value As String) As Boolean
+        Return value = "" OrElse (", " & list.ToString & ", ").Contains(", " & value & ", ")
+    End Function
 
     Private Shared Sub SetValues(ByVal row As DataRow)
         VersionID = CInt(row("VersionID"))

@@ -266,6 +266,32 @@ Public Class TransactionJobTests
     Public Sub GovernmentNotifications_SavesTheNotificationOfAnObligatedReceipt()
         Dim period As Integer = ImportTransfers()
         Execute("UPDATE TransactionHeader SET ActionCode = 'C' WHERE VersionID IN " & Versions, Shipper)
+        RunGovernmentNotifications(period)
+
+        Dim saved As DataTable = Query("SELECT GovernmentNotification, Country, TransferNumber FROM GovernmentNotification WHERE ProcessDate = @p0 AND ReceiverRIS = @p1", period, Receiver)
+        Assert.Equal("GNII TL 00161601", String.Join(" ", saved.Rows.Cast(Of DataRow)().Single().ItemArray))
+    End Sub
+
+    ''' <summary>
+    ''' TRANSGOVNOTIF: the notification lists the batch of each of its lines, also a batch whose
+    ''' number is the start of one listed before it (BATCH-A1, then BATCH-A).
+    ''' </summary>
+    <Fact>
+    Public Sub GovernmentNotifications_ListsEveryBatchOfTheLines()
+        Dim period As Integer = ImportTransfers()
+        Execute("UPDATE TransactionHeader SET ActionCode = 'C' WHERE VersionID IN " & Versions, Shipper)
+        Execute("UPDATE TransactionMaterial SET BatchNumber = (CASE WHEN LineNumber = 1 THEN 'BATCH-A1' ELSE 'BATCH-A' END) WHERE VersionID IN " & Versions, Shipper)
+        RunGovernmentNotifications(period)
+
+        Dim saved As DataTable = Query("SELECT GovtBatchNumber FROM GovernmentNotification WHERE ProcessDate = @p0 AND ReceiverRIS = @p1", period, Receiver)
+        Assert.Equal("BATCH-A1, BATCH-A", CStr(saved.Rows.Cast(Of DataRow)().Single()(0)))
+    End Sub
+
+    ''' <summary>
+    ''' TRANSGOVNOTIF for that period, with the tests' receiver in an obligated country (TL) and
+    ''' material type 81 obligated; the period's notifications saved before are removed first.
+    ''' </summary>
+    Private Shared Sub RunGovernmentNotifications(ByVal period As Integer)
         Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
         Execute("INSERT INTO StaticData (FieldName, IDCode, Description, cl1, cl2) VALUES ('OBLGD COUNTRY RIS', @p0, 'Test land', 'TL', 'TL'), ('OBLG MATERIAL TYPE', '81', 'Type 81', '', '')", Receiver)
         Execute("DELETE FROM GovernmentNotification WHERE ProcessDate = @p0", period)
@@ -274,9 +300,6 @@ Public Class TransactionJobTests
         Run(screen, "Process")
         Answering(Sub() screen.Close())
         Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
-
-        Dim saved As DataTable = Query("SELECT GovernmentNotification, Country, TransferNumber FROM GovernmentNotification WHERE ProcessDate = @p0 AND ReceiverRIS = @p1", period, Receiver)
-        Assert.Equal("GNII TL 00161601", String.Join(" ", saved.Rows.Cast(Of DataRow)().Single().ItemArray))
     End Sub
 
     ''' <summary>
