@@ -121,7 +121,8 @@ Public Class StoredProcedures
         Dim todaysDate As Date
         Dim fileName As String = GetReportFileName(commandToExecute, todaysDate, reportDestination, dirOutputLocation, xslName, OutputType)
 
-        Dim cmd As New SqlCommand(BuildSQLStatement(commandToExecute, fileName))
+        Dim cmd As New SqlCommand()
+        cmd.CommandText = BuildSQLStatement(commandToExecute, fileName, cmd.Parameters)
         Dim da As New SqlDataAdapter(cmd)
         cmd.Connection = New SqlConnection("context connection=true;")
 
@@ -473,18 +474,25 @@ Public Class StoredProcedures
 
 #Region "********** Method to Build SQL Statement from parameter list **********"
 
-    Private Shared Function BuildSQLStatement(ByVal commandToExecute As String, ByVal fileName As String) As String
+    Private Shared Function BuildSQLStatement(ByVal commandToExecute As String, ByVal fileName As String, ByVal parameters As SqlParameterCollection) As String
 
         Dim scrubbedCommandPieces As String() = commandToExecute.Split(";")
-        Dim SQL As New System.Text.StringBuilder("exec " & scrubbedCommandPieces(0).Replace("'", "") & " ")
+        Dim SQL As New System.Text.StringBuilder("exec [" & scrubbedCommandPieces(0).Replace("'", "").Trim().Replace("]", "]]") & "] ")
         Dim i As Int32
+        Dim piece As String
 
+        ' Each piece goes as parameter @P1, @P2...: a quoted piece ('O''Neil') as its text
+        ' (O'Neil), any other (12) as written.
         For i = 1 To scrubbedCommandPieces.Length - 1
-            If i = 5 AndAlso scrubbedCommandPieces(i).Contains(".xml") Then
-                SQL.Append("'" & fileName & "', ")
+            piece = scrubbedCommandPieces(i).Trim()
+            If i = 5 AndAlso piece.Contains(".xml") Then
+                parameters.AddWithValue("@P" & i, fileName)
+            ElseIf piece.Length > 1 AndAlso piece.StartsWith("'") AndAlso piece.EndsWith("'") Then
+                parameters.AddWithValue("@P" & i, piece.Substring(1, piece.Length - 2).Replace("''", "'"))
             Else
-                SQL.Append(scrubbedCommandPieces(i) & ", ")
+                parameters.AddWithValue("@P" & i, piece)
             End If
+            SQL.Append("@P" & i & ", ")
         Next
 
         SQL.Remove(SQL.Length - 2, 2)
