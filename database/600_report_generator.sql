@@ -6,7 +6,7 @@
 DELIMITER //
 
 -- Next number of a report, attached to its file name (yyyymmdd-nnnn). 032 sends the report ID
--- quoted, as text: exec Com_ReportCount 'TJ-002S'.
+-- as a parameter: exec Com_ReportCount @ReportID.
 CREATE PROCEDURE Com_ReportCount(IN ReportID varchar(50))
 BEGIN
   UPDATE [ReportID] r SET r.[ReportCount] = IFNULL(r.[ReportCount], 0) + 1 WHERE r.[ReportID] = TRIM(ReportID);

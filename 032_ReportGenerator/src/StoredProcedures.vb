@@ -438,7 +438,7 @@ Public Class StoredProcedures
         If scrubbedCommandPieces.Length - 1 > 0 Then
             Do
                 todaysDate = Now()
-                reportFileName = scrubbedCommandPieces(1).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(2).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(3).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(4).Trim().Replace("'", "") & "-" & DetermineFileNameAttach(scrubbedCommandPieces(1), todaysDate, ReportVersionID) & outputFileExtension
+                reportFileName = scrubbedCommandPieces(1).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(2).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(3).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(4).Trim().Replace("'", "") & "-" & DetermineFileNameAttach(scrubbedCommandPieces(1).Trim().Replace("'", ""), todaysDate, ReportVersionID) & outputFileExtension
             Loop While (File.Exists(outputPath & destination & "\" & DetermineSubFolderLocation(todaysDate) & "\" & reportFileName))
         Else
             reportFileName = ""
@@ -461,7 +461,7 @@ Public Class StoredProcedures
         If p_ReportID.Trim().Length > 0 Then
             Do
                 todaysDate = Now()
-                reportFileName = p_ReportID.Trim() & "-" & DetermineFileNameAttach("'" & p_ReportID.Trim().Replace("'", "''") & "'", todaysDate, ReportVersionID) & outputFileExtension
+                reportFileName = p_ReportID.Trim() & "-" & DetermineFileNameAttach(p_ReportID.Trim(), todaysDate, ReportVersionID) & outputFileExtension
             Loop While (File.Exists(outputPath & destination & "\" & DetermineSubFolderLocation(todaysDate) & "\" & reportFileName))
         Else
             reportFileName = ""
@@ -838,9 +838,10 @@ Public Class StoredProcedures
         Dim pipe As SqlPipe = SqlContext.Pipe
         Dim ReportCount As Integer
         ds = New DataSet()
-        commandToExecute = "exec Com_ReportCount " & ReportID
+        commandToExecute = "exec Com_ReportCount @ReportID"
 
         Dim cmd As New SqlCommand(commandToExecute)
+        cmd.Parameters.AddWithValue("@ReportID", ReportID)
         da = New SqlDataAdapter(cmd)
 
         cmd.Connection = New SqlConnection("context connection=true;")
