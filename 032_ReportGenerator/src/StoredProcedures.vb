@@ -287,6 +287,7 @@ Public Class StoredProcedures
                             CStr(IIf(todaysDate.Day.ToString().Length < 2, "0" & todaysDate.Day.ToString(), todaysDate.Day.ToString()))
 
                 sTargetDir = outputFilePath & reportDestination & "\" & subFolder & "\"
+                If Not Path.GetFullPath(sTargetDir).StartsWith(Path.GetFullPath(outputFilePath)) Then Throw New IOException("The report destination " & reportDestination & " is outside the report folder.")
 
                 ' Create absolute path to the file...make sure file will be stored in a new folder..
                 If System.IO.Directory.Exists(sTargetDir) = False Then
@@ -344,6 +345,7 @@ Public Class StoredProcedures
                         CStr(IIf(todaysDate.Day.ToString().Length < 2, "0" & todaysDate.Day.ToString(), todaysDate.Day.ToString()))
 
             sTargetDir = outputFilePath & reportDestination & "\" & subFolder & "\"
+            If Not Path.GetFullPath(sTargetDir).StartsWith(Path.GetFullPath(outputFilePath)) Then Throw New IOException("The report destination " & reportDestination & " is outside the report folder.")
 
             ' Create absolute path to the file...make sure file will be stored in a new folder.
             If System.IO.Directory.Exists(sTargetDir) = False Then
