@@ -121,7 +121,8 @@ Public Class StoredProcedures
         Dim todaysDate As Date
         Dim fileName As String = GetReportFileName(commandToExecute, todaysDate, reportDestination, dirOutputLocation, xslName, OutputType)
 
-        Dim cmd As New SqlCommand(BuildSQLStatement(commandToExecute, fileName))
+        Dim cmd As New SqlCommand()
+        cmd.CommandText = BuildSQLStatement(commandToExecute, fileName, cmd.Parameters)
         Dim da As New SqlDataAdapter(cmd)
         cmd.Connection = New SqlConnection("context connection=true;")
 
@@ -286,6 +287,7 @@ Public Class StoredProcedures
                             CStr(IIf(todaysDate.Day.ToString().Length < 2, "0" & todaysDate.Day.ToString(), todaysDate.Day.ToString()))
 
                 sTargetDir = outputFilePath & reportDestination & "\" & subFolder & "\"
+                If Not Path.GetFullPath(sTargetDir).StartsWith(Path.GetFullPath(outputFilePath)) Then Throw New IOException("The report destination " & reportDestination & " is outside the report folder.")
 
                 ' Create absolute path to the file...make sure file will be stored in a new folder..
                 If System.IO.Directory.Exists(sTargetDir) = False Then
@@ -343,6 +345,7 @@ Public Class StoredProcedures
                         CStr(IIf(todaysDate.Day.ToString().Length < 2, "0" & todaysDate.Day.ToString(), todaysDate.Day.ToString()))
 
             sTargetDir = outputFilePath & reportDestination & "\" & subFolder & "\"
+            If Not Path.GetFullPath(sTargetDir).StartsWith(Path.GetFullPath(outputFilePath)) Then Throw New IOException("The report destination " & reportDestination & " is outside the report folder.")
 
             ' Create absolute path to the file...make sure file will be stored in a new folder.
             If System.IO.Directory.Exists(sTargetDir) = False Then
@@ -437,7 +440,7 @@ Public Class StoredProcedures
         If scrubbedCommandPieces.Length - 1 > 0 Then
             Do
                 todaysDate = Now()
-                reportFileName = scrubbedCommandPieces(1).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(2).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(3).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(4).Trim().Replace("'", "") & "-" & DetermineFileNameAttach(scrubbedCommandPieces(1), todaysDate, ReportVersionID) & outputFileExtension
+                reportFileName = scrubbedCommandPieces(1).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(2).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(3).Trim().Replace("'", "") & "-" & scrubbedCommandPieces(4).Trim().Replace("'", "") & "-" & DetermineFileNameAttach(scrubbedCommandPieces(1).Trim().Replace("'", ""), todaysDate, ReportVersionID) & outputFileExtension
             Loop While (File.Exists(outputPath & destination & "\" & DetermineSubFolderLocation(todaysDate) & "\" & reportFileName))
         Else
             reportFileName = ""
@@ -460,7 +463,7 @@ Public Class StoredProcedures
         If p_ReportID.Trim().Length > 0 Then
             Do
                 todaysDate = Now()
-                reportFileName = p_ReportID.Trim() & "-" & DetermineFileNameAttach("'" & p_ReportID.Trim().Replace("'", "''") & "'", todaysDate, ReportVersionID) & outputFileExtension
+                reportFileName = p_ReportID.Trim() & "-" & DetermineFileNameAttach(p_ReportID.Trim(), todaysDate, ReportVersionID) & outputFileExtension
             Loop While (File.Exists(outputPath & destination & "\" & DetermineSubFolderLocation(todaysDate) & "\" & reportFileName))
         Else
             reportFileName = ""
@@ -473,18 +476,25 @@ Public Class StoredProcedures
 
 #Region "********** Method to Build SQL Statement from parameter list **********"
 
-    Private Shared Function BuildSQLStatement(ByVal commandToExecute As String, ByVal fileName As String) As String
+    Private Shared Function BuildSQLStatement(ByVal commandToExecute As String, ByVal fileName As String, ByVal parameters As SqlParameterCollection) As String
 
         Dim scrubbedCommandPieces As String() = commandToExecute.Split(";")
-        Dim SQL As New System.Text.StringBuilder("exec " & scrubbedCommandPieces(0).Replace("'", "") & " ")
+        Dim SQL As New System.Text.StringBuilder("exec [" & scrubbedCommandPieces(0).Replace("'", "").Trim().Replace("]", "]]") & "] ")
         Dim i As Int32
+        Dim piece As String
 
+        ' Each piece goes as parameter @P1, @P2...: a quoted piece ('O''Neil') as its text
+        ' (O'Neil), any other (12) as written.
         For i = 1 To scrubbedCommandPieces.Length - 1
-            If i = 5 AndAlso scrubbedCommandPieces(i).Contains(".xml") Then
-                SQL.Append("'" & fileName & "', ")
+            piece = scrubbedCommandPieces(i).Trim()
+            If i = 5 AndAlso piece.Contains(".xml") Then
+                parameters.AddWithValue("@P" & i, fileName)
+            ElseIf piece.Length > 1 AndAlso piece.StartsWith("'") AndAlso piece.EndsWith("'") Then
+                parameters.AddWithValue("@P" & i, piece.Substring(1, piece.Length - 2).Replace("''", "'"))
             Else
-                SQL.Append(scrubbedCommandPieces(i) & ", ")
+                parameters.AddWithValue("@P" & i, piece)
             End If
+            SQL.Append("@P" & i & ", ")
         Next
 
         SQL.Remove(SQL.Length - 2, 2)
@@ -830,9 +840,10 @@ Public Class StoredProcedures
         Dim pipe As SqlPipe = SqlContext.Pipe
         Dim ReportCount As Integer
         ds = New DataSet()
-        commandToExecute = "exec Com_ReportCount " & ReportID
+        commandToExecute = "exec Com_ReportCount @ReportID"
 
         Dim cmd As New SqlCommand(commandToExecute)
+        cmd.Parameters.AddWithValue("@ReportID", ReportID)
         da = New SqlDataAdapter(cmd)
 
         cmd.Connection = New SqlConnection("context connection=true;")
