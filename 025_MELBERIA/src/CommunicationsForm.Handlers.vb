@@ -191,8 +191,11 @@ Partial Public Class CommunicationsForm
                     Select Case .Response
                         Case TelmeNo.ChangesPendingForm.UserResponse.Save
                             ' SaveClick ends with its own LoadClick, so after a Save choice the
-                            ' data is loaded once there and again when this call carries on.
+                            ' data is loaded once there and again when this call carries on. A
+                            ' save stopped by the duplicate check or the log leaves the changes
+                            ' pending, and they stay on the screen, not reloaded.
                             Me.SaveClick()
+                            If Collection.Dirty Then Exit Sub
                         Case TelmeNo.ChangesPendingForm.UserResponse.Ignore
                             ' Keep on loading...
                         Case TelmeNo.ChangesPendingForm.UserResponse.Cancel

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports NS_Communications.Communications
 
 ''' <summary>
@@ -86,6 +87,67 @@ Public Class CommunicationJobTests
                 Assert.Equal("CA", Scalar("SELECT CountryOfObligation FROM ComLink741Obligation WHERE HeaderId = @p0", header))
             Finally
                 screen.Close()
+            End Try
+        Finally
+            RemoveTestData()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action answering the pending-changes question with that response (OK to the other
+    ''' boxes); returns the texts of the boxes answered OK.
+    ''' </summary>
+    Private Shared Function AnsweringChanges(ByVal response As TelmeNo.ChangesPendingForm.UserResponse, ByVal action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                           If TypeOf f Is TelmeNo.ChangesPendingForm Then
+                                               CType(f, TelmeNo.ChangesPendingForm).Response = response
+                                               f.Close()
+                                           ElseIf f.Modal Then
+                                               Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                               shown.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                                               f.DialogResult = DialogResult.OK
+                                               f.Close()
+                                           End If
+                                       Next
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Return shown
+    End Function
+
+    ''' <summary>
+    ''' COMEDIT: the copy of the document (same serial, revision and type) is pending when Refresh is
+    ''' pressed and Save Changes chosen; the duplicate check stops the save, and the copy stays on
+    ''' the screen, unsaved, instead of being replaced by the reload.
+    ''' </summary>
+    <Fact>
+    Public Sub CommunicationsEdit_ASaveStoppedByTheDuplicateCheckKeepsTheChangesOnRefresh()
+        RemoveTestData()
+        Try
+            Execute("INSERT INTO ComHeader (DocumentID, SerialNumber, RevisionNumber, DocumentType, ActiveRecord) VALUES ('CQ', @p0, 0, 'X', 'T')", Serial)
+
+            Dim screen As CommunicationsForm = OpenFromMenu(Of CommunicationsForm)("Communications/Communications Edit")
+            Try
+                CType(Member(screen, "txtSerialNumberFrom"), TextBox).Text = Serial
+                CType(Member(screen, "txtSerialNumberTo"), TextBox).Text = Serial
+                Press(screen, "btnLoad")
+                Press(screen, "btnCopyComHeader")
+                Dim documents As ComHeader.Collection = CType(Member(screen, "Collection"), ComHeader.Collection)
+                Assert.Equal(2, documents.Count)
+
+                Dim refresh As MethodInfo = GetType(CommunicationsForm).GetMethod("btnRefresh_Click", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Dim shown As List(Of String) = AnsweringChanges(TelmeNo.ChangesPendingForm.UserResponse.Save, Sub() refresh.Invoke(screen, {screen, EventArgs.Empty}))
+
+                Assert.Contains(shown, Function(text) text.Contains("Duplicates"))
+                Assert.Equal(2, documents.Count)
+                Assert.True(documents.Dirty)
+                Assert.Equal(1, Query("SELECT HeaderId FROM ComHeader WHERE SerialNumber = @p0", Serial).Rows.Count)
+            Finally
+                AnsweringChanges(TelmeNo.ChangesPendingForm.UserResponse.Discard, Sub() screen.Close())
             End Try
         Finally
             RemoveTestData()
