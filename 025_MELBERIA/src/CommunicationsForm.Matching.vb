@@ -370,9 +370,10 @@ Partial Public Class CommunicationsForm
             lSeriesId = hrow.Item("SeriesID")
             lVersionId = hrow.Item("VersionID")
 
-            ' Index 0 is passed, so materials and obligations are appended to the first
-            ' ComLink741Header child of the header, whichever row hrow is.
-            Match741(hrow, lShipper, lReceiver, lTransferNumber, lCorrectionNumber, lActionCode, lHeaderId74x, lSeriesId, lVersionId, 0)
+            ' hrow's position among the header's link headers (IndexMappings holds it 1-based), so
+            ' its materials and obligations are appended under its own link header.
+            Match741(hrow, lShipper, lReceiver, lTransferNumber, lCorrectionNumber, lActionCode, lHeaderId74x, lSeriesId, lVersionId, _
+                     CInt(CType(grdComLink741Header.MyCollection, ComLink741Header.Collection).IndexMappings(CInt(hrow.Item("TableIndex")))) - 1)
         Next
 
         grdComHeader.Rebind()

@@ -40,11 +40,16 @@ Public Class CommunicationJobTests
     ''' <summary>Transfer 00000077 under the licence: one material line and one obligation line.</summary>
     Private Shared Sub AddTransfer()
         RemoveTestData()
-        Execute("INSERT INTO TransferSeries (ShipperRIS, ReceiverRIS, TransferNumber) VALUES (@p0, @p1, '00000077')", Shipper, Receiver)
+        AddTransfer("00000077", "CQB")
+    End Sub
+
+    ''' <summary>A transfer of that number under the licence: material line 1 of that batch and one obligation line.</summary>
+    Private Shared Sub AddTransfer(ByVal number As String, ByVal batch As String)
+        Execute("INSERT INTO TransferSeries (ShipperRIS, ReceiverRIS, TransferNumber) VALUES (@p0, @p1, @p2)", Shipper, Receiver, number)
         Dim series As Object = Scalar("SELECT MAX(SeriesID) FROM TransferSeries WHERE ShipperRIS = @p0", Shipper)
         Execute("INSERT INTO TransactionHeader (SeriesID, CorrectionNumber, ActionCode, ActivityDate, ProcessPeriod, LicenseNumber) VALUES (@p0, '', '', '2024-06-03', 202406, @p1)", series, Licence)
         Dim version As Object = Scalar("SELECT MAX(VersionID) FROM TransactionHeader WHERE SeriesID = @p0", series)
-        Execute("INSERT INTO TransactionMaterial (VersionID, LineNumber, BatchNumber, NumberOfItems) VALUES (@p0, 1, 'CQB', 1)", version)
+        Execute("INSERT INTO TransactionMaterial (VersionID, LineNumber, BatchNumber, NumberOfItems) VALUES (@p0, 1, @p1, 1)", version, batch)
         Dim material As Object = Scalar("SELECT MAX(MaterialID) FROM TransactionMaterial WHERE VersionID = @p0", version)
         Execute("INSERT INTO TransactionElement (MaterialID, ElementWeight) VALUES (@p0, 7.25)", material)
         Dim element As Object = Scalar("SELECT MAX(ElementID) FROM TransactionElement WHERE MaterialID = @p0", material)
@@ -87,6 +92,45 @@ Public Class CommunicationJobTests
                 Assert.Equal("CA", Scalar("SELECT CountryOfObligation FROM ComLink741Obligation WHERE HeaderId = @p0", header))
             Finally
                 screen.Close()
+            End Try
+        Finally
+            RemoveTestData()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' COMEDIT: a document with two 741 links not yet matched (transfers 00000077 and 00000078);
+    ''' after Match 741s each link lists its own transfer's material line, the first one only CQB.
+    ''' </summary>
+    <Fact>
+    Public Sub CommunicationsEdit_MatchFilesEachLinksLinesUnderThatLink()
+        AddTransfer()
+        AddTransfer("00000078", "CQC")
+        Try
+            Execute("INSERT INTO ComHeader (DocumentID, SerialNumber, RevisionNumber, DocumentType, ActiveRecord) VALUES ('CQ', @p0, 0, 'X', 'T')", Serial)
+            Dim header As Integer = CInt(Scalar("SELECT HeaderId FROM ComHeader WHERE SerialNumber = @p0", Serial))
+            For Each number As String In {"00000077", "00000078"}
+                Execute("INSERT INTO ComLink741Header (HeaderId, SeriesID, VersionID, ShipperRIS, ReceiverRIS, TransferNumber, CorrectionNumber, ActionCode) VALUES (@p0, 0, 0, @p1, @p2, @p3, '', '')", header, Shipper, Receiver, number)
+            Next
+
+            Dim screen As CommunicationsForm = OpenFromMenu(Of CommunicationsForm)("Communications/Communications Edit")
+            Try
+                CType(Member(screen, "txtSerialNumberFrom"), TextBox).Text = Serial
+                CType(Member(screen, "txtSerialNumberTo"), TextBox).Text = Serial
+                Press(screen, "btnLoad")
+                Press(screen, "btnMatch741s")
+
+                Dim links As ComLink741Header.Collection = CType(Member(screen, "Collection"), ComHeader.Collection)(0).ComLink741Headers
+                Assert.Equal(2, links.Count)
+                For i As Integer = 0 To 1
+                    Dim batches As New List(Of String)
+                    For j As Integer = 0 To links(i).ComLink741Materials.Count - 1
+                        batches.Add(links(i).ComLink741Materials(j).BatchNumber)
+                    Next
+                    Assert.Equal({If(links(i).TransferNumber = "00000077", "CQB", "CQC")}, batches)
+                Next
+            Finally
+                AnsweringChanges(TelmeNo.ChangesPendingForm.UserResponse.Discard, Sub() screen.Close())
             End Try
         Finally
             RemoveTestData()
