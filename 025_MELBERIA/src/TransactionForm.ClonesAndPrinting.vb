@@ -625,7 +625,7 @@ Partial Public Class TransactionForm
             Dim strBuffer() As String
 
             ' createa copy so that we don't ruin the source file
-            ReadFileName = output.InitialDirectory + FileName.Substring(FileName.LastIndexOf(ReportType))
+            ReadFileName = IO.Path.Combine(output.InitialDirectory, FileName.Substring(FileName.LastIndexOf(ReportType)))
             ' Drops the last four characters, the ".xml", so "PRINT_741.xml" becomes
             ' "PRINT_741-clean.xml".
             WriteFileName = Microsoft.VisualBasic.Left(ReadFileName, Len(ReadFileName) - 4) & "-clean.xml"

@@ -224,7 +224,7 @@ Public Class SAMSJobTests
     End Function
 
     ''' <summary>The program opens a form with IExplore.exe: the stand-in of stubs/IExplore goes on the PATH.</summary>
-    Private Shared Sub IExploreOnPath()
+    Friend Shared Sub IExploreOnPath()
         Dim root As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         Do Until root Is Nothing OrElse Directory.Exists(Path.Combine(root.FullName, "stubs", "IExplore"))
             root = root.Parent

@@ -180,6 +180,32 @@ Public Class TransactionJobTests
     End Sub
 
     ''' <summary>
+    ''' TRANSEDIT Print with no BatchReportPath: the form (FORM-741) is read from the program's
+    ''' folder, here also the generator's folder, and its "-clean" copy is written beside it.
+    ''' </summary>
+    <Fact>
+    Public Sub TransactionEdit_PrintWithoutABatchReportPathReadsTheFormFromTheProgramFolder()
+        ImportTransfers()
+        Dim folder As String = IO.Path.GetDirectoryName(GetType(TransactionForm).Assembly.Location)
+        Dim saved As DataTable = Query("SELECT KeyField, Value FROM GlobalParameters WHERE KeyField IN ('BatchReportPath', 'GeneratedReportPath')")
+        SAMSJobTests.IExploreOnPath()
+        Try
+            Execute("UPDATE GlobalParameters SET Value = '' WHERE KeyField = 'BatchReportPath'")
+            Execute("UPDATE GlobalParameters SET Value = @p0 WHERE KeyField = 'GeneratedReportPath'", folder & IO.Path.DirectorySeparatorChar)
+            Dim screen As TransactionForm = LoadTransfer()
+            Press(screen, "btnPrint")
+            Answering(Sub() screen.Close())
+
+            Assert.NotEmpty(IO.Directory.GetFiles(IO.Path.Combine(folder, "PRINT", Today.ToString("yyyyMMdd")), "FORM-741-*-clean.xml"))
+        Finally
+            For Each row As DataRow In saved.Rows
+                Execute("UPDATE GlobalParameters SET Value = @p1 WHERE KeyField = @p0", row("KeyField"), row("Value"))
+            Next
+            If IO.Directory.Exists(IO.Path.Combine(folder, "PRINT")) Then IO.Directory.Delete(IO.Path.Combine(folder, "PRINT"), True)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' TRANSCLOSE: the close checks compatibility, closes the open period the screen shows, with
     ''' the tests' transfer in it, and generates the inventories.
     ''' </summary>
