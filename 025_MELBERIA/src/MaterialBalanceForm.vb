@@ -246,7 +246,7 @@ Public Class MaterialBalanceForm
             MsgBox(FileName)
         Else
             ' A copy is cleaned, so the generated file stays as it was written.
-            Dim ReadFileName As String = ReportFolder + FileName.Substring(FileName.LastIndexOf(ReportType))
+            Dim ReadFileName As String = IO.Path.Combine(ReportFolder, FileName.Substring(FileName.LastIndexOf(ReportType)))
             Dim WriteFileName As String = Microsoft.VisualBasic.Left(ReadFileName, Len(ReadFileName) - 4) & "-clean.xml"
             FileCopy(ReadFileName, WriteFileName)
 

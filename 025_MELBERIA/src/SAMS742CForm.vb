@@ -171,10 +171,11 @@ Public Class SAMS742CForm
                 Else
 
                     ' Keeps the returned name from its last "PRINT" onward and places it under the
-                    ' chosen directory, with no separator added. For example, a directory "dir\"
-                    ' and a returned "...\PRINT_7.xml" give "dir\PRINT_7.xml". The returned name
-                    ' must contain "PRINT", or the Substring call throws.
-                    Dim reportFileFullPath As String = saveFileReportData.InitialDirectory & ReportFile.Substring(ReportFile.LastIndexOf(Method))
+                    ' chosen directory, adding a separator where the directory has none. For
+                    ' example, a directory "dir" or "dir\" and a returned "...\PRINT_7.xml" give
+                    ' "dir\PRINT_7.xml". The returned name must contain "PRINT", or the Substring
+                    ' call throws.
+                    Dim reportFileFullPath As String = IO.Path.Combine(saveFileReportData.InitialDirectory, ReportFile.Substring(ReportFile.LastIndexOf(Method)))
                     ' Drops the last four characters and appends "-clean.xml", so
                     ' "dir\PRINT_7.xml" becomes "dir\PRINT_7-clean.xml". This assumes a
                     ' four-character extension.

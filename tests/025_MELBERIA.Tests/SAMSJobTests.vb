@@ -214,6 +214,28 @@ Public Class SAMSJobTests
     End Sub
 
     ''' <summary>
+    ''' 742CSIM with no BatchReportPath: the form is read from the program's folder, where the
+    ''' generator wrote it, and its "-clean" copy is written beside it.
+    ''' </summary>
+    <Fact>
+    Public Sub SimulatedForm742C_WithoutABatchReportPathReadsTheFormFromTheProgramFolder()
+        AddInventory("ZSC2")
+        IExploreOnPath()
+        WithoutABatchReportPath(Sub(folder)
+                                    InSAMSMode(Sub()
+                                                   Dim screen As SAMS742CForm = OpenFromHandler(Of SAMS742CForm)("mnuReport742CSimulated_Click")
+                                                   CType(Member(screen, "cboRIS"), Control).Text = "ZSC2"
+                                                   Press(screen, "btnLoad")
+                                                   CType(Member(screen, "Collection"), TalviTra.Inventory.ReportDate.Collection).Item(0).SAMSInventory742C.Item(0).Print = True
+                                                   Press(screen, "btnPrint")
+                                                   screen.Close()
+                                               End Sub)
+
+                                    Assert.NotEmpty(Directory.GetFiles(Path.Combine(folder, "PRINT", Today.ToString("yyyyMMdd")), "FORM-742C-*-clean.xml"))
+                                End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The simulated forms written since the list given, in BatchReportPath\PRINT\yyyymmdd (the
     ''' generator's files, not their "-clean" copies).
     ''' </summary>
@@ -430,6 +452,28 @@ Public Class SAMSJobTests
                    End Sub)
 
         Assert.Equal(2, NewForms("FORM-742", before).Count)
+    End Sub
+
+    ''' <summary>
+    ''' 742SIM with no BatchReportPath: MaterialBalanceForm reads the form from the program's
+    ''' folder, where the generator wrote it, and writes its "-clean" copy beside it.
+    ''' </summary>
+    <Fact>
+    Public Sub SimulatedForm742_WithoutABatchReportPathReadsTheFormFromTheProgramFolder()
+        AddMaterialBalance("ZSF3")
+        IExploreOnPath()
+        WithoutABatchReportPath(Sub(folder)
+                                    InSAMSMode(Sub()
+                                                   Dim screen As SAMS742Form = OpenFromHandler(Of SAMS742Form)("mnuReport742Simulated_Click")
+                                                   CType(Member(screen, "cboRIS"), Control).Text = "ZSF3"
+                                                   Press(screen, "btnLoad")
+                                                   CType(Member(screen, "Collection"), BraroMex.MaterialBalance.ReportDate.Collection).Item(0).SAMS742Materials(0).Print = True
+                                                   Press(screen, "btnPrint")
+                                                   screen.Close()
+                                               End Sub)
+
+                                    Assert.NotEmpty(Directory.GetFiles(Path.Combine(folder, "PRINT", Today.ToString("yyyyMMdd")), "FORM-742-*-clean.xml"))
+                                End Sub)
     End Sub
 
     ''' <summary>

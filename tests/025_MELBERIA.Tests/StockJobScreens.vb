@@ -141,4 +141,24 @@ Friend Module StockJobScreens
         Execute("INSERT INTO RIS (RIS, Name, ShortName, Category, RISType, StatusInventory, StatusTransaction) VALUES (@p0, @p1, @p0, 'D', 'F', 'A', 'A')", ris, "TEST " & ris)
     End Sub
 
+    ''' <summary>
+    ''' Runs the action with no BatchReportPath, so the screens take the program's folder (given to
+    ''' the action, without a trailing separator), where the report generators then write too
+    ''' (GeneratedReportPath). Both parameters are put back and the reports written there removed.
+    ''' </summary>
+    Friend Sub WithoutABatchReportPath(ByVal action As Action(Of String))
+        Dim folder As String = IO.Path.GetDirectoryName(GetType(mdiMain).Assembly.Location)
+        Dim saved As DataTable = Query("SELECT KeyField, Value FROM GlobalParameters WHERE KeyField IN ('BatchReportPath', 'GeneratedReportPath')")
+        Try
+            Execute("UPDATE GlobalParameters SET Value = '' WHERE KeyField = 'BatchReportPath'")
+            Execute("UPDATE GlobalParameters SET Value = @p0 WHERE KeyField = 'GeneratedReportPath'", folder & IO.Path.DirectorySeparatorChar)
+            action(folder)
+        Finally
+            For Each row As DataRow In saved.Rows
+                Execute("UPDATE GlobalParameters SET Value = @p1 WHERE KeyField = @p0", row("KeyField"), row("Value"))
+            Next
+            If IO.Directory.Exists(IO.Path.Combine(folder, "PRINT")) Then IO.Directory.Delete(IO.Path.Combine(folder, "PRINT"), True)
+        End Try
+    End Sub
+
 End Module

@@ -186,23 +186,14 @@ Public Class TransactionJobTests
     <Fact>
     Public Sub TransactionEdit_PrintWithoutABatchReportPathReadsTheFormFromTheProgramFolder()
         ImportTransfers()
-        Dim folder As String = IO.Path.GetDirectoryName(GetType(TransactionForm).Assembly.Location)
-        Dim saved As DataTable = Query("SELECT KeyField, Value FROM GlobalParameters WHERE KeyField IN ('BatchReportPath', 'GeneratedReportPath')")
         SAMSJobTests.IExploreOnPath()
-        Try
-            Execute("UPDATE GlobalParameters SET Value = '' WHERE KeyField = 'BatchReportPath'")
-            Execute("UPDATE GlobalParameters SET Value = @p0 WHERE KeyField = 'GeneratedReportPath'", folder & IO.Path.DirectorySeparatorChar)
-            Dim screen As TransactionForm = LoadTransfer()
-            Press(screen, "btnPrint")
-            Answering(Sub() screen.Close())
+        WithoutABatchReportPath(Sub(folder)
+                                    Dim screen As TransactionForm = LoadTransfer()
+                                    Press(screen, "btnPrint")
+                                    Answering(Sub() screen.Close())
 
-            Assert.NotEmpty(IO.Directory.GetFiles(IO.Path.Combine(folder, "PRINT", Today.ToString("yyyyMMdd")), "FORM-741-*-clean.xml"))
-        Finally
-            For Each row As DataRow In saved.Rows
-                Execute("UPDATE GlobalParameters SET Value = @p1 WHERE KeyField = @p0", row("KeyField"), row("Value"))
-            Next
-            If IO.Directory.Exists(IO.Path.Combine(folder, "PRINT")) Then IO.Directory.Delete(IO.Path.Combine(folder, "PRINT"), True)
-        End Try
+                                    Assert.NotEmpty(IO.Directory.GetFiles(IO.Path.Combine(folder, "PRINT", Today.ToString("yyyyMMdd")), "FORM-741-*-clean.xml"))
+                                End Sub)
     End Sub
 
     ''' <summary>
