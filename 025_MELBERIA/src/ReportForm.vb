@@ -293,7 +293,7 @@ Public Class ReportForm
         LogAction(LogActionType.ReportGenerateSuccessful, Me.Text, "")
         ' The returned path must contain the destination text. Everything from its last occurrence
         ' is appended to ReportFolder to form the local file name.
-        Dim filenm As String = FileDialog.InitialDirectory & result.Substring(result.LastIndexOf(DestinationValue))
+        Dim filenm As String = IO.Path.Combine(FileDialog.InitialDirectory, result.Substring(result.LastIndexOf(DestinationValue)))
         If OutputIsDataFile() Then
           System.Diagnostics.Process.Start(filenm)
         ElseIf ReportIDs(0).StyleSheetName.Trim <> "" Then

@@ -234,7 +234,7 @@ Public Class ReportLogForm
             ' The returned name must contain "PRINT". The part from its last occurrence is
             ' appended to the report folder. A "No Data" result is only reported and still goes on
             ' to print.
-            Dim FullXML As String = SaveFile.InitialDirectory & XMLFileName.Substring(XMLFileName.LastIndexOf("PRINT"))
+            Dim FullXML As String = IO.Path.Combine(SaveFile.InitialDirectory, XMLFileName.Substring(XMLFileName.LastIndexOf("PRINT")))
             PrintXMLReport(FullXML)
         End If
 
@@ -268,15 +268,14 @@ Public Class ReportLogForm
                 ' example, month 3 and day 7 give "<year>0307\". Without the padding it would be
                 ' "<year>37\", which names a different folder.
                 ReportSuffix = RunDate.Year.ToString & IIf(RunDate.Month.ToString.Trim.Length < 2, "0" + RunDate.Month.ToString.Trim, RunDate.Month.ToString.Trim) & IIf(RunDate.Day.ToString.Trim.Length < 2, "0" + RunDate.Day.ToString.Trim, RunDate.Day.ToString.Trim) & "\"
-                ' ReportFolder is joined without a separator, so it must end in a backslash. XML
-                ' reports sit in a per-day subfolder under their destination, named after the run
-                ' date.
-                FullPath = ReportFolder & DestinationFolder & "\" & ReportSuffix & FileNameOnly
+                ' A separator is added after ReportFolder where it has none. XML reports sit in a
+                ' per-day subfolder under their destination, named after the run date.
+                FullPath = IO.Path.Combine(ReportFolder, DestinationFolder & "\" & ReportSuffix & FileNameOnly)
                 ReportSuffix = "iexplore.exe"
             Else
                 IsXML = False
                 ' Non-XML reports live under "Ina\D-Report\" with no date folder.
-                FullPath = ReportFolder & "Ina\D-Report\" & DestinationFolder & "\" & FileNameOnly
+                FullPath = IO.Path.Combine(ReportFolder, "Ina\D-Report\" & DestinationFolder & "\" & FileNameOnly)
                 ' Strips the " %1" argument placeholder from the registered open command.
                 ReportSuffix = Replace(GetNotepadPath(), " %1", "")
             End If
@@ -342,7 +341,7 @@ Public Class ReportLogForm
                         Dim YearMonthDayPath As String
                         ' This folder uses today's date, not the report's run date. It is created
                         ' below if missing.
-                        YearMonthDayPath = ReportFolder & DestinationFolder & "\" & Now.Year.ToString & CStr(IIf(Now.Month.ToString.Trim.Length < 2, "0" & Now.Month.ToString.Trim, Now.Month.ToString.Trim)) & CStr(IIf(Now.Day.ToString.Trim.Length < 2, "0" & Now.Day.ToString.Trim, Now.Day.ToString.Trim)) & "\"
+                        YearMonthDayPath = IO.Path.Combine(ReportFolder, DestinationFolder & "\" & Now.Year.ToString & CStr(IIf(Now.Month.ToString.Trim.Length < 2, "0" & Now.Month.ToString.Trim, Now.Month.ToString.Trim)) & CStr(IIf(Now.Day.ToString.Trim.Length < 2, "0" & Now.Day.ToString.Trim, Now.Day.ToString.Trim)) & "\")
 
                         Dim bCRExists As Boolean = False
 

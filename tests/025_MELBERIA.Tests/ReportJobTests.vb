@@ -42,6 +42,23 @@ Public Class ReportJobTests
     End Sub
 
     ''' <summary>
+    ''' Run Report with no BatchReportPath: the Report Browser is given the report in the program's
+    ''' folder, where the generator wrote it.
+    ''' </summary>
+    <Fact>
+    Public Sub RunReport_WithoutABatchReportPathShowsTheReportInTheProgramFolder()
+        WithoutABatchReportPath(Sub(folder)
+                                    Dim screen As ReportForm = OpenFromMenu(Of ReportForm)("Reports/Run Report/TJ-003A - Transactions by RIS and Activity Date")
+                                    CType(CType(Member(screen, "Grid"), LSGrid.Grid).MyCollection.GridItem(0), RalraLor.ReportIDParameters.Obj).DefaultValue = "ZRP1"
+                                    Dim seen As Integer = Answered.Count
+                                    Press(screen, "btnProduceReport")
+                                    screen.Close()
+
+                                    Assert.Contains(Answered.Skip(seen), Function(a) a.StartsWith("Report Browser") AndAlso a.Contains(Path.Combine(folder, "PRINT")))
+                                End Sub)
+    End Sub
+
+    ''' <summary>
     ''' BATCHREPORTS: one report per ReportAutoRun row the search selects, each written and logged
     ''' under the run's batch number.
     ''' </summary>
@@ -125,6 +142,31 @@ Public Class ReportJobTests
 
         Assert.Equal("T", CStr(Query("SELECT ADCChecked FROM ReportLog WHERE ReportLogID = @p0", markedID).Rows(0)(0)))
         Assert.Equal(1, Query("SELECT * FROM ReportLog WHERE ReportBatchNumber = @p0 AND ADCChecked = 'F'", batch).Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' BATCHREPORTSLOG View with no BatchReportPath: a logged report is looked for, and found, in
+    ''' the program's folder (Destination\yyyymmdd\).
+    ''' </summary>
+    <Fact>
+    Public Sub ReportLog_ViewWithoutABatchReportPathFindsTheReportInTheProgramFolder()
+        Dim batch As String = "V" & (Environment.TickCount And &HFFF).ToString("X3")
+        Execute("INSERT INTO ReportLog (ReportID, ReportName, Frequency, Destination, FileName, RunDate, ReportBatchNumber, ADCChecked, QCChecked) " &
+                "VALUES ('TJ-002', 'TJ-002', 'REQ', 'PRINT', CONCAT(@p0, '.xml'), NOW(), @p0, 'F', 'F')", batch)
+        SAMSJobTests.IExploreOnPath()
+        WithoutABatchReportPath(Sub(folder)
+                                    Dim file As String = Path.Combine(folder, "PRINT", Today.ToString("yyyyMMdd"), batch & ".xml")
+                                    Directory.CreateDirectory(Path.GetDirectoryName(file))
+                                    System.IO.File.WriteAllText(file, "<NewDataSet />")
+                                    Dim screen As ReportLogForm = OpenFromMenu(Of ReportLogForm)("Reports/Batch Report Log")
+                                    CType(Member(screen, "txtBatchNumber"), TextBox).Text = batch
+                                    Press(screen, "btnLoad")
+                                    Dim seen As Integer = Answered.Count
+                                    Press(screen, "btnViewReport")
+                                    screen.Close()
+
+                                    Assert.Empty(Answered.Skip(seen))
+                                End Sub)
     End Sub
 
     ''' <summary>
