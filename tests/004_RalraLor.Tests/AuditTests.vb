@@ -64,4 +64,21 @@ Public Class AuditTests
         Assert.Equal("Z1", compCodes(0).CompCodeMaterial(0).MaterialType)
     End Sub
 
+    <Fact>
+    Public Sub AuditPreviousProjectNumbers_LeaveOutAnotherProjectsRowWhoseOwnIDIsThisProjectsID()
+        Dim data As DataSet = AuditRows("ProjectNumber", ";ProjectNumberID=5", ";aProject=PROJ5;b")
+        Dim previous As DataTable = AuditRows("PreviousProjectNumber", ";PreviousProjectNumberID=1;ProjectNumberID=5", ";aPreviousProject=OLD5;b").Tables(0).Copy()
+        previous.Rows(0)("TableIndex") = 0
+        previous.Rows.Add("8", "PreviousProjectNumber", ";PreviousProjectNumberID=5;ProjectNumberID=9", ";aPreviousProject=OLD9;b", "JDOE", "U", #1/2/2020#, 1)
+        previous.AcceptChanges()
+        data.Tables.Add(previous)
+
+        Dim projects As New ProjectNumber.Collection(True)
+        projects.AssignDataSet(data)
+        projects.Refresh(False)
+
+        Assert.Equal(1, projects(0).PreviousProjectNumber.Count)
+        Assert.Equal("OLD5", projects(0).PreviousProjectNumber(0).PreviousProject)
+    End Sub
+
 End Class

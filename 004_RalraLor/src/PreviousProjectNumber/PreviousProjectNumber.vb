@@ -39,8 +39,8 @@ Namespace PreviousProjectNumber
         ''' Without a parent the base criteria apply. With a parent, normal mode matches
         ''' ProjectNumberID exactly. Audit rows have no such column, so audit mode searches the
         ''' KeyFields text instead. Example: ProjectNumberID 5 with the mapped name ProjectNumberID
-        ''' gives KeyFields Like '%ProjectNumberID=5', or '%ProjectNumberID=5;%' where a next key
-        ''' follows.
+        ''' gives KeyFields Like '%;ProjectNumberID=5', or '%;ProjectNumberID=5;%' where a next key
+        ''' follows; the ; before the name keeps PreviousProjectNumberID=5 out.
         ''' </summary>
         Public Overrides ReadOnly Property ParentCriteria() As String
             Get
@@ -49,9 +49,9 @@ Namespace PreviousProjectNumber
                 Else
                     With ParentProjectNumber
                         If AUDIT_FLAG Then
-                            Return "(" & DataFieldName("KeyFields") & " Like '%" & _
+                            Return "(" & DataFieldName("KeyFields") & " Like '%;" & _
                             DataFieldName("ProjectNumberID") & _
-                            "=" & .ProjectNumberID & "' Or " & DataFieldName("KeyFields") & " Like '%" & _
+                            "=" & .ProjectNumberID & "' Or " & DataFieldName("KeyFields") & " Like '%;" & _
                             DataFieldName("ProjectNumberID") & _
                             "=" & .ProjectNumberID & ";%')"
                         Else
