@@ -213,6 +213,35 @@ Public Class SAMSJobTests
         Assert.DoesNotContain("<GenericMaterialType>20</GenericMaterialType>", text)
     End Sub
 
+    ''' <summary>742CSIM: the state of the address is typed in the material grid, as street, city and zip are.</summary>
+    <Fact>
+    Public Sub SimulatedForm742C_TakesTheStateTypedInTheMaterialGrid()
+        Const Ris As String = "ZSC3"
+        Execute("DELETE FROM InventoryIsotope WHERE ElementID IN (SELECT e.ElementID FROM InventoryElement e JOIN InventoryMaterial m ON m.MaterialID = e.MaterialID JOIN InventoryReportDate r ON r.InventoryPeriodID = m.InventoryPeriodID WHERE r.RIS = @p0)", Ris)
+        Execute("DELETE FROM InventoryElement WHERE MaterialID IN (SELECT m.MaterialID FROM InventoryMaterial m JOIN InventoryReportDate r ON r.InventoryPeriodID = m.InventoryPeriodID WHERE r.RIS = @p0)", Ris)
+        Execute("DELETE FROM InventoryMaterial WHERE InventoryPeriodID IN (SELECT r.InventoryPeriodID FROM InventoryReportDate r WHERE r.RIS = @p0)", Ris)
+        Execute("DELETE FROM InventoryReportDate WHERE RIS = @p0", Ris)
+        AddFacility(Ris)
+        Execute("INSERT INTO InventoryReportDate (RIS, InventoryDate) VALUES (@p0, '2025-03-31')", Ris)
+        Execute("INSERT INTO InventoryMaterial (InventoryPeriodID, SequenceNumber, NumberOfItems, BatchNumber, Project, OwnerCode) SELECT MAX(r.InventoryPeriodID), 1, 3, 'B-1', 'PROJ000001', 'G' FROM InventoryReportDate r WHERE r.RIS = @p0", Ris)
+        Execute("INSERT INTO InventoryElement (MaterialID, ElementWeight) SELECT MAX(m.MaterialID), 100 FROM InventoryMaterial m")
+        Execute("INSERT INTO InventoryIsotope (ElementID, MaterialType, GenericMaterialType, IsotopeWeight) SELECT MAX(e.ElementID), '81', '81', 7 FROM InventoryElement e")
+
+        InSAMSMode(Sub()
+                       Dim screen As SAMS742CForm = OpenFromHandler(Of SAMS742CForm)("mnuReport742CSimulated_Click")
+                       CType(Member(screen, "cboRIS"), Control).Text = Ris
+                       Press(screen, "btnLoad")
+                       Dim periods = CType(Member(screen, "Collection"), TalviTra.Inventory.ReportDate.Collection)
+                       Dim rows = CType(Member(Member(screen, "Inventory742CGrid"), "dgvGrid"), DataGridView)
+                       rows.CurrentCell = rows.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+                       Dim materials = CType(Member(Member(screen, "InventorySelectGrid"), "dgvGrid"), DataGridView)
+                       Assert.NotNull(materials.Columns("StateCode"))
+                       materials.Rows(0).Cells("StateCode").Value = "IL"
+                       Assert.Equal("IL", periods.Item(0).SAMSInventory742C.Item(0).StateCode)
+                       screen.Close()
+                   End Sub)
+    End Sub
+
     ''' <summary>
     ''' The simulated forms written since the list given, in BatchReportPath\PRINT\yyyymmdd (the
     ''' generator's files, not their "-clean" copies).

@@ -29,7 +29,7 @@ Public Class Collection
             .Add("Print", "Print")
             .Add("StreetAddress", "StreetAddress")
             .Add("City", "City")
-            .Add("State", "State")
+            .Add("StateCode", "StateCode")
             .Add("Zip", "Zip")
             ' GMaterialType is mapped because Obj reads it from the row. The other fields here are
             ' held in Obj fields.
