@@ -36,9 +36,6 @@ namespace CALVALIO
                             accessvCurrentIAEACom.Parameters.AddWithValue("@IAEAReportRIS", ris);
                             accessvCurrentIAEACom.Parameters.AddWithValue("@reportNumber", reportNumber);
                             accessEvvabexNewDb.Open();
-                            // The procedure runs here and then runs again when Fill executes the
-                            // same command, so whatever it writes happens twice per call.
-                            accessvCurrentIAEACom.ExecuteNonQuery();
                             sda.Fill(dt);
                         }
                     }
@@ -75,8 +72,6 @@ namespace CALVALIO
                         accessvCurrentIAEACom.Parameters.AddWithValue("@IAEAReportRIS", ris);
                         accessvCurrentIAEACom.Parameters.AddWithValue("@reportNumber", reportNumber);
                         accessEvvabexNewDb.Open();
-                        // The command runs once here and a second time inside Fill.
-                        accessvCurrentIAEACom.ExecuteNonQuery();
                         sda.Fill(dt);
                     }
                 }
