@@ -27,6 +27,9 @@ Partial Public Class IAEA288
                 'need to get the changes from datagridview & write them to the database
 
                 Dim dtChanges As DataTable = ChangesToDT(dgvChanges)
+                ' An open report's grid (it has the Changed column) is read now, before the forced
+                ' merge below reloads the form and unbinds it; a submitted one is read after.
+                Dim dtMainChanges As DataTable = If(dgvResults.Columns.Contains("Changed"), MainChangesToDT(dgvResults), Nothing)
 
 
                 ' ChangesToDT returns a table with no columns when the changes grid has no rows,
@@ -34,7 +37,7 @@ Partial Public Class IAEA288
                 If dtChanges.Columns.Count < 1 Then
                 Else
                     ' Forced rows from the changes grid are merged first, into a different target
-                    ' from the main results, and the form reloads before the main grid is read.
+                    ' from the main results.
                     If IAEA288REport.Merge288Report(dtChanges, "IAEA288DataNewForce") Then
                         InitializeForm()
                         MessageBox.Show("Forced Rows - Changes Saved")
@@ -42,7 +45,7 @@ Partial Public Class IAEA288
                         dgvResults.DataSource = Nothing
                     End If
                 End If
-                dtChanges = MainChangesToDT(dgvResults)
+                dtChanges = If(dtMainChanges, MainChangesToDT(dgvResults))
 
                 ' A table with no rows means no main result row was changed.
                 If dtChanges.Rows.Count < 1 Then

@@ -1,0 +1,73 @@
+''' <summary>
+''' The IAEA report screens of the IAEA menu, opened from the main window's menu as the user does
+''' (StockJobScreens). Facility ZZM288 and transfers ZZ2880nn belong to these tests only.
+''' </summary>
+Public Class IAEAReportJobTests
+
+    Private Const Ris As String = "ZZM288"
+
+    Private Shared Sub CleanUp()
+        Execute("DELETE FROM IAEA288DataNew WHERE IAEAReportRIS = @p0", Ris)
+        Execute("DELETE FROM IAEA288DataNewForce WHERE IAEAReportRIS = @p0", Ris)
+        Execute("DELETE FROM IAEA2015ReportNumber WHERE RIS = @p0", Ris)
+        Execute("DELETE FROM IAEAAttachedSelected WHERE RIS = @p0", Ris)
+        Execute("DELETE FROM TransactionIsotope WHERE ElementID IN (SELECT e.ElementID FROM TransactionElement e JOIN TransactionMaterial m ON m.MaterialID = e.MaterialID JOIN TransactionHeader h ON h.VersionID = m.VersionID JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber LIKE 'ZZ2880%')")
+        Execute("DELETE FROM TransactionElement WHERE MaterialID IN (SELECT m.MaterialID FROM TransactionMaterial m JOIN TransactionHeader h ON h.VersionID = m.VersionID JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber LIKE 'ZZ2880%')")
+        Execute("DELETE FROM TransactionMaterial WHERE VersionID IN (SELECT h.VersionID FROM TransactionHeader h JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber LIKE 'ZZ2880%')")
+        Execute("DELETE FROM TransactionProcess WHERE VersionID IN (SELECT h.VersionID FROM TransactionHeader h JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber LIKE 'ZZ2880%')")
+        Execute("DELETE FROM TransactionHeader WHERE SeriesID IN (SELECT SeriesID FROM TransferSeries WHERE TransferNumber LIKE 'ZZ2880%')")
+        Execute("DELETE FROM TransferSeries WHERE TransferNumber LIKE 'ZZ2880%'")
+    End Sub
+
+    ''' <summary>One shipment of the facility with one line of the batch; returns its MaterialID.</summary>
+    Private Shared Function Ship(ByVal transfer As String, ByVal batch As String, ByVal activityDate As Date) As Integer
+        Execute("INSERT INTO TransferSeries (ShipperRIS, ReceiverRIS, TransferNumber) VALUES (@p0, 'ZZM289', @p1)", Ris, transfer)
+        Execute("INSERT INTO TransactionHeader (SeriesID, ActionCode, VersionStatus, ActivityDate, ReportedByRIS) SELECT SeriesID, 'A', 'C', @p1, @p2 FROM TransferSeries WHERE TransferNumber = @p0", transfer, activityDate, Ris)
+        Execute("INSERT INTO TransactionProcess (VersionID, RIS) SELECT h.VersionID, @p1 FROM TransactionHeader h JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber = @p0", transfer, Ris)
+        Execute("INSERT INTO TransactionMaterial (VersionID, LineNumber, BatchNumber, CompCode, NumberOfItems) SELECT h.VersionID, 1, @p1, 'C1', 1 FROM TransactionHeader h JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber = @p0", transfer, batch)
+        Execute("INSERT INTO TransactionElement (MaterialID, ElementWeight) SELECT m.MaterialID, 1000 FROM TransactionMaterial m JOIN TransactionHeader h ON h.VersionID = m.VersionID JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber = @p0", transfer)
+        Execute("INSERT INTO TransactionIsotope (ElementID, MaterialType, IsotopeType, IsotopeWeight) SELECT e.ElementID, '10', 'U235', 40 FROM TransactionElement e JOIN TransactionMaterial m ON m.MaterialID = e.MaterialID JOIN TransactionHeader h ON h.VersionID = m.VersionID JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber = @p0", transfer)
+        Return CInt(Query("SELECT m.MaterialID FROM TransactionMaterial m JOIN TransactionHeader h ON h.VersionID = m.VersionID JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber = @p0", transfer).Rows(0)(0))
+    End Function
+
+    ''' <summary>
+    ''' Save Changes with a material forced onto the next report and an edited line of the shown
+    ''' report: both are saved, the forced line and then the edit.
+    ''' </summary>
+    <Fact>
+    Public Sub Icr288_SaveWithAForcedMaterialAndAnEditedLine_SavesBoth()
+        CleanUp()
+        Try
+            Execute("INSERT INTO IAEAAttachedSelected (RIS, StartDate) VALUES (@p0, '2020-01-01')", Ris)
+            Ship("ZZ288001", "B-1", #6/2/2025#)
+            Dim forced As Integer = Ship("ZZ288002", "B-2", #7/2/2025#)
+
+            Dim screen As IAEA288 = OpenFromMenu(Of IAEA288)("IAEA/IAEA 288 Report")
+            CType(Member(screen, "cbRIS"), ComboBox).SelectedValue = Ris
+            CType(Member(screen, "txtStartDate"), TextBox).Text = "06/01/2025"
+            CType(Member(screen, "txtEndDate"), TextBox).Text = "06/30/2025"
+            Press(screen, "btnProcess")
+
+            ' The line's report date is edited; leaving the row marks it Changed, as
+            ' dgvResults_RowValidating does (Mono's grid does not report the row dirty).
+            Dim results = CType(Member(screen, "dgvResults"), DataGridView)
+            results.Rows(0).Cells("T003_IAEAReportDate").Value = "20250701"
+            results.Rows(0).Cells("Changed").Value = True
+
+            CType(Member(screen, "txtMaterialID"), TextBox).Text = forced.ToString
+            Press(screen, "btnForceMaterial")
+            CType(Member(screen, "txtChangeComments"), TextBox).Text = "ZZ DATE"
+            Answered.Clear()
+            Press(screen, "btnSave")
+            Leave(screen)
+
+            Assert.Contains(Answered, Function(a) a.Contains("Forced Rows - Changes Saved"))
+            Assert.Contains(Answered, Function(a) a.Contains("Main Results - Changes Saved"))
+            Assert.Equal(1, Query("SELECT * FROM IAEA288DataNewForce WHERE IAEAReportRIS = @p0 AND MaterialID = @p1", Ris, forced).Rows.Count)
+            Assert.Equal("20250701", CStr(Query("SELECT T003_IAEAReportDate FROM IAEA288DataNew WHERE IAEAReportRIS = @p0 AND T446_BatchNumber = 'B-1'", Ris).Rows(0)(0)))
+        Finally
+            CleanUp()
+        End Try
+    End Sub
+
+End Class
