@@ -222,6 +222,9 @@ Public Class IAEA207
         Try
             If IsSaveValid() = True Then
                 Dim dt As DataTable = ChangesToDT(dgvChanges)
+                ' An open report's grid (it has the Changed column) is read now, before the forced
+                ' merge below reloads the form and unbinds it; a submitted one is read after.
+                Dim dtMain As DataTable = If(dgvResults.Columns.Contains("Changed"), MainChangesToDT(dgvResults), Nothing)
                 ' Forced and copied rows from the changes grid are merged before the main results,
                 ' each under its own name.
                 If dt.Columns.Count() < 1 Then
@@ -233,7 +236,7 @@ Public Class IAEA207
                         dgvResults.DataSource = Nothing
                     End If
                 End If
-                dt = MainChangesToDT(dgvResults)
+                dt = If(dtMain, MainChangesToDT(dgvResults))
                 If dt.Rows.Count < 1 Then
                     MessageBox.Show("No Changes Detected in Main Results")
                 Else

@@ -7,6 +7,9 @@ Public Class IAEAReportJobTests
     Private Const Ris As String = "ZZM288"
 
     Private Shared Sub CleanUp()
+        Execute("DELETE FROM IAEA2015ReportNumber WHERE ReportGroup = 'ICR-207' AND ReportNumber IN (SELECT IAEAReportNumber FROM IAEA207DataNew WHERE TransferNumber LIKE 'ZZ2880%')")
+        Execute("DELETE FROM IAEA207DataNew WHERE TransferNumber LIKE 'ZZ2880%'")
+        Execute("DELETE FROM IAEA207DataNewForce WHERE TransferNumber LIKE 'ZZ2880%'")
         Execute("DELETE FROM IAEA288DataNew WHERE IAEAReportRIS = @p0", Ris)
         Execute("DELETE FROM IAEA288DataNewForce WHERE IAEAReportRIS = @p0", Ris)
         Execute("DELETE FROM IAEA2015ReportNumber WHERE RIS = @p0", Ris)
@@ -65,6 +68,47 @@ Public Class IAEAReportJobTests
             Assert.Contains(Answered, Function(a) a.Contains("Main Results - Changes Saved"))
             Assert.Equal(1, Query("SELECT * FROM IAEA288DataNewForce WHERE IAEAReportRIS = @p0 AND MaterialID = @p1", Ris, forced).Rows.Count)
             Assert.Equal("20250701", CStr(Query("SELECT T003_IAEAReportDate FROM IAEA288DataNew WHERE IAEAReportRIS = @p0 AND T446_BatchNumber = 'B-1'", Ris).Rows(0)(0)))
+        Finally
+            CleanUp()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Save Changes with the waiting forced lines shown (the forced-lines link) and an edited line
+    ''' of the shown report: both are saved, the forced lines and then the edit. The 207 report
+    ''' takes every facility's lines, so the transfer lies in 2033, where no other data is.
+    ''' </summary>
+    <Fact>
+    Public Sub Icr207_SaveWithTheForcedLinesShownAndAnEditedLine_SavesBoth()
+        CleanUp()
+        Try
+            Ship("ZZ288003", "B-3", #6/2/2033#)
+
+            Dim screen As IAEA207 = OpenFromMenu(Of IAEA207)("IAEA/IAEA 207 Report")
+            CType(Member(screen, "txtStartDate"), TextBox).Text = "06/01/2033"
+            CType(Member(screen, "txtEndDate"), TextBox).Text = "06/30/2033"
+            Press(screen, "btnProcess")
+            ' The generated report is found by its number, which opens its lines for editing.
+            CType(Member(screen, "txtPastReport"), TextBox).Text = CStr(Query("SELECT IAEAReportNumber FROM IAEA207DataNew WHERE TransferNumber = 'ZZ288003'").Rows(0)(0))
+            Run(screen, "btnFind_Click_1", Member(screen, "btnFind"), EventArgs.Empty)
+
+            ' The line's report date is edited; leaving the row marks it Changed, as
+            ' dgvResults_RowValidating does (Mono's grid does not report the row dirty).
+            Dim results = CType(Member(screen, "dgvResults"), DataGridView)
+            results.Rows(0).Cells("T003_IAEAReportDate").Value = "20330701"
+            results.Rows(0).Cells("Changed").Value = True
+
+            ' A line waiting to be forced onto the next report, shown by the link.
+            Execute("INSERT INTO IAEA207DataNewForce (active, TransferNumber, T446_BatchNumber, forceonreport) VALUES (1, 'ZZ288009', 'F-9', 1)")
+            Run(screen, "lblForce_LinkClicked", Member(screen, "lblForce"), New LinkLabelLinkClickedEventArgs(Nothing))
+            CType(Member(screen, "txtChangeComments"), TextBox).Text = "ZZ DATE"
+            Answered.Clear()
+            Press(screen, "btnSave")
+            Leave(screen)
+
+            Assert.Contains(Answered, Function(a) a.Contains("Forced Rows - Changes Saved"))
+            Assert.Contains(Answered, Function(a) a.Contains("Main Results - Changes Saved"))
+            Assert.Equal("20330701", CStr(Query("SELECT T003_IAEAReportDate FROM IAEA207DataNew WHERE TransferNumber = 'ZZ288003'").Rows(0)(0)))
         Finally
             CleanUp()
         End Try
