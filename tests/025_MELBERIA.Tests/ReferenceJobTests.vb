@@ -35,6 +35,28 @@ Public Class ReferenceJobTests
     End Sub
 
     <Fact>
+    Public Sub ContractorDirectory_CostLeftEmptyOrNotANumber_KeepsTheStoredCost()
+        Execute("DELETE FROM ContractorDirectory WHERE RIS = 'ZR9'")
+        Execute("INSERT INTO ContractorDirectory (RIS, Contract, NCOST_IN_C) VALUES ('ZR9', 'ZR CONTRACT', '1500')")
+        Try
+            Dim screen As ContractorDirectoryForm = OpenFromMenu(Of ContractorDirectoryForm)("Authority Reference/Contractor Directory")
+            Dim entry = CType(CType(Member(screen, "Grid"), LSGrid.Grid).CurrentItem, RalraLor.ContractorDirectory.Obj)
+            Dim stored As Integer = entry.NCOST_IN_C
+            Dim cost = CType(Member(screen, "txtCost"), TextBox)
+            ' The cost box is cleared, given letters, given a number too large for the cost, and left.
+            For Each typed As String In {"", "ABC", "99999999999"}
+                cost.Text = typed
+                Run(screen, "txtControl_Leave", cost, EventArgs.Empty)
+                Assert.Equal(CStr(stored), cost.Text)
+            Next
+            Assert.Equal(stored, entry.NCOST_IN_C)
+            Leave(screen)
+        Finally
+            Execute("DELETE FROM ContractorDirectory WHERE RIS = 'ZR9'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Contact_AddedWithoutLastName_IsRefusedOnTheScreen()
         Dim screen As BaseForm = OpenFromMenu(Of BaseForm)("Authority Reference/Contact")
         Press(screen, "cmdAdd")
