@@ -109,9 +109,9 @@ Public Class DeleteIAEADataForm
     End Sub
 
     Private Sub btn_Delete_Click(sender As Object, e As EventArgs) Handles btn_Delete.Click
-        ' The delete runs only when this log call returns True. A second entry of type Deleted is
+        ' The delete runs only when this log call returns True. A second entry of type Complete is
         ' written after the Select block, whether a record was deleted, rejected or never chosen.
-        If Me.LogAction(Utility.LogActionType.NewandUpdated, "IAEADelete207/288") = True Then
+        If Me.LogAction(Utility.LogActionType.Start, "IAEADelete207/288") = True Then
             Dim deleteID As Integer = 0
             Dim deleteReportName As String = ""
             Dim deleteRis As String = ""
@@ -158,7 +158,7 @@ Public Class DeleteIAEADataForm
                     MsgBox("ERROR:" & vbCrLf &
                            "You May Only Delete One Record At A Time")
             End Select
-            Call Me.LogAction(Utility.LogActionType.Deleted, "IAEADelete207/288")
+            Call Me.LogAction(Utility.LogActionType.Complete, "IAEADelete207/288")
         End If
     End Sub
     Private Sub LoadIAEAReportGrid()

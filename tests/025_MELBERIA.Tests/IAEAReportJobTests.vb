@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The IAEA report screens of the IAEA menu, opened from the main window's menu as the user does
-''' (StockJobScreens). Facility ZZM288 and transfers ZZ2880nn belong to these tests only.
+''' (StockJobScreens), and the Delete IAEA Data screen, which no menu item opens, opened beside the
+''' main window. Facility ZZM288 and transfers ZZ2880nn belong to these tests only.
 ''' </summary>
 Public Class IAEAReportJobTests
 
@@ -14,6 +15,7 @@ Public Class IAEAReportJobTests
         Execute("DELETE FROM IAEA288DataNewForce WHERE IAEAReportRIS = @p0", Ris)
         Execute("DELETE FROM IAEA2015ReportNumber WHERE RIS = @p0", Ris)
         Execute("DELETE FROM IAEAAttachedSelected WHERE RIS = @p0", Ris)
+        Execute("DELETE FROM IAEAReportNumber WHERE RIS = @p0", Ris)
         Execute("DELETE FROM TransactionIsotope WHERE ElementID IN (SELECT e.ElementID FROM TransactionElement e JOIN TransactionMaterial m ON m.MaterialID = e.MaterialID JOIN TransactionHeader h ON h.VersionID = m.VersionID JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber LIKE 'ZZ2880%')")
         Execute("DELETE FROM TransactionElement WHERE MaterialID IN (SELECT m.MaterialID FROM TransactionMaterial m JOIN TransactionHeader h ON h.VersionID = m.VersionID JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber LIKE 'ZZ2880%')")
         Execute("DELETE FROM TransactionMaterial WHERE VersionID IN (SELECT h.VersionID FROM TransactionHeader h JOIN TransferSeries s ON s.SeriesID = h.SeriesID WHERE s.TransferNumber LIKE 'ZZ2880%')")
@@ -109,6 +111,43 @@ Public Class IAEAReportJobTests
             Assert.Contains(Answered, Function(a) a.Contains("Forced Rows - Changes Saved"))
             Assert.Contains(Answered, Function(a) a.Contains("Main Results - Changes Saved"))
             Assert.Equal("20330701", CStr(Query("SELECT T003_IAEAReportDate FROM IAEA207DataNew WHERE TransferNumber = 'ZZ288003'").Rows(0)(0)))
+        Finally
+            CleanUp()
+        End Try
+    End Sub
+
+    ''' <summary>The Delete IAEA Data screen over the filter's rows, the one row it shows selected.</summary>
+    Private Shared Function DeleteScreenWith(ByVal reportNumber As String) As DeleteIAEADataForm
+        Dim main As mdiMain = StockJobScreens.Main
+        Dim screen As New DeleteIAEADataForm(New NS_IAEA.IAEA.ReportNumber.Collection, New TelmeNo.Errors.Collection)
+        screen.Show()
+        CType(Member(screen, "cbo_RIS"), ComboBox).Text = Ris
+        CType(Member(screen, "txt_ReportNumber"), TextBox).Text = reportNumber
+        Press(screen, "btn_Load")
+        Dim grid = CType(Member(Member(screen, "grdIAEAReportNumber"), "dgvGrid"), DataGridView)
+        Assert.Equal(1, grid.Rows.Count)
+        grid.Rows(0).Selected = True
+        Return screen
+    End Function
+
+    ''' <summary>
+    ''' Delete IAEA Data: of reports 3, 4 and 5 of the facility, 3 loaded alone by its number is
+    ''' refused, as not the latest; 5 is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteIAEAData_DeletesTheLatestReportNumberOnly()
+        CleanUp()
+        Try
+            For Each number As Integer In {3, 4, 5}
+                Execute("INSERT INTO IAEAReportNumber (RIS, ReportGroup, ReportNumber, ReportName, ProcessPeriod, DateGenerated) VALUES (@p0, 'ICR-288', @p1, 'ICR-288', @p2, @p3)", Ris, number, 202500 + number, New Date(2025, number, 1))
+            Next
+            For Each number As String In {"3", "5"}
+                Dim screen As DeleteIAEADataForm = DeleteScreenWith(number)
+                Press(screen, "btn_Delete")
+                screen.Close()
+            Next
+
+            Assert.Equal({3, 4}, Query("SELECT ReportNumber FROM IAEAReportNumber WHERE RIS = @p0 ORDER BY ReportNumber", Ris).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
         Finally
             CleanUp()
         End Try
