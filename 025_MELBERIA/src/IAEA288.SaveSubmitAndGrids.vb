@@ -212,10 +212,10 @@ Partial Public Class IAEA288
 
     Private Sub btnIAEASubmit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnIAEASubmit.Click
         Dim repNo As Integer
-        ' The report number comes from the first row; a value that is not a number leaves 0 and
-        ' reports an error.
-        Integer.TryParse(dgvResults.Rows(0).Cells("IAEAReportNumber").Value.ToString, repNo)
         Try
+            ' The report number comes from the first row; a value that is not a number leaves 0 and
+            ' reports an error. With no row (none shown yet, or after a save) the catch reports it.
+            Integer.TryParse(dgvResults.Rows(0).Cells("IAEAReportNumber").Value.ToString, repNo)
             If repNo > 0 Then
                 ' The submitted date is set before the version and line stats are updated.
                 IAEA288REport.Update288SubmittedDate(repNo, cbRIS.SelectedValue.ToString)

@@ -76,6 +76,26 @@ Public Class IAEAReportJobTests
     End Sub
 
     ''' <summary>
+    ''' Mark Submitted before any report is shown (the results grid has no row) reports the error
+    ''' instead of throwing out of the screen.
+    ''' </summary>
+    <Fact>
+    Public Sub Icr288_MarkSubmittedWithNoReportShown_ReportsTheError()
+        CleanUp()
+        Try
+            Execute("INSERT INTO IAEAAttachedSelected (RIS, StartDate) VALUES (@p0, '2020-01-01')", Ris)
+            Dim screen As IAEA288 = OpenFromMenu(Of IAEA288)("IAEA/IAEA 288 Report")
+            Answered.Clear()
+            Press(screen, "btnIAEASubmit")
+            Leave(screen)
+
+            Assert.Contains(Answered, Function(a) a.Contains("Error Updating Submitted Date"))
+        Finally
+            CleanUp()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Save Changes with the waiting forced lines shown (the forced-lines link) and an edited line
     ''' of the shown report: both are saved, the forced lines and then the edit. The 207 report
     ''' takes every facility's lines, so the transfer lies in 2033, where no other data is.
