@@ -3360,7 +3360,12 @@ Public Class NSDataLogic
     'create new sql transaction object
     Dim theTransaction As SqlTransaction = DirectCast(MyConnection.BeginTransaction(IsolationLevel.RepeatableRead), SqlTransaction)
 
-    CreateTemporaryTable(table, theTransaction)
+    Try
+      CreateTemporaryTable(table, theTransaction)
+    Catch
+      theTransaction.Rollback()
+      Throw
+    End Try
 
 
     FillTemporaryTable(table, theTransaction)
@@ -3381,14 +3386,20 @@ Public Class NSDataLogic
   End Sub
 
   ''' <summary>
-  ''' A failed create or fill rolls the transaction back, which also removes the temporary table.
+  ''' A failed create or fill rolls the transaction back, which also removes the temporary table. A
+  ''' failed create is then rethrown.
   ''' </summary>
   Public Overloads Sub SaveDataTableToTemp(ByRef table As DataTable, ByVal userName As String, ByVal tempTableName As String, ByRef Success As Boolean, ByRef errorcode As Integer)
 
     'create new sql transaction object
     Dim theTransaction As SqlTransaction = DirectCast(MyConnection.BeginTransaction(IsolationLevel.RepeatableRead), SqlTransaction)
 
-    CreateTemporaryTable(table, theTransaction, Success, errorcode)
+    Try
+      CreateTemporaryTable(table, theTransaction, Success, errorcode)
+    Catch
+      theTransaction.Rollback()
+      Throw
+    End Try
 
     If Success = True Then
       FillTemporaryTable(table, theTransaction, Success, errorcode)

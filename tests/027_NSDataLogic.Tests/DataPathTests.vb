@@ -172,6 +172,28 @@ Public Class DataPathTests
         Assert.True(table.Rows(1).HasErrors)
     End Sub
 
+    ''' <summary>
+    ''' Staging a table again under a name the session still holds (as a second file load staging
+    ''' its errors) fails, and each overload ends the transaction it began: later transactions on
+    ''' the shared connection still run.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataTableToTemp_NameAlreadyStaged_FailsAndLaterSavesStillRun()
+        Dim table As New DataTable("NSDataLogicStaged")
+        table.Columns.Add("Name", GetType(String))
+        table.Rows.Add("first")
+        Dim success As Boolean
+        Dim errorcode As Integer
+        DataLogic.SaveDataTableToTemp(table, "user", table.TableName)
+
+        Assert.ThrowsAny(Of Exception)(Sub() DataLogic.SaveDataTableToTemp(table, "user", table.TableName))
+        Assert.ThrowsAny(Of Exception)(Sub() DataLogic.SaveDataTableToTemp(table, "user", table.TableName, success, errorcode))
+        DataLogic.DropTemporaryTable(table.TableName)
+
+        DataLogic.SaveDataTableToTemp(table, "user", table.TableName)
+        DataLogic.DropTemporaryTable(table.TableName)
+    End Sub
+
     Private Function LoadStaticData() As DataSet
         Return LoadTable("StaticData", "StaticDataID")
     End Function
