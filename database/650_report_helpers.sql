@@ -3,11 +3,12 @@
 -- (ReportForm, SpecialRequest, BatchReportForm: REPORT DESTINATION/LEVEL/FREQUENCY, SAMS
 -- classification).
 --
--- ReportGenerator (032) runs a report as text, positionally:
---   exec <ProcedureName> 'ReportID', 'Level', 'RespRIS', 'Frequency', '<file>', [SAMS: 'SetClass',] <parameters>
--- with the ReportIDParameters values in OrderBy order: text quoted; a date as the client's
--- short date text ('1/1/1900' when none was entered); a number as text, or 0 when blank; a
--- yes/no as 'Y'/'N'. The result sets become the report XML (Table, Table1, Table2, ...) that
+-- ReportGenerator (032) runs a report positionally, each value a parameter:
+--   exec [<ProcedureName>] @P1 (ReportID), @P2 (Level), @P3 (RespRIS), @P4 (Frequency), @P5 (<file>), [SAMS: SetClass,] <parameters>
+-- with the ReportIDParameters values in OrderBy order, each sent as text: text without its
+-- quotes; a date as the client's short date text ('1/1/1900' when none was entered); a number
+-- as text, or 0 when blank; a yes/no as 'Y'/'N'. The result sets become the report XML
+-- (Table, Table1, Table2, ...) that
 -- the style sheet and the Crystal viewer forms read: MAINREPORT (the rows; TableName first,
 -- ClassifyByRIS names the RIS whose classification applies), REPORTDATA (titles and
 -- classification; 032 reads ClassificationLevel and writes ADCName/ADCJobTitle/ADCDate), and

@@ -270,7 +270,7 @@ Public Class ReportLogForm
                 ReportSuffix = RunDate.Year.ToString & IIf(RunDate.Month.ToString.Trim.Length < 2, "0" + RunDate.Month.ToString.Trim, RunDate.Month.ToString.Trim) & IIf(RunDate.Day.ToString.Trim.Length < 2, "0" + RunDate.Day.ToString.Trim, RunDate.Day.ToString.Trim) & "\"
                 ' A separator is added after ReportFolder where it has none. XML reports sit in a
                 ' per-day subfolder under their destination, named after the run date.
-                FullPath = IO.Path.Combine(ReportFolder, DestinationFolder & "\" & ReportSuffix & FileNameOnly)
+                FullPath = IO.Path.Combine(ReportFolder, DestinationFolder) & "\" & ReportSuffix & FileNameOnly
                 ReportSuffix = "iexplore.exe"
             Else
                 IsXML = False
@@ -341,7 +341,7 @@ Public Class ReportLogForm
                         Dim YearMonthDayPath As String
                         ' This folder uses today's date, not the report's run date. It is created
                         ' below if missing.
-                        YearMonthDayPath = IO.Path.Combine(ReportFolder, DestinationFolder & "\" & Now.Year.ToString & CStr(IIf(Now.Month.ToString.Trim.Length < 2, "0" & Now.Month.ToString.Trim, Now.Month.ToString.Trim)) & CStr(IIf(Now.Day.ToString.Trim.Length < 2, "0" & Now.Day.ToString.Trim, Now.Day.ToString.Trim)) & "\")
+                        YearMonthDayPath = IO.Path.Combine(ReportFolder, DestinationFolder) & "\" & Now.Year.ToString & CStr(IIf(Now.Month.ToString.Trim.Length < 2, "0" & Now.Month.ToString.Trim, Now.Month.ToString.Trim)) & CStr(IIf(Now.Day.ToString.Trim.Length < 2, "0" & Now.Day.ToString.Trim, Now.Day.ToString.Trim)) & "\"
 
                         Dim bCRExists As Boolean = False
 
