@@ -130,38 +130,12 @@ Public Class CommunicationJobTests
                     Assert.Equal({If(links(i).TransferNumber = "00000077", "CQB", "CQC")}, batches)
                 Next
             Finally
-                AnsweringChanges(TelmeNo.ChangesPendingForm.UserResponse.Discard, Sub() screen.Close())
+                Answering(Sub() screen.Close(), TelmeNo.ChangesPendingForm.UserResponse.Discard)
             End Try
         Finally
             RemoveTestData()
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Runs the action answering the pending-changes question with that response (OK to the other
-    ''' boxes); returns the texts of the boxes answered OK.
-    ''' </summary>
-    Private Shared Function AnsweringChanges(ByVal response As TelmeNo.ChangesPendingForm.UserResponse, ByVal action As Action) As List(Of String)
-        Dim shown As New List(Of String)
-        Using timer As New Timer With {.Interval = 100}
-            AddHandler timer.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If TypeOf f Is TelmeNo.ChangesPendingForm Then
-                                               CType(f, TelmeNo.ChangesPendingForm).Response = response
-                                               f.Close()
-                                           ElseIf f.Modal Then
-                                               Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                               shown.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
-                                               f.DialogResult = DialogResult.OK
-                                               f.Close()
-                                           End If
-                                       Next
-                                   End Sub
-            timer.Start()
-            action()
-        End Using
-        Return shown
-    End Function
 
     ''' <summary>
     ''' COMEDIT: the copy of the document (same serial, revision and type) is pending when Refresh is
@@ -184,14 +158,15 @@ Public Class CommunicationJobTests
                 Assert.Equal(2, documents.Count)
 
                 Dim refresh As MethodInfo = GetType(CommunicationsForm).GetMethod("btnRefresh_Click", BindingFlags.NonPublic Or BindingFlags.Instance)
-                Dim shown As List(Of String) = AnsweringChanges(TelmeNo.ChangesPendingForm.UserResponse.Save, Sub() refresh.Invoke(screen, {screen, EventArgs.Empty}))
+                Answered.Clear()
+                Answering(Sub() refresh.Invoke(screen, {screen, EventArgs.Empty}), TelmeNo.ChangesPendingForm.UserResponse.Save)
 
-                Assert.Contains(shown, Function(text) text.Contains("Duplicates"))
+                Assert.Contains(Answered, Function(text) text.Contains("Duplicates"))
                 Assert.Equal(2, documents.Count)
                 Assert.True(documents.Dirty)
                 Assert.Equal(1, Query("SELECT HeaderId FROM ComHeader WHERE SerialNumber = @p0", Serial).Rows.Count)
             Finally
-                AnsweringChanges(TelmeNo.ChangesPendingForm.UserResponse.Discard, Sub() screen.Close())
+                Answering(Sub() screen.Close(), TelmeNo.ChangesPendingForm.UserResponse.Discard)
             End Try
         Finally
             RemoveTestData()

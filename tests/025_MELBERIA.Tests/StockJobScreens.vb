@@ -54,11 +54,13 @@ Friend Module StockJobScreens
 
     ''' <summary>
     ''' Runs the action; any modal dialog it shows is answered with Answer, its text kept in Answered.
+    ''' The pending-changes question is answered with the response given (Cancel unless told).
     ''' </summary>
-    Friend Sub Answering(ByVal action As Action)
+    Friend Sub Answering(ByVal action As Action, Optional ByVal changes As TelmeNo.ChangesPendingForm.UserResponse = TelmeNo.ChangesPendingForm.UserResponse.Cancel)
         Using timer As New Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub()
                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                           If TypeOf f Is TelmeNo.ChangesPendingForm Then CType(f, TelmeNo.ChangesPendingForm).Response = changes
                                            If f.Modal Then
                                                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                                Answered.Add(f.Text & ": " & If(text Is Nothing, String.Join(" | ", AllTexts(f)), CStr(text.GetValue(f))))
