@@ -43,7 +43,7 @@ Public Class ConfirmationOfThirdPartyOnRetransfer
 
     Private Sub btnLoadDetails_Click(sender As Object, e As EventArgs) Handles btnLoadDetails.Click
         'if selected index is not null
-        If (dgConfirmationOfThirdPartyOnRetransfer.RowCount > 0) AndAlso (dgConfirmationOfThirdPartyOnRetransfer.CurrentRow().Selected = True) Then
+        If (dgConfirmationOfThirdPartyOnRetransfer.RowCount > 0) AndAlso (dgConfirmationOfThirdPartyOnRetransfer.CurrentRow IsNot Nothing) AndAlso (dgConfirmationOfThirdPartyOnRetransfer.CurrentRow().Selected = True) Then
             Dim report As Annex_Data.Database = New Annex_Data.Database()
             Dim ds As DataSet
             Dim keyValue As Integer = Convert.ToInt32(dgConfirmationOfThirdPartyOnRetransfer.CurrentRow.Cells("idx").Value)

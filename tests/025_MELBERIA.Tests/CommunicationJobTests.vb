@@ -236,6 +236,23 @@ Public Class CommunicationJobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' INFOOTHERPARTIESRETRANSFERS: Load Details after a search with no hits, where the grid has no
+    ''' current row, loads nothing and leaves the detail grids empty.
+    ''' </summary>
+    <Fact>
+    Public Sub ThirdPartyRetransfer_LoadDetailsAfterASearchWithNoHitsLoadsNothing()
+        Dim screen As ConfirmationOfThirdPartyOnRetransfer = OpenFromMenu(Of ConfirmationOfThirdPartyOnRetransfer)("Communications/Confirmation to Third Party on Retransfer")
+        Try
+            CType(Member(screen, "txtShipperRIS"), TextBox).Text = "CQNONE"
+            Press(screen, "btnSearch5")
+            Press(screen, "btnLoadDetails")
+            Assert.Null(CType(Member(screen, "dgMaterial"), DataGridView).DataSource)
+        Finally
+            screen.Close()
+        End Try
+    End Sub
+
     ''' <summary>Makes the row of that reference the grid's current, selected row.</summary>
     Private Shared Sub SelectRow(ByVal grid As DataGridView, ByVal reference As String)
         Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Convert.ToString(r.Cells("ReferenceNumber").Value) = reference)
