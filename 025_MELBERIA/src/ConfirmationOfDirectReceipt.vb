@@ -13,7 +13,7 @@ Public Class ConfirmationOfDirectReceipt
 
     End Sub
     Private Sub btnLoadDetails_Click(sender As Object, e As EventArgs) Handles btnLoadDetails.Click
-        If dgConfirmationOfDirectReceipt.RowCount > 0 AndAlso dgConfirmationOfDirectReceipt.CurrentRow.Selected = True Then
+        If dgConfirmationOfDirectReceipt.RowCount > 0 AndAlso dgConfirmationOfDirectReceipt.CurrentRow IsNot Nothing AndAlso dgConfirmationOfDirectReceipt.CurrentRow.Selected = True Then
             Dim database As Annex_Data.Database = New Annex_Data.Database()
             Dim melberiaDataSource As Data.DataSet
             Dim sIdx As Integer = Convert.ToInt32(dgConfirmationOfDirectReceipt.CurrentRow.Cells("idx").Value)

@@ -42,7 +42,7 @@ Public Class ConfirmationOfShipment
 
     Private Sub btnLoadDetails_Click(sender As Object, e As EventArgs) Handles btnLoadDetails.Click
 
-        If dgConfirmationOfShipment.RowCount > 0 AndAlso dgConfirmationOfShipment.CurrentRow.Selected = True Then
+        If dgConfirmationOfShipment.RowCount > 0 AndAlso dgConfirmationOfShipment.CurrentRow IsNot Nothing AndAlso dgConfirmationOfShipment.CurrentRow.Selected = True Then
             Dim db As New Annex_Data.Database
             Dim annexID As Int32 = Convert.ToInt32(dgConfirmationOfShipment.CurrentRow.Cells("idx").Value)
             ' The eight tables are bound by position, so their order must match the tabs:

@@ -37,7 +37,7 @@ Public Class NotificationOfThirdPartyOnRetransfer
 
     Private Sub btnLoadDetails_Click(sender As Object, e As EventArgs) Handles btnLoadDetails.Click
         ' AndAlso skips reading CurrentRow when the grid is empty.
-        If dgNotificationOfThirdPartyOnRetransfer.RowCount > 0 AndAlso dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Selected = True Then
+        If dgNotificationOfThirdPartyOnRetransfer.RowCount > 0 AndAlso dgNotificationOfThirdPartyOnRetransfer.CurrentRow IsNot Nothing AndAlso dgNotificationOfThirdPartyOnRetransfer.CurrentRow.Selected = True Then
             Dim dst As DataSet
             Dim ds As Annex_Data.Database = New Annex_Data.Database()
             ' The grid source must supply the columns idx, Revision, MELBERIA_Country_Code,
