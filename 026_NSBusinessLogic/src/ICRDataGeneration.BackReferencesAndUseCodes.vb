@@ -489,10 +489,11 @@ three:
         Dim lcGetStatus As String = ""
 
         Dim rows() As DataRow
-        Dim row As DataRow
+        Dim row As DataRow = MatlRow
         rows = trData.Tables("TransactionMaterial").Select("VersionID = " & VersionID.ToString(), "LineNumber")
         For n As Integer = 0 To rows.Length - 1
-            row = rows(n)
+            MatlRow = rows(n)
+            SetMatlValues()
             If CheckBlend() Then
                 If CheckMaterialType(GenericMaterialType) Then
                     lcGetStatus = DetermineEntryStatusofLine()
@@ -505,6 +506,9 @@ three:
                 End If
             End If
         Next
+        ' Each line was loaded above; the caller's line is loaded again.
+        MatlRow = row
+        SetMatlValues()
 
         ' Returns the larger of the W count (which includes N) and the V count. For example, 1 W
         ' and 3 V give 3.
