@@ -306,11 +306,11 @@ Partial Public Class ICRDataGeneration
     End Sub
     Private Sub UpdateNumberOfLinesWRecord()
         Dim dtrHeader As DataRow
-        ' The NumberOfLines of each generated W header is set to the IAEAReportNumber of a
+        ' The NumberOfLines of each generated W header is set to the NumberOfLines of a
         ' matching header. With several matches, the last one in VersionID order wins.
         For Each dtrHeader In trData.Tables(IAEAHeader).Select("SeriesID = " & SeriesID.ToString & " and CorrectionNumber = '" & sCorrectionNumber & "' and ActionCode = '" & sActionCode & "' and GeneratedData = '" & sGeneratedData & "'", "VersionID")
             For Each dtrHeaderR As DataRow In trData.Tables(IAEAHeader).Select("SeriesID = " & SeriesID.ToString & " and CorrectionNumber = '" & sCorrectionNumber & "' and ActionCode = 'W' and GeneratedData = '" & sGeneratedData & "'", "VersionID")
-                dtrHeaderR("NumberOfLines") = GetIntValue(dtrHeader, "IAEAReportNumber")
+                dtrHeaderR("NumberOfLines") = GetIntValue(dtrHeader, "NumberOfLines")
             Next
         Next
     End Sub
