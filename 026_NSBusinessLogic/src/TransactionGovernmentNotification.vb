@@ -436,6 +436,8 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                             LineCounter = LineCounter + 1
                         Next
                     End If
+                    ' GNV is checked once per version, over its obligation lines alone.
+                    RunNotificationType5(gnData.Tables("GovernmentNotification"))
                 Next
             End If
         Next
@@ -1350,15 +1352,15 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
             Dim oblIsoRows() As DataRow
 
             oblMatlRows = trData.Tables("TRANSACTIONOBLIGATIONMATERIAL").Select("VersionID = " & VersionID.ToString(), "VersionID, LineNumber")
-            For Each MatlRow In oblMatlRows
+            For Each oblMatlRow In oblMatlRows
                 SetOblMatlValues()
 
                 oblElemRows = trData.Tables("TRANSACTIONOBLIGATIONELEMENT").Select("ObligationID = " & ObligationID.ToString(), "ObligationID, ElementID")
-                For Each ElemRow In oblElemRows
+                For Each oblElemRow In oblElemRows
                     SetOblElemValues()
 
                     oblIsoRows = trData.Tables("TRANSACTIONOBLIGATIONISOTOPE").Select("ElementID = " & ElementID.ToString(), "ElementID, IsotopeID")
-                    For Each IsoRow In oblIsoRows
+                    For Each oblIsoRow In oblIsoRows
 
                         SetOblIsoValues()
                         ' Trim treats Nothing and blank GeneratedData alike as empty, unlike the
@@ -1433,15 +1435,15 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
                 PreviousCountry = CountryOfObligation
             End If
             oblMatlRows = trData.Tables("TRANSACTIONOBLIGATIONMATERIAL").Select("VersionID = " & VersionID.ToString(), "VersionID, LineNumber")
-            For Each MatlRow In oblMatlRows
+            For Each oblMatlRow In oblMatlRows
                 SetOblMatlValues()
 
                 oblElemRows = trData.Tables("TRANSACTIONOBLIGATIONELEMENT").Select("ObligationID = " & ObligationID.ToString(), "ObligationID, ElementID")
-                For Each ElemRow In oblElemRows
+                For Each oblElemRow In oblElemRows
                     SetOblElemValues()
 
                     oblIsoRows = trData.Tables("TRANSACTIONOBLIGATIONISOTOPE").Select("ElementID = " & ElementID.ToString(), "ElementID, IsotopeID")
-                    For Each IsoRow In oblIsoRows
+                    For Each oblIsoRow In oblIsoRows
                         SetOblIsoValues()
                         If Skip = False Then
                             If CountryOfObligation = "WR" Then
