@@ -808,15 +808,15 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
             If trData.Tables("TRANSACTIONOBLIGATIONMATERIAL").Select("VersionID = " & VersionID.ToString(), "VersionID, LineNumber").Length > 0 Then
 
                 oblMatlRows = trData.Tables("TRANSACTIONOBLIGATIONMATERIAL").Select("VersionID = " & VersionID.ToString(), "VersionID, LineNumber")
-                For Each MatlRow In oblMatlRows
+                For Each oblMatlRow In oblMatlRows
                     SetOblMatlValues()
 
                     oblElemRows = trData.Tables("TRANSACTIONOBLIGATIONELEMENT").Select("ObligationID = " & ObligationID.ToString(), "ObligationID, ElementID")
-                    For Each ElemRow In oblElemRows
+                    For Each oblElemRow In oblElemRows
                         SetOblElemValues()
 
                         oblIsoRows = trData.Tables("TRANSACTIONOBLIGATIONISOTOPE").Select("ElementID = " & ElementID.ToString(), "ElementID, IsotopeID")
-                        For Each IsoRow In oblIsoRows
+                        For Each oblIsoRow In oblIsoRows
 
                             SetOblIsoValues()
                             If Skip = False Then
@@ -1224,15 +1224,15 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
             If trData.Tables("TRANSACTIONOBLIGATIONMATERIAL").Select("VersionID = " & VersionID.ToString(), "VersionID, LineNumber").Length > 0 Then
 
                 oblMatlRows = trData.Tables("TRANSACTIONOBLIGATIONMATERIAL").Select("VersionID = " & VersionID.ToString(), "VersionID, LineNumber")
-                For Each MatlRow In oblMatlRows
+                For Each oblMatlRow In oblMatlRows
                     SetOblMatlValues()
 
                     oblElemRows = trData.Tables("TRANSACTIONOBLIGATIONELEMENT").Select("ObligationID = " & ObligationID.ToString(), "ObligationID, ElementID")
-                    For Each ElemRow In oblElemRows
+                    For Each oblElemRow In oblElemRows
                         SetOblElemValues()
 
                         oblIsoRows = trData.Tables("TRANSACTIONOBLIGATIONISOTOPE").Select("ElementID = " & ElementID.ToString(), "ElementID, IsotopeID")
-                        For Each IsoRow In oblIsoRows
+                        For Each oblIsoRow In oblIsoRows
 
                             SetOblIsoValues()
                             If Skip = False Then
