@@ -80,9 +80,8 @@ Public Class NSDataLogic
   ''' <summary>
   ''' Start actions try to take the named lock, and End actions, with or without errors, release it.
   ''' A log row is written only when logging is on and the lock step succeeded. The return value is
-  ''' the lock result. Report Ended and Report Ended With Errors never touch a lock and leave the
-  ''' result False, so they are never logged and return False. The names the screens pass
-  ''' (AttemptingSave, Save, Start, BeginProcess, Close, ...) are taken as the step they stand for.
+  ''' the lock result. The names the screens pass (AttemptingSave, Save, Start, BeginProcess, Close,
+  ''' ...) are taken as the step they stand for.
   ''' </summary>
   Public Function LogAction(ByVal myLogActionType As NS_Utility.Utility.LogActionType, ByVal Form_ReportName As String, ByVal LockingProcessName As String) As Boolean Implements INSDataLogic.LogAction
 
@@ -165,10 +164,13 @@ Public Class NSDataLogic
         logType = "Report Ended"
         reportName = Form_ReportName
 
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
       Case NS_Utility.Utility.LogActionType.ReportEndedWithErrors
         logType = "Report Ended With Errors"
         reportName = Form_ReportName
+
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
       Case NS_Utility.Utility.LogActionType.ProcessingOperationStarted, NS_Utility.Utility.LogActionType.Start, NS_Utility.Utility.LogActionType.PROCESS, NS_Utility.Utility.LogActionType.BeginProcess, NS_Utility.Utility.LogActionType.FunctionExecution
         logType = "Processing Operation Started"
@@ -324,9 +326,12 @@ Public Class NSDataLogic
         logType = "Report Ended"
         reportName = Form_ReportName
 
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
       Case NS_Utility.Utility.LogActionType.ReportEndedWithErrors
         logType = "Report Ended With Errors"
         reportName = Form_ReportName
+
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
       Case NS_Utility.Utility.LogActionType.ClosingOperationStarted
         logType = "Closing Operation Started"

@@ -194,6 +194,23 @@ Public Class DataPathTests
         DataLogic.DropTemporaryTable(table.TableName)
     End Sub
 
+    ''' <summary>
+    ''' A report started under a locking process name holds that lock until it is reported ended.
+    ''' </summary>
+    <Fact>
+    Public Sub LogAction_ReportEnded_ReleasesTheLockTakenAtReportStart()
+        Const lockName As String = "NSDataLogicReport"
+        Assert.True(DataLogic.LogAction(NS_Utility.Utility.LogActionType.ReportStarted, "Report", lockName))
+
+        DataLogic.LogAction(NS_Utility.Utility.LogActionType.ReportEnded, "Report", lockName)
+
+        Using connection As New SqlConnection(DataLogic.GetConnectionString())
+            connection.Open()
+            Dim command As New SqlCommand("Select Count(*) From ProcessLock Where ProcessName = '" & lockName & "'", connection)
+            Assert.Equal(0, CInt(command.ExecuteScalar()))
+        End Using
+    End Sub
+
     Private Function LoadStaticData() As DataSet
         Return LoadTable("StaticData", "StaticDataID")
     End Function
