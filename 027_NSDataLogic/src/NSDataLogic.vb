@@ -2678,18 +2678,17 @@ Public Class NSDataLogic
         theDataTable.DefaultView.RowFilter = String.Empty
         'Get Columns for Inserting Data into Temp Table
         'Create Temp Table and Insert Data
-        Dim index As Integer = 0
-
         'Begin: Put in the array if they are primary and shouldn't be in data
 
         For Each extendedProp As DictionaryEntry In theDataTable.ExtendedProperties
           ' Entries of type ExtendedProperty_Struct are read by EPName. "PrimaryKeys" supplies the
           ' key list. "ExtendedFields" names columns removed before saving, except those
           ' containing "HasErrors", which are removed later. Any other extended property except
-          ' "DataSignature" is read as one more key name, in enumeration order.
+          ' "DataSignature" is read as one more key name, added to the key list whichever of the
+          ' two is enumerated first.
           If TypeOf extendedProp.Value Is NS_Utility.Utility.ExtendedProperty_Struct Then
             If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = NS_Utility.Utility.ExtendedProperty_Struct.Key_PrimaryKeys Then
-              PrimaryKeys = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
+              PrimaryKeys = If(PrimaryKeys, New String() {}).Concat(CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues).ToArray()
             Else
               If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = NS_Utility.Utility.ExtendedProperty_Struct.Key_ExtendedFields Then
                 Dim listExtenFields As String() = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
@@ -2709,8 +2708,7 @@ Public Class NSDataLogic
               Else
                 Array.Resize(PrimaryKeys, PrimaryKeys.Length + 1)
               End If
-              PrimaryKeys(index) = extendedProp.Value.ToString
-              index += 1
+              PrimaryKeys(PrimaryKeys.Length - 1) = extendedProp.Value.ToString
             End If
           End If
         Next

@@ -195,6 +195,25 @@ Public Class DataPathTests
     End Sub
 
     ''' <summary>
+    ''' A table keyed by a key list and one more key property (FieldName, then IDCode) updates the
+    ''' one stored row matched on both keys; the list's other rows keep their values.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveDataSet_FromAProcessForm_KeyListAndKeyProperty_UpdatesOnlyThatRow()
+        Const list As String = "FieldName = 'REPORT DESTINATION'"
+        Dim data As DataSet = LoadStaticData()
+        data.Tables(0).ExtendedProperties(0) = New NS_Utility.Utility.ExtendedProperty_Struct With {
+            .EPName = NS_Utility.Utility.ExtendedProperty_Struct.Key_PrimaryKeys, .EPValues = {"FieldName"}}
+        data.Tables(0).ExtendedProperties(1) = "IDCode"
+        data.Tables(0).Select(list & " And IDCode = 'F'").Single()("Description") = "changed"
+        DataLogic.SaveDataSet(data)
+
+        Dim saved As DataTable = LoadStaticData().Tables(0)
+        Assert.Equal("changed", saved.Select(list & " And IDCode = 'F'").Single()("Description"))
+        Assert.Equal("OUTPUT", saved.Select(list & " And IDCode = 'O'").Single()("Description"))
+    End Sub
+
+    ''' <summary>
     ''' A report started under a locking process name holds that lock until it is reported ended.
     ''' </summary>
     <Fact>
