@@ -1643,8 +1643,8 @@ Public Class NSDataLogic
     'Additional condition added for SAMS.
     Dim theCommand As SqlCommand = DirectCast(MyConnection.CreateCommand, SqlCommand)
 
-    ' Any error while building the command is shown in a message box and then ignored. The query
-    ' below still runs with whatever was set on the command.
+    ' Any error while building the command is shown in a message box and then thrown, so no query
+    ' runs on a partly built command.
     Try
       If NS_Utility.Utility.APPLICATIONNAME = "SAMS" AndAlso My.Application.Info.StackTrace.Contains("SAMSTransactionExportXMLForm") Then
 
@@ -1762,6 +1762,8 @@ Public Class NSDataLogic
       End If
     Catch ex As Exception
       MsgBox("Error in NSDataLogic.FindTransaction " & ex.Message)
+      Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindTransaction", Err.Description)
+      Throw theLSEx
     End Try
 
     Dim theDataAdapter = New SqlDataAdapter(theCommand)
