@@ -1010,8 +1010,8 @@ Public Class NSDataLogic
 
   ''' <summary>
   ''' Each Find routine follows the same pattern as GetReport: a RepeatableRead transaction, a
-  ''' UserTable write, Fill, a UserTable drop and a commit. On an exception the transaction is left
-  ''' open, and the error is rethrown as CyviLio.Obj.
+  ''' UserTable write, Fill, a UserTable drop and a commit. A failed fill drops the user table and
+  ''' rolls the transaction back, and the error is rethrown as CyviLio.Obj.
   ''' </summary>
   Public Function FindAuditedData(ByVal dataSelectCriteria As AuditedDataSelectionCriteria) As DataSet Implements INSDataLogic.FindAuditedData
 
