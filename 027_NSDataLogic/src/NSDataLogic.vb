@@ -80,9 +80,8 @@ Public Class NSDataLogic
   ''' <summary>
   ''' Start actions try to take the named lock, and End actions, with or without errors, release it.
   ''' A log row is written only when logging is on and the lock step succeeded. The return value is
-  ''' the lock result. Report Ended and Report Ended With Errors never touch a lock and leave the
-  ''' result False, so they are never logged and return False. The names the screens pass
-  ''' (AttemptingSave, Save, Start, BeginProcess, Close, ...) are taken as the step they stand for.
+  ''' the lock result. The names the screens pass (AttemptingSave, Save, Start, BeginProcess, Close,
+  ''' ...) are taken as the step they stand for.
   ''' </summary>
   Public Function LogAction(ByVal myLogActionType As NS_Utility.Utility.LogActionType, ByVal Form_ReportName As String, ByVal LockingProcessName As String) As Boolean Implements INSDataLogic.LogAction
 
@@ -165,10 +164,13 @@ Public Class NSDataLogic
         logType = "Report Ended"
         reportName = Form_ReportName
 
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
       Case NS_Utility.Utility.LogActionType.ReportEndedWithErrors
         logType = "Report Ended With Errors"
         reportName = Form_ReportName
+
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
       Case NS_Utility.Utility.LogActionType.ProcessingOperationStarted, NS_Utility.Utility.LogActionType.Start, NS_Utility.Utility.LogActionType.PROCESS, NS_Utility.Utility.LogActionType.BeginProcess, NS_Utility.Utility.LogActionType.FunctionExecution
         logType = "Processing Operation Started"
@@ -324,9 +326,12 @@ Public Class NSDataLogic
         logType = "Report Ended"
         reportName = Form_ReportName
 
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
       Case NS_Utility.Utility.LogActionType.ReportEndedWithErrors
         logType = "Report Ended With Errors"
         reportName = Form_ReportName
+
+        BolActionPermited = UnlockedProcess(LockingProcessName) 'Unblock the eventual process
 
       Case NS_Utility.Utility.LogActionType.ClosingOperationStarted
         logType = "Closing Operation Started"
@@ -1005,8 +1010,8 @@ Public Class NSDataLogic
 
   ''' <summary>
   ''' Each Find routine follows the same pattern as GetReport: a RepeatableRead transaction, a
-  ''' UserTable write, Fill, a UserTable drop and a commit. On an exception the transaction is left
-  ''' open, and the error is rethrown as CyviLio.Obj.
+  ''' UserTable write, Fill, a UserTable drop and a commit. A failed fill drops the user table and
+  ''' rolls the transaction back, and the error is rethrown as CyviLio.Obj.
   ''' </summary>
   Public Function FindAuditedData(ByVal dataSelectCriteria As AuditedDataSelectionCriteria) As DataSet Implements INSDataLogic.FindAuditedData
 
@@ -1638,8 +1643,8 @@ Public Class NSDataLogic
     'Additional condition added for SAMS.
     Dim theCommand As SqlCommand = DirectCast(MyConnection.CreateCommand, SqlCommand)
 
-    ' Any error while building the command is shown in a message box and then ignored. The query
-    ' below still runs with whatever was set on the command.
+    ' Any error while building the command is shown in a message box and then thrown, so no query
+    ' runs on a partly built command.
     Try
       If NS_Utility.Utility.APPLICATIONNAME = "SAMS" AndAlso My.Application.Info.StackTrace.Contains("SAMSTransactionExportXMLForm") Then
 
@@ -1757,6 +1762,8 @@ Public Class NSDataLogic
       End If
     Catch ex As Exception
       MsgBox("Error in NSDataLogic.FindTransaction " & ex.Message)
+      Dim theLSEx As New CyviLio.Obj(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name, System.Reflection.MethodBase.GetCurrentMethod.Name, "An Error has occured in FindTransaction", Err.Description)
+      Throw theLSEx
     End Try
 
     Dim theDataAdapter = New SqlDataAdapter(theCommand)
@@ -2673,18 +2680,17 @@ Public Class NSDataLogic
         theDataTable.DefaultView.RowFilter = String.Empty
         'Get Columns for Inserting Data into Temp Table
         'Create Temp Table and Insert Data
-        Dim index As Integer = 0
-
         'Begin: Put in the array if they are primary and shouldn't be in data
 
         For Each extendedProp As DictionaryEntry In theDataTable.ExtendedProperties
           ' Entries of type ExtendedProperty_Struct are read by EPName. "PrimaryKeys" supplies the
           ' key list. "ExtendedFields" names columns removed before saving, except those
           ' containing "HasErrors", which are removed later. Any other extended property except
-          ' "DataSignature" is read as one more key name, in enumeration order.
+          ' "DataSignature" is read as one more key name, added to the key list whichever of the
+          ' two is enumerated first.
           If TypeOf extendedProp.Value Is NS_Utility.Utility.ExtendedProperty_Struct Then
             If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = NS_Utility.Utility.ExtendedProperty_Struct.Key_PrimaryKeys Then
-              PrimaryKeys = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
+              PrimaryKeys = If(PrimaryKeys, New String() {}).Concat(CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues).ToArray()
             Else
               If CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPName = NS_Utility.Utility.ExtendedProperty_Struct.Key_ExtendedFields Then
                 Dim listExtenFields As String() = (CType(extendedProp.Value, NS_Utility.Utility.ExtendedProperty_Struct).EPValues)
@@ -2704,8 +2710,7 @@ Public Class NSDataLogic
               Else
                 Array.Resize(PrimaryKeys, PrimaryKeys.Length + 1)
               End If
-              PrimaryKeys(index) = extendedProp.Value.ToString
-              index += 1
+              PrimaryKeys(PrimaryKeys.Length - 1) = extendedProp.Value.ToString
             End If
           End If
         Next
