@@ -193,6 +193,9 @@ Partial Public Class IAEA288
                 dgv.DefaultCellStyle.BackColor = Color.LightGray
                 Exit Sub
             End If
+            ' A submitted report shown before left the whole grid locked and gray.
+            dgv.ReadOnly = False
+            dgv.DefaultCellStyle.BackColor = SystemColors.Window
             For Each row As DataGridViewRow In dgv.Rows
                 ' Rows other than use code MF whose weight text contains a minus sign show in red.
                 If row.Cells("T411_UseCode").Value.ToString <> "MF" Then

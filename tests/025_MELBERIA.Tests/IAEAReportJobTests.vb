@@ -13,6 +13,7 @@ Public Class IAEAReportJobTests
         Execute("DELETE FROM IAEA207DataNewForce WHERE TransferNumber LIKE 'ZZ2880%'")
         Execute("DELETE FROM IAEA288DataNew WHERE IAEAReportRIS = @p0", Ris)
         Execute("DELETE FROM IAEA288DataNewForce WHERE IAEAReportRIS = @p0", Ris)
+        Execute("DELETE FROM IAEA288MBR WHERE IAEAReportRIS = @p0", Ris)
         Execute("DELETE FROM IAEA2015ReportNumber WHERE RIS = @p0", Ris)
         Execute("DELETE FROM IAEAAttachedSelected WHERE RIS = @p0", Ris)
         Execute("DELETE FROM IAEAReportNumber WHERE RIS = @p0", Ris)
@@ -90,6 +91,30 @@ Public Class IAEAReportJobTests
             Leave(screen)
 
             Assert.Contains(Answered, Function(a) a.Contains("Error Updating Submitted Date"))
+        Finally
+            CleanUp()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The MBR tab: MBR 2, still open, found after the submitted MBR 1 can be edited again.
+    ''' </summary>
+    <Fact>
+    Public Sub Icr288_OpenMbrFoundAfterASubmittedOne_IsEditable()
+        CleanUp()
+        Try
+            Execute("INSERT INTO IAEAAttachedSelected (RIS, StartDate) VALUES (@p0, '2020-01-01')", Ris)
+            Execute("INSERT INTO IAEA288MBR (IAEAReportRIS, active, IAEAReportNumber, IAEALineNumber, T411_UseCode, TagElementWeight, submittedDate) VALUES (@p0, 1, 1, 1, 'MB', '1000', '2025-07-01'), (@p0, 1, 2, 1, 'MB', '2000', NULL)", Ris)
+            Dim screen As IAEA288 = OpenFromMenu(Of IAEA288)("IAEA/IAEA 288 Report")
+            For Each number As String In {"1", "2"}
+                CType(Member(screen, "txtMBRRepNumber"), TextBox).Text = number
+                Press(screen, "btnSearchMBR")
+            Next
+            Dim mbr = CType(Member(screen, "dgvMBR"), DataGridView)
+            Leave(screen)
+
+            Assert.False(mbr.ReadOnly)
+            Assert.NotEqual(Drawing.Color.LightGray, mbr.DefaultCellStyle.BackColor)
         Finally
             CleanUp()
         End Try
