@@ -53,7 +53,7 @@ Partial Public Class TransactionEditCheck
                 'Material and Compcode check
                 If Not String.IsNullOrEmpty(strTransactionApplicabilityCode) Then
                     'Check if material type has been set with value "A" and compcode does not start with a letter OR compcode has 00 as second two digits.
-                    If "10,20,40,50,81,83,89".IndexOf(MaterialType) <> -1 AndAlso String.Equals(strTransactionApplicabilityCode, "A") AndAlso (Not Char.IsLetter(Char.Parse(CompCode.Substring(0, 1))) OrElse String.Equals(CompCode.Substring(1, 2), "00")) AndAlso ProcessPeriod < 200701 Then
+                    If "10,20,40,50,81,83,89".IndexOf(MaterialType) <> -1 AndAlso String.Equals(strTransactionApplicabilityCode, "A") AndAlso (Not Char.IsLetter(Char.Parse(CompCode.Substring(0, 1))) OrElse (CompCode.Length > 2 AndAlso String.Equals(CompCode.Substring(1, 2), "00"))) AndAlso ProcessPeriod < 200701 Then
                         ' Error 107 needs all of these: a listed material type, applicability "A",
                         ' a process period before 200701, and a comp code that does not start with
                         ' a letter or has "00" as its second and third characters.
