@@ -165,7 +165,7 @@ Partial Public Class TransactionEditCheck
         Try
 
             Dim V_MeasurementMethod As String = GetStringValue(MatlRow, "MeasurementMethod")
-            Dim tMaterialtype As String = MaterialType
+            Dim tMaterialtype As String = FacilityAttachment_RIS_MT("MaterialType", RIS, GenericMaterialType)
 
             ' Patch ALL Action Codes in ALL MSB's.
             If CompCode.Length = 0 Then
@@ -174,7 +174,7 @@ Partial Public Class TransactionEditCheck
 
             ' "AC".IndexOf("") returns 0, so an empty ActionCode counts as a match in both role
             ' tests. The same holds for the role test in ValMeasurementBasis.
-            If (IAEASelectedShipper AndAlso "AC".IndexOf(ActionCode) <> (-1) AndAlso tMaterialtype.IndexOf(MaterialType) <> (-1)) OrElse (IAEASelectedReceiver AndAlso "BDEJM".IndexOf(ActionCode) <> (-1) AndAlso tMaterialtype.IndexOf(MaterialType) <> (-1)) Then
+            If (IAEASelectedShipper AndAlso "AC".IndexOf(ActionCode) <> (-1) AndAlso tMaterialtype.IndexOf(GenericMaterialType) <> (-1)) OrElse (IAEASelectedReceiver AndAlso "BDEJM".IndexOf(ActionCode) <> (-1) AndAlso tMaterialtype.IndexOf(GenericMaterialType) <> (-1)) Then
                 If Not String.IsNullOrEmpty(Trim(V_MeasurementMethod)) Then
                     If StrIndexOf(NRCCode, "65,75,76") <> (-1) OrElse NRCCode > "83" Then
                         LogDetailError(trData, ProcessDetailTable, ProcessID, 170, LineNumber, MaterialID)
