@@ -309,7 +309,7 @@ Public Class InventoryRules
             PreviousGenericMaterialType = GenericMaterialType
             If IsValidRIS Then
                 IsIAEAAttachedRISDate_Selected = IAEASelected(RIS, GenericMaterialType, InventoryDate)
-                IsIAEAAttachedRIS_MT_Selected = IAEASelected(RIS, GenericMaterialType, InventoryDate)
+                IsIAEAAttachedRIS_MT_Selected = IAEASelected(RIS, InventoryDate)
                 IsIAEAAttachedRIS_MT = IAEAAttached(RIS, GenericMaterialType, InventoryDate)
                 IsIAEAAttachedRISDate = IAEAAttached(RIS, GenericMaterialType, InventoryDate)
             End If
