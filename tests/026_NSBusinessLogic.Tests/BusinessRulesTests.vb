@@ -13,6 +13,7 @@ Public Class BusinessRulesTests
     Private Const RIS3 As String = "ZZT3"       ' a UK site: short name RUK...
     Private Const RIS4 As String = "ZZT4"       ' category I
     Private Const RIS5 As String = "ZZT5"       ' category F (foreign)
+    Private Const RIS6 As String = "ZZT6"       ' IAEA selected, with no facility attachment
     Private Shared mvarDataReady As Boolean
 
     Public Sub New()
@@ -36,11 +37,13 @@ Public Class BusinessRulesTests
 
     ''' <summary>
     ''' The RIS rows the tests rely on (written afresh once per run): RIS, short name, category.
+    ''' Also RIS6's IAEA history (selected from 2019, not attached), material type 10, comp code
+    ''' 123 and comp code X of material type 10 with transaction applicability A.
     ''' </summary>
     Private Shared Sub AddTestData()
         Using connection As New SqlConnection(ConnectionString)
             connection.Open()
-            For Each ris As String() In {({RIS1, RIS1, "D"}), ({RIS2, RIS2, "D"}), ({RIS3, "RUKT", "D"}), ({RIS4, RIS4, "I"}), ({RIS5, RIS5, "F"})}
+            For Each ris As String() In {({RIS1, RIS1, "D"}), ({RIS2, RIS2, "D"}), ({RIS3, "RUKT", "D"}), ({RIS4, RIS4, "I"}), ({RIS5, RIS5, "F"}), ({RIS6, RIS6, "D"})}
                 Using delete As New SqlCommand("DELETE FROM RIS WHERE RIS = @r", connection)
                     delete.Parameters.AddWithValue("@r", ris(0))
                     delete.ExecuteNonQuery()
@@ -51,6 +54,16 @@ Public Class BusinessRulesTests
                     insert.Parameters.AddWithValue("@s", ris(1))
                     insert.Parameters.AddWithValue("@c", ris(2))
                     insert.ExecuteNonQuery()
+                End Using
+            Next
+            For Each statement As String In {"DELETE FROM IAEAHistory WHERE RIS = 'ZZT6'", "DELETE FROM MaterialType WHERE MaterialType = '10'",
+                                             "DELETE FROM CompCode WHERE CompCode = '123'", "DELETE FROM CompCodeMaterial WHERE CompCode = 'X'",
+                                             "INSERT INTO IAEAHistory (RIS, Selected, FacilityAttachment, StartDate, SelectionBeginDate, SelectionEndDate) VALUES ('ZZT6', 'T', 'F', '2019-01-01', '2019-01-01', '2099-12-31')",
+                                             "INSERT INTO MaterialType (MaterialType, Name, GenericMaterialType) VALUES ('10', 'TEST 10', '10')",
+                                             "INSERT INTO CompCode (CompCode, Description) VALUES ('123', 'TEST 123')",
+                                             "INSERT INTO CompCodeMaterial (CompCode, MaterialType, TransactionApplicability) VALUES ('X', '10', 'A')"}
+                Using command As New SqlCommand(statement, connection)
+                    command.ExecuteNonQuery()
                 End Using
             Next
         End Using
@@ -99,6 +112,22 @@ Public Class BusinessRulesTests
             AddProcess(.Tables("TransactionProcess"), 101, 11, "A")
             AddProcess(.Tables("TransactionProcess"), 201, 21, "A")
         End With
+        Return data
+    End Function
+
+    ''' <summary>
+    ''' TransactionTables with one original transfer (series 1, version 11, process 101 of the
+    ''' shipper) whose line 1 has the comp code and an isotope of material type 10.
+    ''' </summary>
+    Private Shared Function OneLine(ByVal shipper As String, ByVal compCode As String) As DataSet
+        Dim data As DataSet = TransactionTables()
+        data.Tables("TransferSeries").Rows.Add(1, shipper, RIS2, "T0000001", 2020)
+        AddHeader(data.Tables("TransactionHeader"), 1, 11, " ")
+        AddProcess(data.Tables("TransactionProcess"), 101, 11, "A")
+        data.Tables("TransactionProcess").Rows(0)("RIS") = shipper
+        AddLine(data, 11, 1101, "", "")
+        data.Tables("TransactionMaterial").Rows(0)("CompCode") = compCode
+        data.Tables("TransactionIsotope").Rows(0)("MaterialType") = "10"
         Return data
     End Function
 
@@ -371,6 +400,71 @@ Public Class BusinessRulesTests
         BusinessLogic.ValidateCompatability(data, 202001, 1, #1/20/2020#, False)
 
         Assert.Equal("B", data.Tables("TransactionHeader").Select("VersionID = 11")(0)("PairCode").ToString.Trim)
+    End Sub
+
+    ''' <summary>
+    ''' Comp code X (one letter) on a material type 10 line, applicability A: the comp code checks
+    ''' pass over the short code, and the line's later checks log 666 (a lettered code that is not
+    ''' in the comp code table).
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_OneLetterCompCodeOfApplicabilityA_Logs666()
+        Dim data As DataSet = OneLine(RIS1, "X")
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Assert.Single(data.Tables("TransactionProcessDetail").Select("ErrorID = 666 And ProcessID = 101"))
+    End Sub
+
+    ''' <summary>
+    ''' A measurement method on the line of an IAEA-selected shipper that has no facility
+    ''' attachment for the material type logs 170.
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Transaction_MeasurementMethodOfAnUnattachedMaterialType_Logs170()
+        Dim data As DataSet = OneLine(RIS6, "123")
+        data.Tables("TransactionMaterial").Rows(0)("MeasurementMethod") = "M1"
+
+        BusinessLogic.Validate(data, 1, #1/20/2020#)
+
+        Assert.Single(data.Tables("TransactionProcessDetail").Select("ErrorID = 170 And ProcessID = 101"))
+    End Sub
+
+    ''' <summary>
+    ''' The edit checks of an inventory line (element and isotope on the material row, as the
+    ''' edit-check run loads it) of an IAEA-selected unit with no facility attachment for the
+    ''' material type on the inventory date: error 10 (disposition not authorized for the date).
+    ''' </summary>
+    <Fact>
+    Public Sub Validate_Inventory_UnitSelectedWithoutAttachmentOnTheDate_Logs10()
+        Dim data As DataSet = EmptyTables("InventoryReportDate", "InventoryMaterial", "InventoryConciseNotes", "InventoryProcess", "InventoryProcessDetail")
+        Dim line As DataTable = data.Tables("InventoryMaterial")
+        For Each column As String In {"ElementID", "ElementWeight", "IsotopeID", "IsotopeType", "MaterialType", "GenericMaterialType", "IsotopeWeight", "IsotopeWeightPercent", "IsotopeLOE"}
+            line.Columns.Add(column)
+        Next
+        data.Tables("InventoryReportDate").Rows.Add(1, RIS6, " ", #6/30/2020#)
+        Dim material As DataRow = line.NewRow
+        material("MaterialID") = 11
+        material("InventoryPeriodID") = 1
+        material("SequenceNumber") = 1
+        material("OwnerCode") = "G"
+        material("CompCode") = "123"
+        material("ElementID") = 21
+        material("ElementWeight") = 10
+        material("MaterialType") = "10"
+        material("IsotopeWeight") = 1
+        line.Rows.Add(material)
+        Dim process As DataRow = data.Tables("InventoryProcess").NewRow
+        process("InventoryPeriodID") = 1
+        process("MaterialID") = 11
+        process("ProcessID") = 101
+        process("RIS") = RIS6
+        process("SequenceNumber") = 1
+        data.Tables("InventoryProcess").Rows.Add(process)
+
+        BusinessLogic.Validate(data, 1, #7/20/2020#)
+
+        Assert.Single(data.Tables("InventoryProcessDetail").Select("ErrorID = 10 And ProcessID = 101"))
     End Sub
 
     Private Shared Sub AddHeader(ByVal headers As DataTable, ByVal seriesID As Integer, ByVal versionID As Integer, ByVal correctionNumber As String)
