@@ -70,9 +70,9 @@ Public Class StoredProcedures
                 If Convert.ToString(reportLogRow("ADCChecked")) = "T" Then  ' User is going to be the first to make the ADCName available to change
                     Try
                         xmlANode = xmlDocument.SelectSingleNode("/DataSet/NewDataSet/*[TableName = 'REPORTDATA']/ADCName")
-                        xmlANode.InnerXml = ADCName
+                        xmlANode.InnerText = ADCName
                         xmlJNode = xmlDocument.SelectSingleNode("/DataSet/NewDataSet/*[TableName = 'REPORTDATA']/ADCJobTitle")
-                        xmlJNode.InnerXml = ADCJobTitle
+                        xmlJNode.InnerText = ADCJobTitle
                         xmlDNode = xmlDocument.SelectSingleNode("/DataSet/NewDataSet/*[TableName = 'REPORTDATA']/ADCDate")
                         xmlDNode.InnerXml = ADCDate.ToShortDateString()
                     Catch ex As Exception
