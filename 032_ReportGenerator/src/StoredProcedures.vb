@@ -676,6 +676,7 @@ Public Class StoredProcedures
             xmlStreamWriter.WriteLine(strBuilder2.ToString())
         Catch exc As Exception
             xmlStreamWriter.WriteLine("Exception: " + exc.Message)
+            Throw
         Finally
             xmlStreamWriter.Close()
         End Try
@@ -699,6 +700,7 @@ Public Class StoredProcedures
                 Catch ex As Exception
                     pipe = SqlContext.Pipe
                     pipe.Send(ex.Message)
+                    Throw
                 End Try
             End With
         End If
@@ -722,6 +724,7 @@ Public Class StoredProcedures
                 Catch ex As Exception
                     pipe = SqlContext.Pipe
                     pipe.Send(ex.Message)
+                    Throw
                 End Try
             End With
         End If

@@ -91,6 +91,15 @@ Public Class ReportGeneratorTests
     End Sub
 
     <Fact>
+    Public Sub ReportGeneratorReturnsAnErrorForASpreadsheetItCouldNotWrite()
+        LoadReportData()
+
+        Dim returned = GenerateReport("RPT_TW001; 'TW-001'; 'FAC'; ''; 'REQ'; 'NewReport.xml'; 'Automatic'", "N")
+
+        Assert.StartsWith("ERROR: ", returned)
+    End Sub
+
+    <Fact>
     Public Sub SimulatedReportGeneratorWritesTheGivenFormWithItsStyleSheet()
         Dim form As New SqlXml(XmlReader.Create(New StringReader("<Form741><Header><TransferNumber>00000077</TransferNumber></Header></Form741>")))
         Dim returned As String
