@@ -65,11 +65,12 @@ Public Class StoredProcedures
 
             CombineRowData(dt, dtToSave)
 
-            SaveNotifications(dtToSave)
+            If Not SaveNotifications(dtToSave) Then Throw New Exception("The government notifications were not saved: the save was rolled back.")
 
         Catch ex As Exception 'do this if things go wrong...
-            ' Errors are sent to the client as a message rather than raised to the caller.
+            ' Errors are sent to the client as a message and raised to the caller.
             sqlp.Send(ex.Message)
+            Throw
         Finally 'do this always...put code to clean-up here
             sqlc.Connection.Close()
         End Try

@@ -305,18 +305,34 @@ Public Class TransactionJobTests
     End Sub
 
     ''' <summary>
-    ''' TRANSGOVNOTIF for that period, with the tests' receiver in an obligated country (TL) and
-    ''' material type 81 obligated; the period's notifications saved before are removed first.
+    ''' TRANSGOVNOTIF run again for a period whose notification is saved: the save of the same
+    ''' notification number is rolled back, and the run fails instead of ending as if it saved.
     ''' </summary>
-    Private Shared Sub RunGovernmentNotifications(ByVal period As Integer)
+    <Fact>
+    Public Sub GovernmentNotifications_ARunWhoseSaveIsRolledBackFails()
+        Dim period As Integer = ImportTransfers()
+        Execute("UPDATE TransactionHeader SET ActionCode = 'C' WHERE VersionID IN " & Versions, Shipper)
+        RunGovernmentNotifications(period)
+        Assert.ThrowsAny(Of Exception)(Sub() RunGovernmentNotifications(period, again:=True))
+    End Sub
+
+    ''' <summary>
+    ''' TRANSGOVNOTIF for that period, with the tests' receiver in an obligated country (TL) and
+    ''' material type 81 obligated; the period's notifications saved before are removed first,
+    ''' unless the run is made again.
+    ''' </summary>
+    Private Shared Sub RunGovernmentNotifications(ByVal period As Integer, Optional ByVal again As Boolean = False)
         Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
         Execute("INSERT INTO StaticData (FieldName, IDCode, Description, cl1, cl2) VALUES ('OBLGD COUNTRY RIS', @p0, 'Test land', 'TL', 'TL'), ('OBLG MATERIAL TYPE', '81', 'Type 81', '', '')", Receiver)
-        Execute("DELETE FROM GovernmentNotification WHERE ProcessDate = @p0", period)
+        If Not again Then Execute("DELETE FROM GovernmentNotification WHERE ProcessDate = @p0", period)
         Dim screen As BaseProcessForm = OpenFromMenu(Of BaseProcessForm)("Transactions/Government Notifications")
         CType(Member(screen, "txtFileName"), TextBox).Text = period.ToString()
-        Run(screen, "Process")
-        Answering(Sub() screen.Close())
-        Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
+        Try
+            Run(screen, "Process")
+        Finally
+            Answering(Sub() screen.Close())
+            Execute("DELETE FROM StaticData WHERE FieldName IN ('OBLGD COUNTRY RIS', 'OBLG MATERIAL TYPE') AND IDCode IN (@p0, '81')", Receiver)
+        End Try
     End Sub
 
     ''' <summary>
