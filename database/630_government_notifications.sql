@@ -4,7 +4,7 @@
 -- saves them to GovernmentNotification. The GovernmentNotifications screen calls this procedure and
 -- drops what it returns: its call (@gn_lines not set) leaves the EXEC of the CLR procedure in
 -- @clr_exec (000_session.sql), and the CLR procedure's own call, made while @gn_lines is set,
--- returns the lines.
+-- clears it (so a CLR procedure that fails after it leaves it clear) and returns the lines.
 -- The run conditions are those of the client's TransactionGovernmentNotification (026) for
 -- annex GNI (shipper side: action not A/C/X/Y/M/R, the shipper's country obligated with its own
 -- code) and GNII (receiver side: action A or C, the receiver's country obligated with its own
@@ -18,6 +18,7 @@ BEGIN
   IF @gn_lines IS NULL THEN
     SET @clr_exec = 'SET @gn_lines = 1; EXEC GovernmentNotifications @ProcessPeriod; SET @gn_lines = NULL';
   ELSE
+  SET @gn_lines = NULL;
   SELECT q.VersionID, q.MaterialID, q.LineNumber, IF(q.Shipper, 'GNI', 'GNII') AS GovernmentNotification,
          IF(q.Shipper, q.ShipperCountry, q.ReceiverCountry) AS Country,
          CONCAT('US', TRIM(IF(q.Shipper, q.ShipperCountry, q.ReceiverCountry)), '-', IF(q.Shipper, '1', '2'), '-', ProcessPeriod) AS NotificationNumber,

@@ -307,6 +307,7 @@ Public Class TransactionJobTests
     ''' <summary>
     ''' TRANSGOVNOTIF run again for a period whose notification is saved: the save of the same
     ''' notification number is rolled back, and the run fails instead of ending as if it saved.
+    ''' A later run, the saved one removed, saves it again.
     ''' </summary>
     <Fact>
     Public Sub GovernmentNotifications_ARunWhoseSaveIsRolledBackFails()
@@ -314,6 +315,8 @@ Public Class TransactionJobTests
         Execute("UPDATE TransactionHeader SET ActionCode = 'C' WHERE VersionID IN " & Versions, Shipper)
         RunGovernmentNotifications(period)
         Assert.ThrowsAny(Of Exception)(Sub() RunGovernmentNotifications(period, again:=True))
+        RunGovernmentNotifications(period)
+        Assert.Equal(1, Query("SELECT NotificationNumber FROM GovernmentNotification WHERE ProcessDate = @p0", period).Rows.Count)
     End Sub
 
     ''' <summary>
