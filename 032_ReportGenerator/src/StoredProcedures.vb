@@ -70,9 +70,9 @@ Public Class StoredProcedures
                 If Convert.ToString(reportLogRow("ADCChecked")) = "T" Then  ' User is going to be the first to make the ADCName available to change
                     Try
                         xmlANode = xmlDocument.SelectSingleNode("/DataSet/NewDataSet/*[TableName = 'REPORTDATA']/ADCName")
-                        xmlANode.InnerXml = ADCName
+                        xmlANode.InnerText = ADCName
                         xmlJNode = xmlDocument.SelectSingleNode("/DataSet/NewDataSet/*[TableName = 'REPORTDATA']/ADCJobTitle")
-                        xmlJNode.InnerXml = ADCJobTitle
+                        xmlJNode.InnerText = ADCJobTitle
                         xmlDNode = xmlDocument.SelectSingleNode("/DataSet/NewDataSet/*[TableName = 'REPORTDATA']/ADCDate")
                         xmlDNode.InnerXml = ADCDate.ToShortDateString()
                     Catch ex As Exception
@@ -676,6 +676,7 @@ Public Class StoredProcedures
             xmlStreamWriter.WriteLine(strBuilder2.ToString())
         Catch exc As Exception
             xmlStreamWriter.WriteLine("Exception: " + exc.Message)
+            Throw
         Finally
             xmlStreamWriter.Close()
         End Try
@@ -699,6 +700,7 @@ Public Class StoredProcedures
                 Catch ex As Exception
                     pipe = SqlContext.Pipe
                     pipe.Send(ex.Message)
+                    Throw
                 End Try
             End With
         End If
@@ -722,6 +724,7 @@ Public Class StoredProcedures
                 Catch ex As Exception
                     pipe = SqlContext.Pipe
                     pipe.Send(ex.Message)
+                    Throw
                 End Try
             End With
         End If
