@@ -1476,7 +1476,7 @@ Public Class TransactionGovernmentNotification : Inherits TransactionRulesBase
             Next
 
             If StaticDataTable.Select("FieldName = 'OBLGD COUNTRY RIS' and CL2 = '" & PreviousCountry & "'").Length > 0 Then
-                Country = GetStringValue(StaticDataTable.Select("FieldName = 'OBLGD COUNTRY RIS' and CL2 = '" & CountryOfObligation & "'")(0), "DESCRIPTION")
+                Country = GetStringValue(StaticDataTable.Select("FieldName = 'OBLGD COUNTRY RIS' and CL2 = '" & PreviousCountry & "'")(0), "DESCRIPTION")
             Else
                 Country = "UNKNOWN"
             End If
