@@ -225,7 +225,8 @@ Public Class DataPathTests
 
         Using connection As New SqlConnection(DataLogic.GetConnectionString())
             connection.Open()
-            Dim command As New SqlCommand("Select Count(*) From ProcessLock Where ProcessName = '" & lockName & "'", connection)
+            Dim command As New SqlCommand("Select Count(*) From ProcessLock Where ProcessName = @ProcessName", connection)
+            command.Parameters.AddWithValue("@ProcessName", lockName)
             Assert.Equal(0, CInt(command.ExecuteScalar()))
         End Using
     End Sub
